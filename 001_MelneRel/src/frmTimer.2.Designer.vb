@@ -1,0 +1,56 @@
+Partial Class frmTimer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents gridActivity As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents gridEmployee As Infragistics.Win.UltraWinGrid.UltraGrid
+    Friend WithEvents cmdProjectShow As System.Windows.Forms.Button
+    Friend WithEvents cmdPGShow As System.Windows.Forms.Button
+    Friend WithEvents cmdEmployeeShow As System.Windows.Forms.Button
+    Friend WithEvents cmdEGShow As System.Windows.Forms.Button
+    Friend WithEvents cmdActivityShow As System.Windows.Forms.Button
+    Friend WithEvents cmdAGShow As System.Windows.Forms.Button
+    Friend WithEvents chkEG As System.Windows.Forms.CheckBox
+    Friend WithEvents chkEmp As System.Windows.Forms.CheckBox
+    Friend WithEvents chkProj As System.Windows.Forms.CheckBox
+    Friend WithEvents txtProjectSel As System.Windows.Forms.TextBox
+    Friend WithEvents txtPGSel As System.Windows.Forms.TextBox
+    Friend WithEvents txtEmployeeSel As System.Windows.Forms.TextBox
+    Friend WithEvents txtEGsel As System.Windows.Forms.TextBox
+    Friend WithEvents txtActivitySel As System.Windows.Forms.TextBox
+    Friend WithEvents txtAGSel As System.Windows.Forms.TextBox
+    Friend WithEvents chkActivity As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAG As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPG As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFilterStatus As System.Windows.Forms.CheckBox
+    Friend WithEvents C1Spell1 As C1.Win.C1Spell.C1Spell
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblBR As System.Windows.Forms.Label
+    Friend WithEvents lblCR As System.Windows.Forms.Label
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents TB As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents frmTimer_Fill_Panel As System.Windows.Forms.Panel
+    Friend WithEvents _frmTimer_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmTimer_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmTimer_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmTimer_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents TabControl1 As Infragistics.Win.UltraWinTabControl.UltraTabControl
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents UltraTabPageControl3 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TBSpell As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents chkShowVendors As System.Windows.Forms.CheckBox
+    Friend WithEvents chkChime As System.Windows.Forms.CheckBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtChime As System.Windows.Forms.TextBox
+    Friend WithEvents pnlMemo As System.Windows.Forms.Panel
+    Friend WithEvents _pnlMemo_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _pnlMemo_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _pnlMemo_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _pnlMemo_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents pnlTBfilter As System.Windows.Forms.Panel
+    Friend WithEvents TbrFilter As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
+    Friend WithEvents _pnlTBfilter_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _pnlTBfilter_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+End Class
