@@ -3,7 +3,6 @@ Imports System.Data.OleDb
 Partial Public Class frmArchiveRestore
     Inherits System.Windows.Forms.Form
 
-    Public Const WM_GETMINMAXINFO As Int32 = &H24
 
     ''' <summary>
     ''' Copies archived ManInvDetail rows for each selected grid row into the ManInvDetail table on

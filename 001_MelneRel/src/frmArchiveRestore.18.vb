@@ -4,7 +4,6 @@ Partial Public Class frmArchiveRestore
     Inherits System.Windows.Forms.Form
 
 #Region "Variable Member"
-    Public Const WM_GETMINMAXINFO As Integer = 36
 #End Region
 #Region "member function"
 

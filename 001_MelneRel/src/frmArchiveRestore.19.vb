@@ -13,7 +13,6 @@ Imports MelneRel.mdlGProc
 Partial Public Class frmArchiveRestore
     Inherits System.Windows.Forms.Form
 
-    Public Const WM_GETMINMAXINFO As Int32 = &H24
 
     ''' <summary>
     ''' Copies each client selected in GridProjCli from the archive connection cnAR3 into the live

@@ -10,7 +10,6 @@ Partial Public Class frmArchiveRestore
 
 #Region " Declares "
     'Pub declares
-    Public Const WM_GETMINMAXINFO As Int32 = &H24
 #End Region
 
 #Region " Restore and Delete Client Contact Record "

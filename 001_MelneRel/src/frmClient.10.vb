@@ -549,7 +549,7 @@ Partial Public Class frmClient
             ' Limits the report to the client currently shown. The formula arrays are single empty
             ' entries.
             Dim strFilter As String = "({Client.ClientID} = '" & txtCliID.Text.Trim & "')"
-            gp_PrintReport("PV", strCR, strFilter, 0, strFormula, strFX)
+            gp_PrintReport("PV", strCR, strFilter, 0, strFormula, strFX, "", False)
         Catch ex As Exception
         Finally
             Cursor.Current = Cursors.Default

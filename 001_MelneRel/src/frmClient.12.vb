@@ -2,7 +2,6 @@ Partial Public Class frmClient
     Inherits System.Windows.Forms.Form
 
 #Region "Variables Declaration"
-    Public Shared WithEvents DefInstance As frmClient
 
 #End Region
 

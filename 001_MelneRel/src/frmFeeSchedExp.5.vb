@@ -26,7 +26,7 @@ Partial Public Class frmFeeSchedExp
         ' tool does not stop the other preferences from saving.
         On Error Resume Next
 
-        System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         System.Windows.Forms.Application.DoEvents()
 
         'save the current position of the form
@@ -328,7 +328,7 @@ ERROR_gridFSExp_AfterRowUpdate:
         Exit Sub
 ERROR_gridFSExp_BeforeCellUpdate:
         Call gp_ErrHandler(Err.Number, ErrorToString(Err.Number), "frmEFS_gridFSExp_BeforeCellUpdate()", False, True)
-        Cursor.Current = Windows.Forms.Cursors.Default
+        Cursor.Current = System.Windows.Forms.Cursors.Default
 
     End Sub
 
@@ -381,7 +381,7 @@ ERROR_gridFSExp_BeforeCellUpdate:
 ERROR_gridFSExs_BeforeRowsDeleted:
 
         Call gp_ErrHandler(Err.Number, ErrorToString(Err.Number), "frmEFS_gridFSExp_BeforeRowsDeleted()", False, True)
-        Cursor.Current = Windows.Forms.Cursors.Default
+        Cursor.Current = System.Windows.Forms.Cursors.Default
 
     End Sub
 

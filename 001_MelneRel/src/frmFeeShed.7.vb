@@ -8,7 +8,6 @@ Partial Public Class frmFeeShed
     Inherits System.Windows.Forms.Form
 
 #Region "Variables"
-    Public Shared DefInstance As frmFeeShed
 #End Region
 #Region "Form Events"
     ''' <summary>

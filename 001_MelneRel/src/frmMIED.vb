@@ -208,7 +208,7 @@ Error_Renamed:
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
         'pass the report 
-        Call gp_PrintReport("PV", vRptPath, s_CRFormulaS, 0, varParamF, varParamV, "")
+        Call gp_PrintReport("PV", vRptPath, s_CRFormulaS, 0, varParamF, varParamV, "", False)
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
 

@@ -4,7 +4,6 @@ Partial Public Class frmManInv
     '   ********************************************************************************
     Inherits System.Windows.Forms.Form
 
-    Public Shared Property DefInstance As frmManInv
 
     'Used for tracking last row's values when adding a new row
 

@@ -229,7 +229,7 @@ Partial Public Class frmReports
                 .PrintRange = System.Drawing.Printing.PrintRange.SomePages
             End With
 
-            If .ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
                 Exit Sub  ' Canceled.
             End If
 

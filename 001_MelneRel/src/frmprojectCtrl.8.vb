@@ -214,7 +214,7 @@ Partial Public Class frmprojectCtrl
                 .Columns("LastUpdated").Hidden = True
                 ' Extended selection allows several rows to be deleted at once. BeforeRowsDeleted
                 ' logs each of them.
-                .Override.SelectTypeRow = SelectType.Extended
+                .Override.SelectTypeRow = Infragistics.Win.UltraWinGrid.SelectType.Extended
             End With
         End With
         gp_SetColorScheme(sender, True, True, True, True, 10, 0)

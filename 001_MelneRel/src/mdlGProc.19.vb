@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 
 Imports Microsoft.Office.Interop.Outlook
 
-Imports DAO = Microsoft.Office.Interop.Outlook
 
 Imports CrystalDecisions.ReportAppServer.Controllers
 Imports CrystalDecisions.ReportAppServer.DataDefModel
