@@ -42,13 +42,6 @@ Module GlbProc
     Public cnBQ As OleDbConnection
 
 #Region "Connection to Old Database Access key"
-    Declare Function GetDBConnectString Lib "BQConnection90.DLL" _
-      (ByVal strAppTitle As String, _
-      ByVal strAppPath As String, _
-      ByVal strConnectionString As String, _
-      ByVal strDBFilePath As String, _
-      ByVal strErrMsg As String, _
-      ByVal strRegKeySearched As String) As Integer
 
 #End Region
 
