@@ -6,9 +6,6 @@ Module TimeLockRegLic
 
     Public gs_SourceTag As String
 
-    Declare Function gf_WriteRegKey Lib "BQTimeLock90.dll" (ByVal strRegKey As String, ByVal strProdCode As String, ByVal strAppendChars As String) As Integer
-    Declare Function IsRegKeyOK Lib "BQTimeLock90.dll" (ByVal strRegKey As String, ByVal strCoName As String, ByVal strProdCode As String, ByVal strAppendChars As String) As Integer
-    Declare Function IsLicKeyOk Lib "BQTimeLock90.dll" (ByVal strLicKey As String, ByVal strNUsers As String, ByVal strCoName As String, ByVal strProdCode As String, ByVal strAppendChars As String) As Integer
 
     ''' <summary>
     ''' Returns the result of BQTimeLock.CheckTimeLock unchanged; lo_TL is released before
