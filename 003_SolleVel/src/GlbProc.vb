@@ -507,7 +507,7 @@ Module GlbProc
         Dim filename As String
         Dim strLogName As String
         'localize the application path
-        logPath = logPath.Substring(0, logPath.LastIndexOf("\"))
+        logPath = Path.GetDirectoryName(logPath)
         filename = "\BQWind2FMSLogFile"
 
         Try

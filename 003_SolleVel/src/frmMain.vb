@@ -525,9 +525,8 @@ CloseProgress:
     Private Function fnCheckValidCardFile(ByVal strDBName As String) As Boolean
         Try
             ' VFPOLEDB is given the folder, not the .dbf. For example, "C:\Wind2FMS\Sycont.DBF"
-            ' becomes "C:\Wind2FMS". A path with no backslash makes Substring throw, which returns
-            ' False.
-            strDBName = strDBName.Substring(0, strDBName.LastIndexOf("\"))
+            ' becomes "C:\Wind2FMS".
+            strDBName = Path.GetDirectoryName(strDBName)
             sConnCardFile = "Provider=VFPOLEDB.1;Data Source=" & strDBName
             If cnCardFile Is Nothing Then
                 cnCardFile = New OleDbConnection
