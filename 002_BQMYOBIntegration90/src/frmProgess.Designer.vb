@@ -16,8 +16,8 @@ Partial Class frmProgess
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents prgBar As System.Windows.Forms.ProgressBar
-    Friend WithEvents lblProgress As System.Windows.Forms.Label
+    Public WithEvents prgBar As System.Windows.Forms.ProgressBar
+    Public WithEvents lblProgress As System.Windows.Forms.Label
     Friend WithEvents cmdCancel As System.Windows.Forms.Button
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label1 As System.Windows.Forms.Label
