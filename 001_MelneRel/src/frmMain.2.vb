@@ -156,7 +156,7 @@ Partial Public Class frmMain
 
 
                 Case "DAYON"
-                    li_days = Day(Now)
+                    li_days = Microsoft.VisualBasic.Day(Now)
                     ' Val("15") is 15, so "15" fires only on the 15th. A non-numeric value gives 0
                     ' and never matches. A number above a month's length never matches in that
                     ' month.
@@ -286,7 +286,7 @@ Partial Public Class frmMain
 
 
                 Case "DAYON"
-                    li_days = Day(Now)
+                    li_days = Microsoft.VisualBasic.Day(Now)
                     If li_days = Val(lv_Monthly) Then : li_SyncResult = -1 : End If
 
             End Select
@@ -387,7 +387,7 @@ Partial Public Class frmMain
 
 
                 Case "DAYON"
-                    li_days = Day(Now)
+                    li_days = Microsoft.VisualBasic.Day(Now)
                     If li_days = Val(lv_Monthly) Then : li_SyncResult = -1 : End If
 
             End Select
@@ -489,7 +489,7 @@ Partial Public Class frmMain
 
 
                 Case "DAYON"
-                    li_days = Day(Now)
+                    li_days = Microsoft.VisualBasic.Day(Now)
                     If li_days = Val(lv_Monthly) Then : li_SyncResult = -1 : End If
 
             End Select
@@ -588,7 +588,7 @@ Partial Public Class frmMain
 
 
                 Case "DAYON"
-                    li_days = Day(Now)
+                    li_days = Microsoft.VisualBasic.Day(Now)
                     If li_days = Val(lv_Monthly) Then : li_SyncResult = -1 : End If
 
             End Select
