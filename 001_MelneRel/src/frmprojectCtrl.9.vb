@@ -23,6 +23,7 @@ Partial Public Class frmprojectCtrl
     Public Enum ViewBY
         Project = 0
         Employee = 1
+        Classification = 2
     End Enum
 
     Private Enum ContType

@@ -1121,4 +1121,37 @@ Partial Class frmprojectCtrl
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents UltraTabPageControl1 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents pnlUnAssigned As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents pnlAssigned As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmdRemoveAll As System.Windows.Forms.Button
+    Friend WithEvents cmdAddAll As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents UltraTabPageControl2 As Infragistics.Win.UltraWinTabControl.UltraTabPageControl
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents UltraExpandableGroupBoxPanel1 As Infragistics.Win.Misc.UltraExpandableGroupBoxPanel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents UltraTabSharedControlsPage1 As Infragistics.Win.UltraWinTabControl.UltraTabSharedControlsPage
+    Friend WithEvents cmdUpdPCtrl As System.Data.OleDb.OleDbCommand
+    Friend WithEvents ttPCtrl As System.Windows.Forms.ToolTip
+    Friend WithEvents _frmprojectCtrl_Toolbars_Dock_Area_Left As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmprojectCtrl_Toolbars_Dock_Area_Right As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmprojectCtrl_Toolbars_Dock_Area_Top As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents _frmprojectCtrl_Toolbars_Dock_Area_Bottom As Infragistics.Win.UltraWinToolbars.UltraToolbarsDockArea
+    Friend WithEvents mnuHowDoI3 As System.Windows.Forms.MenuItem
+    Friend WithEvents selCmdEmpProjData As System.Data.OleDb.OleDbCommand
+    Friend WithEvents InsCmdEmpProjData As System.Data.OleDb.OleDbCommand
+    Friend WithEvents updCmdEmpProjData As System.Data.OleDb.OleDbCommand
+    Friend WithEvents DelCmdEmpProjData As System.Data.OleDb.OleDbCommand
+    Friend WithEvents cmdSelEmpCtrl As System.Data.OleDb.OleDbCommand
+    Friend WithEvents cmdInsEmpCtrl As System.Data.OleDb.OleDbCommand
+    Friend WithEvents cmdUpdEmpCtrl As System.Data.OleDb.OleDbCommand
+    Friend WithEvents cmdDelEmpCtrl As System.Data.OleDb.OleDbCommand
+
 End Class

@@ -1,0 +1,111 @@
+Imports System.Data.OleDb
+
+Partial Public Class frmprojectCtrl
+    Inherits System.Windows.Forms.Form
+
+#Region "Module Level Variable Declaration Properties"
+    Private tblEmployeeTb2 As DataTable
+    Private tblActivityTb2 As DataTable
+    Private tblExpenseTb2 As DataTable
+    Private fsLastProjectID As String = ""
+    Private fsLastEmpID As String = ""
+    Private fb_IsLoading As Boolean = True
+    Private Shared _NoRecords As Boolean
+#End Region
+
+    ''' <summary>
+    ''' Reloads both lists for the project or employee chosen in the view-by combo, for the control
+    ''' type given (employee, activity or expense code), binds them and formats the grids.
+    ''' </summary>
+    Private Sub fp_RefreshGrids(ByVal strControlType As String)
+        If dtAssigned Is Nothing Then dtAssigned = fp_NewListTable()
+        If dtUnAssigned Is Nothing Then dtUnAssigned = fp_NewListTable()
+
+        Select Case cmbViewBy.ActiveRow.Cells("Val").Value
+            Case ViewBY.Employee
+                fp_FillUnAssignedGridForEmployee(cmbEmployeeID.Text.Trim, strControlType)
+                fp_FillAssignedGridForEmployee(cmbEmployeeID.Text.Trim, strControlType)
+            Case Else
+                fp_FillUnAssignedGridForProject(cmbProjectID.Text.Trim, strControlType)
+                fp_FillAssignedGridForProject(cmbProjectID.Text.Trim, strControlType)
+        End Select
+
+        If gridAssigned.DataSource Is Nothing Then gridAssigned.DataSource = dtAssigned
+        If gridUnAssigned.DataSource Is Nothing Then gridUnAssigned.DataSource = dtUnAssigned
+        fp_FormatGrids(strControlType)
+    End Sub
+
+    ''' <summary>The six-column table behind the assigned and available grids.</summary>
+    Private Function fp_NewListTable() As DataTable
+        Dim dt As New DataTable
+        For i As Integer = 1 To 6
+            dt.Columns.Add("Col" & i)
+        Next
+        Return dt
+    End Function
+
+    ''' <summary>Loads the project's ProjectControl rows into dsPCtrl's "PrjCtrl" table.</summary>
+    Private Sub fp_FloodProjectControl(ByVal strProjectID As Object)
+        If dsPCtrl Is Nothing Then dsPCtrl = New DataSet
+        If dsPCtrl.Tables.Contains("PrjCtrl") Then dsPCtrl.Tables("PrjCtrl").Clear()
+        daPCtrl.SelectCommand.CommandText = "SELECT ControlID, ControlType, LastUpdated, ProjectControlID, ProjectID, Classification FROM ProjectControl WHERE ProjectID = ?"
+        daPCtrl.SelectCommand.Parameters.Clear()
+        daPCtrl.SelectCommand.Parameters.AddWithValue("ProjectID", CStr(strProjectID & ""))
+        fp_SetConnection(daPCtrl)
+        daPCtrl.Fill(dsPCtrl, "PrjCtrl")
+    End Sub
+
+    ''' <summary>Loads the employee's EmployeeControl rows into dsPCtrl's "EmpCtrl" table.</summary>
+    Private Sub fp_FloodEmpControl(ByVal strEmployeeID As Object)
+        If dsPCtrl Is Nothing Then dsPCtrl = New DataSet
+        If dsPCtrl.Tables.Contains("EmpCtrl") Then dsPCtrl.Tables("EmpCtrl").Clear()
+        daEmpCtrl.SelectCommand.CommandText = "SELECT EmployeeControlID, EmployeeID, ControlType, ControlID, LastUpdated FROM EmployeeControl WHERE EmployeeID = ?"
+        daEmpCtrl.SelectCommand.Parameters.Clear()
+        daEmpCtrl.SelectCommand.Parameters.AddWithValue("EmployeeID", CStr(strEmployeeID & ""))
+        fp_SetConnection(daEmpCtrl)
+        daEmpCtrl.Fill(dsPCtrl, "EmpCtrl")
+    End Sub
+
+    Private Sub fp_SetConnection(ByVal da As OleDbDataAdapter)
+        gp_cnGlobal(True)
+        For Each cmd As OleDbCommand In New OleDbCommand() {da.SelectCommand, da.InsertCommand, da.UpdateCommand, da.DeleteCommand}
+            If Not cmd Is Nothing Then cmd.Connection = cnGlobal
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Fills the range (From/To) and group combos of the filter panel with the IDs and groups of
+    ''' the control type shown.
+    ''' </summary>
+    Private Sub fp_PopulateFilterPanel(ByVal strControlType As String)
+        Dim strSQL As String
+        Dim strGroupSQL As String
+        Select Case strControlType
+            Case gs_ActivityCode_CusLabels(0)
+                strSQL = "SELECT ActivityID, ActivityDescription FROM Activity WHERE (isInActive = 0 OR isInActive IS NULL) ORDER BY ActivityID"
+                strGroupSQL = "SELECT AGID, AGDesc FROM ActivityGroup WHERE IsInActive IS NULL OR IsInActive<>-1 ORDER BY AGID"
+            Case gs_ExpenseCode_CusLabels(0)
+                strSQL = "SELECT ExpID, ExpDescription FROM Expense ORDER BY ExpID"
+                strGroupSQL = "SELECT XGID, XGName FROM ExpenseGroup WHERE IsInActive IS NULL OR IsInActive<>-1 ORDER BY XGID"
+            Case Else
+                strSQL = "SELECT EmployeeID, EmpLName, EmpFName FROM Employee WHERE (Status='Active' OR Status IS NULL) ORDER BY EmployeeID"
+                strGroupSQL = "SELECT EGID, EGName FROM EmployeeGroup WHERE IsInActive IS NULL OR IsInActive<>-1 ORDER BY EGID"
+        End Select
+
+        Dim dtList As DataTable = gf_GetDataTable(strSQL, cnGlobal)
+        For Each cmb As Infragistics.Win.UltraWinGrid.UltraCombo In New Infragistics.Win.UltraWinGrid.UltraCombo() {cmbFrom, cmbTo}
+            cmb.DataSource = dtList.Copy
+            cmb.ValueMember = dtList.Columns(0).ColumnName
+            cmb.DisplayMember = dtList.Columns(0).ColumnName
+        Next
+        Dim dtGroup As DataTable = gf_GetDataTable(strGroupSQL, cnGlobal)
+        cmbGroup.DataSource = dtGroup
+        cmbGroup.ValueMember = dtGroup.Columns(0).ColumnName
+        cmbGroup.DisplayMember = dtGroup.Columns(0).ColumnName
+    End Sub
+
+    Private Sub cmdClose_Click()
+        Me.Close()
+    End Sub
+
+End Class
