@@ -632,7 +632,6 @@ Partial Class frmMain
         Me.MainMenu.Style = Infragistics.Win.UltraWinToolbars.ToolbarStyle.Office2007
         UltraToolbar1.DockedColumn = 0
         UltraToolbar1.DockedRow = 0
-        UltraToolbar1.IsMainMenuBar = True
         UltraToolbar1.NonInheritedTools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuFile"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuEdit"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuView"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuProjects"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuTimeExpense"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuBilling"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuReports"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuSettings"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuSettingsUtils"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuIntegration"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("Wizards"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("KeyAccounts"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("kAddOns"), New Infragistics.Win.UltraWinToolbars.PopupMenuTool("mnuHelp")})
         UltraToolbar1.Text = "Menu Bar"
         UltraToolbar2.DockedColumn = 0
