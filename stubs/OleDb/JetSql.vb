@@ -203,8 +203,8 @@ Namespace Global.System.Data.OleDb
                             Return n
                         End If
                         If TypeOf v Is String Then
-                            If t.DataType Is GetType(DateTime) AndAlso DateTextPattern.IsMatch(CStr(v)) Then Return DateTime.ParseExact(CStr(v), "yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
-                            If t.DataType Is GetType(Guid) AndAlso GuidTextPattern.IsMatch(CStr(v)) Then Return New Guid(CStr(v))
+                            If (t.DataType Is GetType(DateTime) OrElse t.DataType Is GetType(Object)) AndAlso DateTextPattern.IsMatch(CStr(v)) Then Return DateTime.ParseExact(CStr(v), "yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
+                            If (t.DataType Is GetType(Guid) OrElse t.DataType Is GetType(Object)) AndAlso GuidTextPattern.IsMatch(CStr(v)) Then Return New Guid(CStr(v))
                         End If
                         Return v
                 End Select
@@ -623,48 +623,64 @@ Namespace Global.System.Data.OleDb
             Return -1
         End Function
 
-        ''' <summary>UPDATE with qualified SET targets, and Jet's UPDATE A JOIN B ON ... SET B.x = ... WHERE ...
-        ''' (as UPDATE B SET x = ... FROM A JOIN B AS __t ON ... WHERE __t.rowid = B.rowid AND (...)).</summary>
+        ''' <summary>UPDATE with qualified SET targets, and Jet's UPDATE A JOIN B ON ... SET B.x = e WHERE w, as
+        ''' UPDATE B SET x = (SELECT e FROM A JOIN B AS __t ON ... WHERE __t.rowid = B.rowid)
+        ''' WHERE rowid IN (SELECT __t.rowid FROM A JOIN B AS __t ON ... WHERE w).</summary>
         Private Shared Function Update(ByVal st As List(Of Tok)) As List(Of Tok)
             Dim setAt As Integer = FindWord(st, "SET", 1)
             If setAt < 0 Then Return st
             Dim whereAt As Integer = FindWord(st, "WHERE", setAt + 1)
             Dim endSet As Integer = If(whereAt < 0, st.Count, whereAt)
-            ' The SET targets, unqualified.
+            ' The SET assignments, their targets unqualified.
             Dim qualifier As String = Nothing
+            Dim targets As New List(Of Tok)
+            Dim values As New List(Of List(Of Tok))
             Dim m As Integer = setAt + 1
             Dim depth As Integer = 0
             Dim atTarget As Boolean = True
-            Dim assignments As New List(Of Tok)
             While m < endSet
                 Dim t As Tok = st(m)
-                If atTarget AndAlso m + 2 < endSet AndAlso (t.Kind = TokKind.Word OrElse t.Kind = TokKind.Name) AndAlso st(m + 1).Is_(".") AndAlso (st(m + 2).Kind = TokKind.Word OrElse st(m + 2).Kind = TokKind.Name) Then
-                    If qualifier Is Nothing Then qualifier = t.Bare
-                    Dim col As Tok = st(m + 2)
-                    assignments.Add(New Tok(col.Kind, col.Text, t.Space))
-                    m += 3
+                If atTarget Then
+                    If m + 2 < endSet AndAlso (t.Kind = TokKind.Word OrElse t.Kind = TokKind.Name) AndAlso st(m + 1).Is_(".") AndAlso (st(m + 2).Kind = TokKind.Word OrElse st(m + 2).Kind = TokKind.Name) Then
+                        If qualifier Is Nothing Then qualifier = t.Bare
+                        targets.Add(New Tok(st(m + 2).Kind, st(m + 2).Text, t.Space))
+                        m += 3
+                    Else
+                        targets.Add(t)
+                        m += 1
+                    End If
+                    If m < endSet AndAlso st(m).Is_("=") Then m += 1
+                    values.Add(New List(Of Tok))
                     atTarget = False
                     Continue While
                 End If
-                atTarget = False
                 If t.Is_("(") Then depth += 1
                 If t.Is_(")") Then depth -= 1
-                If depth = 0 AndAlso t.Is_(",") Then atTarget = True
-                assignments.Add(t)
+                If depth = 0 AndAlso t.Is_(",") Then
+                    atTarget = True
+                Else
+                    values(values.Count - 1).Add(t)
+                End If
                 m += 1
             End While
             Dim tableRef As List(Of Tok) = st.GetRange(1, setAt - 1)
+            Dim result As New List(Of Tok)
             If Not HasJoin(tableRef, 0, tableRef.Count - 1) OrElse qualifier Is Nothing Then
-                Dim r As New List(Of Tok)(st.GetRange(0, setAt + 1))
-                r.AddRange(assignments)
-                If whereAt >= 0 Then r.AddRange(st.GetRange(whereAt, st.Count - whereAt))
-                Return r
+                result.AddRange(st.GetRange(0, setAt + 1))
+                For a As Integer = 0 To targets.Count - 1
+                    If a > 0 Then result.Add(New Tok(TokKind.Op, ",", False))
+                    result.Add(targets(a))
+                    result.Add(New Tok(TokKind.Op, "="))
+                    result.AddRange(values(a))
+                Next
+                If whereAt >= 0 Then result.AddRange(st.GetRange(whereAt, st.Count - whereAt))
+                Return result
             End If
             Dim pos As Integer = TablePosition(tableRef, 0, tableRef.Count - 1, qualifier)
             If pos < 0 Then Return st
             Dim table As String = tableRef(pos).Bare
             Dim aliasEnd As Integer = pos
-            If pos + 1 < tableRef.Count AndAlso tableRef(pos + 1).Is_("AS") Then
+            If pos + 2 < tableRef.Count AndAlso tableRef(pos + 1).Is_("AS") Then
                 aliasEnd = pos + 2
             ElseIf pos + 1 < tableRef.Count AndAlso (tableRef(pos + 1).Kind = TokKind.Word OrElse tableRef(pos + 1).Kind = TokKind.Name) AndAlso Not IsJoinWord(tableRef(pos + 1)) Then
                 aliasEnd = pos + 1
@@ -674,30 +690,45 @@ Namespace Global.System.Data.OleDb
             tableRef.InsertRange(pos, {New Tok(TokKind.Name, "[" & table & "]", spaceBefore), New Tok(TokKind.Word, "AS"), New Tok(TokKind.Word, "__t")})
             Dim names As String() = {qualifier, table}
             Rename(tableRef, names, pos + 3)
-            Rename(assignments, names, 0)
-            Dim result As New List(Of Tok)
             result.Add(New Tok(TokKind.Word, "UPDATE", False))
             result.Add(New Tok(TokKind.Name, "[" & table & "]"))
             result.Add(New Tok(TokKind.Word, "SET"))
-            result.AddRange(assignments)
-            result.Add(New Tok(TokKind.Word, "FROM"))
-            result.AddRange(tableRef)
+            For a As Integer = 0 To targets.Count - 1
+                If a > 0 Then result.Add(New Tok(TokKind.Op, ",", False))
+                result.Add(targets(a))
+                result.Add(New Tok(TokKind.Op, "="))
+                result.Add(New Tok(TokKind.Op, "("))
+                result.Add(New Tok(TokKind.Word, "SELECT", False))
+                Rename(values(a), names, 0)
+                result.AddRange(values(a))
+                result.Add(New Tok(TokKind.Word, "FROM"))
+                result.AddRange(tableRef)
+                result.Add(New Tok(TokKind.Word, "WHERE"))
+                result.Add(New Tok(TokKind.Word, "__t"))
+                result.Add(New Tok(TokKind.Op, ".", False))
+                result.Add(New Tok(TokKind.Word, "rowid", False))
+                result.Add(New Tok(TokKind.Op, "="))
+                result.Add(New Tok(TokKind.Name, "[" & table & "]"))
+                result.Add(New Tok(TokKind.Op, ".", False))
+                result.Add(New Tok(TokKind.Word, "rowid", False))
+                result.Add(New Tok(TokKind.Op, ")", False))
+            Next
             result.Add(New Tok(TokKind.Word, "WHERE"))
+            result.Add(New Tok(TokKind.Word, "rowid"))
+            result.Add(New Tok(TokKind.Word, "IN"))
+            result.Add(New Tok(TokKind.Op, "("))
+            result.Add(New Tok(TokKind.Word, "SELECT", False))
             result.Add(New Tok(TokKind.Word, "__t"))
             result.Add(New Tok(TokKind.Op, ".", False))
             result.Add(New Tok(TokKind.Word, "rowid", False))
-            result.Add(New Tok(TokKind.Op, "="))
-            result.Add(New Tok(TokKind.Name, "[" & table & "]"))
-            result.Add(New Tok(TokKind.Op, ".", False))
-            result.Add(New Tok(TokKind.Word, "rowid", False))
+            result.Add(New Tok(TokKind.Word, "FROM"))
+            result.AddRange(tableRef)
             If whereAt >= 0 Then
-                Dim w As List(Of Tok) = st.GetRange(whereAt + 1, st.Count - whereAt - 1)
+                Dim w As List(Of Tok) = st.GetRange(whereAt, st.Count - whereAt)
                 Rename(w, names, 0)
-                result.Add(New Tok(TokKind.Word, "AND"))
-                result.Add(New Tok(TokKind.Op, "("))
                 result.AddRange(w)
-                result.Add(New Tok(TokKind.Op, ")", False))
             End If
+            result.Add(New Tok(TokKind.Op, ")", False))
             Return result
         End Function
 
