@@ -138,8 +138,17 @@ Namespace Global.System.Data.OleDb
                         End Try
                     End If
                     ' A file that is no SQLite database fails here, as Jet fails on a file it doesn't know.
-                    cmd.CommandText = "SELECT count(*) FROM sqlite_master;"
-                    cmd.ExecuteScalar()
+                    cmd.CommandText = "SELECT count(*) FROM sqlite_master WHERE type = 'table' AND name = 'MSysPassword';"
+                    If _kind = "JET" AndAlso CLng(cmd.ExecuteScalar()) > 0 Then
+                        ' The database password, as Jet keeps it in the file (table MSysPassword, one row; none when empty).
+                        cmd.CommandText = "SELECT Pwd FROM MSysPassword;"
+                        Dim pwd As Object = cmd.ExecuteScalar()
+                        Dim given As String = GetKey(ParseConnectionString(_connectionString), "Jet OLEDB:Database Password")
+                        If pwd IsNot Nothing AndAlso Not IsDBNull(pwd) AndAlso CStr(pwd) <> "" AndAlso CStr(pwd) <> given Then
+                            cn.Dispose()
+                            Throw New InvalidOperationException("Not a valid password.")
+                        End If
+                    End If
                 End Using
             Catch ex As SqliteException
                 cn.Dispose()
