@@ -306,7 +306,7 @@ Partial Public Class frmBillRev : Inherits System.Windows.Forms.Form
         ' below applies no retainers.
         fbIsLoading = True
 
-        gp_CheckForMessages(gs_UserID, mdlLorrivo.MessageActionType.DOES_BILLING)
+        gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.DOES_BILLING)
 
         Me.Tag = "Billing Review"
 

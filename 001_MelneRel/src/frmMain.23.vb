@@ -500,7 +500,7 @@ Partial Public Class frmMain
                         Exit Select
                     End If
                     '' BV-6409
-                    gp_CheckForMessages(gs_UserID, MessageActionType.DOES_BILLING)
+                    gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.DOES_BILLING)
                     Try    'Ver3.00.00
                         'BV-6826 With JV
                         Dim frmJournal As frmProjectJournal

@@ -391,7 +391,7 @@ Partial Public Class frmMain
 
 
         ' Pending messages for the billing action are checked before the wizard starts.
-        gp_CheckForMessages(gs_UserID, MessageActionType.DOES_BILLING)
+        gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.DOES_BILLING)
 
         ' All wizard settings are shared members, and they are assigned before start is called.
         BillingAgentWiz90.clsBAWiz.Provider = gs_DataProvider

@@ -14,7 +14,7 @@ Partial Public Class frmManInv
 #End Region
 
     Private Sub frmManInv_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Call gp_CheckForMessages(gs_UserID, MessageActionType.DOES_BILLING)
+        Call gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.DOES_BILLING)
 
 
         ' myTable must already be assigned when Load runs. Each load appends one more empty

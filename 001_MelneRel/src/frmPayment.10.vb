@@ -11,7 +11,7 @@ Partial Public Class frmPayment
         GetRegistrySettings.gp_GetPreferences(Me.Name, gridP, gridP.DisplayLayout.Bands(0).Columns.Count, False, False)
         toolTipPayment.SetToolTip(Me.chkClient, "Choose the " + gs_Client_CusLabels(0) + " Status")
         toolTipPayment.SetToolTip(Me.chkProject, "Choose the " + gs_Project_CusLabels(0) + " Status")
-        gp_CheckForMessages(gs_UserID, MessageActionType.USES_PAYMENT_SCREEN)
+        gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.USES_PAYMENT_SCREEN)
         ' The currency symbol comes from the region, while the decimal and group separators come
         ' from the current culture.
         fl_CurrencySymbol = System.Globalization.RegionInfo.CurrentRegion.CurrencySymbol

@@ -345,7 +345,7 @@ PROC_ERR:
         CType(TB.Tools("kExpand"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = CBool(GetRegistrySettings.gf_GetRegSetting("BQ90", Me.Name, "kExpand", CStr(False)))
 
         '----------- begin notification message ----------------
-        gp_CheckForMessages(gs_UserID, MessageActionType.RUNS_REPORTS)
+        gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.RUNS_REPORTS)
         '-----------  end notification message -----------------
         If objBQInstrumentGlobal Is Nothing = False Then
             objBQInstrumentGlobal.StartUsageTrack(Me.Name)

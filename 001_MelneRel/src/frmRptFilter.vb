@@ -746,7 +746,7 @@ Public Class frmRptFilter
         Else
             Me.chkUseArchiveFile.Enabled = True
         End If
-        Call gp_CheckForMessages(gs_UserID, mdlLorrivo.MessageActionType.RUNS_REPORTS)
+        Call gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.RUNS_REPORTS)
 
         If Not objBQInstrumentGlobal Is Nothing Then
             objBQInstrumentGlobal.StartUsageTrack(Me.Name)

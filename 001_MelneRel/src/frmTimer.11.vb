@@ -108,7 +108,7 @@ Partial Public Class frmTimer
         gp_SortComboFromRegistry2(cmbEmp, Me.Name)
         gp_SortComboFromRegistry2(cmbAC, Me.Name)
 
-        gp_CheckForMessages(gs_UserID, MessageActionType.RECORDS_TIME)
+        gp_CheckForMessages(gs_UserID, frmMessage.myMessageActionType.RECORDS_TIME)
 
         fp_UpdateShowLabel()
 
