@@ -124,18 +124,27 @@ Namespace Global.System.Data.OleDb
             If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection was not closed. The connection's current state is open.")
             Dim file As String = FilePath()
             JetSql.RegisterFunctions()
-            Dim cn As New SqliteConnection("Data Source=" & file & ";Version=3;")
+            ' Journal Mode=Default: the file keeps its journal mode (Mono.Data.Sqlite would set "delete" on each open).
+            Dim cn As New SqliteConnection("Data Source=" & file & ";Version=3;Default Timeout=30;Journal Mode=Default;")
             Try
                 cn.Open()
                 Using cmd As SqliteCommand = cn.CreateCommand()
                     cmd.CommandText = "PRAGMA busy_timeout = 30000;"
                     cmd.ExecuteNonQuery()
                     If file <> ":memory:" Then
-                        Try
-                            cmd.CommandText = "PRAGMA journal_mode = WAL;"
-                            cmd.ExecuteNonQuery()
-                        Catch ex As SqliteException
-                        End Try
+                        ' Write-ahead log: a reader left open on one connection doesn't lock out the writers of
+                        ' another, as with Jet. It stays with the file; other code that opens these files with
+                        ' Mono.Data.Sqlite directly while the program has them open passes Journal Mode=Default.
+                        cmd.CommandText = "PRAGMA journal_mode;"
+                        If Not String.Equals(Convert.ToString(cmd.ExecuteScalar()), "wal", StringComparison.OrdinalIgnoreCase) Then
+                            Try
+                                cmd.CommandTimeout = 1
+                                cmd.CommandText = "PRAGMA journal_mode = WAL;"
+                                cmd.ExecuteNonQuery()
+                            Catch ex As SqliteException
+                            End Try
+                            cmd.CommandTimeout = 30
+                        End If
                     End If
                     ' A file that is no SQLite database fails here, as Jet fails on a file it doesn't know.
                     cmd.CommandText = "SELECT count(*) FROM sqlite_master WHERE type = 'table' AND name = 'MSysPassword';"
@@ -152,6 +161,7 @@ Namespace Global.System.Data.OleDb
                 End Using
             Catch ex As SqliteException
                 cn.Dispose()
+                If ex.Message.Contains("locked") OrElse ex.Message.Contains("busy") Then Throw New InvalidOperationException("Could not use ''; file already in use.", ex)
                 Throw New InvalidOperationException("Unrecognized database format '" & file & "'.", ex)
             End Try
             _inner = cn
