@@ -417,7 +417,7 @@ Partial Public Class frmClient
     '* @return VOID
     '*/
     Private Sub cboCurrency_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles cboTerms.KeyDown, cboCurrency.KeyDown
-        gp_ddkeyup3(eventArgs, eventSender, True)
+        gp_ddkeyup(eventArgs, eventSender, True)
     End Sub
 
     '/**

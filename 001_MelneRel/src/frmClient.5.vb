@@ -343,7 +343,7 @@ jump:
 
             ' Without the right checked here, pending edits are discarded with no prompt.
             If gi_ClientSec(1) <> 0 Then
-                If Windows.Forms.MessageBox.Show("Save Changes to previous record?", gs_ProjectName, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
+                If Windows.Forms.MessageBox.Show("Save Changes to previous record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
 
                     If (chkAutoAdd.Checked = True) Then
                         If (ChkNewProjValues()) Then

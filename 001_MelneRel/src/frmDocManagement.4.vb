@@ -44,7 +44,7 @@ Partial Public Class frmDocManagement
         ' The flag must stay up for the whole of gp_PopulateFilter, because writing txtClientIDSel
         ' fires txtClientIDSel_TextChanged.
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridClientID, txtClientIDSel, chkClient)
+        frmFilter.lp_PopulateFilterSettings(gridClientID, txtClientIDSel, chkClient)
         fbFilterSelInProgress = False
         ' When nothing is selected, no refresh runs here and fi_ComboChange keeps its value.
         If txtClientIDSel.Text.Trim = "" Then Exit Sub
@@ -101,7 +101,7 @@ ErrorHandler:
             Exit Sub
         End If
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridState, txtStateSel, chkState)
+        frmFilter.lp_PopulateFilterSettings(gridState, txtStateSel, chkState)
         fbFilterSelInProgress = False
         If txtStateSel.Text.Trim = "" Then Exit Sub
         fp_Groupings(chkState, -1)
@@ -157,7 +157,7 @@ ErrorHandler:
             Exit Sub
         End If
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridZip, txtZipShow, chkZip)
+        frmFilter.lp_PopulateFilterSettings(gridZip, txtZipShow, chkZip)
         fbFilterSelInProgress = False
         If txtZipShow.Text.Trim = "" Then Exit Sub
         fp_Groupings(chkZip, -1)
@@ -196,7 +196,7 @@ ErrorHandler:
             Exit Sub
         End If
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridCity, txtCitySel, chkCity)
+        frmFilter.lp_PopulateFilterSettings(gridCity, txtCitySel, chkCity)
         fbFilterSelInProgress = False
         If txtCitySel.Text.Trim = "" Then Exit Sub
         fp_Groupings(chkCity, -1)
@@ -242,7 +242,7 @@ ErrorHandler:
             Exit Sub
         End If
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridCG, txtCGSel, chkGroup)
+        frmFilter.lp_PopulateFilterSettings(gridCG, txtCGSel, chkGroup)
         fbFilterSelInProgress = False
         If txtCGSel.Text.Trim = "" Then Exit Sub
         fp_Groupings(chkGroup, -1)

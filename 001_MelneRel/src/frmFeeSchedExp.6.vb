@@ -408,7 +408,7 @@ ErrorHandler:
 
         ' INITIALIZE
         fbFilterSelInProgress = True
-        Call gp_PopulateFilter(gridExpenseID, txtExpenseIDSel, chkExpense)
+        Call frmFilter.lp_PopulateFilterSettings(gridExpenseID, txtExpenseIDSel, chkExpense)
 
         fbFilterSelInProgress = False
 
@@ -494,7 +494,7 @@ ErrorHandler:
 
         ' INITIALIZE
         fbFilterSelInProgress = True
-        Call gp_PopulateFilter(gridExpEmpID, txtEmpID, chkEmp)
+        Call frmFilter.lp_PopulateFilterSettings(gridExpEmpID, txtEmpID, chkEmp)
 
         fbFilterSelInProgress = False
 
@@ -574,7 +574,7 @@ ErrorHandler:
 
         ' INITIALIZE
         fbFilterSelInProgress = True
-        Call gp_PopulateFilter(gridExpGrpID, txtExpGrpID, chkXG)
+        Call frmFilter.lp_PopulateFilterSettings(gridExpGrpID, txtExpGrpID, chkXG)
 
         fbFilterSelInProgress = False
 
@@ -645,7 +645,7 @@ ErrorHandler:
 
         ' INITIALIZE
         fbFilterSelInProgress = True
-        Call gp_PopulateFilter(gridExpEmpGrpID, txtEmpGrpID, chkEG)
+        Call frmFilter.lp_PopulateFilterSettings(gridExpEmpGrpID, txtEmpGrpID, chkEG)
 
         fbFilterSelInProgress = False
 

@@ -329,7 +329,7 @@ L0:
             Cursor.Current = Cursors.WaitCursor
             ' fbFilterSelInProgress is True only while gp_PopulateFilter runs.
             fbFilterSelInProgress = True
-            Call gp_PopulateFilter(GridEmpFilter, Me.lblEmpCount, Me.chkEmp)
+            Call frmFilter.lp_PopulateFilterSettings(GridEmpFilter, Me.lblEmpCount, Me.chkEmp)
             fbFilterSelInProgress = False
             Call fp_SetFilters()
             Cursor.Current = Cursors.Default

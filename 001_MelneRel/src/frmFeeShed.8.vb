@@ -26,7 +26,7 @@ Partial Public Class frmFeeShed
                     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                     fbFilterSelInProgress = True
 
-                    gp_PopulateFilter(GridActGrpFilter, lblActGrpCount, chkAG)
+                    frmFilter.lp_PopulateFilterSettings(GridActGrpFilter, lblActGrpCount, chkAG)
 
                     fbFilterSelInProgress = False
                     fp_SetFilters()
@@ -55,7 +55,7 @@ Partial Public Class frmFeeShed
                     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                     fbFilterSelInProgress = True
 
-                    gp_PopulateFilter(GridEmpGrpFilter, lblEmpGrpCount, chkEG)
+                    frmFilter.lp_PopulateFilterSettings(GridEmpGrpFilter, lblEmpGrpCount, chkEG)
 
                     fbFilterSelInProgress = False
                     fp_SetFilters()
@@ -84,7 +84,7 @@ Partial Public Class frmFeeShed
                     System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
                     fbFilterSelInProgress = True
 
-                    gp_PopulateFilter(GridActFilter, lblActCount, chkActivity)
+                    frmFilter.lp_PopulateFilterSettings(GridActFilter, lblActCount, chkActivity)
 
                     fbFilterSelInProgress = False
                     fp_SetFilters()

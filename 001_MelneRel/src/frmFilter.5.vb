@@ -157,7 +157,7 @@ Partial Public Class frmFilter
         End Try
     End Sub
 
-    Sub lp_PopulateFilterSettings(ByVal Grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByRef TextBox As System.Windows.Forms.TextBox, ByRef chkBox As System.Windows.Forms.CheckBox)
+    Shared Sub lp_PopulateFilterSettings(ByVal Grid As Infragistics.Win.UltraWinGrid.UltraGrid, ByRef TextBox As System.Windows.Forms.TextBox, ByRef chkBox As System.Windows.Forms.CheckBox)
 
         ' Above 200 rows only the message is shown; the box text and checkbox keep their previous
         ' state. Saving does not check this limit, so restoring more than 200 saved rows also

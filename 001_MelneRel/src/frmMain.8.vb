@@ -110,7 +110,7 @@ Partial Public Class frmMain
                     End If
                     gp_LoadSaveToolbar(Me, True)
                     Call gp_GetReportDir()
-                    Call gp_GetDefInvNames()
+                    Call frmSettings.gp_GetDefInvNames()
                     gp_GetLastInvNum(-1)
                     gp_FloodCustomLabels("ALL")
                     ' Let pending window messages be processed before the reminders screen is
@@ -217,7 +217,7 @@ Partial Public Class frmMain
                     End If
                     gp_LoadSaveToolbar(Me, True)
                     Call gp_GetReportDir()
-                    Call gp_GetDefInvNames()
+                    Call frmSettings.gp_GetDefInvNames()
                     gp_GetLastInvNum(-1)
                     gp_FloodCustomLabels("ALL")
                     If Not IsLoaded("frmNavCompany", False) Then mnuView(MainMenu, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(MainMenu.Tools("mnuViewNavigator"), Nothing))
@@ -434,7 +434,7 @@ Partial Public Class frmMain
                     End If
                     gp_LoadSaveToolbar(Me, True)
                     Call gp_GetReportDir()
-                    Call gp_GetDefInvNames()
+                    Call frmSettings.gp_GetDefInvNames()
                     gp_GetLastInvNum(-1)
                     If Not IsLoaded("frmNavCompany", False) Then mnuView(MainMenu, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(MainMenu.Tools("mnuViewNavigator"), Nothing))
                     gp_FloodCustomLabels("ALL")

@@ -343,7 +343,7 @@ Partial Public Class frmProjectChg
         Dim cboTW As Infragistics.Win.UltraWinGrid.UltraCombo
 
         cboTW = CType(sender, Infragistics.Win.UltraWinGrid.UltraCombo)
-        gp_ddkeyup3(e, cboTW, True)
+        gp_ddkeyup(e, cboTW, True)
 
         sender = cboTW
     End Sub
@@ -355,7 +355,7 @@ Partial Public Class frmProjectChg
         Dim cboCur As Infragistics.Win.UltraWinGrid.UltraCombo
 
         cboCur = CType(sender, Infragistics.Win.UltraWinGrid.UltraCombo)
-        gp_ddkeyup3(e, cboCur, True)
+        gp_ddkeyup(e, cboCur, True)
 
         sender = cboCur
     End Sub

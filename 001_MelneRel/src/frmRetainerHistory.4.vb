@@ -99,7 +99,7 @@ Private Sub gridClientID_VisibleChanged(ByVal sender As Object, ByVal e As Syste
 
     ' This flag marks the filter list as being filled by code while gp_PopulateFilter runs.
     fbFilterSelInProgress = True
-    gp_PopulateFilter(gridClientID, txtClientIDSel, chkClient)
+    frmFilter.lp_PopulateFilterSettings(gridClientID, txtClientIDSel, chkClient)
     fbFilterSelInProgress = False
 
     ' With an empty selection there is nothing to filter on, so grouping is skipped.

@@ -7,7 +7,7 @@ Partial Public Class frmSettings
 	Inherits System.Windows.Forms.Form
 	
 	
-	Public Sub gp_GetDefInvNames()
+	Public Shared Sub gp_GetDefInvNames()
 		'Purpose: This procedure gets the Default Invoice Template names
 		' and stores it in Global Variables.
 		

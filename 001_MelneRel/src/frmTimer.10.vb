@@ -36,7 +36,7 @@ Partial Public Class frmTimer
             ' The flag is raised only for this call. Because of Resume Next, a failure inside the
             ' call still reaches the line that lowers it.
             fbFilterSelInProgress = True
-			Call gp_PopulateFilter(gridActivity, txtActivitySel, chkActivity)
+			Call frmFilter.lp_PopulateFilterSettings(gridActivity, txtActivitySel, chkActivity)
             fbFilterSelInProgress = False
         End If
 
@@ -67,7 +67,7 @@ Partial Public Class frmTimer
         ' Filters are refreshed only when the grid becomes visible, not when it is hidden.
         If sender.Visible = True Then
             fbFilterSelInProgress = True
-			Call gp_PopulateFilter(gridAG, txtAGSel, chkAG)
+			Call frmFilter.lp_PopulateFilterSettings(gridAG, txtAGSel, chkAG)
             fbFilterSelInProgress = False
         End If
 
@@ -96,7 +96,7 @@ Partial Public Class frmTimer
 
         If sender.Visible = True Then
             fbFilterSelInProgress = True
-			Call gp_PopulateFilter(gridEG, txtEGsel, chkEG)
+			Call frmFilter.lp_PopulateFilterSettings(gridEG, txtEGsel, chkEG)
             fbFilterSelInProgress = False
         End If
     End Sub
@@ -125,7 +125,7 @@ Partial Public Class frmTimer
 
         If sender.Visible = True Then
             fbFilterSelInProgress = True
-			Call gp_PopulateFilter(gridPG, txtPGSel, chkPG)
+			Call frmFilter.lp_PopulateFilterSettings(gridPG, txtPGSel, chkPG)
             fbFilterSelInProgress = False
         End If
     End Sub

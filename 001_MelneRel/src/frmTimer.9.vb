@@ -200,7 +200,7 @@ L0:
             Exit Sub
         End If
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridProject, txtProjectSel, chkProj)
+        frmFilter.lp_PopulateFilterSettings(gridProject, txtProjectSel, chkProj)
         ' On Error Resume Next means a failure inside gp_PopulateFilter still reaches this line.
         ' The flag is always cleared, so the search boxes cannot stay muted.
         fbFilterSelInProgress = False
@@ -441,7 +441,7 @@ L0:
         End If
         ' Mirror of gridProject_VisibleChanged for the employee grid and chkEmp.
         fbFilterSelInProgress = True
-        gp_PopulateFilter(gridEmployee, txtEmployeeSel, chkEmp)
+        frmFilter.lp_PopulateFilterSettings(gridEmployee, txtEmployeeSel, chkEmp)
         fbFilterSelInProgress = False
     End Sub
 

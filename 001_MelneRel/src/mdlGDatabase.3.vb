@@ -351,7 +351,7 @@ Partial Module mdlGDatabase
 
                 '----- set default report directory & default inv names
                 gp_GetReportDir()
-                gp_GetDefInvNames()
+                frmSettings.gp_GetDefInvNames()
 
                 ObjSplash.pbLoad.Value = 50
                 ObjSplash.Invalidate(New Rectangle(0, 0, ObjSplash.Width, ObjSplash.Height), True)
