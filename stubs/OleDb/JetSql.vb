@@ -134,16 +134,38 @@ Namespace Global.System.Data.OleDb
             Return 0
         End Function
 
-        ''' <summary>The type of a computed column, from its value in the first row.</summary>
-        Friend Shared Function ColumnTypeOfValue(ByVal first As Object, ByVal sqliteType As Type) As ColumnType
-            If TypeOf first Is String Then
-                If DateTextPattern.IsMatch(CStr(first)) Then Return New ColumnType(Kinds.Computed, GetType(DateTime), OleDbType.Date, 8)
-                If GuidTextPattern.IsMatch(CStr(first)) Then Return New ColumnType(Kinds.Computed, GetType(Guid), OleDbType.Guid, 16)
+        ''' <summary>The type of a computed column, from all its values.</summary>
+        Friend Shared Function ColumnTypeOfValues(ByVal values As List(Of Object)) As ColumnType
+            Dim strings, dates, guids, longs, doubles, blobs, others As Integer
+            Dim small As Boolean = True
+            For Each v As Object In values
+                If v Is Nothing OrElse Convert.IsDBNull(v) Then Continue For
+                If TypeOf v Is String Then
+                    strings += 1
+                    If DateTextPattern.IsMatch(CStr(v)) Then dates += 1
+                    If GuidTextPattern.IsMatch(CStr(v)) Then guids += 1
+                ElseIf TypeOf v Is Long OrElse TypeOf v Is Integer Then
+                    longs += 1
+                    Dim n As Long = Convert.ToInt64(v)
+                    If n < Integer.MinValue OrElse n > Integer.MaxValue Then small = False
+                ElseIf TypeOf v Is Double Then
+                    doubles += 1
+                ElseIf TypeOf v Is Byte() Then
+                    blobs += 1
+                Else
+                    others += 1
+                End If
+            Next
+            Dim total As Integer = strings + longs + doubles + blobs + others
+            If total = 0 OrElse others > 0 Then Return New ColumnType(Kinds.Computed, GetType(Object), OleDbType.Variant, 0)
+            If strings = total Then
+                If dates = total Then Return New ColumnType(Kinds.Computed, GetType(DateTime), OleDbType.Date, 8)
+                If guids = total Then Return New ColumnType(Kinds.Computed, GetType(Guid), OleDbType.Guid, 16)
                 Return New ColumnType(Kinds.Computed, GetType(String), OleDbType.VarWChar, 255)
             End If
-            If TypeOf first Is Long OrElse TypeOf first Is Integer OrElse TypeOf first Is Double Then Return New ColumnType(Kinds.Computed, GetType(Double), OleDbType.Double, 8)
-            If TypeOf first Is Byte() Then Return New ColumnType(Kinds.Computed, GetType(Byte()), OleDbType.LongVarBinary, 0)
-            If sqliteType Is GetType(String) Then Return New ColumnType(Kinds.Computed, GetType(String), OleDbType.VarWChar, 255)
+            If longs = total Then Return If(small, New ColumnType(Kinds.Computed, GetType(Integer), OleDbType.Integer, 4), New ColumnType(Kinds.Computed, GetType(Long), OleDbType.BigInt, 8))
+            If longs + doubles = total Then Return New ColumnType(Kinds.Computed, GetType(Double), OleDbType.Double, 8)
+            If blobs = total Then Return New ColumnType(Kinds.Computed, GetType(Byte()), OleDbType.LongVarBinary, 0)
             Return New ColumnType(Kinds.Computed, GetType(Object), OleDbType.Variant, 0)
         End Function
 
@@ -197,9 +219,10 @@ Namespace Global.System.Data.OleDb
                         If TypeOf v Is String Then Return Encoding.UTF8.GetBytes(CStr(v))
                         Return v
                     Case Else
+                        If t.DataType Is GetType(Double) Then Return Convert.ToDouble(v, CultureInfo.InvariantCulture)
                         If TypeOf v Is Long Then
                             Dim n As Long = CLng(v)
-                            If n >= Integer.MinValue AndAlso n <= Integer.MaxValue Then Return CInt(n)
+                            If t.DataType IsNot GetType(Long) AndAlso n >= Integer.MinValue AndAlso n <= Integer.MaxValue Then Return CInt(n)
                             Return n
                         End If
                         If TypeOf v Is String Then
