@@ -1,0 +1,1611 @@
+' Stand-in for Infragistics Windows Forms grids (Infragistics.Win.UltraWinGrid), part 2: the controls.
+' UltraGrid is a DataGridView that shows band 0 of its data source with the layout's settings and raises the
+' grid events at their moments; UltraCombo is a ComboBox over the same row model (ValueMember/DisplayMember,
+' Value/Text/SelectedRow agree); UltraDropDown is a hidden value list for grid columns. Print preview draws the
+' rows plainly; the Excel exporter writes the visible rows as SpreadsheetML (or CSV for a .csv name).
+' Written from the product's call sites only.
+Imports System.ComponentModel
+Imports System.Drawing.Printing
+
+Namespace Infragistics.Win.UltraWinGrid
+
+    ' ---------------------------------------------------------------- event args
+
+    Public Class InitializeLayoutEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Layout As UltraGridLayout
+        Public Sub New(layout As UltraGridLayout)
+            Me.Layout = layout
+        End Sub
+    End Class
+
+    Public Class InitializeRowEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Row As UltraGridRow
+        Public ReadOnly Property ReInitialize As Boolean
+        Public Sub New(row As UltraGridRow, reInitialize As Boolean)
+            Me.Row = row
+            Me.ReInitialize = reInitialize
+        End Sub
+    End Class
+
+    Public Class RowEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Row As UltraGridRow
+        Public Sub New(row As UltraGridRow)
+            Me.Row = row
+        End Sub
+    End Class
+
+    Public Class CancelableRowEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property Row As UltraGridRow
+        Public Sub New(row As UltraGridRow)
+            Me.Row = row
+        End Sub
+    End Class
+
+    Public Class RowSelectedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Row As UltraGridRow
+        Public Sub New(row As UltraGridRow)
+            Me.Row = row
+        End Sub
+    End Class
+
+    Public Class DoubleClickRowEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Row As UltraGridRow
+        Public Sub New(row As UltraGridRow)
+            Me.Row = row
+        End Sub
+    End Class
+
+    Public Class CellEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Cell As UltraGridCell
+        Public Sub New(cell As UltraGridCell)
+            Me.Cell = cell
+        End Sub
+    End Class
+
+    Public Class DoubleClickCellEventArgs
+        Inherits CellEventArgs
+        Public Sub New(cell As UltraGridCell)
+            MyBase.New(cell)
+        End Sub
+    End Class
+
+    Public Class CancelableCellEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property Cell As UltraGridCell
+        Public Sub New(cell As UltraGridCell)
+            Me.Cell = cell
+        End Sub
+    End Class
+
+    Public Class BeforeCellUpdateEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property Cell As UltraGridCell
+        Public ReadOnly Property NewValue As Object
+        Public Sub New(cell As UltraGridCell, newValue As Object)
+            Me.Cell = cell
+            Me.NewValue = newValue
+        End Sub
+    End Class
+
+    Public Class BeforeRowsDeletedEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property Rows As UltraGridRow()
+        Public Property DisplayPromptMsg As Boolean
+        Public Sub New(rows As UltraGridRow(), displayPromptMsg As Boolean)
+            Me.Rows = rows
+            Me.DisplayPromptMsg = displayPromptMsg
+        End Sub
+    End Class
+
+    Public Class BandEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Band As UltraGridBand
+        Public Sub New(band As UltraGridBand)
+            Me.Band = band
+        End Sub
+    End Class
+
+    Public Class AfterSelectChangeEventArgs
+        Inherits EventArgs
+    End Class
+
+    Public Class BeforeSelectChangeEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class BeforeSortChangeEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class BeforeExitEditModeEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class BeforeColumnChooserDisplayedEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class BeforeCustomRowFilterDialogEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class BeforeMultiCellOperationEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class BeforeRowInsertEventArgs
+        Inherits CancelEventArgs
+    End Class
+
+    Public Class AfterColPosChangedEventArgs
+        Inherits EventArgs
+    End Class
+
+    Public Class BeforeRowFilterDropDownEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property Column As UltraGridColumn
+        Public Sub New(column As UltraGridColumn)
+            Me.Column = column
+        End Sub
+    End Class
+
+    Public Class DropDownEventArgs
+        Inherits EventArgs
+    End Class
+
+    Public Class DataErrorInfo
+        Public ReadOnly Property Exception As Exception
+        Public Property ErrorText As String
+        Public Sub New(ex As Exception)
+            Exception = ex
+            ErrorText = If(ex Is Nothing, "", ex.Message)
+        End Sub
+    End Class
+
+    Public Class ErrorEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property DataErrorInfo As DataErrorInfo
+        Public Sub New(info As DataErrorInfo)
+            DataErrorInfo = info
+        End Sub
+    End Class
+
+    Public Class PageHeaderFooter
+        Public Property PageHeader As String
+        Public Property PageFooter As String
+        Public Property PageHeaderAppearance As New Appearance()
+        Public Property PageHeaderBorderStyle As UIElementBorderStyle
+        Public Property PageFooterBorderStyle As UIElementBorderStyle
+        Public Property FitWidthToPages As Integer
+    End Class
+
+    Public Class PrintPreviewSettings
+        Public Property Zoom As Double = 1
+        Public Property DialogWidth As Integer
+        Public Property DialogHeight As Integer
+        Public Property DialogLeft As Integer
+        Public Property DialogTop As Integer
+    End Class
+
+    Public Class CancelablePrintPreviewEventArgs
+        Inherits CancelEventArgs
+        Public ReadOnly Property DefaultLogicalPageLayoutInfo As New PageHeaderFooter()
+        Public ReadOnly Property PrintPreviewSettings As New PrintPreviewSettings()
+        Public ReadOnly Property PrintDocument As PrintDocument
+        Public Sub New(document As PrintDocument)
+            PrintDocument = document
+        End Sub
+    End Class
+
+    ' ---------------------------------------------------------------- small helpers
+
+    Public Class CellUIElement
+        Inherits UIElement
+    End Class
+
+    Public Class RowScrollRegion
+        Private ReadOnly _grid As UltraGrid
+        Friend Sub New(grid As UltraGrid)
+            _grid = grid
+        End Sub
+
+        Public Sub ScrollRowIntoView(row As UltraGridRow)
+            If _grid IsNot Nothing Then _grid.ShowRow(row)
+        End Sub
+
+        Public Sub ScrollCellIntoView(cell As UltraGridCell)
+            If _grid IsNot Nothing AndAlso cell IsNot Nothing Then _grid.ShowRow(cell.Row)
+        End Sub
+    End Class
+
+    Public Class ColScrollRegion
+        Public Property Position As Integer
+    End Class
+
+    ' ---------------------------------------------------------------- the grid
+
+    ''' <summary>The grid: a DataGridView showing band 0 of the data source.</summary>
+    Public Class UltraGrid
+        Inherits DataGridView
+        Implements IGridHost
+
+        Private ReadOnly _layout As New UltraGridLayout()
+        Private ReadOnly _data As GridData
+        Private _source As Object
+        Private _member As String = ""
+        Private _applying As Integer
+        Private _activeRow As UltraGridRow
+        Private _lastRow As UltraGridRow
+        Private _initRowDepth As Integer
+        Private _refreshQueued As Boolean
+
+        Public ReadOnly Property EventManager As New GridEventManager()
+        Public ReadOnly Property Selected As Selected
+        Public ReadOnly Property ActiveRowScrollRegion As RowScrollRegion
+        Public ReadOnly Property ActiveColScrollRegion As New ColScrollRegion()
+        Public Property UpdateMode As UpdateMode = UpdateMode.OnRowChangeOrLostFocus
+        Public Property UseFlatMode As DefaultableBoolean
+        Public Property UseOsThemes As DefaultableBoolean
+        Public Property DrawFilter As IUIElementDrawFilter
+
+        Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
+        Public Event InitializeRow As EventHandler(Of InitializeRowEventArgs)
+        Public Event AfterSortChange As EventHandler(Of BandEventArgs)
+        Public Event BeforeSortChange As EventHandler(Of BeforeSortChangeEventArgs)
+        Public Event BeforeCellUpdate As EventHandler(Of BeforeCellUpdateEventArgs)
+        Public Event AfterCellUpdate As EventHandler(Of CellEventArgs)
+        Public Event AfterCellCancelUpdate As EventHandler(Of CellEventArgs)
+        Public Event CellChange As EventHandler(Of CellEventArgs)
+        Public Event ClickCellButton As EventHandler(Of CellEventArgs)
+        Public Event AfterCellListCloseUp As EventHandler(Of CellEventArgs)
+        Public Event BeforeRowsDeleted As EventHandler(Of BeforeRowsDeletedEventArgs)
+        Public Event AfterRowsDeleted As EventHandler
+        Public Event BeforeRowActivate As EventHandler(Of RowEventArgs)
+        Public Event AfterRowActivate As EventHandler
+        Public Event BeforeRowDeactivate As CancelEventHandler
+        Public Event BeforeCellActivate As EventHandler(Of CancelableCellEventArgs)
+        Public Event AfterCellActivate As EventHandler
+        Public Event BeforeCellDeactivate As CancelEventHandler
+        Public Event BeforeRowUpdate As EventHandler(Of CancelableRowEventArgs)
+        Public Event AfterRowUpdate As EventHandler(Of RowEventArgs)
+        Public Event AfterRowInsert As EventHandler(Of RowEventArgs)
+        Public Event BeforeSelectChange As EventHandler(Of BeforeSelectChangeEventArgs)
+        Public Event AfterSelectChange As EventHandler(Of AfterSelectChangeEventArgs)
+        Public Event DoubleClickRow As EventHandler(Of DoubleClickRowEventArgs)
+        Public Event DoubleClickCell As EventHandler(Of DoubleClickCellEventArgs)
+        Public Event BeforeExitEditMode As EventHandler(Of BeforeExitEditModeEventArgs)
+        Public Event [Error] As EventHandler(Of ErrorEventArgs)
+        Public Event BeforeColumnChooserDisplayed As EventHandler(Of BeforeColumnChooserDisplayedEventArgs)
+        Public Event BeforeCustomRowFilterDialog As EventHandler(Of BeforeCustomRowFilterDialogEventArgs)
+        Public Event BeforeRowFilterDropDown As EventHandler(Of BeforeRowFilterDropDownEventArgs)
+        Public Event BeforeMultiCellOperation As EventHandler(Of BeforeMultiCellOperationEventArgs)
+        Public Event InitializePrintPreview As EventHandler(Of CancelablePrintPreviewEventArgs)
+
+        Public Sub New()
+            _layout.Host = Me
+            _data = New GridData(_layout)
+            _data.DeleteHandler = AddressOf DeleteRowsAsked
+            AddHandler _data.Changed, AddressOf DataChanged
+            _data.Bind(Nothing, "")
+            Selected = New Selected(Function() _data)
+            ActiveRowScrollRegion = New RowScrollRegion(Me)
+            _layout.RowScrollRegions.Add(ActiveRowScrollRegion)
+            AllowUserToAddRows = False
+            AllowUserToDeleteRows = False
+            AllowUserToResizeRows = False
+            RowHeadersWidth = 24
+            BackgroundColor = SystemColors.Window
+            EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+        End Sub
+
+        Public ReadOnly Property DisplayLayout As UltraGridLayout
+            Get
+                Return _layout
+            End Get
+        End Property
+
+        Public ReadOnly Property Rows As RowsCollection
+            Get
+                Return _data.Rows
+            End Get
+        End Property
+
+        Private Function Fire(id As GridEventIds) As Boolean Implements IGridHost.EventEnabled
+            Return EventManager.IsEnabled(id)
+        End Function
+
+        ' ---- binding
+
+        Public Shadows Property DataSource As Object
+            Get
+                Return _source
+            End Get
+            Set(value As Object)
+                SetDataBinding(value, _member)
+            End Set
+        End Property
+
+        Public Shadows Property DataMember As String
+            Get
+                Return _member
+            End Get
+            Set(value As String)
+                SetDataBinding(_source, value)
+            End Set
+        End Property
+
+        ''' <summary>Binds: builds the bands, raises InitializeLayout, shows band 0 and raises InitializeRow per row.</summary>
+        Public Sub SetDataBinding(source As Object, member As String)
+            _source = source
+            _member = If(member, "")
+            _activeRow = Nothing
+            _lastRow = Nothing
+            _applying += 1
+            Try
+                _data.Bind(source, _member)
+                MyBase.DataSource = Nothing
+                Columns.Clear()
+                If Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                MyBase.DataSource = _data.List
+                ApplyLayout()
+            Finally
+                _applying -= 1
+            End Try
+            _data.Rows.Current()
+            ShowHiddenRows()
+            _lastRow = ActiveRow
+        End Sub
+
+        Private Sub DataChanged(sender As Object, e As EventArgs)
+            If sender Is _data.Rows AndAlso Not _refreshQueued AndAlso IsHandleCreated Then
+                _refreshQueued = True
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  _refreshQueued = False
+                                                  If _data.Rows IsNot Nothing Then _data.Rows.Current()
+                                                  ShowHiddenRows()
+                                                  Invalidate()
+                                              End Sub))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnDataBindingComplete(e As DataGridViewBindingCompleteEventArgs)
+            MyBase.OnDataBindingComplete(e)
+            If _applying = 0 AndAlso e.ListChangedType = ListChangedType.Reset Then
+                ApplyLayout()
+                ShowHiddenRows()
+            End If
+        End Sub
+
+        ' ---- layout onto the DataGridView
+
+        Private ReadOnly Property Band0 As UltraGridBand
+            Get
+                Return If(_layout.Bands.Count > 0, _layout.Bands(0), Nothing)
+            End Get
+        End Property
+
+        Friend Function GridColumn(col As UltraGridColumn) As DataGridViewColumn
+            If col Is Nothing OrElse col.Band IsNot Band0 Then Return Nothing
+            For Each c As DataGridViewColumn In Columns
+                If String.Equals(c.Name, col.Key, StringComparison.OrdinalIgnoreCase) Then Return c
+            Next
+            Return Nothing
+        End Function
+
+        Private Function ModelColumn(c As DataGridViewColumn) As UltraGridColumn
+            Dim b As UltraGridBand = Band0
+            Return If(b Is Nothing OrElse c Is Nothing, Nothing, b.Columns.Find(c.Name))
+        End Function
+
+        Private Sub ApplyLayout()
+            Dim band As UltraGridBand = Band0
+            If band Is Nothing Then Return
+            _applying += 1
+            Try
+                For Each col As UltraGridColumn In band.Columns
+                    Dim gc As DataGridViewColumn = GridColumn(col)
+                    Dim wantCheck As Boolean = col.Style = ColumnStyle.CheckBox OrElse col.DataType Is GetType(Boolean)
+                    Dim wantButton As Boolean = col.Style = ColumnStyle.Button
+                    If gc Is Nothing OrElse (wantCheck AndAlso Not TypeOf gc Is DataGridViewCheckBoxColumn) OrElse (wantButton AndAlso Not TypeOf gc Is DataGridViewButtonColumn) Then
+                        Dim at As Integer = If(gc Is Nothing, Columns.Count, gc.Index)
+                        If gc IsNot Nothing Then Columns.Remove(gc)
+                        gc = If(wantCheck, New DataGridViewCheckBoxColumn(), If(wantButton, CType(New DataGridViewButtonColumn(), DataGridViewColumn), New DataGridViewTextBoxColumn()))
+                        gc.Name = col.Key
+                        If col.IsBound Then gc.DataPropertyName = col.Key
+                        If wantCheck AndAlso col.DataType IsNot GetType(Boolean) Then
+                            Dim cb As DataGridViewCheckBoxColumn = DirectCast(gc, DataGridViewCheckBoxColumn)
+                            cb.TrueValue = True : cb.FalseValue = False
+                        End If
+                        Columns.Insert(Math.Min(at, Columns.Count), gc)
+                    End If
+                    ApplyColumn(col, gc)
+                Next
+                Dim order As List(Of UltraGridColumn) = band.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
+                Dim i As Integer = 0
+                For Each col As UltraGridColumn In order
+                    Dim gc As DataGridViewColumn = GridColumn(col)
+                    If gc IsNot Nothing Then gc.DisplayIndex = Math.Min(i, Columns.Count - 1) : i += 1
+                Next
+                ApplyGridSettings()
+            Finally
+                _applying -= 1
+            End Try
+        End Sub
+
+        Private Sub ApplyGridSettings()
+            Dim band As UltraGridBand = Band0
+            Dim allowUpdate As DefaultableBoolean = _layout.Resolve(band, Function(o) o.AllowUpdate, DefaultableBoolean.Default)
+            MyBase.ReadOnly = (allowUpdate = DefaultableBoolean.False)
+            Dim click As CellClickAction = _layout.Resolve(band, Function(o) o.CellClickAction, CellClickAction.Default)
+            Dim selType As SelectType = _layout.Resolve(band, Function(o) o.SelectTypeRow, SelectType.Default)
+            If click = CellClickAction.RowSelect OrElse selType = SelectType.None Then
+                SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            Else
+                SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
+            End If
+            MultiSelect = Not (selType = SelectType.Single OrElse selType = SelectType.SingleAutoDrag OrElse selType = SelectType.None)
+            RowHeadersVisible = _layout.Resolve(band, Function(o) o.RowSelectors, DefaultableBoolean.Default) <> DefaultableBoolean.False
+            ColumnHeadersVisible = band Is Nothing OrElse band.ColHeadersVisible
+            Dim h As Integer = _layout.Resolve(band, Function(o) o.DefaultRowHeight, 0)
+            If h > 0 Then RowTemplate.Height = h
+            Select Case _layout.AutoFitStyle
+                Case AutoFitStyle.ResizeAllColumns : AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+                Case Else : AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
+            End Select
+            Dim sortable As Boolean = _layout.Resolve(band, Function(o) o.HeaderClickAction, HeaderClickAction.Default) <> HeaderClickAction.Select
+            For Each gc As DataGridViewColumn In Columns
+                gc.SortMode = If(sortable AndAlso Not TypeOf gc Is DataGridViewButtonColumn, DataGridViewColumnSortMode.Automatic, DataGridViewColumnSortMode.NotSortable)
+            Next
+            If _layout.AutoFitStyle = AutoFitStyle.ExtendLastColumn AndAlso band IsNot Nothing Then
+                Dim last As DataGridViewColumn = GridColumn(band.Columns.FirstOrDefault(Function(c) Not c.Hidden AndAlso c Is band.Columns.Where(Function(x) Not x.Hidden).OrderBy(Function(x) x.Header.VisiblePosition).LastOrDefault()))
+                If last IsNot Nothing Then last.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            End If
+            If _layout.Appearance IsNot Nothing AndAlso Not _layout.Appearance.BackColor.IsEmpty Then BackgroundColor = _layout.Appearance.BackColor
+        End Sub
+
+        Private Sub ApplyColumn(col As UltraGridColumn, gc As DataGridViewColumn)
+            gc.HeaderText = If(col.Header.Caption, col.Key)
+            gc.ToolTipText = If(col.Header.ToolTipText, "")
+            gc.Visible = Not col.Hidden
+            If col.Width > 0 Then
+                If _layout.AutoFitStyle = AutoFitStyle.ResizeAllColumns Then gc.FillWeight = col.Width Else gc.Width = col.Width
+            End If
+            gc.ReadOnly = col.CellActivation <> Activation.AllowEdit
+            If col.ValueList Is Nothing Then
+                gc.DefaultCellStyle.Format = If(col.Format, "")
+                gc.DefaultCellStyle.FormatProvider = col.FormatInfo
+            End If
+            If col.CellAppearance IsNot Nothing Then col.CellAppearance.ApplyTo(gc.DefaultCellStyle, Nothing)
+            Dim tb As DataGridViewTextBoxColumn = TryCast(gc, DataGridViewTextBoxColumn)
+            If tb IsNot Nothing AndAlso col.MaxLength > 0 Then tb.MaxInputLength = col.MaxLength
+        End Sub
+
+        Private Sub OnColumnChanged(column As UltraGridColumn) Implements IGridHost.OnColumnChanged
+            If _applying > 0 Then Return
+            Dim gc As DataGridViewColumn = GridColumn(column)
+            If gc Is Nothing Then
+                If column.Band Is Band0 Then ApplyLayout()
+                Return
+            End If
+            _applying += 1
+            Try
+                ApplyColumn(column, gc)
+                Dim order As List(Of UltraGridColumn) = Band0.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
+                Dim i As Integer = 0
+                For Each c As UltraGridColumn In order
+                    Dim g As DataGridViewColumn = GridColumn(c)
+                    If g IsNot Nothing Then g.DisplayIndex = Math.Min(i, Columns.Count - 1) : i += 1
+                Next
+            Finally
+                _applying -= 1
+            End Try
+            InvalidateColumn(gc.Index)
+        End Sub
+
+        Private Sub OnLayoutChanged() Implements IGridHost.OnLayoutChanged
+            If _applying > 0 Then Return
+            ApplyLayout()
+        End Sub
+
+        ' ---- rows
+
+        Friend Function ModelRow(index As Integer) As UltraGridRow
+            If index < 0 OrElse index >= MyBase.Rows.Count OrElse _data.Rows Is Nothing Then Return Nothing
+            Dim gr As DataGridViewRow = MyBase.Rows(index)
+            If gr.IsNewRow Then Return Nothing
+            Return _data.Rows.RowOf(gr.DataBoundItem)
+        End Function
+
+        Friend Function ViewRow(row As UltraGridRow) As DataGridViewRow
+            If row Is Nothing OrElse row.Rows IsNot _data.Rows Then Return Nothing
+            Dim i As Integer = row.ListIndex
+            If i < 0 OrElse i >= MyBase.Rows.Count Then Return Nothing
+            Return MyBase.Rows(i)
+        End Function
+
+        Private Sub OnRowInitialized(row As UltraGridRow) Implements IGridHost.OnRowInitialized
+            RaiseInitializeRow(row, False)
+        End Sub
+
+        Private Sub RaiseInitializeRow(row As UltraGridRow, again As Boolean)
+            If _initRowDepth > 0 OrElse Not Fire(GridEventIds.InitializeRow) Then Return
+            _initRowDepth += 1
+            Try
+                RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(row, again))
+            Finally
+                _initRowDepth -= 1
+            End Try
+        End Sub
+
+        Private Sub ShowHiddenRows()
+            If _data.Rows Is Nothing Then Return
+            For Each r As UltraGridRow In _data.Rows.Current()
+                Dim gr As DataGridViewRow = ViewRow(r)
+                If gr IsNot Nothing AndAlso gr.Visible = r.Hidden Then SetRowVisible(gr, Not r.Hidden)
+            Next
+        End Sub
+
+        Private Sub SetRowVisible(gr As DataGridViewRow, visible As Boolean)
+            Try
+                If Not visible AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = gr.Index Then
+                    Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
+                    If cm IsNot Nothing Then cm.SuspendBinding()
+                    gr.Visible = False
+                    If cm IsNot Nothing Then cm.ResumeBinding()
+                Else
+                    gr.Visible = visible
+                End If
+            Catch ex As InvalidOperationException
+            End Try
+        End Sub
+
+        Private Sub OnRowHiddenChanged(row As UltraGridRow) Implements IGridHost.OnRowHiddenChanged
+            Dim gr As DataGridViewRow = ViewRow(row)
+            If gr IsNot Nothing Then SetRowVisible(gr, Not row.Hidden)
+        End Sub
+
+        Private Function IsRowSelected(row As UltraGridRow) As Boolean? Implements IGridHost.IsRowSelected
+            Dim gr As DataGridViewRow = ViewRow(row)
+            If gr Is Nothing Then Return Nothing
+            Return gr.Selected
+        End Function
+
+        Private Sub SetRowSelected(row As UltraGridRow, value As Boolean) Implements IGridHost.SetRowSelected
+            Dim gr As DataGridViewRow = ViewRow(row)
+            If gr IsNot Nothing AndAlso gr.Selected <> value Then gr.Selected = value
+        End Sub
+
+        Private Function IsActive(row As UltraGridRow) As Boolean Implements IGridHost.IsActive
+            Return row IsNot Nothing AndAlso ActiveRow Is row
+        End Function
+
+        Private Sub Activate(row As UltraGridRow, cell As UltraGridCell) Implements IGridHost.Activate
+            Dim gr As DataGridViewRow = ViewRow(row)
+            If gr Is Nothing Then
+                _activeRow = row
+                _data.ActiveRow = row
+                Return
+            End If
+            _activeRow = Nothing
+            Dim gc As DataGridViewColumn = If(cell Is Nothing, Nothing, GridColumn(cell.Column))
+            If gc Is Nothing OrElse Not gc.Visible Then gc = Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+            If gc Is Nothing OrElse Not gr.Visible Then Return
+            Try
+                CurrentCell = gr.Cells(gc.Index)
+            Catch ex As InvalidOperationException
+            End Try
+            _data.ActiveRow = ActiveRow
+        End Sub
+
+        Friend Sub ShowRow(row As UltraGridRow)
+            Dim gr As DataGridViewRow = ViewRow(row)
+            If gr IsNot Nothing AndAlso gr.Visible Then
+                Try
+                    FirstDisplayedScrollingRowIndex = gr.Index
+                Catch ex As InvalidOperationException
+                End Try
+            End If
+        End Sub
+
+        Public Property ActiveRow As UltraGridRow
+            Get
+                If _activeRow IsNot Nothing Then Return _activeRow
+                If CurrentCell Is Nothing Then Return Nothing
+                Return ModelRow(CurrentCell.RowIndex)
+            End Get
+            Set(value As UltraGridRow)
+                If value Is Nothing Then
+                    _activeRow = Nothing
+                    CurrentCell = Nothing
+                    _data.ActiveRow = Nothing
+                Else
+                    Activate(value, Nothing)
+                End If
+            End Set
+        End Property
+
+        Public Property ActiveCell As UltraGridCell
+            Get
+                Dim row As UltraGridRow = ActiveRow
+                If row Is Nothing OrElse _activeRow IsNot Nothing OrElse CurrentCell Is Nothing Then Return Nothing
+                Dim col As UltraGridColumn = ModelColumn(Columns(CurrentCell.ColumnIndex))
+                Return If(col Is Nothing, Nothing, row.Cells(col))
+            End Get
+            Set(value As UltraGridCell)
+                If value Is Nothing Then CurrentCell = Nothing Else Activate(value.Row, value)
+            End Set
+        End Property
+
+        Public ReadOnly Property CurrentState As UltraGridState
+            Get
+                Dim s As UltraGridState = UltraGridState.None
+                If ActiveRow IsNot Nothing Then s = s Or UltraGridState.Row
+                If CurrentCell IsNot Nothing Then s = s Or UltraGridState.Cell
+                If IsCurrentCellInEditMode Then s = s Or UltraGridState.InEdit Or UltraGridState.EditModeActivated
+                Return s
+            End Get
+        End Property
+
+        Public Function GetRow(which As ChildRow) As UltraGridRow
+            Dim shown As List(Of UltraGridRow) = _data.Rows.VisibleRows()
+            If shown.Count = 0 Then Return Nothing
+            Return If(which = ChildRow.First, shown(0), shown(shown.Count - 1))
+        End Function
+
+        Public Sub BeginUpdate()
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndUpdate()
+            ResumeLayout()
+            Invalidate()
+        End Sub
+
+        ' ---- cell updates
+
+        Private Function BeforeCellUpdateAsked(cell As UltraGridCell, newValue As Object) As Boolean Implements IGridHost.BeforeCellUpdate
+            If Not Fire(GridEventIds.BeforeCellUpdate) Then Return True
+            Dim e As New BeforeCellUpdateEventArgs(cell, newValue)
+            RaiseEvent BeforeCellUpdate(Me, e)
+            Return Not e.Cancel
+        End Function
+
+        Private Sub AfterCellUpdateDone(cell As UltraGridCell) Implements IGridHost.AfterCellUpdate
+            If Fire(GridEventIds.AfterCellUpdate) Then RaiseEvent AfterCellUpdate(Me, New CellEventArgs(cell))
+            Dim gr As DataGridViewRow = ViewRow(cell.Row)
+            If gr IsNot Nothing Then InvalidateRow(gr.Index)
+            RaiseInitializeRow(cell.Row, True)
+        End Sub
+
+        Private Function CellAt(rowIndex As Integer, columnIndex As Integer) As UltraGridCell
+            Dim row As UltraGridRow = ModelRow(rowIndex)
+            If row Is Nothing OrElse columnIndex < 0 Then Return Nothing
+            Dim col As UltraGridColumn = ModelColumn(Columns(columnIndex))
+            Return If(col Is Nothing, Nothing, row.Cells(col))
+        End Function
+
+        Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
+            MyBase.OnCellValidating(e)
+            If e.Cancel OrElse Not IsCurrentCellInEditMode OrElse Not IsCurrentCellDirty Then Return
+            Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
+            If cell Is Nothing Then Return
+            If Fire(GridEventIds.BeforeExitEditMode) Then
+                Dim x As New BeforeExitEditModeEventArgs()
+                RaiseEvent BeforeExitEditMode(Me, x)
+                If x.Cancel Then e.Cancel = True : Return
+            End If
+            Dim newValue As Object = If(TypeOf e.FormattedValue Is String, cell.Column.ParseText(CStr(e.FormattedValue)), e.FormattedValue)
+            If Not BeforeCellUpdateAsked(cell, newValue) Then
+                CancelEdit()
+                If Fire(GridEventIds.AfterCellUpdate) Then RaiseEvent AfterCellCancelUpdate(Me, New CellEventArgs(cell))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnCellParsing(e As DataGridViewCellParsingEventArgs)
+            MyBase.OnCellParsing(e)
+            Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
+            If cell Is Nothing OrElse Not TypeOf e.Value Is String Then Return
+            If cell.Column.ValueList IsNot Nothing OrElse Not String.IsNullOrEmpty(cell.Column.Format) Then
+                e.Value = cell.Column.ParseText(CStr(e.Value))
+                If e.Value Is Nothing Then e.Value = DBNull.Value
+                e.ParsingApplied = True
+            End If
+        End Sub
+
+        Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
+            MyBase.OnCellValueChanged(e)
+            If _applying > 0 Then Return
+            Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
+            If cell Is Nothing Then Return
+            If Not cell.Column.IsBound Then
+                cell.Row.SetValue(cell.Column, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+            End If
+            If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
+            AfterCellUpdateDone(cell)
+        End Sub
+
+        Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)
+            MyBase.OnCurrentCellDirtyStateChanged(e)
+            If Not IsCurrentCellDirty OrElse CurrentCell Is Nothing Then Return
+            Dim cell As UltraGridCell = CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex)
+            If cell Is Nothing Then Return
+            ' Check boxes commit at once, as a click on them does.
+            If TypeOf CurrentCell Is DataGridViewCheckBoxCell Then CommitEdit(DataGridViewDataErrorContexts.Commit)
+            If Fire(GridEventIds.CellChange) Then RaiseEvent CellChange(Me, New CellEventArgs(cell))
+        End Sub
+
+        Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
+            MyBase.OnCellFormatting(e)
+            Dim row As UltraGridRow = ModelRow(e.RowIndex)
+            If row Is Nothing OrElse e.ColumnIndex < 0 Then Return
+            Dim col As UltraGridColumn = ModelColumn(Columns(e.ColumnIndex))
+            If col Is Nothing Then Return
+            If Not col.IsBound Then
+                Dim v As Object = row.GetValue(col)
+                If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+                    e.Value = v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso CBool(v)
+                Else
+                    e.Value = col.FormatValue(v)
+                End If
+                e.FormattingApplied = True
+            ElseIf col.ValueList IsNot Nothing AndAlso Not TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+                e.Value = col.FormatValue(e.Value)
+                e.FormattingApplied = True
+            ElseIf TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn AndAlso Not TypeOf e.Value Is Boolean Then
+                e.Value = e.Value IsNot Nothing AndAlso Not TypeOf e.Value Is DBNull AndAlso IsNumeric(e.Value) AndAlso CDbl(e.Value) <> 0
+                e.FormattingApplied = True
+            End If
+            Dim o As UltraGridOverride = _layout.Override
+            If row.IsAlternate AndAlso o.RowAlternateAppearance IsNot Nothing Then o.RowAlternateAppearance.ApplyTo(e.CellStyle, Nothing)
+            If o.RowAppearance IsNot Nothing AndAlso Not row.IsAlternate Then o.RowAppearance.ApplyTo(e.CellStyle, Nothing)
+            If row.AppearanceIfSet IsNot Nothing Then row.AppearanceIfSet.ApplyTo(e.CellStyle, Font)
+            Dim cell As UltraGridCell = row.Cells(col)
+            If cell.HasAppearance Then cell.Appearance.ApplyTo(e.CellStyle, Font)
+        End Sub
+
+        Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
+            MyBase.OnEditingControlShowing(e)
+            Dim box As TextBox = TryCast(e.Control, TextBox)
+            Dim col As UltraGridColumn = If(CurrentCell Is Nothing, Nothing, ModelColumn(Columns(CurrentCell.ColumnIndex)))
+            If box Is Nothing OrElse col Is Nothing Then Return
+            Dim vl As ValueList = TryCast(col.ValueList, ValueList)
+            If vl IsNot Nothing Then
+                Dim src As New AutoCompleteStringCollection()
+                src.AddRange(vl.ValueListItems.Select(Function(i) i.DisplayText).ToArray())
+                box.AutoCompleteCustomSource = src
+                box.AutoCompleteSource = AutoCompleteSource.CustomSource
+                box.AutoCompleteMode = AutoCompleteMode.SuggestAppend
+            Else
+                box.AutoCompleteMode = AutoCompleteMode.None
+            End If
+            box.CharacterCasing = CharacterCasing.Normal
+            Dim click As CellClickAction = If(col.CellClickAction <> CellClickAction.Default, col.CellClickAction, _layout.Resolve(col.Band, Function(x) x.CellClickAction, CellClickAction.Default))
+            If click = CellClickAction.EditAndSelectText Then box.SelectAll()
+        End Sub
+
+        Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellContentClick(e)
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            If TypeOf Columns(e.ColumnIndex) Is DataGridViewButtonColumn Then
+                Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
+                If cell IsNot Nothing AndAlso Fire(GridEventIds.ClickCellButton) Then RaiseEvent ClickCellButton(Me, New CellEventArgs(cell))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
+            Dim args As New ErrorEventArgs(New DataErrorInfo(e.Exception))
+            If Fire(GridEventIds.Error) Then RaiseEvent [Error](Me, args)
+            If Not args.Cancel Then MessageBox.Show(args.DataErrorInfo.ErrorText, "Data Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            e.ThrowException = False
+            e.Cancel = True
+        End Sub
+
+        ' ---- activation and selection
+
+        Protected Overrides Sub OnCurrentCellChanged(e As EventArgs)
+            MyBase.OnCurrentCellChanged(e)
+            If _applying > 0 Then Return
+            Dim row As UltraGridRow = If(CurrentCell Is Nothing, Nothing, ModelRow(CurrentCell.RowIndex))
+            If CurrentCell IsNot Nothing Then _activeRow = Nothing
+            If row IsNot _lastRow Then
+                Dim previous As UltraGridRow = _lastRow
+                _lastRow = row
+                _data.ActiveRow = row
+                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then CommitRow(previous)
+                If row IsNot Nothing Then
+                    If Fire(GridEventIds.BeforeRowActivate) Then RaiseEvent BeforeRowActivate(Me, New RowEventArgs(row))
+                    If Fire(GridEventIds.AfterRowActivate) Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
+                End If
+            End If
+            If CurrentCell IsNot Nothing AndAlso Fire(GridEventIds.AfterCellActivate) Then RaiseEvent AfterCellActivate(Me, EventArgs.Empty)
+        End Sub
+
+        Protected Overrides Sub OnRowValidating(e As DataGridViewCellCancelEventArgs)
+            MyBase.OnRowValidating(e)
+            If _applying > 0 Then Return
+            Dim row As UltraGridRow = ModelRow(e.RowIndex)
+            If row Is Nothing OrElse Not Fire(GridEventIds.BeforeRowActivate) Then Return
+            Dim x As New CancelEventArgs()
+            RaiseEvent BeforeRowDeactivate(Me, x)
+            If x.Cancel Then e.Cancel = True
+        End Sub
+
+        Protected Overrides Sub OnSelectionChanged(e As EventArgs)
+            MyBase.OnSelectionChanged(e)
+            If _applying = 0 AndAlso Fire(GridEventIds.AfterSelectChange) Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
+        End Sub
+
+        Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
+            If e.RowIndex >= 0 AndAlso Fire(GridEventIds.BeforeSelectChange) Then
+                Dim x As New BeforeSelectChangeEventArgs()
+                RaiseEvent BeforeSelectChange(Me, x)
+                If x.Cancel Then Return
+            End If
+            MyBase.OnCellMouseDown(e)
+        End Sub
+
+        Protected Overrides Sub OnCellDoubleClick(e As DataGridViewCellEventArgs)
+            MyBase.OnCellDoubleClick(e)
+            Dim row As UltraGridRow = ModelRow(e.RowIndex)
+            If row Is Nothing Then Return
+            Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
+            If cell IsNot Nothing AndAlso Fire(GridEventIds.DoubleClickCell) Then RaiseEvent DoubleClickCell(Me, New DoubleClickCellEventArgs(cell))
+            If Fire(GridEventIds.DoubleClickRow) Then RaiseEvent DoubleClickRow(Me, New DoubleClickRowEventArgs(row))
+        End Sub
+
+        Protected Overrides Sub OnRowHeaderMouseDoubleClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnRowHeaderMouseDoubleClick(e)
+            Dim row As UltraGridRow = ModelRow(e.RowIndex)
+            If row IsNot Nothing AndAlso Fire(GridEventIds.DoubleClickRow) Then RaiseEvent DoubleClickRow(Me, New DoubleClickRowEventArgs(row))
+        End Sub
+
+        Protected Overrides Sub OnColumnHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            Dim gc As DataGridViewColumn = If(e.ColumnIndex >= 0, Columns(e.ColumnIndex), Nothing)
+            If gc IsNot Nothing AndAlso gc.SortMode = DataGridViewColumnSortMode.Automatic AndAlso Fire(GridEventIds.BeforeSortChange) Then
+                Dim x As New BeforeSortChangeEventArgs()
+                RaiseEvent BeforeSortChange(Me, x)
+                If x.Cancel Then Return
+            End If
+            MyBase.OnColumnHeaderMouseClick(e)
+        End Sub
+
+        Protected Overrides Sub OnSorted(e As EventArgs)
+            MyBase.OnSorted(e)
+            Dim band As UltraGridBand = Band0
+            If band IsNot Nothing Then
+                _applying += 1
+                Try
+                    For Each col As UltraGridColumn In band.Columns
+                        Dim gc As DataGridViewColumn = GridColumn(col)
+                        If gc Is SortedColumn Then
+                            col.SortIndicator = If(SortOrder = SortOrder.Descending, SortIndicator.Descending, SortIndicator.Ascending)
+                        Else
+                            col.SortIndicator = SortIndicator.None
+                        End If
+                    Next
+                    band.SortedColumns.Clear()
+                    Dim sc As UltraGridColumn = ModelColumn(SortedColumn)
+                    If sc IsNot Nothing Then band.SortedColumns.Add(sc, SortOrder = SortOrder.Descending)
+                Finally
+                    _applying -= 1
+                End Try
+                _data.RowsChanged(_data.Rows)
+                ShowHiddenRows()
+                If Fire(GridEventIds.AfterSortChange) Then RaiseEvent AfterSortChange(Me, New BandEventArgs(band))
+            End If
+        End Sub
+
+        Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
+            MyBase.OnUserAddedRow(e)
+            Dim row As UltraGridRow = ModelRow(e.Row.Index - 1)
+            If row IsNot Nothing AndAlso Fire(GridEventIds.AfterRowInsert) Then RaiseEvent AfterRowInsert(Me, New RowEventArgs(row))
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            If e.KeyCode = Keys.Delete AndAlso Not IsCurrentCellInEditMode AndAlso Not MyBase.ReadOnly Then
+                Dim allow As DefaultableBoolean = _layout.Resolve(Band0, Function(o) o.AllowDelete, DefaultableBoolean.Default)
+                If allow <> DefaultableBoolean.False Then
+                    DeleteSelectedRows(True)
+                    e.Handled = True
+                    Return
+                End If
+            End If
+            MyBase.OnKeyDown(e)
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            MyBase.OnLeave(e)
+            If UpdateMode = UpdateMode.OnCellChangeOrLostFocus OrElse UpdateMode = UpdateMode.OnRowChangeOrLostFocus Then
+                Try
+                    UpdateData()
+                Catch ex As Exception
+                End Try
+            End If
+        End Sub
+
+        ' ---- commits and deletes
+
+        Private Sub CommitRow(row As UltraGridRow)
+            If row Is Nothing OrElse Not row.DataChanged Then Return
+            If Fire(GridEventIds.BeforeRowUpdate) Then
+                Dim x As New CancelableRowEventArgs(row)
+                RaiseEvent BeforeRowUpdate(Me, x)
+                If x.Cancel Then Return
+            End If
+            If row Is ModelRow(If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)) Then
+                Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
+                If cm IsNot Nothing AndAlso MyBase.DataSource IsNot Nothing Then cm.EndCurrentEdit()
+            End If
+            row.Update()
+            If Fire(GridEventIds.AfterRowUpdate) Then RaiseEvent AfterRowUpdate(Me, New RowEventArgs(row))
+        End Sub
+
+        ''' <summary>Commits the edit in progress and every changed row to the data source.</summary>
+        Public Sub UpdateData()
+            If IsCurrentCellInEditMode Then EndEdit()
+            If _data.Rows Is Nothing Then Return
+            For Each r As UltraGridRow In _data.AllLoadedRows().Where(Function(x) x.DataChanged).ToList()
+                CommitRow(r)
+            Next
+        End Sub
+
+        Public Sub DeleteSelectedRows()
+            DeleteSelectedRows(True)
+        End Sub
+
+        Public Sub DeleteSelectedRows(displayPrompt As Boolean)
+            Dim rows As List(Of UltraGridRow) = _data.AllLoadedRows().Where(Function(r) r.Selected).ToList()
+            If rows.Count = 0 Then Return
+            DeleteRowsAsked(rows, displayPrompt)
+        End Sub
+
+        Private Function DeleteRowsAsked(rows As List(Of UltraGridRow), displayPrompt As Boolean) As Boolean
+            Dim e As New BeforeRowsDeletedEventArgs(rows.ToArray(), displayPrompt)
+            If Fire(GridEventIds.BeforeRowsDeleted) Then RaiseEvent BeforeRowsDeleted(Me, e)
+            If e.Cancel Then Return False
+            If e.DisplayPromptMsg Then
+                If MessageBox.Show(String.Format("You have selected {0} row(s) for deletion." & vbCrLf & "Choose Yes to delete the row(s) or No to exit.", rows.Count), "Delete Rows", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) <> DialogResult.Yes Then Return False
+            End If
+            _applying += 1
+            Try
+                For Each r As UltraGridRow In rows
+                    _data.RemoveItem(r)
+                Next
+            Finally
+                _applying -= 1
+            End Try
+            If Fire(GridEventIds.AfterRowsDeleted) Then RaiseEvent AfterRowsDeleted(Me, EventArgs.Empty)
+            Return True
+        End Function
+
+        ''' <summary>Does what a key or menu would: edit mode, moving between cells and rows, deleting, adding.</summary>
+        Public Function PerformAction(action As UltraGridAction, Optional shift As Boolean = False, Optional control As Boolean = False) As Boolean
+            Try
+                Select Case action
+                    Case UltraGridAction.EnterEditMode : Return BeginEdit(True)
+                    Case UltraGridAction.ExitEditMode : Return EndEdit()
+                    Case UltraGridAction.CommitRow
+                        EndEdit()
+                        CommitRow(ActiveRow)
+                    Case UltraGridAction.CancelRowEdit
+                        CancelEdit()
+                        If ActiveRow IsNot Nothing Then ActiveRow.CancelUpdate()
+                    Case UltraGridAction.DeleteRows : DeleteSelectedRows(True)
+                    Case UltraGridAction.AddNew, UltraGridAction.AddNewRow
+                        If Band0 IsNot Nothing Then Band0.AddNew()
+                    Case UltraGridAction.NextCell, UltraGridAction.NextCellByTab : MoveCell(1, 0)
+                    Case UltraGridAction.PrevCell, UltraGridAction.PrevCellByTab : MoveCell(-1, 0)
+                    Case UltraGridAction.AboveCell : MoveCell(0, -1)
+                    Case UltraGridAction.BelowCell : MoveCell(0, 1)
+                    Case UltraGridAction.LastCellInRow : MoveCell(Integer.MaxValue, 0)
+                    Case UltraGridAction.LastRowInGrid : MoveCell(0, Integer.MaxValue)
+                End Select
+                Return True
+            Catch ex As InvalidOperationException
+                Return False
+            End Try
+        End Function
+
+        Private Sub MoveCell(dx As Integer, dy As Integer)
+            If CurrentCell Is Nothing Then Return
+            Dim cols As List(Of DataGridViewColumn) = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+            Dim ci As Integer = cols.IndexOf(Columns(CurrentCell.ColumnIndex))
+            Dim ri As Integer = CurrentCell.RowIndex
+            If dx = Integer.MaxValue Then
+                ci = cols.Count - 1
+            ElseIf dx <> 0 Then
+                ci += dx
+                If ci >= cols.Count Then ci = 0 : ri += 1
+                If ci < 0 Then ci = cols.Count - 1 : ri -= 1
+            End If
+            If dy = Integer.MaxValue Then ri = MyBase.Rows.GetLastRow(DataGridViewElementStates.Visible) Else ri += dy
+            If ri < 0 OrElse ri >= MyBase.Rows.Count OrElse ci < 0 Then Return
+            CurrentCell = MyBase.Rows(ri).Cells(cols(ci).Index)
+        End Sub
+
+        ' ---- printing
+
+        ''' <summary>Shows a print preview of the visible rows (InitializePrintPreview first).</summary>
+        Public Sub PrintPreview()
+            Using doc As New PrintDocument()
+                Dim e As New CancelablePrintPreviewEventArgs(doc)
+                If Fire(GridEventIds.InitializePrintPreview) Then RaiseEvent InitializePrintPreview(Me, e)
+                If e.Cancel Then Return
+                Dim rows As List(Of UltraGridRow) = _data.Rows.VisibleRows()
+                Dim cols As List(Of UltraGridColumn) = If(Band0 Is Nothing, New List(Of UltraGridColumn), Band0.VisibleColumns())
+                Dim nextRow As Integer = 0
+                AddHandler doc.PrintPage, Sub(s, pe)
+                                              Dim y As Single = pe.MarginBounds.Top
+                                              Dim g As Graphics = pe.Graphics
+                                              Dim w As Single = pe.MarginBounds.Width / Math.Max(1, cols.Count)
+                                              If nextRow = 0 AndAlso Not String.IsNullOrEmpty(e.DefaultLogicalPageLayoutInfo.PageHeader) Then
+                                                  g.DrawString(e.DefaultLogicalPageLayoutInfo.PageHeader, Font, Brushes.Black, pe.MarginBounds.Left, y) : y += Font.Height * 2
+                                              End If
+                                              For i As Integer = 0 To cols.Count - 1
+                                                  g.DrawString(If(cols(i).Header.Caption, cols(i).Key), Font, Brushes.Black, New RectangleF(pe.MarginBounds.Left + i * w, y, w, Font.Height))
+                                              Next
+                                              y += Font.Height + 4
+                                              While nextRow < rows.Count AndAlso y + Font.Height < pe.MarginBounds.Bottom
+                                                  For i As Integer = 0 To cols.Count - 1
+                                                      g.DrawString(rows(nextRow).Cells(cols(i)).Text, Font, Brushes.Black, New RectangleF(pe.MarginBounds.Left + i * w, y, w, Font.Height))
+                                                  Next
+                                                  y += Font.Height + 2
+                                                  nextRow += 1
+                                              End While
+                                              pe.HasMorePages = nextRow < rows.Count
+                                          End Sub
+                Using dlg As New PrintPreviewDialog()
+                    dlg.Document = doc
+                    dlg.ShowDialog(Me)
+                End Using
+            End Using
+        End Sub
+    End Class
+
+    ' ---------------------------------------------------------------- combo and drop-down
+
+    ''' <summary>What UltraCombo and UltraDropDown share: a row model over the data source and its display/value members.</summary>
+    Public Class UltraDropDownBase
+        Inherits Control
+        Public Overridable Property SelectedRow As UltraGridRow
+    End Class
+
+    ''' <summary>A combo box over the rows of its data source.</summary>
+    Public Class UltraCombo
+        Inherits ComboBox
+        Implements IGridHost
+
+        Private ReadOnly _layout As New UltraGridLayout()
+        Private ReadOnly _data As GridData
+        Private _source As Object
+        Private _valueMember As String = ""
+        Private _displayMember As String = ""
+        Private _binding As Boolean
+        Private _lastValue As Object
+        Private _style As UltraComboStyle = UltraComboStyle.DropDown
+
+        Public ReadOnly Property EventManager As New GridEventManager()
+        Public ReadOnly Property ActiveRowScrollRegion As New RowScrollRegion(Nothing)
+        Public Property DisplayStyle As EmbeddableElementDisplayStyle
+        Public Shadows Property BorderStyle As UIElementBorderStyle
+        Public Property UseOsThemes As DefaultableBoolean
+        Public Property UseFlatMode As DefaultableBoolean
+        Public Property Appearance As New Appearance()
+        Public Property [ReadOnly] As Boolean
+        Public Property LimitToList As Boolean
+        Public Property CharacterCasing As CharacterCasing
+        Public Property DrawFilter As IUIElementDrawFilter
+
+        Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
+        Public Event InitializeRow As EventHandler(Of InitializeRowEventArgs)
+        Public Event RowSelected As EventHandler(Of RowSelectedEventArgs)
+        Public Event ValueChanged As EventHandler
+        Public Event BeforeDropDown As CancelEventHandler
+        Public Event AfterDropDown As EventHandler(Of DropDownEventArgs)
+        Public Event AfterCloseUp As EventHandler(Of DropDownEventArgs)
+        Public Event AfterSortChange As EventHandler(Of BandEventArgs)
+        Public Event AfterColPosChanged As EventHandler(Of AfterColPosChangedEventArgs)
+
+        Public Sub New()
+            _layout.Host = Me
+            _data = New GridData(_layout)
+            _data.Bind(Nothing, "")
+            BindingContext = New BindingContext()
+            DropDownWidth = 300
+        End Sub
+
+        Public ReadOnly Property DisplayLayout As UltraGridLayout
+            Get
+                Return _layout
+            End Get
+        End Property
+
+        Public ReadOnly Property Rows As RowsCollection
+            Get
+                Return _data.Rows
+            End Get
+        End Property
+
+        Public ReadOnly Property Textbox As TextBox
+            Get
+                Return _textbox
+            End Get
+        End Property
+        Private ReadOnly _textbox As New ComboTextBox(Me)
+
+        ''' <summary>The text part of the combo, as a text box the callers can select in.</summary>
+        Private Class ComboTextBox
+            Inherits TextBox
+            Private ReadOnly _combo As ComboBox
+            Public Sub New(combo As ComboBox)
+                _combo = combo
+            End Sub
+            Public Shadows Sub SelectAll()
+                _combo.SelectAll()
+            End Sub
+            Public Shadows Property SelectionLength As Integer
+                Get
+                    Return _combo.SelectionLength
+                End Get
+                Set(value As Integer)
+                    _combo.SelectionLength = value
+                End Set
+            End Property
+            Public Shadows Function Focus() As Boolean
+                Return _combo.Focus()
+            End Function
+        End Class
+
+        Public Shadows Property DataSource As Object
+            Get
+                Return _source
+            End Get
+            Set(value As Object)
+                _source = value
+                Rebind()
+            End Set
+        End Property
+
+        Public Shadows Property ValueMember As String
+            Get
+                Return _valueMember
+            End Get
+            Set(value As String)
+                _valueMember = If(value, "")
+                If Not _binding Then ApplyMembers()
+            End Set
+        End Property
+
+        Public Shadows Property DisplayMember As String
+            Get
+                Return _displayMember
+            End Get
+            Set(value As String)
+                _displayMember = If(value, "")
+                If Not _binding Then ApplyMembers()
+            End Set
+        End Property
+
+        ''' <summary>The member shown: DisplayMember, or the value member, or the first column.</summary>
+        Public ReadOnly Property DisplayMemberResolved As String
+            Get
+                If _displayMember <> "" Then Return _displayMember
+                Return ValueMemberResolved
+            End Get
+        End Property
+
+        Friend ReadOnly Property ValueMemberResolved As String
+            Get
+                If _valueMember <> "" Then Return _valueMember
+                If _layout.Bands.Count > 0 AndAlso _layout.Bands(0).Columns.Count > 0 Then Return _layout.Bands(0).Columns(0).Key
+                Return ""
+            End Get
+        End Property
+
+        Private Sub Rebind()
+            Dim keep As Object = _lastValue
+            _binding = True
+            Try
+                _data.Bind(_source, "")
+                If EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                _data.Rows.Current()
+                MyBase.DataSource = Nothing
+                If _data.List IsNot Nothing Then
+                    MyBase.DataSource = _data.List
+                    ApplyMembers()
+                End If
+                MyBase.SelectedIndex = -1
+                MyBase.Text = ""
+            Finally
+                _binding = False
+            End Try
+            _lastValue = Nothing
+            If keep IsNot Nothing Then SetValue(keep)
+        End Sub
+
+        Private Sub ApplyMembers()
+            If _data.List Is Nothing OrElse MyBase.DataSource Is Nothing Then Return
+            Dim was As Boolean = _binding
+            _binding = True
+            Try
+                Dim d As String = DisplayMemberResolved, v As String = ValueMemberResolved
+                If MyBase.DisplayMember <> d Then MyBase.DisplayMember = d
+                If MyBase.ValueMember <> v Then MyBase.ValueMember = v
+            Catch ex As ArgumentException
+            Finally
+                _binding = was
+            End Try
+        End Sub
+
+        Public Shadows Property DropDownStyle As UltraComboStyle
+            Get
+                Return _style
+            End Get
+            Set(value As UltraComboStyle)
+                _style = value
+                MyBase.DropDownStyle = If(value = UltraComboStyle.DropDownList, ComboBoxStyle.DropDownList, ComboBoxStyle.DropDown)
+            End Set
+        End Property
+
+        Public Property SelectedRow As UltraGridRow
+            Get
+                If MyBase.SelectedIndex < 0 OrElse _data.Rows Is Nothing OrElse MyBase.DataSource Is Nothing Then Return Nothing
+                Return _data.Rows.RowOf(MyBase.SelectedItem)
+            End Get
+            Set(value As UltraGridRow)
+                If value Is Nothing Then
+                    MyBase.SelectedIndex = -1
+                Else
+                    MyBase.SelectedIndex = value.ListIndex
+                End If
+            End Set
+        End Property
+
+        Public Property ActiveRow As UltraGridRow
+            Get
+                Return SelectedRow
+            End Get
+            Set(value As UltraGridRow)
+                SelectedRow = value
+            End Set
+        End Property
+
+        ''' <summary>The value member of the selected row; with no row, the typed text (or Nothing).</summary>
+        Public Property Value As Object
+            Get
+                Dim row As UltraGridRow = SelectedRow
+                If row IsNot Nothing AndAlso ValueMemberResolved <> "" Then Return row.Cells(ValueMemberResolved).Value
+                If MyBase.Text = "" Then Return Nothing
+                Return MyBase.Text
+            End Get
+            Set(value As Object)
+                SetValue(value)
+            End Set
+        End Property
+
+        Private Sub SetValue(value As Object)
+            Dim idx As Integer = IndexOfValue(value)
+            If idx >= 0 Then
+                MyBase.SelectedIndex = idx
+            Else
+                MyBase.SelectedIndex = -1
+                If MyBase.DropDownStyle <> ComboBoxStyle.DropDownList Then MyBase.Text = If(value Is Nothing OrElse TypeOf value Is DBNull, "", Convert.ToString(value))
+            End If
+            CheckValueChanged()
+        End Sub
+
+        Private Function IndexOfValue(value As Object) As Integer
+            If value Is Nothing OrElse TypeOf value Is DBNull OrElse _data.Rows Is Nothing OrElse ValueMemberResolved = "" Then Return -1
+            Dim col As UltraGridColumn = _layout.Bands(0).Columns.Find(ValueMemberResolved)
+            If col Is Nothing Then Return -1
+            For Each r As UltraGridRow In _data.Rows.Current()
+                Dim v As Object = r.Cells(col).Value
+                If Object.Equals(v, value) OrElse (v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso String.Equals(Convert.ToString(v), Convert.ToString(value), StringComparison.OrdinalIgnoreCase)) Then Return r.ListIndex
+            Next
+            Return -1
+        End Function
+
+        Private Sub CheckValueChanged()
+            If _binding Then Return
+            Dim v As Object = Value
+            If Object.Equals(v, _lastValue) Then Return
+            _lastValue = v
+            RaiseEvent ValueChanged(Me, EventArgs.Empty)
+        End Sub
+
+        Public ReadOnly Property IsDroppedDown As Boolean
+            Get
+                Return DroppedDown
+            End Get
+        End Property
+
+        Public Function GetRow(which As ChildRow) As UltraGridRow
+            Dim shown As List(Of UltraGridRow) = _data.Rows.VisibleRows()
+            If shown.Count = 0 Then Return Nothing
+            Return If(which = ChildRow.First, shown(0), shown(shown.Count - 1))
+        End Function
+
+        Public Function PerformAction(action As UltraComboAction) As Boolean
+            Select Case action
+                Case UltraComboAction.CloseDropdown : DroppedDown = False
+                Case UltraComboAction.CloseDropdownAndUndo : DroppedDown = False
+                Case UltraComboAction.Dropdown : DroppedDown = True
+                Case UltraComboAction.FirstRowActive : If MyBase.Items.Count > 0 Then MyBase.SelectedIndex = 0
+            End Select
+            Return True
+        End Function
+
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            MyBase.OnSelectedIndexChanged(e)
+            If _binding Then Return
+            Dim row As UltraGridRow = SelectedRow
+            RaiseEvent RowSelected(Me, New RowSelectedEventArgs(row))
+            CheckValueChanged()
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
+            If Not _binding Then CheckValueChanged()
+        End Sub
+
+        Protected Overrides Sub OnDropDown(e As EventArgs)
+            Dim x As New CancelEventArgs()
+            RaiseEvent BeforeDropDown(Me, x)
+            MyBase.OnDropDown(e)
+            If x.Cancel Then
+                BeginInvoke(New MethodInvoker(Sub() DroppedDown = False))
+                Return
+            End If
+            RaiseEvent AfterDropDown(Me, New DropDownEventArgs())
+        End Sub
+
+        Protected Overrides Sub OnDropDownClosed(e As EventArgs)
+            MyBase.OnDropDownClosed(e)
+            RaiseEvent AfterCloseUp(Me, New DropDownEventArgs())
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            If [ReadOnly] Then e.Handled = True : Return
+            If CharacterCasing = CharacterCasing.Upper Then e.KeyChar = Char.ToUpper(e.KeyChar)
+            If CharacterCasing = CharacterCasing.Lower Then e.KeyChar = Char.ToLower(e.KeyChar)
+            MyBase.OnKeyPress(e)
+        End Sub
+
+        Protected Overrides Sub OnValidating(e As CancelEventArgs)
+            MyBase.OnValidating(e)
+            If LimitToList AndAlso SelectedRow Is Nothing AndAlso MyBase.Text <> "" Then
+                Dim i As Integer = FindStringExact(MyBase.Text)
+                If i >= 0 Then MyBase.SelectedIndex = i Else e.Cancel = True
+            End If
+        End Sub
+
+        ' the model's host: the combo shows only its list
+        Private Function EventEnabled(id As GridEventIds) As Boolean Implements IGridHost.EventEnabled
+            Return EventManager.IsEnabled(id)
+        End Function
+        Private Sub OnRowInitialized(row As UltraGridRow) Implements IGridHost.OnRowInitialized
+            If EventManager.IsEnabled(GridEventIds.InitializeRow) Then RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(row, False))
+        End Sub
+        Private Sub OnColumnChanged(column As UltraGridColumn) Implements IGridHost.OnColumnChanged
+        End Sub
+        Private Sub OnLayoutChanged() Implements IGridHost.OnLayoutChanged
+        End Sub
+        Private Function BeforeCellUpdate(cell As UltraGridCell, newValue As Object) As Boolean Implements IGridHost.BeforeCellUpdate
+            Return True
+        End Function
+        Private Sub AfterCellUpdate(cell As UltraGridCell) Implements IGridHost.AfterCellUpdate
+        End Sub
+        Private Function IsRowSelected(row As UltraGridRow) As Boolean? Implements IGridHost.IsRowSelected
+            Return row Is SelectedRow
+        End Function
+        Private Sub SetRowSelected(row As UltraGridRow, value As Boolean) Implements IGridHost.SetRowSelected
+            If value Then SelectedRow = row
+        End Sub
+        Private Sub OnRowHiddenChanged(row As UltraGridRow) Implements IGridHost.OnRowHiddenChanged
+        End Sub
+        Private Function IsActive(row As UltraGridRow) As Boolean Implements IGridHost.IsActive
+            Return row Is SelectedRow
+        End Function
+        Private Sub Activate(row As UltraGridRow, cell As UltraGridCell) Implements IGridHost.Activate
+            SelectedRow = row
+        End Sub
+    End Class
+
+    ''' <summary>A drop-down list of rows for grid columns (column.ValueList = dropdown): maps values to display texts.</summary>
+    Public Class UltraDropDown
+        Inherits UltraDropDownBase
+        Implements IGridHost, IValueList
+
+        Private ReadOnly _layout As New UltraGridLayout()
+        Private ReadOnly _data As GridData
+        Private _source As Object
+        Private _selected As UltraGridRow
+
+        Public Property ValueMember As String = ""
+        Public Property DisplayMember As String = ""
+        Public ReadOnly Property ActiveRowScrollRegion As New RowScrollRegion(Nothing)
+
+        Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
+        Public Event RowSelected As EventHandler(Of RowSelectedEventArgs)
+        Public Event AfterDropDown As EventHandler(Of DropDownEventArgs)
+        Public Event AfterCloseUp As EventHandler(Of DropDownEventArgs)
+        Public Event AfterSortChange As EventHandler(Of BandEventArgs)
+
+        Public Sub New()
+            _layout.Host = Me
+            _data = New GridData(_layout)
+            _data.Bind(Nothing, "")
+            Visible = False
+        End Sub
+
+        Public ReadOnly Property DisplayLayout As UltraGridLayout
+            Get
+                Return _layout
+            End Get
+        End Property
+
+        Public ReadOnly Property Rows As RowsCollection
+            Get
+                Return _data.Rows
+            End Get
+        End Property
+
+        Public Property DataSource As Object
+            Get
+                Return _source
+            End Get
+            Set(value As Object)
+                _source = value
+                _selected = Nothing
+                _data.Bind(value, "")
+                RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                _data.Rows.Current()
+            End Set
+        End Property
+
+        Public Overrides Property SelectedRow As UltraGridRow
+            Get
+                Return _selected
+            End Get
+            Set(value As UltraGridRow)
+                _selected = value
+                RaiseEvent RowSelected(Me, New RowSelectedEventArgs(value))
+            End Set
+        End Property
+
+        Public Property ActiveRow As UltraGridRow
+            Get
+                Return _selected
+            End Get
+            Set(value As UltraGridRow)
+                SelectedRow = value
+            End Set
+        End Property
+
+        Public ReadOnly Property IsDroppedDown As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Private Function Member(name As String) As UltraGridColumn
+            If _layout.Bands.Count = 0 OrElse _layout.Bands(0).Columns.Count = 0 Then Return Nothing
+            If name <> "" Then Return _layout.Bands(0).Columns.Find(name)
+            Return _layout.Bands(0).Columns(0)
+        End Function
+
+        Public Function GetText(dataValue As Object) As String Implements IValueList.GetText
+            Dim vc As UltraGridColumn = Member(ValueMember), dc As UltraGridColumn = Member(If(DisplayMember <> "", DisplayMember, ValueMember))
+            If vc Is Nothing OrElse dc Is Nothing OrElse dataValue Is Nothing OrElse TypeOf dataValue Is DBNull Then Return Nothing
+            For Each r As UltraGridRow In _data.Rows.Current()
+                Dim v As Object = r.Cells(vc).Value
+                If Object.Equals(v, dataValue) OrElse Convert.ToString(v) = Convert.ToString(dataValue) Then Return Convert.ToString(r.Cells(dc).Value)
+            Next
+            Return Nothing
+        End Function
+
+        Public Function GetValue(text As String, ByRef found As Boolean) As Object Implements IValueList.GetValue
+            Dim vc As UltraGridColumn = Member(ValueMember), dc As UltraGridColumn = Member(If(DisplayMember <> "", DisplayMember, ValueMember))
+            found = False
+            If vc Is Nothing OrElse dc Is Nothing Then Return Nothing
+            For Each r As UltraGridRow In _data.Rows.Current()
+                If String.Equals(Convert.ToString(r.Cells(dc).Value), text, StringComparison.CurrentCultureIgnoreCase) Then
+                    found = True
+                    _selected = r
+                    Return r.Cells(vc).Value
+                End If
+            Next
+            Return Nothing
+        End Function
+
+        Private Function EventEnabled(id As GridEventIds) As Boolean Implements IGridHost.EventEnabled
+            Return True
+        End Function
+        Private Sub OnRowInitialized(row As UltraGridRow) Implements IGridHost.OnRowInitialized
+        End Sub
+        Private Sub OnColumnChanged(column As UltraGridColumn) Implements IGridHost.OnColumnChanged
+        End Sub
+        Private Sub OnLayoutChanged() Implements IGridHost.OnLayoutChanged
+        End Sub
+        Private Function BeforeCellUpdate(cell As UltraGridCell, newValue As Object) As Boolean Implements IGridHost.BeforeCellUpdate
+            Return True
+        End Function
+        Private Sub AfterCellUpdate(cell As UltraGridCell) Implements IGridHost.AfterCellUpdate
+        End Sub
+        Private Function IsRowSelected(row As UltraGridRow) As Boolean? Implements IGridHost.IsRowSelected
+            Return row Is _selected
+        End Function
+        Private Sub SetRowSelected(row As UltraGridRow, value As Boolean) Implements IGridHost.SetRowSelected
+            If value Then _selected = row
+        End Sub
+        Private Sub OnRowHiddenChanged(row As UltraGridRow) Implements IGridHost.OnRowHiddenChanged
+        End Sub
+        Private Function IsActive(row As UltraGridRow) As Boolean Implements IGridHost.IsActive
+            Return row Is _selected
+        End Function
+        Private Sub Activate(row As UltraGridRow, cell As UltraGridCell) Implements IGridHost.Activate
+            SelectedRow = row
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace Infragistics.Win.UltraWinGrid.ExcelExport
+
+    ''' <summary>Writes a grid's visible rows and columns to a file: SpreadsheetML for .xls/.xml, CSV for .csv.</summary>
+    Public Class UltraGridExcelExporter
+        Inherits Component
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(container As IContainer)
+            If container IsNot Nothing Then container.Add(Me)
+        End Sub
+
+        Public Sub Export(grid As UltraGrid, fileName As String)
+            Dim cols As List(Of UltraGridColumn) = If(grid.DisplayLayout.Bands.Count = 0, New List(Of UltraGridColumn), grid.DisplayLayout.Bands(0).VisibleColumns())
+            Dim rows As List(Of UltraGridRow) = grid.Rows.VisibleRows()
+            If IO.Path.GetExtension(fileName).Equals(".csv", StringComparison.OrdinalIgnoreCase) Then
+                Using w As New IO.StreamWriter(fileName, False, Text.Encoding.UTF8)
+                    w.WriteLine(String.Join(",", cols.Select(Function(c) Csv(If(c.Header.Caption, c.Key)))))
+                    For Each r As UltraGridRow In rows
+                        w.WriteLine(String.Join(",", cols.Select(Function(c) Csv(r.Cells(c).Text))))
+                    Next
+                End Using
+                Return
+            End If
+            Dim ss As XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+            Dim table As New XElement(ss + "Table")
+            table.Add(New XElement(ss + "Row", cols.Select(Function(c) Cell(ss, If(c.Header.Caption, c.Key)))))
+            For Each r As UltraGridRow In rows
+                table.Add(New XElement(ss + "Row", cols.Select(Function(c) Cell(ss, r.Cells(c).Value, r.Cells(c).Text))))
+            Next
+            Dim doc As New XDocument(New XDeclaration("1.0", "utf-8", Nothing),
+                                     New XProcessingInstruction("mso-application", "progid=""Excel.Sheet"""),
+                                     New XElement(ss + "Workbook", New XAttribute(XNamespace.Xmlns + "ss", ss.NamespaceName),
+                                                  New XElement(ss + "Worksheet", New XAttribute(ss + "Name", "Sheet1"), table)))
+            doc.Save(fileName)
+        End Sub
+
+        Private Shared Function Cell(ss As XNamespace, value As Object, Optional text As String = Nothing) As XElement
+            Dim isNumber As Boolean = value IsNot Nothing AndAlso (TypeOf value Is Decimal OrElse TypeOf value Is Double OrElse TypeOf value Is Single OrElse TypeOf value Is Integer OrElse TypeOf value Is Short OrElse TypeOf value Is Long)
+            Dim content As String = If(isNumber, Convert.ToString(value, Globalization.CultureInfo.InvariantCulture), If(text, Convert.ToString(value)))
+            Return New XElement(ss + "Cell", New XElement(ss + "Data", New XAttribute(ss + "Type", If(isNumber, "Number", "String")), content))
+        End Function
+
+        Private Shared Function Csv(s As String) As String
+            s = If(s, "")
+            If s.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then Return """" & s.Replace("""", """""") & """"
+            Return s
+        End Function
+    End Class
+
+End Namespace
