@@ -250,7 +250,15 @@ Module mdlGDecl
     Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
     Public Declare Function gf_CreateSQLDatabase Lib "BQNewDB90.dll " (ByVal Version As String, ByVal ServerName As String, ByVal UserName As String, ByVal Password As String, ByVal DataFile As String, ByVal ErrMessage As String, ByVal strDefPath As String, ByVal strUseWinAuth As String) As Integer
     Public Declare Function gf_upsizeSqlDatabase Lib "BQNewDB90.dll " (ByVal Version As String, ByVal ServerName As String, ByVal UserName As String, ByVal Password As String, ByVal DataFile As String, ByVal Provider As String, ByVal ErrMessage As String, ByVal strUseWinAuth As String) As Integer
-    Public Declare Function CopyFile Lib "kernel32" Alias "CopyFileA" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Integer) As Long
+    ''' <summary>Copies a file as kernel32's CopyFileA did (which exists only on Windows): nonzero on success.</summary>
+    Public Function CopyFile(ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Integer) As Long
+        Try
+            System.IO.File.Copy(lpExistingFileName, lpNewFileName, bFailIfExists = 0)
+            Return 1
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
     Public Declare Function CHOOSECOLOR_Renamed Lib "comdlg32.dll" Alias "ChooseColorA" (ByRef pChoosecolor As mdlGProc.CHOOSECOLOR) As Integer
     ''' <summary>
     ''' Each handle returned here needs a matching FreeLibrary call, or the DLL stays loaded.
