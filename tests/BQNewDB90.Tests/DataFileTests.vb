@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 Imports System.IO
 
-''' <summary>The data file's jobs: new file, sample file, archive file, compact, password change.</summary>
+''' <summary>The data file's jobs: new file, sample file, archive file, compact, stored queries, password change.</summary>
 Public Class DataFileTests
     Implements IDisposable
 
@@ -64,6 +64,16 @@ Public Class DataFileTests
         Call New JRO.JetEngine().CompactDatabase(cs & file, cs & file & "2.mdb;Jet OLEDB:Engine Type=5")
         Assert.Equal("9.00", Scalar(file & "2.mdb", "admin", "SELECT VersionNum FROM Miscellaneous;"))
         Assert.Throws(Of InvalidOperationException)(Sub() Scalar(file & "2.mdb", "", "SELECT VersionNum FROM Miscellaneous;"))
+    End Sub
+
+    <Fact>
+    Public Sub RepairRebuildsTheStoredQueries()
+        Dim file As String = NewFile()
+        Dim db As DAO.Database = New DAO.DBEngineClass().OpenDatabase(file, False, False, ";pwd=admin")
+        db.QueryDefs.Delete("TimeExpense")
+        db.CreateQueryDef("TimeExpense", "SELECT TimeExpenseUnionQuery.* FROM TimeExpenseUnionQuery;")
+        db.Close()
+        Assert.Equal(0, CInt(Scalar(file, "admin", "SELECT COUNT(*) FROM TimeExpense;")))
     End Sub
 
     <Fact>
