@@ -87,6 +87,11 @@ Namespace Global.System.Data.OleDb
                 Return inner.GetString(i)
             Catch ex As Exception
             End Try
+            Try
+                ' A number where the declared type is a date (Jet takes one as a date).
+                Return inner.GetDouble(i)
+            Catch ex As Exception
+            End Try
             Return DBNull.Value
         End Function
 
