@@ -122,6 +122,7 @@ Namespace Global.System.Data.OleDb
 
         Public Overrides Sub Open()
             If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection was not closed. The connection's current state is open.")
+            If _connectionString.Trim() = "" Then Throw New InvalidOperationException("The ConnectionString property has not been initialized.")
             Dim file As String = FilePath()
             JetSql.RegisterFunctions()
             ' Journal Mode=Default: the file keeps its journal mode (Mono.Data.Sqlite would set "delete" on each open).
