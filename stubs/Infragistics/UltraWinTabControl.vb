@@ -198,6 +198,7 @@ Namespace Infragistics.Win.UltraWinTabControl
     ''' <summary>The tab control: a TabControl whose pages follow the Tabs collection.</summary>
     Public Class UltraTabControl
         Inherits TabControl
+        Implements ISupportInitialize
 
         Private _showing As Boolean
         Private _style As UltraTabControlStyle
@@ -218,6 +219,12 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Public Sub New()
             Tabs = New UltraTabsCollection(Me)
+        End Sub
+
+        ' The designer brackets its settings with BeginInit/EndInit; nothing to defer here.
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         Protected Overrides Function CreateControlsInstance() As Control.ControlCollection
