@@ -31,6 +31,8 @@ Public Module mdlNewDB
 
     Private Function fp_CreateFile(ByVal sdataFile As String, ByRef strErrMessage As String, ByVal strPath As String, ByVal ParamArray scripts() As String) As Integer
         Try
+            ' The program may write the path Windows-style (backslashes).
+            If Path.DirectorySeparatorChar = "/"c Then sdataFile = sdataFile.Replace("\"c, "/"c)
             If File.Exists(sdataFile) Then
                 strErrMessage = "File " & sdataFile & " already exists."
                 Return 1

@@ -15,6 +15,7 @@ Namespace DAO
         ''' file's password when it has one.
         ''' </summary>
         Public Function OpenDatabase(ByVal Name As String, Optional ByVal Options As Object = Nothing, Optional ByVal [ReadOnly] As Object = Nothing, Optional ByVal Connect As Object = Nothing) As Database
+            If IO.Path.DirectorySeparatorChar = "/"c Then Name = Name.Replace("\"c, "/"c)
             If Not IO.File.Exists(Name) Then Throw New IO.FileNotFoundException("Could not find file '" & Name & "'.", Name)
             Dim pwd As String = ""
             For Each part As String In CStr(If(Connect, "")).Split(";"c)

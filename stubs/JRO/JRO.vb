@@ -53,7 +53,11 @@ Namespace JRO
         Private Shared Function fp_Key(ByVal connection As String, ByVal key As String) As String
             For Each part As String In connection.Split(";"c)
                 Dim i As Integer = part.IndexOf("="c)
-                If i > 0 AndAlso String.Equals(part.Substring(0, i).Trim(), key, StringComparison.OrdinalIgnoreCase) Then Return part.Substring(i + 1).Trim()
+                If i > 0 AndAlso String.Equals(part.Substring(0, i).Trim(), key, StringComparison.OrdinalIgnoreCase) Then
+                    ' A path the program writes Windows-style (backslashes) is mapped onto this file system.
+                    If key = "Data Source" AndAlso IO.Path.DirectorySeparatorChar = "/"c Then Return part.Substring(i + 1).Trim().Replace("\"c, "/"c)
+                    Return part.Substring(i + 1).Trim()
+                End If
             Next
             Return ""
         End Function
