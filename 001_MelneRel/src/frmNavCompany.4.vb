@@ -245,7 +245,7 @@ Partial Public Class frmNavCompany
         lblTERefresh.Visible = False
     End Sub
 
-    Private Sub pnlCompany_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlCompany.MouseMove
+    Private Sub pnlCompany_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlCompany.MouseMove, pnlCompany1a.MouseMove, pnlCompany1b.MouseMove
         ' A Tag of 1 marks an icon that is drawn highlighted. Moving over the panel background
         ' restores every highlighted icon to its normal image and dims its label, once per glow.
         If fb_GlowOn = True Then

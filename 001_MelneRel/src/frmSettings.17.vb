@@ -61,14 +61,6 @@ Partial Public Class frmSettings
                 fp_SetGridFont(fs_CBEVENTimer, fs_CFEVENTimer, fs_CBODDTimer, fs_CFODDTimer, fs_FNTimer, fs_FSZTimer, fs_FSTTimer, fdbl_ROWHEIGHTTimer)
             Case "Document Management"
                 fp_SetGridFont(fs_CBEVENDoc, fs_CFEVENDoc, fs_CBODDDoc, fs_CFODDDoc, fs_FNDoc, fs_FSZDoc, fs_FSTDoc, fdbl_ROWHEIGHTDoc)
-            Case "Log Viewer"
-                fp_SetGridFont(fs_CBEVENLogViewer, fs_CFEVENLogViewer, fs_CBODDLogViewer, fs_CFODDLogViewer, fs_FNLogViewer, fs_FSZLogViewer, fs_FSTLogViewer, fdbl_ROWHEIGHTLogViewer)
-            Case "Currency Manager"
-                fp_SetGridFont(fs_CBEVENCurMang, fs_CFEVENCurMang, fs_CBODDCurMang, fs_CFODDCurMang, fs_FNCurMang, fs_FSZCurMang, fs_FSTCurMang, fdbl_ROWHEIGHTCurMang)
-            Case "Terms"
-                fp_SetGridFont(fs_CBEVENTerms, fs_CFEVENTerms, fs_CBODDTerms, fs_CFODDTerms, fs_FNTerms, fs_FSZTerms, fs_FSTTerms, fdbl_ROWHEIGHTTerms)
-            Case "Credit Memo"
-                fp_SetGridFont(fs_CBEVENCM, fs_CFEVENCM, fs_CBODDCM, fs_CFODDCM, fs_FNCM, fs_FSZCM, fs_FSTCM, fdbl_ROWHEIGHTCM)
         End Select
     End Sub
 
@@ -120,8 +112,6 @@ Partial Public Class frmSettings
                 fp_SetGridFont_C(fs_CBEVENVendor_C, fs_CFEVENVendor_C, fs_CBODDVendor_C, fs_CFODDVendor_C, fs_FNVendor_C, fs_FSZVendor_C, fs_FSTVendor_C, fdbl_ROWHEIGHTVendor_C)
             Case "Timer"
                 fp_SetGridFont_C(fs_CBEVENTimer_C, fs_CFEVENTimer_C, fs_CBODDTimer_C, fs_CFODDTimer_C, fs_FNTimer_C, fs_FSZTimer_C, fs_FSTTimer_C, fdbl_ROWHEIGHTTimer_C)
-            Case "Credit Memo"
-                fp_SetGridFont_C(fs_CBEVENCM_C, fs_CFEVENCM_C, fs_CBODDCM_C, fs_CFODDCM_C, fs_FNCM_C, fs_FSZCM_C, fs_FSTCM_C, fdbl_ROWHEIGHTCM_C)
         End Select
     End Sub
 
