@@ -1,7 +1,7 @@
 ' Replacement of System.Data.OleDb over SQLite (see OleDbConnection.vb): the translation of the Jet SQL that the code
 ' sends into SQLite's, the storage forms of dates, GUIDs and Yes/No values, the types columns read back as, Jet's
 ' error messages, and the Jet functions that SQLite lacks (registered as SQLite functions).
-' Translated: #date# literals, {guid {...}} literals, True/False, "text" literals, & concatenation, / (always a
+' Translated: #date# literals, {guid {...}} literals, True/False, "text" literals, & concatenation (Null as ''), / (always a
 ' floating division in Jet), IIf, Format, DateValue, Year, Month, Day, CStr, Now, Date, Round, DSum, UCase, LCase,
 ' Len, Mid, Left, Right, Nz, IsNull, TOP n, DISTINCTROW, IN ((SELECT ...)), DELETE * FROM, DELETE T.* FROM ... JOIN,
 ' UPDATE ... JOIN ... SET, qualified SET targets; ? parameters keep their order whatever the rewriting does.
@@ -284,6 +284,8 @@ Namespace Global.System.Data.OleDb
             Public Text As String
             Public Space As Boolean
             Public Index As Integer
+            ''' <summary>|| made from Jet's &amp;.</summary>
+            Public FromAmp As Boolean
 
             Public Sub New(ByVal kind As TokKind, ByVal text As String, Optional ByVal space As Boolean = True, Optional ByVal index As Integer = -1)
                 Me.Kind = kind
@@ -487,6 +489,7 @@ Namespace Global.System.Data.OleDb
                 ElseIf t.Kind = TokKind.Op AndAlso jet Then
                     If t.Text = "&" Then
                         t = New Tok(TokKind.Op, "||", t.Space)
+                        t.FromAmp = True
                     ElseIf t.Text = "/" Then
                         ' Jet divides in floating point whatever the operands' types.
                         out.Add(New Tok(TokKind.Op, "*", t.Space))
@@ -496,12 +499,97 @@ Namespace Global.System.Data.OleDb
                 End If
                 out.Add(t)
             Next
+            If jet Then out = NullSafeConcat(out)
             ' T-SQL's SET DATEFORMAT has no counterpart.
             If Not jet AndAlso out.Count >= 3 AndAlso out(0).Is_("SET") AndAlso out(1).Is_("DATEFORMAT") Then
                 out.RemoveRange(0, 3)
                 If out.Count > 0 AndAlso out(0).Is_(";") Then out.RemoveAt(0)
             End If
             Return out
+        End Function
+
+        Private Shared ReadOnly Stoppers As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+            ",", "=", "<>", "<", ">", "<=", ">=", "!=", ";", "AND", "OR", "NOT", "SELECT", "WHERE", "ON", "SET", "THEN", "ELSE",
+            "WHEN", "END", "LIKE", "BETWEEN", "IN", "IS", "AS", "FROM", "BY", "HAVING", "DISTINCT", "CASE", "UNION", "ORDER",
+            "GROUP", "VALUES", "ALL"}
+
+        Private Shared Function IsStopper(ByVal t As Tok) As Boolean
+            Return (t.Kind = TokKind.Op OrElse t.Kind = TokKind.Word) AndAlso Stoppers.Contains(t.Text)
+        End Function
+
+        ''' <summary>Jet's a &amp; b treats Null as empty text: each operand of a chain of &amp; becomes IFNULL(operand, '').</summary>
+        Private Shared Function NullSafeConcat(ByVal toks As List(Of Tok)) As List(Of Tok)
+            Dim i As Integer = 0
+            While i < toks.Count
+                If Not toks(i).FromAmp Then
+                    i += 1
+                    Continue While
+                End If
+                ' The left operand: back to an opening parenthesis, a comma, a comparison or a keyword.
+                Dim left As Integer = 0
+                Dim depth As Integer = 0
+                For k As Integer = i - 1 To 0 Step -1
+                    If toks(k).Is_(")") Then
+                        depth += 1
+                    ElseIf toks(k).Is_("(") Then
+                        If depth = 0 Then
+                            left = k + 1
+                            Exit For
+                        End If
+                        depth -= 1
+                    ElseIf depth = 0 AndAlso IsStopper(toks(k)) Then
+                        left = k + 1
+                        Exit For
+                    End If
+                Next
+                Dim operands As New List(Of List(Of Tok))
+                operands.Add(toks.GetRange(left, i - left))
+                Dim amp As Integer = i
+                Dim right As Integer = toks.Count - 1
+                Do
+                    right = toks.Count - 1
+                    depth = 0
+                    For k As Integer = amp + 1 To toks.Count - 1
+                        If toks(k).Is_("(") Then
+                            depth += 1
+                        ElseIf toks(k).Is_(")") Then
+                            If depth = 0 Then
+                                right = k - 1
+                                Exit For
+                            End If
+                            depth -= 1
+                        ElseIf depth = 0 AndAlso (IsStopper(toks(k)) OrElse toks(k).FromAmp) Then
+                            right = k - 1
+                            Exit For
+                        End If
+                    Next
+                    operands.Add(toks.GetRange(amp + 1, right - amp))
+                    If right + 1 < toks.Count AndAlso toks(right + 1).FromAmp Then
+                        amp = right + 1
+                    Else
+                        Exit Do
+                    End If
+                Loop
+                Dim chain As New List(Of Tok)
+                For o As Integer = 0 To operands.Count - 1
+                    Dim op As List(Of Tok) = operands(o)
+                    If o > 0 Then chain.Add(New Tok(TokKind.Op, "||"))
+                    If op.Count = 1 AndAlso (op(0).Kind = TokKind.Str OrElse op(0).Kind = TokKind.Num) Then
+                        chain.Add(op(0))
+                    Else
+                        chain.Add(New Tok(TokKind.Word, "IFNULL", If(op.Count > 0, op(0).Space, True)))
+                        chain.Add(New Tok(TokKind.Op, "(", False))
+                        chain.AddRange(op)
+                        chain.Add(New Tok(TokKind.Op, ",", False))
+                        chain.Add(New Tok(TokKind.Str, "''"))
+                        chain.Add(New Tok(TokKind.Op, ")", False))
+                    End If
+                Next
+                toks.RemoveRange(left, right - left + 1)
+                toks.InsertRange(left, chain)
+                i = left + chain.Count
+            End While
+            Return toks
         End Function
 
         Private Shared Function Quote(ByVal s As String) As String
@@ -921,6 +1009,7 @@ Namespace Global.System.Data.OleDb
         Inherits SqliteFunction
         Public Overrides Function Invoke(ByVal args As Object()) As Object
             If args.Length < 2 OrElse JetSql.CurrentConnection Is Nothing Then Return DBNull.Value
+            If args.Length > 2 AndAlso Convert.IsDBNull(args(2)) Then Return DBNull.Value
             Dim sql As String = "SELECT Sum(" & CStr(args(0)) & ") FROM " & CStr(args(1))
             If args.Length > 2 AndAlso Not Convert.IsDBNull(args(2)) AndAlso CStr(args(2)).Trim() <> "" Then sql &= " WHERE " & CStr(args(2))
             Using cmd As SqliteCommand = JetSql.CurrentConnection.CreateCommand()
