@@ -8,7 +8,8 @@
 '   VFPOLEDB.1               Data Source=<x.dbc> opens that file; Data Source=<folder> opens <folder>/DataSet.dbc.
 '   SQLOLEDB, MySQLProv      a folder of SQLite files stands in for the server: Initial Catalog=<db> (MySQL: Database or
 '                            Data Source) opens <root>/<server>/<db>.sqlite, where <root> is the environment variable
-'                            OLEDB_SERVER_DIR (default ~/.local/share/OleDbServers) and <server> the Data Source (Server).
+'                            OLEDB_SERVER_DIR (default ~/.local/share/OleDbServers) and <server> the Data Source (Server),
+'                            its \ and / written as _ ((local) when empty); no catalog opens an empty in-memory database.
 '
 ' Storage forms (the schema script and every writer of these files use the same):
 '   DATETIME   text 'yyyy-MM-dd HH:mm:ss' (Jet #date# literals and Date parameters are written so; compares as text)
