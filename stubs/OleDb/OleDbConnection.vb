@@ -4,7 +4,8 @@
 '
 ' Providers (the connection string's Provider):
 '   Microsoft.Jet.OLEDB.4.0  Data Source=<file.mdb> opens that file as a SQLite database (the .mdb name stays).
-'                            Jet OLEDB:Database Password, Persist Security Info, User ID, Mode ... are accepted.
+'                            Jet OLEDB:Database Password must match the file's password (the one row of its table
+'                            MSysPassword; none or empty: no password); Persist Security Info, User ID, Mode ... are accepted.
 '   VFPOLEDB.1               Data Source=<x.dbc> opens that file; Data Source=<folder> opens <folder>/DataSet.dbc.
 '   SQLOLEDB, MySQLProv      a folder of SQLite files stands in for the server: Initial Catalog=<db> (MySQL: Database or
 '                            Data Source) opens <root>/<server>/<db>.sqlite, where <root> is the environment variable
