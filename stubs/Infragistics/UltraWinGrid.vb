@@ -220,7 +220,23 @@ Namespace Infragistics.Win.UltraWinGrid
             If _grid IsNot Nothing Then _grid.ShowRow(row)
         End Sub
 
-        Public Sub ScrollCellIntoView(cell As UltraGridCell)
+        Public Property ScrollPosition As Integer
+            Get
+                Return If(_grid Is Nothing, 0, Math.Max(0, _grid.FirstDisplayedScrollingRowIndex))
+            End Get
+            Set(value As Integer)
+                If _grid IsNot Nothing Then _grid.ShowRow(_grid.Rows.GetRowAtVisibleIndex(value))
+            End Set
+        End Property
+
+        ''' <summary>There is one scroll region, so it is always the last visible one.</summary>
+        Public ReadOnly Property IsLastVisibleRegion As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+
+        Public Sub ScrollCellIntoView(cell As UltraGridCell, Optional colScrollRegion As ColScrollRegion = Nothing)
             If _grid IsNot Nothing AndAlso cell IsNot Nothing Then _grid.ShowRow(cell.Row)
         End Sub
     End Class
@@ -1072,14 +1088,14 @@ Namespace Infragistics.Win.UltraWinGrid
     ' ---------------------------------------------------------------- combo and drop-down
 
     ''' <summary>What UltraCombo and UltraDropDown share: a row model over the data source and its display/value members.</summary>
-    Public Class UltraDropDownBase
-        Inherits Control
-        Public Overridable Property SelectedRow As UltraGridRow
+    Public MustInherit Class UltraDropDownBase
+        Inherits ComboBox
+        Public MustOverride Property SelectedRow As UltraGridRow
     End Class
 
     ''' <summary>A combo box over the rows of its data source.</summary>
     Public Class UltraCombo
-        Inherits ComboBox
+        Inherits UltraDropDownBase
         Implements IGridHost
 
         Private ReadOnly _layout As New UltraGridLayout()
@@ -1254,7 +1270,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
-        Public Property SelectedRow As UltraGridRow
+        Public Overrides Property SelectedRow As UltraGridRow
             Get
                 If MyBase.SelectedIndex < 0 OrElse _data.Rows Is Nothing OrElse MyBase.DataSource Is Nothing Then Return Nothing
                 Return _data.Rows.RowOf(MyBase.SelectedItem)
@@ -1428,8 +1444,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _source As Object
         Private _selected As UltraGridRow
 
-        Public Property ValueMember As String = ""
-        Public Property DisplayMember As String = ""
+        Public Shadows Property ValueMember As String = ""
+        Public Shadows Property DisplayMember As String = ""
         Public ReadOnly Property ActiveRowScrollRegion As New RowScrollRegion(Nothing)
 
         Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
@@ -1457,7 +1473,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Public Property DataSource As Object
+        Public Shadows Property DataSource As Object
             Get
                 Return _source
             End Get
@@ -1500,6 +1516,16 @@ Namespace Infragistics.Win.UltraWinGrid
             If name <> "" Then Return _layout.Bands(0).Columns.Find(name)
             Return _layout.Bands(0).Columns(0)
         End Function
+
+        ''' <summary>Index of the row last picked through the list (-1 for none).</summary>
+        Public Property SelectedItemIndex As Integer Implements IValueList.SelectedItemIndex
+            Get
+                Return If(_selected Is Nothing, -1, _selected.Index)
+            End Get
+            Set(value As Integer)
+                _selected = If(value >= 0 AndAlso value < _data.Rows.Count, _data.Rows(value), Nothing)
+            End Set
+        End Property
 
         Public Function GetText(dataValue As Object) As String Implements IValueList.GetText
             Dim vc As UltraGridColumn = Member(ValueMember), dc As UltraGridColumn = Member(If(DisplayMember <> "", DisplayMember, ValueMember))

@@ -207,7 +207,7 @@ Namespace Infragistics.Win.UltraWinTabControl
         Public ReadOnly Property Tabs As UltraTabsCollection
         Public ReadOnly Property SharedControls As New List(Of Control)
         Public ReadOnly Property EventManager As New TabEventManager()
-        Public ReadOnly Property TabHeaderAreaAppearance As New Appearance()
+        Public Property TabHeaderAreaAppearance As New Appearance()
         Public Property TabLayoutStyle As Infragistics.Win.UltraWinTabs.TabLayoutStyle
         Public Property TabOrientation As Infragistics.Win.UltraWinTabs.TabOrientation
         Public Property ShowTabListButton As DefaultableBoolean

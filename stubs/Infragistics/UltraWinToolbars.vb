@@ -325,7 +325,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             MyBase.New(key)
         End Sub
 
-        Public Property Text As String
+        Public Overridable Property Text As String
             Get
                 Return DirectCast(Root, TextBoxTool)._text
             End Get
@@ -350,9 +350,9 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Property
     End Class
 
-    ''' <summary>A drop-down list on a toolbar; its items are its ValueList.</summary>
+    ''' <summary>A drop-down list on a toolbar; its items are its ValueList; its text is the picked item's.</summary>
     Public Class ComboBoxTool
-        Inherits ToolBase
+        Inherits TextBoxTool
         Private _value As Object
         Private _list As New ValueList()
 
@@ -385,7 +385,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
-        Public Property Text As String
+        Public Overrides Property Text As String
             Get
                 Dim t As String = ValueList.GetText(Value)
                 Return If(t, Convert.ToString(Value))
@@ -398,41 +398,15 @@ Namespace Infragistics.Win.UltraWinToolbars
         End Property
     End Class
 
-    ''' <summary>A drop-down of the installed font names.</summary>
+    ''' <summary>A drop-down of the installed font names; its value is the font name.</summary>
     Public Class FontListTool
-        Inherits ToolBase
-        Private _value As String
+        Inherits ComboBoxTool
 
-        Public ReadOnly Property EditAppearance As New Appearance()
+        Public Property EditAppearance As New Appearance()
 
         Public Sub New(key As String)
             MyBase.New(key)
         End Sub
-
-        Public Property Value As Object
-            Get
-                Return DirectCast(Root, FontListTool)._value
-            End Get
-            Set(value As Object)
-                Dim r As FontListTool = DirectCast(Root, FontListTool)
-                Dim s As String = If(value Is Nothing, Nothing, Convert.ToString(value))
-                If r._value = s Then Return
-                r._value = s
-                If Manager IsNot Nothing Then
-                    Manager.RefreshTool(Key)
-                    Manager.OnToolValueChanged(New ToolEventArgs(Me))
-                End If
-            End Set
-        End Property
-
-        Public Property Text As String
-            Get
-                Return Convert.ToString(Value)
-            End Get
-            Set(value As String)
-                Me.Value = value
-            End Set
-        End Property
     End Class
 
     ''' <summary>A menu: its tools drop down under it.</summary>
@@ -683,7 +657,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public ReadOnly Property Toolbars As ToolbarsCollection
         Public ReadOnly Property ToolbarSettings As New ToolbarSettings()
         Public ReadOnly Property EventManager As New ToolbarsEventManager()
-        Public ReadOnly Property Appearance As New Appearance()
+        Public Property Appearance As New Appearance()
         Public Property DesignerFlags As Integer
         Public Property ShowFullMenusDelay As Integer
         Public Property Style As ToolbarStyle
@@ -874,7 +848,7 @@ Namespace Infragistics.Win.UltraWinToolbars
                 AddItems(dd.DropDownItems, menu.MenuTools, True)
                 AddHandler dd.DropDownOpening, Sub(s, e) OnBeforeToolDropdown(tool)
                 item = dd
-            ElseIf TypeOf root Is ComboBoxTool OrElse TypeOf root Is FontListTool Then
+            ElseIf TypeOf root Is ComboBoxTool Then
                 Dim combo As New ToolStripComboBox()
                 combo.DropDownStyle = ComboBoxStyle.DropDownList
                 If tool.InstanceProps.Width > 0 Then combo.Width = tool.InstanceProps.Width
@@ -930,12 +904,8 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private Sub ComboPicked(tool As ToolBase, combo As ToolStripComboBox)
             If _filling Then Return
             Dim picked As Object = combo.SelectedItem
-            If TypeOf tool.Root Is ComboBoxTool Then
-                Dim item As ValueListItem = TryCast(picked, ValueListItem)
-                DirectCast(tool, ComboBoxTool).Value = If(item Is Nothing, picked, item.DataValue)
-            Else
-                DirectCast(tool, FontListTool).Value = Convert.ToString(picked)
-            End If
+            Dim item As ValueListItem = TryCast(picked, ValueListItem)
+            DirectCast(tool, ComboBoxTool).Value = If(item Is Nothing, picked, item.DataValue)
         End Sub
 
         ''' <summary>Copies the shared properties (and the value of value tools) onto one built item.</summary>
@@ -968,14 +938,14 @@ Namespace Infragistics.Win.UltraWinToolbars
             End If
             Dim btn As ToolStripButton = TryCast(item, ToolStripButton)
             If btn IsNot Nothing AndAlso TypeOf tool Is StateButtonTool Then btn.Checked = tool.Checked
-            Dim box As ToolStripTextBox = TryCast(item, ToolStripTextBox)
+            Dim box As ToolStripTextBox = If(TypeOf tool Is ComboBoxTool, Nothing, TryCast(item, ToolStripTextBox))
             If box IsNot Nothing AndAlso box.Text <> DirectCast(tool, TextBoxTool).Text Then box.Text = DirectCast(tool, TextBoxTool).Text
             Dim combo As ToolStripComboBox = TryCast(item, ToolStripComboBox)
             If combo IsNot Nothing Then
                 _filling = True
                 Try
                     combo.Items.Clear()
-                    If TypeOf tool.Root Is ComboBoxTool Then
+                    If Not TypeOf tool.Root Is FontListTool Then
                         Dim ct As ComboBoxTool = DirectCast(tool, ComboBoxTool)
                         For Each vi As ValueListItem In ct.ValueList.ValueListItems
                             combo.Items.Add(vi)
@@ -985,7 +955,7 @@ Namespace Infragistics.Win.UltraWinToolbars
                         For Each f As FontFamily In FontFamily.Families
                             combo.Items.Add(f.Name)
                         Next
-                        combo.SelectedItem = DirectCast(tool, FontListTool).Value
+                        combo.SelectedItem = Convert.ToString(DirectCast(tool, FontListTool).Value)
                     End If
                 Finally
                     _filling = False

@@ -171,6 +171,7 @@ Namespace Infragistics.Win
         Public Property BackHatchStyle As BackHatchStyle
         Public Property TextHAlign As HAlign
         Public Property TextVAlign As VAlign
+        Public Property ImageVAlign As VAlign
         Public Property ImageHAlign As HAlign
         Public Property TextTrimming As TextTrimming
         Public Property ImageAlpha As Alpha
@@ -228,12 +229,13 @@ Namespace Infragistics.Win
     Public Interface IValueList
         Function GetText(dataValue As Object) As String
         Function GetValue(text As String, ByRef found As Boolean) As Object
+        Property SelectedItemIndex As Integer
     End Interface
 
     Public Class ValueListItem
         Public Property DataValue As Object
         Public Property DisplayText As String
-        Public ReadOnly Property Appearance As New Appearance()
+        Public Property Appearance As New Appearance()
 
         Public Sub New()
         End Sub
@@ -316,6 +318,8 @@ Namespace Infragistics.Win
             Me.Key = Convert.ToString(key)
         End Sub
 
+        Public Property SelectedItemIndex As Integer = -1 Implements IValueList.SelectedItemIndex
+
         Public Function GetText(dataValue As Object) As String Implements IValueList.GetText
             Dim item As ValueListItem = ValueListItems.ValueToItem(dataValue)
             Return If(item Is Nothing, Nothing, item.DisplayText)
@@ -323,7 +327,11 @@ Namespace Infragistics.Win
 
         Public Function GetValue(text As String, ByRef found As Boolean) As Object Implements IValueList.GetValue
             For Each item As ValueListItem In ValueListItems
-                If String.Equals(item.DisplayText, text, StringComparison.CurrentCultureIgnoreCase) Then found = True : Return item.DataValue
+                If String.Equals(item.DisplayText, text, StringComparison.CurrentCultureIgnoreCase) Then
+                    found = True
+                    SelectedItemIndex = ValueListItems.IndexOf(item)
+                    Return item.DataValue
+                End If
             Next
             found = False
             Return Nothing
