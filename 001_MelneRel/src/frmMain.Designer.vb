@@ -831,7 +831,7 @@ Partial Class frmMain
         ButtonTool158.SharedProps.Caption = "Cash Receipt Journal by Client"
         ButtonTool159.SharedProps.Caption = "Billing Analysis by Client"
         ButtonTool160.SharedProps.Caption = "ClientBilledPaidOwed"
-        PopupMenuTool16.SharedProps.Caption = "&Client"
+        PopupMenuTool16.SharedProps.Caption = "Client"
         PopupMenuTool16.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuClient1"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuClient2"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient3"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient4"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient5"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient6"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient7"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient8"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient9"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient10"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient11"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient12"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient13"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient14"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient15"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuclient16")})
         ButtonTool161.SharedProps.Caption = "Profit && Loss"
         ButtonTool162.SharedProps.Caption = "Chart of Accounts"
@@ -846,7 +846,7 @@ Partial Class frmMain
         ButtonTool171.SharedProps.Caption = "Payroll by Department (Summary)"
         ButtonTool172.SharedProps.Caption = "First Notice Letter"
         ButtonTool173.SharedProps.Caption = "Retainer status by client"
-        PopupMenuTool17.SharedProps.Caption = "C&ompany"
+        PopupMenuTool17.SharedProps.Caption = "Company"
         PopupMenuTool17.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProfitandLoss"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuCoA"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company1"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company2"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company3"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company4"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company6"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company7"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company8"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company9"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company10"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company11"), New Infragistics.Win.UltraWinToolbars.ButtonTool("company12")})
         ButtonTool174.SharedProps.Caption = "Employee Time Card Summary"
         ButtonTool175.SharedProps.Caption = "Employee Time Card Summary(weekly)"
@@ -865,7 +865,7 @@ Partial Class frmMain
         ButtonTool188.SharedProps.Caption = "Employee Time and Expense"
         ButtonTool189.SharedProps.Caption = "Expenses By Item (by Employee)"
         ButtonTool190.SharedProps.Caption = "Work in hand by Project Manager"
-        PopupMenuTool18.SharedProps.Caption = "&Employee"
+        PopupMenuTool18.SharedProps.Caption = "Employee"
         PopupMenuTool18.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee1"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee2"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee3"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee4"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee5"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee6"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee7"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee8"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee9"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee10"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee11"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee12"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuEmployee13"), New Infragistics.Win.UltraWinToolbars.ButtonTool("MnuEmpComTime"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuemployee14"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuemployee15"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuemployee16")})
         ButtonTool191.SharedProps.Caption = "cash receipt journal"
         ButtonTool192.SharedProps.Caption = "Cash Receipt Journal by Client"
@@ -892,7 +892,7 @@ Partial Class frmMain
         ButtonTool211.SharedProps.Caption = "Project Time Records by Activity Code"
         ButtonTool212.SharedProps.Caption = "Time && Expense Summarized By Project(dd)"
         ButtonTool213.SharedProps.Caption = "Project Profitability(Summary)"
-        PopupMenuTool20.SharedProps.Caption = "&Project"
+        PopupMenuTool20.SharedProps.Caption = "Project"
         PopupMenuTool20.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuBudgetforPhased"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject1"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject2"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject3"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject4"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject5"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject6"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject7"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject8"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject9"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject10"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject11"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject12"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject13"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject14"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject15"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuProject16"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuproject17"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuproject18"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuproject19"), New Infragistics.Win.UltraWinToolbars.ButtonTool("mnuproject20")})
         PopupMenuTool21.InstanceProps.IsFirstInGroup = True
         PopupMenuTool22.InstanceProps.IsFirstInGroup = True
@@ -1271,7 +1271,7 @@ Partial Class frmMain
         UltraExplorerBarItem2.Text = "Business Manager"
         UltraExplorerBarItem3.Key = "HomeTimeExpense"
         UltraExplorerBarItem3.Tag = "HomeTimeExpense"
-        UltraExplorerBarItem3.Text = "Time & Expense Navigator"
+        UltraExplorerBarItem3.Text = "Time && Expense Navigator"
         UltraExplorerBarItem4.Key = "HomeBilling"
         UltraExplorerBarItem4.Tag = "HomeBilling"
         UltraExplorerBarItem4.Text = "Billing Navigator"
@@ -1292,7 +1292,7 @@ Partial Class frmMain
         UltraExplorerBarGroup1.Text = "Business Management"
         UltraExplorerBarItem9.Key = "TimeExpense"
         UltraExplorerBarItem9.Tag = "TimeExpense"
-        UltraExplorerBarItem9.Text = "Time & Expense Navigator"
+        UltraExplorerBarItem9.Text = "Time && Expense Navigator"
         UltraExplorerBarItem10.Key = "Time Entry"
         UltraExplorerBarItem10.Tag = "Time Entry"
         UltraExplorerBarItem10.Text = "Time Entry"
@@ -1307,7 +1307,7 @@ Partial Class frmMain
         UltraExplorerBarItem13.Text = "Timer"
         UltraExplorerBarGroup2.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem9, UltraExplorerBarItem10, UltraExplorerBarItem11, UltraExplorerBarItem12, UltraExplorerBarItem13})
         UltraExplorerBarGroup2.Key = "TimeExpense"
-        UltraExplorerBarGroup2.Text = "Time & Expense"
+        UltraExplorerBarGroup2.Text = "Time && Expense"
         UltraExplorerBarItem14.Key = "Billing"
         UltraExplorerBarItem14.Tag = "Billing"
         UltraExplorerBarItem14.Text = "Billing Navigator"
