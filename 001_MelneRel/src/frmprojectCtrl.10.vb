@@ -14,6 +14,16 @@ Partial Public Class frmprojectCtrl
 #End Region
 
     ''' <summary>
+    ''' True when the screen has nothing to show: the user may not open it, or no project exists
+    ''' (row 0 of the project list is the add-new row).
+    ''' </summary>
+    Friend ReadOnly Property NoProjects() As Boolean
+        Get
+            Return _NoRecords OrElse cmbProjectID.Rows.Count <= 1
+        End Get
+    End Property
+
+    ''' <summary>
     ''' Reloads both lists for the project or employee chosen in the view-by combo, for the control
     ''' type given (employee, activity or expense code), binds them and formats the grids.
     ''' </summary>
