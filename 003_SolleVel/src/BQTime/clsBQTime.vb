@@ -298,6 +298,7 @@ Public Class clsBQTime
                     SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                     SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                     SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
+                    SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                     SQLStr += gf_AppendSQLInsertString(strTEPosted, "Number", "JET") & ","
 
                     SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
@@ -356,6 +357,7 @@ Public Class clsBQTime
                         SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                         SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
 
+                        SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                         SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                         SQLStr += gf_AppendSQLInsertString("0", "Number", "JET") & ","
                         SQLStr += gf_AppendSQLInsertString(strMemoExists, "Number", "JET") & ","
