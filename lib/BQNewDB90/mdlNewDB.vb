@@ -6,7 +6,7 @@ Imports System.IO
 Imports Mono.Data.Sqlite
 
 ''' <summary>
-''' Makes BillQuick data files. A data file is a SQLite file that keeps its .mdb name; its tables,
+''' Makes the program's data files. A data file is a SQLite file that keeps its .mdb name; its tables,
 ''' stored queries (views) and first rows come from the SQL scripts in the Database folder beside
 ''' the program (Schema.sql, NewFile.sql). New files and archive files get the password 'admin',
 ''' which the program then opens them with.
@@ -37,7 +37,7 @@ Public Module mdlNewDB
                 strErrMessage = "File " & sdataFile & " already exists."
                 Return 1
             End If
-            Using cn As New SqliteConnection("Data Source=" & sdataFile & ";Version=3;New=True;")
+            Using cn As New SqliteConnection("Data Source=" & sdataFile & ";Version=3;New=True;Journal Mode=Default;")
                 cn.Open()
                 Using cmd As SqliteCommand = cn.CreateCommand()
                     For Each script As String In scripts

@@ -44,7 +44,7 @@ Namespace DAO
         Private ReadOnly _queryDefs As QueryDefs
 
         Friend Sub New(ByVal file As String)
-            _cn = New SqliteConnection("Data Source=" & file & ";Version=3;")
+            _cn = New SqliteConnection("Data Source=" & file & ";Version=3;Journal Mode=Default;")
             _cn.Open()
             Execute("CREATE TABLE IF NOT EXISTS MSysPassword ([Pwd] TEXT(20));")
             _queryDefs = New QueryDefs(Me)

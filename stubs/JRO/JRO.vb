@@ -19,7 +19,7 @@ Namespace JRO
             Dim dest As String = fp_Key(Destconnection, "Data Source")
             If Not IO.File.Exists(source) Then Throw New IO.FileNotFoundException("Could not find file '" & source & "'.", source)
             If IO.File.Exists(dest) Then Throw New InvalidOperationException("Database already exists.")
-            Using cn As New SqliteConnection("Data Source=" & source & ";Version=3;")
+            Using cn As New SqliteConnection("Data Source=" & source & ";Version=3;Journal Mode=Default;")
                 cn.Open()
                 Using cmd As SqliteCommand = cn.CreateCommand()
                     cmd.CommandText = "SELECT count(*) FROM sqlite_master WHERE type = 'table' AND name = 'MSysPassword';"
@@ -34,7 +34,7 @@ Namespace JRO
                     cmd.ExecuteNonQuery()
                 End Using
             End Using
-            Using cn As New SqliteConnection("Data Source=" & dest & ";Version=3;")
+            Using cn As New SqliteConnection("Data Source=" & dest & ";Version=3;Journal Mode=Default;")
                 cn.Open()
                 Using cmd As SqliteCommand = cn.CreateCommand()
                     cmd.CommandText = "CREATE TABLE IF NOT EXISTS MSysPassword ([Pwd] TEXT(20)); DELETE FROM MSysPassword;"

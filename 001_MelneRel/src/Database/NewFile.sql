@@ -1,4 +1,4 @@
--- Rows a new BillQuick data file holds (run after Schema.sql by gf_CreateAccessDatabase).
+-- Rows a new data file holds (run after Schema.sql by gf_CreateAccessDatabase).
 -- Miscellaneous: the file version the program accepts (fp_checkValidDB) and the last invoice number.
 INSERT INTO [Miscellaneous] ([VersionNum], [LastInvNum]) VALUES ('9.00', '1000');
 

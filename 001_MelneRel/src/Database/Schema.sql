@@ -1,6 +1,6 @@
--- Schema of the BillQuick data file (a SQLite file that keeps its .mdb name; see the README).
+-- Schema of the data file (a SQLite file that keeps its .mdb name; see the README).
 -- Tables and columns are those the program's SQL, parameters and data bindings read and write.
--- Declared types are Jet type names: TEXT(n), MEMO, BYTE, SHORT, LONG, SINGLE, DOUBLE, CURRENCY,
+-- Declared types are Jet type names: TEXT(n), LONGTEXT (a memo: TEXT affinity, so numeric-looking text stays text), BYTE, SHORT, LONG, SINGLE, DOUBLE, CURRENCY,
 -- DATETIME, YESNO, GUID, LONGBINARY. Text compares without regard to case, as in Jet.
 -- Flags are SHORT columns holding -1 (true) and 0, as the program's parameters declare them.
 
@@ -10,7 +10,7 @@ CREATE TABLE [MSysPassword] (
 );
 
 CREATE TABLE [AccountList] (
-  [AccountDesc] MEMO COLLATE NOCASE,
+  [AccountDesc] LONGTEXT COLLATE NOCASE,
   [AccountID] TEXT(50) COLLATE NOCASE,
   [AccountName] TEXT(255) COLLATE NOCASE,
   [AccountTypeID] SHORT,
@@ -81,7 +81,7 @@ CREATE TABLE [BillingScheduleDetail] (
   [BSDDate] DATETIME,
   [BSDInclExp] SHORT,
   [BSDInclExtra] SHORT,
-  [BSDNotes] MEMO COLLATE NOCASE,
+  [BSDNotes] LONGTEXT COLLATE NOCASE,
   [BSDPercent] DOUBLE,
   [BSDRetainerAppliedAmt] CURRENCY,
   [BSDRetainerAppliedPerc] DOUBLE,
@@ -104,7 +104,7 @@ CREATE TABLE [BQLicense] (
 
 CREATE TABLE [BQSTable] (
   [ParamName] TEXT(50) COLLATE NOCASE,
-  [ParamValue] MEMO COLLATE NOCASE,
+  [ParamValue] LONGTEXT COLLATE NOCASE,
   PRIMARY KEY ([ParamName])
 );
 
@@ -182,7 +182,7 @@ CREATE TABLE [Client] (
   [ClientMainFax] TEXT(25) COLLATE NOCASE,
   [ClientMainPhone] TEXT(25) COLLATE NOCASE,
   [ClientMainSalt] TEXT(4) COLLATE NOCASE,
-  [ClientMemo] MEMO COLLATE NOCASE,
+  [ClientMemo] LONGTEXT COLLATE NOCASE,
   [ClientMI] TEXT(1) COLLATE NOCASE,
   [ClientOther1] TEXT(50) COLLATE NOCASE,
   [ClientOther2] TEXT(50) COLLATE NOCASE,
@@ -229,7 +229,7 @@ CREATE TABLE [ClientContact] (
   [CliConID] TEXT(15) COLLATE NOCASE,
   [CliConLName] TEXT(45) COLLATE NOCASE,
   [CliConMain] SHORT,
-  [CliConMemo] MEMO COLLATE NOCASE,
+  [CliConMemo] LONGTEXT COLLATE NOCASE,
   [CliConMI] TEXT(1) COLLATE NOCASE,
   [CliConMobile] TEXT(25) COLLATE NOCASE,
   [CliConPager] TEXT(25) COLLATE NOCASE,
@@ -341,7 +341,7 @@ CREATE TABLE [Employee] (
   [EmpLoadReminder] SHORT,
   [EmployeeID] TEXT(65) COLLATE NOCASE,
   [EmpManager] TEXT(65) COLLATE NOCASE,
-  [EmpMemo] MEMO COLLATE NOCASE,
+  [EmpMemo] LONGTEXT COLLATE NOCASE,
   [EmpMI] TEXT(1) COLLATE NOCASE,
   [EmpNextImpDate] DATETIME,
   [EmpNSS] TEXT(20) COLLATE NOCASE,
@@ -416,7 +416,7 @@ CREATE TABLE [EmpSecurityTemplate] (
 );
 
 CREATE TABLE [Expense] (
-  [Exp_Memo] MEMO COLLATE NOCASE,
+  [Exp_Memo] LONGTEXT COLLATE NOCASE,
   [ExpBillable] SHORT,
   [ExpCode] TEXT(15) COLLATE NOCASE,
   [ExpCost] CURRENCY,
@@ -467,7 +467,7 @@ CREATE TABLE [ExpenseLog] (
   [ELFlag3] SHORT,
   [ELID] GUID COLLATE NOCASE,
   [ELMarkup] DOUBLE,
-  [ELMemo] MEMO COLLATE NOCASE,
+  [ELMemo] LONGTEXT COLLATE NOCASE,
   [ELMemoFlag] SHORT,
   [ELPaid] SHORT,
   [ELPosted] SHORT,
@@ -517,7 +517,7 @@ CREATE TABLE [FeeScheduleDetail] (
   [FSCounter] GUID COLLATE NOCASE,
   [FSDirectMulti] DOUBLE,
   [FSID] TEXT(10) COLLATE NOCASE,
-  [FSMemo] MEMO COLLATE NOCASE,
+  [FSMemo] LONGTEXT COLLATE NOCASE,
   [FSMinHours] DOUBLE,
   [FSOTMulti] DOUBLE,
   [LastUpdated] DATETIME,
@@ -558,7 +558,7 @@ CREATE TABLE [ManInvDetail] (
   [IsVoid] SHORT,
   [LastUpdated] DATETIME,
   [ManInvDetailAmt] CURRENCY,
-  [ManInvDetailDesc] MEMO COLLATE NOCASE,
+  [ManInvDetailDesc] LONGTEXT COLLATE NOCASE,
   [ManInvDetailID] GUID COLLATE NOCASE,
   [ManInvDetailTaxAmt] CURRENCY,
   [ManInvDetailTaxPerc] DOUBLE,
@@ -576,7 +576,7 @@ CREATE TABLE [ManInvDetail] (
 );
 
 CREATE TABLE [MessageTable] (
-  [Message] MEMO COLLATE NOCASE,
+  [Message] LONGTEXT COLLATE NOCASE,
   [MessageAction] SHORT,
   [MessageDate] DATETIME,
   [MessageFrom] TEXT(65) COLLATE NOCASE,
@@ -603,7 +603,7 @@ CREATE TABLE [Payment] (
   [PayMemo] TEXT(60) COLLATE NOCASE,
   [PayMethod] TEXT(1) COLLATE NOCASE,
   [PayModifiedBy] TEXT(65) COLLATE NOCASE,
-  [PayNotes] MEMO COLLATE NOCASE,
+  [PayNotes] LONGTEXT COLLATE NOCASE,
   [PayOldID] GUID COLLATE NOCASE,
   [PayRef] TEXT(60) COLLATE NOCASE,
   [PayRetainer] SHORT,
@@ -699,7 +699,7 @@ CREATE TABLE [Project] (
   [ProjectIsPhase] SHORT,
   [ProjectJointInvFile] TEXT(95) COLLATE NOCASE,
   [ProjectJointInvType] TEXT(8) COLLATE NOCASE,
-  [ProjectMemo] MEMO COLLATE NOCASE,
+  [ProjectMemo] LONGTEXT COLLATE NOCASE,
   [ProjectMIFile] TEXT(95) COLLATE NOCASE,
   [ProjectMIType] TEXT(8) COLLATE NOCASE,
   [ProjectName] TEXT(50) COLLATE NOCASE,
@@ -784,8 +784,8 @@ CREATE TABLE [PurchaseOrder] (
   [ProjectID] TEXT(65) COLLATE NOCASE,
   [VendorID] TEXT(65) COLLATE NOCASE,
   [CliConID] TEXT(15) COLLATE NOCASE,
-  [POMemo] MEMO COLLATE NOCASE,
-  [ShipToAddress] MEMO COLLATE NOCASE,
+  [POMemo] LONGTEXT COLLATE NOCASE,
+  [ShipToAddress] LONGTEXT COLLATE NOCASE,
   [ShipToType] SHORT,
   [LastUpdated] DATETIME,
   [MYOBLinkID] LONG,
@@ -828,7 +828,7 @@ CREATE TABLE [Query] (
   [QueryID] GUID COLLATE NOCASE,
   [QueryName] TEXT(50) COLLATE NOCASE,
   [QueryReport] TEXT(100) COLLATE NOCASE,
-  [QueryString] MEMO COLLATE NOCASE,
+  [QueryString] LONGTEXT COLLATE NOCASE,
   [Q1On] SHORT,
   [Q1And] SHORT,
   [Q1Field] TEXT(50) COLLATE NOCASE,
@@ -892,7 +892,7 @@ CREATE TABLE [RetainerHistory] (
   [ProjectID] TEXT(65) COLLATE NOCASE,
   [TransactionID] GUID COLLATE NOCASE,
   [TransactionInvBillAmt] CURRENCY,
-  [TransactionMemo] MEMO COLLATE NOCASE
+  [TransactionMemo] LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE [SecurityTable] (
@@ -940,7 +940,7 @@ CREATE TABLE [TimeEntry] (
   [TEFlag3] SHORT,
   [TEHours] DOUBLE,
   [TEID] GUID COLLATE NOCASE,
-  [TEMemo] MEMO COLLATE NOCASE,
+  [TEMemo] LONGTEXT COLLATE NOCASE,
   [TEMemoExists] SHORT,
   [TEOT] SHORT,
   [TEPosted] SHORT,
@@ -1052,8 +1052,8 @@ CREATE TABLE [TransactionTable] (
   [TransactionManInv] SHORT,
   [TransactionManInvMiscAmt] CURRENCY,
   [TransactionManInvPaidToday] CURRENCY,
-  [TransactionMemo] MEMO COLLATE NOCASE,
-  [TransactionMemo2] MEMO COLLATE NOCASE,
+  [TransactionMemo] LONGTEXT COLLATE NOCASE,
+  [TransactionMemo2] LONGTEXT COLLATE NOCASE,
   [TransactionPayAmtApplied] CURRENCY,
   [TransactionPayLateFeeRecd] CURRENCY,
   [TransNumOld] GUID COLLATE NOCASE,
