@@ -11,7 +11,7 @@ Public Class BQMYOBMain
     Public Shared MYOBConnection As String = ""
     Public Shared BQConnection As String = ""
     ''' <summary>
-    ''' Set when the user confirms a cancel. Neither sync routine shown resets it.
+    ''' Set when the user confirms a cancel; OpenBQConnection clears it when a run starts.
     ''' </summary>
     Public Shared MYOBSyncCancelPressed As Boolean = False
     Public Shared bqDataProvider As String = "JET"
