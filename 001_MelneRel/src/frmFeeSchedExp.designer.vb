@@ -260,17 +260,17 @@ Partial Class frmFeeSchedExp
         '
         Me.cmHowDoI.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem2, Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6})
         Me.MenuItem1.Index = 0
-        Me.MenuItem1.Text = "How do I create an expense fee schedule?"
+        Me.MenuItem1.Text = "Apply Filters"
         Me.MenuItem2.Index = 1
-        Me.MenuItem2.Text = "How do I assign rates?"
+        Me.MenuItem2.Text = "Change ID"
         Me.MenuItem3.Index = 2
-        Me.MenuItem3.Text = "How do I delete an expense fee schedule?"
+        Me.MenuItem3.Text = "Create a Budget"
         Me.MenuItem4.Index = 3
-        Me.MenuItem4.Text = "How do I filter?"
+        Me.MenuItem4.Text = "Create an EFS"
         Me.MenuItem5.Index = 4
-        Me.MenuItem5.Text = "-"
+        Me.MenuItem5.Text = "Select Multiple Items"
         Me.MenuItem6.Index = 5
-        Me.MenuItem6.Text = "Help"
+        Me.MenuItem6.Text = "Use Grids"
         '
         'lnkHelpHowDoI
         '
