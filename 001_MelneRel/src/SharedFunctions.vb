@@ -147,6 +147,18 @@ Public Class clsCustomFilter
 
 End Class
 
+''' <summary>
+''' Positions in the custom label arrays (gs_Project_CusLabels, gs_Client_CusLabels, ...).
+''' </summary>
+Public NotInheritable Class ModGLabels
+    Public Enum Project
+        Singular = 0
+    End Enum
+    Public Enum Client
+        Singular = 0
+    End Enum
+End Class
+
 Module SharedFunctions
 
     ''' <summary>

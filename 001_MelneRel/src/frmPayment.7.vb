@@ -262,7 +262,7 @@ Partial Public Class frmPayment
                 ' The sync state is read from the menu caption, so this text must match it
                 ' exactly.
                 If frmMain.DefInstance.MainMenu.Tools("mnuSubscribe").SharedProps.Caption = "Real-Tim&e Synchronization with QuickBooks" Then
-                    Call SendDataToQB(Qbclient.QBEventType.kQBPaymentEvent, "", True, True)
+                    Call SendDataToQB(enTables.tblPayment, "", True, True)
                 End If
 
 

@@ -478,7 +478,7 @@ Partial Public Class frmProjDialog
         Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
         ' txtPhase is also handled by txtCode_KeyPress with the same test, so these keys are
         ' swallowed by both handlers.
-        If KeyAscii = Keys.Delimter Or KeyAscii = Keys.Quotes Or KeyAscii = Keys.Colon Or e.KeyChar = "^" Or e.KeyChar = "%" Or e.KeyChar = "&" Or e.KeyChar = ";" Or e.KeyChar = "[" Or e.KeyChar = "]" Then
+        If KeyAscii = AsciiKeys.Delimter Or KeyAscii = AsciiKeys.Quotes Or KeyAscii = AsciiKeys.Colon Or e.KeyChar = "^" Or e.KeyChar = "%" Or e.KeyChar = "&" Or e.KeyChar = ";" Or e.KeyChar = "[" Or e.KeyChar = "]" Then
             KeyAscii = 0
         End If
         If KeyAscii = 0 Then
@@ -494,7 +494,7 @@ Partial Public Class frmProjDialog
 
         Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
 
-        If KeyAscii = Keys.Delimter Or KeyAscii = Keys.Quotes Or KeyAscii = Keys.Colon Or e.KeyChar = "^" Or e.KeyChar = "%" Or e.KeyChar = "&" Or e.KeyChar = ";" Or e.KeyChar = "[" Or e.KeyChar = "]" Then
+        If KeyAscii = AsciiKeys.Delimter Or KeyAscii = AsciiKeys.Quotes Or KeyAscii = AsciiKeys.Colon Or e.KeyChar = "^" Or e.KeyChar = "%" Or e.KeyChar = "&" Or e.KeyChar = ";" Or e.KeyChar = "[" Or e.KeyChar = "]" Then
             KeyAscii = 0
         End If
 

@@ -45,6 +45,35 @@ Module mdlGDecl
         Estimates = 12
         All = 13
         CreditMemo = 14
+        ' The QuickBooks sends and gets name the same lists: an index that a menu passes is the
+        ' member of that list. Lists with no member above get a number of their own.
+        tblEmployeeCode = Employees
+        tblAccount = Accounts
+        tblActivityCode = Activities
+        tblExpenseCode = ExpenseCodes
+        tblClient = Clients
+        tblProject = Projects
+        tblInvoice = Invoices
+        tblPayment = Payments
+        tblBill = VendorBill
+        tables_EMPLOYEE = Employees
+        tables_VENDOR = Vendors
+        tables_Client = Clients
+        tables_Project = Projects
+        tables_Activity = Activities
+        tables_Expense = ExpenseCodes
+        tables_Invoice = Invoices
+        tables_CreditMemo = CreditMemo
+        tables_Est = Estimates
+        tables_BillsFromVendors = VendorBill
+        tables_Payment = Payments
+        tables_ALL = All
+        tables_Terms = 15
+        tables_Draft = 16
+        tblClosedTasks = 17
+        tblprojecttask = 18
+        tblinvoicemsg = 19
+        tblProject_FT = 20
     End Enum
 
 

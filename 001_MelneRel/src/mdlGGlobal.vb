@@ -78,6 +78,11 @@ Module mdlGGlobal
     Public gs_NewlyAddedRecord As String = ""
 
     ''' <summary>
+    ''' The file of the report gp_GetMiscRep looked up last.
+    ''' </summary>
+    Public gs_MiscReport As String = ""
+
+    ''' <summary>
     ''' The error caught by an On Error handler, kept while the handler reports it.
     ''' </summary>
     Public MyErrNumber As Integer
@@ -145,5 +150,53 @@ Module mdlGGlobal
     ''' </summary>
     Public Const FORMTIMECARD As String = "FRMTIMECARD"
     Public Const SSTIMEINCR As String = "SSTIMEINCR"
+
+    ''' <summary>
+    ''' What gf_DeleteRecordInQB removes from QuickBooks. The client screen passes 3; 10 is the
+    ''' payments' index, which has no delete there.
+    ''' </summary>
+    Public Enum enDeleteQBStatus
+        DeleteClient = 3
+        DeleteProgram = 4
+        DeleteEmployeeCode = 5
+        DeleteActivity = 6
+        DeleteExpenseCode = 7
+        DeleteClosedTasks = 8
+        DeleteTaxCode = 9
+        DeleteTask = 11
+        DeleteInvoiceMsg = 12
+        DeleteEmployee = 13
+    End Enum
+
+    ''' <summary>
+    ''' The kind of a project journal entry; billed time is the kind the billing review writes (1).
+    ''' </summary>
+    Public Enum enumJournalType
+        entTimeBilledJE = 1
+    End Enum
+
+    ''' <summary>
+    ''' Positions in gi_ClientSec: the rights of the client screen in the Security tree.
+    ''' </summary>
+    Public Enum ClientSec
+        TypeOf_Update = 1
+    End Enum
+
+    ''' <summary>
+    ''' Character codes (KeyAscii) that IDs may not contain.
+    ''' </summary>
+    Public Enum AsciiKeys
+        Quotes = 34
+        Delimter = 39
+        Colon = 58
+    End Enum
+
+    ''' <summary>
+    ''' Help topics opened from menus. No topic of its own is known for changing the password, so it
+    ''' opens the help file at its start.
+    ''' </summary>
+    Public Enum ModuleEnum
+        alMenuChangePassword = 0
+    End Enum
 
 End Module
