@@ -611,7 +611,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
             _activeRow = Nothing
             Dim gc As DataGridViewColumn = If(cell Is Nothing, Nothing, GridColumn(cell.Column))
-            If gc Is Nothing OrElse Not gc.Visible Then gc = Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+            If gc Is Nothing OrElse Not gc.Visible Then gc = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault()
             If gc Is Nothing OrElse Not gr.Visible Then Return
             Try
                 CurrentCell = gr.Cells(gc.Index)
@@ -778,9 +778,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 e.Value = e.Value IsNot Nothing AndAlso Not TypeOf e.Value Is DBNull AndAlso IsNumeric(e.Value) AndAlso CDbl(e.Value) <> 0
                 e.FormattingApplied = True
             End If
-            Dim o As UltraGridOverride = _layout.Override
-            If row.IsAlternate AndAlso o.RowAlternateAppearance IsNot Nothing Then o.RowAlternateAppearance.ApplyTo(e.CellStyle, Nothing)
-            If o.RowAppearance IsNot Nothing AndAlso Not row.IsAlternate Then o.RowAppearance.ApplyTo(e.CellStyle, Nothing)
+            For Each o As UltraGridOverride In {_layout.Override, row.Band.Override}
+                If e.RowIndex Mod 2 = 1 Then o.RowAlternateAppearance.ApplyTo(e.CellStyle, Nothing) Else o.RowAppearance.ApplyTo(e.CellStyle, Nothing)
+            Next
             If row.AppearanceIfSet IsNot Nothing Then row.AppearanceIfSet.ApplyTo(e.CellStyle, Font)
             Dim cell As UltraGridCell = row.Cells(col)
             If cell.HasAppearance Then cell.Appearance.ApplyTo(e.CellStyle, Font)
@@ -1093,7 +1093,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public MustOverride Property SelectedRow As UltraGridRow
     End Class
 
-    ''' <summary>A combo box over the rows of its data source.</summary>
+    ''' <summary>A combo box listing the rows of its data source by DisplayMember; Value is the ValueMember of the selected row.</summary>
     Public Class UltraCombo
         Inherits UltraDropDownBase
         Implements IGridHost
@@ -1103,9 +1103,10 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _source As Object
         Private _valueMember As String = ""
         Private _displayMember As String = ""
-        Private _binding As Boolean
+        Private _filling As Boolean
         Private _lastValue As Object
         Private _style As UltraComboStyle = UltraComboStyle.DropDown
+        Private _refreshQueued As Boolean
 
         Public ReadOnly Property EventManager As New GridEventManager()
         Public ReadOnly Property ActiveRowScrollRegion As New RowScrollRegion(Nothing)
@@ -1129,11 +1130,24 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Event AfterSortChange As EventHandler(Of BandEventArgs)
         Public Event AfterColPosChanged As EventHandler(Of AfterColPosChangedEventArgs)
 
+        ''' <summary>One line of the list: a row and the text it shows.</summary>
+        Private Class Entry
+            Public ReadOnly Row As UltraGridRow
+            Public ReadOnly Text As String
+            Public Sub New(row As UltraGridRow, text As String)
+                Me.Row = row
+                Me.Text = text
+            End Sub
+            Public Overrides Function ToString() As String
+                Return Text
+            End Function
+        End Class
+
         Public Sub New()
             _layout.Host = Me
             _data = New GridData(_layout)
             _data.Bind(Nothing, "")
-            BindingContext = New BindingContext()
+            AddHandler _data.Changed, AddressOf DataChanged
             DropDownWidth = 300
         End Sub
 
@@ -1185,7 +1199,12 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As Object)
                 _source = value
-                Rebind()
+                Dim keep As Object = _lastValue
+                _data.Bind(value, "")
+                If EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                _data.Rows.Current()
+                Fill()
+                If keep IsNot Nothing Then SetValue(keep)
             End Set
         End Property
 
@@ -1195,7 +1214,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As String)
                 _valueMember = If(value, "")
-                If Not _binding Then ApplyMembers()
+                Fill()
             End Set
         End Property
 
@@ -1205,7 +1224,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As String)
                 _displayMember = If(value, "")
-                If Not _binding Then ApplyMembers()
+                Fill()
             End Set
         End Property
 
@@ -1225,40 +1244,54 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Private Sub Rebind()
-            Dim keep As Object = _lastValue
-            _binding = True
+        Private Function MemberColumn(name As String) As UltraGridColumn
+            If name = "" OrElse _layout.Bands.Count = 0 Then Return Nothing
+            Return _layout.Bands(0).Columns.Find(name)
+        End Function
+
+        ''' <summary>Lists the visible rows by their display member, keeping the selected row.</summary>
+        Private Sub Fill()
+            Dim keep As UltraGridRow = SelectedRow
+            Dim keepText As String = MyBase.Text
+            Dim dc As UltraGridColumn = MemberColumn(DisplayMemberResolved)
+            _filling = True
             Try
-                _data.Bind(_source, "")
-                If EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
-                _data.Rows.Current()
-                MyBase.DataSource = Nothing
-                If _data.List IsNot Nothing Then
-                    MyBase.DataSource = _data.List
-                    ApplyMembers()
-                End If
-                MyBase.SelectedIndex = -1
-                MyBase.Text = ""
+                BeginUpdate()
+                MyBase.Items.Clear()
+                For Each r As UltraGridRow In _data.Rows.Current()
+                    If r.Hidden Then Continue For
+                    MyBase.Items.Add(New Entry(r, If(dc Is Nothing, "", dc.FormatValue(r.Cells(dc).Value))))
+                Next
+                EndUpdate()
+                Dim i As Integer = IndexOfRow(keep)
+                MyBase.SelectedIndex = i
+                If i < 0 AndAlso MyBase.DropDownStyle <> ComboBoxStyle.DropDownList Then MyBase.Text = keepText
             Finally
-                _binding = False
+                _filling = False
             End Try
-            _lastValue = Nothing
-            If keep IsNot Nothing Then SetValue(keep)
         End Sub
 
-        Private Sub ApplyMembers()
-            If _data.List Is Nothing OrElse MyBase.DataSource Is Nothing Then Return
-            Dim was As Boolean = _binding
-            _binding = True
-            Try
-                Dim d As String = DisplayMemberResolved, v As String = ValueMemberResolved
-                If MyBase.DisplayMember <> d Then MyBase.DisplayMember = d
-                If MyBase.ValueMember <> v Then MyBase.ValueMember = v
-            Catch ex As ArgumentException
-            Finally
-                _binding = was
-            End Try
+        Private Sub DataChanged(sender As Object, e As EventArgs)
+            If sender IsNot _data.Rows OrElse _refreshQueued Then Return
+            _refreshQueued = True
+            If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf EnsureFresh))
         End Sub
+
+        ''' <summary>Lists the rows again if the data changed since they were listed.</summary>
+        Private Sub EnsureFresh()
+            If Not _refreshQueued Then Return
+            _refreshQueued = False
+            Fill()
+            CheckValueChanged()
+        End Sub
+
+        Private Function IndexOfRow(row As UltraGridRow) As Integer
+            If row Is Nothing Then Return -1
+            For i As Integer = 0 To MyBase.Items.Count - 1
+                If DirectCast(MyBase.Items(i), Entry).Row Is row Then Return i
+            Next
+            Return -1
+        End Function
 
         Public Shadows Property DropDownStyle As UltraComboStyle
             Get
@@ -1272,15 +1305,13 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Overrides Property SelectedRow As UltraGridRow
             Get
-                If MyBase.SelectedIndex < 0 OrElse _data.Rows Is Nothing OrElse MyBase.DataSource Is Nothing Then Return Nothing
-                Return _data.Rows.RowOf(MyBase.SelectedItem)
+                Dim e As Entry = TryCast(MyBase.SelectedItem, Entry)
+                Return If(e Is Nothing, Nothing, e.Row)
             End Get
             Set(value As UltraGridRow)
-                If value Is Nothing Then
-                    MyBase.SelectedIndex = -1
-                Else
-                    MyBase.SelectedIndex = value.ListIndex
-                End If
+                EnsureFresh()
+                MyBase.SelectedIndex = IndexOfRow(value)
+                If value Is Nothing AndAlso MyBase.DropDownStyle <> ComboBoxStyle.DropDownList Then MyBase.Text = ""
             End Set
         End Property
 
@@ -1297,7 +1328,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property Value As Object
             Get
                 Dim row As UltraGridRow = SelectedRow
-                If row IsNot Nothing AndAlso ValueMemberResolved <> "" Then Return row.Cells(ValueMemberResolved).Value
+                Dim vc As UltraGridColumn = MemberColumn(ValueMemberResolved)
+                If row IsNot Nothing AndAlso vc IsNot Nothing Then Return row.Cells(vc).Value
                 If MyBase.Text = "" Then Return Nothing
                 Return MyBase.Text
             End Get
@@ -1307,9 +1339,10 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
 
         Private Sub SetValue(value As Object)
-            Dim idx As Integer = IndexOfValue(value)
-            If idx >= 0 Then
-                MyBase.SelectedIndex = idx
+            EnsureFresh()
+            Dim row As UltraGridRow = RowOfValue(value)
+            If row IsNot Nothing Then
+                MyBase.SelectedIndex = IndexOfRow(row)
             Else
                 MyBase.SelectedIndex = -1
                 If MyBase.DropDownStyle <> ComboBoxStyle.DropDownList Then MyBase.Text = If(value Is Nothing OrElse TypeOf value Is DBNull, "", Convert.ToString(value))
@@ -1317,19 +1350,18 @@ Namespace Infragistics.Win.UltraWinGrid
             CheckValueChanged()
         End Sub
 
-        Private Function IndexOfValue(value As Object) As Integer
-            If value Is Nothing OrElse TypeOf value Is DBNull OrElse _data.Rows Is Nothing OrElse ValueMemberResolved = "" Then Return -1
-            Dim col As UltraGridColumn = _layout.Bands(0).Columns.Find(ValueMemberResolved)
-            If col Is Nothing Then Return -1
+        Private Function RowOfValue(value As Object) As UltraGridRow
+            Dim vc As UltraGridColumn = MemberColumn(ValueMemberResolved)
+            If value Is Nothing OrElse TypeOf value Is DBNull OrElse vc Is Nothing Then Return Nothing
             For Each r As UltraGridRow In _data.Rows.Current()
-                Dim v As Object = r.Cells(col).Value
-                If Object.Equals(v, value) OrElse (v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso String.Equals(Convert.ToString(v), Convert.ToString(value), StringComparison.OrdinalIgnoreCase)) Then Return r.ListIndex
+                Dim v As Object = r.Cells(vc).Value
+                If Object.Equals(v, value) OrElse (v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso String.Equals(Convert.ToString(v), Convert.ToString(value), StringComparison.OrdinalIgnoreCase)) Then Return r
             Next
-            Return -1
+            Return Nothing
         End Function
 
         Private Sub CheckValueChanged()
-            If _binding Then Return
+            If _filling Then Return
             Dim v As Object = Value
             If Object.Equals(v, _lastValue) Then Return
             _lastValue = v
@@ -1348,10 +1380,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Return If(which = ChildRow.First, shown(0), shown(shown.Count - 1))
         End Function
 
+        Public Sub ToggleDropdown()
+            DroppedDown = Not DroppedDown
+        End Sub
+
         Public Function PerformAction(action As UltraComboAction) As Boolean
             Select Case action
-                Case UltraComboAction.CloseDropdown : DroppedDown = False
-                Case UltraComboAction.CloseDropdownAndUndo : DroppedDown = False
+                Case UltraComboAction.CloseDropdown, UltraComboAction.CloseDropdownAndUndo : DroppedDown = False
                 Case UltraComboAction.Dropdown : DroppedDown = True
                 Case UltraComboAction.FirstRowActive : If MyBase.Items.Count > 0 Then MyBase.SelectedIndex = 0
             End Select
@@ -1360,18 +1395,18 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
-            If _binding Then Return
-            Dim row As UltraGridRow = SelectedRow
-            RaiseEvent RowSelected(Me, New RowSelectedEventArgs(row))
+            If _filling Then Return
+            RaiseEvent RowSelected(Me, New RowSelectedEventArgs(SelectedRow))
             CheckValueChanged()
         End Sub
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
-            If Not _binding Then CheckValueChanged()
+            If Not _filling Then CheckValueChanged()
         End Sub
 
         Protected Overrides Sub OnDropDown(e As EventArgs)
+            EnsureFresh()
             Dim x As New CancelEventArgs()
             RaiseEvent BeforeDropDown(Me, x)
             MyBase.OnDropDown(e)
@@ -1396,9 +1431,13 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnValidating(e As CancelEventArgs)
             MyBase.OnValidating(e)
-            If LimitToList AndAlso SelectedRow Is Nothing AndAlso MyBase.Text <> "" Then
+            If SelectedRow Is Nothing AndAlso MyBase.Text <> "" Then
                 Dim i As Integer = FindStringExact(MyBase.Text)
-                If i >= 0 Then MyBase.SelectedIndex = i Else e.Cancel = True
+                If i >= 0 Then
+                    MyBase.SelectedIndex = i
+                ElseIf LimitToList Then
+                    e.Cancel = True
+                End If
             End If
         End Sub
 
@@ -1425,6 +1464,7 @@ Namespace Infragistics.Win.UltraWinGrid
             If value Then SelectedRow = row
         End Sub
         Private Sub OnRowHiddenChanged(row As UltraGridRow) Implements IGridHost.OnRowHiddenChanged
+            Fill()
         End Sub
         Private Function IsActive(row As UltraGridRow) As Boolean Implements IGridHost.IsActive
             Return row Is SelectedRow

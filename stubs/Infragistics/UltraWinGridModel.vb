@@ -341,12 +341,14 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _defaultRowHeight As Integer
 
         Public Property HeaderAppearance As New Appearance()
-        Public Property RowAlternateAppearance As Appearance
-        Public Property RowAppearance As Appearance
+        Public Property RowAlternateAppearance As New Appearance()
+        Public Property RowAppearance As New Appearance()
+        Public Property EditCellAppearance As New Appearance()
+        Public Property MinRowHeight As Integer
         Public Property ActiveRowAppearance As New Appearance()
         Public Property CardAreaAppearance As New Appearance()
         Public Property ActiveCellAppearance As New Appearance()
-        Public Property CellAppearance As Appearance
+        Public Property CellAppearance As New Appearance()
         Public Property GroupByRowAppearance As New Appearance()
         Public Property TemplateAddRowAppearance As New Appearance()
         Public Property RowSelectorAppearance As New Appearance()
@@ -1116,6 +1118,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property ColumnChooserEnabled As DefaultableBoolean
         Public ReadOnly Property ValueLists As New ValueListsCollection()
         Public Property MaxBandDepth As Integer = 100
+        Public Property UseFixedHeaders As Boolean
 
         Public Sub New()
             Override = New UltraGridOverride()
@@ -1753,8 +1756,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Private Sub ListChanged(sender As Object, e As ListChangedEventArgs)
-            If e.ListChangedType = ListChangedType.ItemChanged OrElse e.ListChangedType = ListChangedType.PropertyDescriptorChanged Then Return
-            Dirty = True
+            If e.ListChangedType <> ListChangedType.ItemChanged Then Dirty = True
             _data.RowsChanged(Me)
         End Sub
 
@@ -1826,7 +1828,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
 
         Friend Function ListIndexOf(row As UltraGridRow) As Integer
-            Return _list.IndexOf(row.Item)
+            Return Current().IndexOf(row)
         End Function
 
         Friend Function VisibleRows() As List(Of UltraGridRow)
