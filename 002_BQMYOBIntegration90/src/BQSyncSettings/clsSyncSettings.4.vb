@@ -2,8 +2,6 @@ Namespace BQSyncSettings
 Partial Public Class clsSyncSettings
     Inherits System.Windows.Forms.Form
 
-    Public WithEvents lblVelroVioDataFile As System.Windows.Forms.Label
-
     Private Sub clsSyncSettings_Click(sender As Object, e As EventArgs) Handles Me.Click
     End Sub
 
@@ -29,7 +27,7 @@ Partial Public Class clsSyncSettings
             ' This label text is what gets compared with and written to the registry below. BQConn
             ' must be set before the form loads, or this throws and the catch skips the rest of
             ' the load.
-            lblVelroVioDataFile.Text = BQConn.DataSource
+            lblBillQuickDataFile.Text = BQConn.DataSource
 
             ' A BQDBName set by the caller is kept; only a blank one falls back to the
             ' connection's data source.
@@ -81,14 +79,14 @@ Partial Public Class clsSyncSettings
 
             If MYOBapp Is Nothing Then
                 My.Computer.Registry.CurrentUser.CreateSubKey("MYOB")
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", lblVelroVioDataFile.Text)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", lblBillQuickDataFile.Text)
                 'default is velrovio
-            ElseIf MYOBapp = lblVelroVioDataFile.Text Then
+            ElseIf MYOBapp = lblBillQuickDataFile.Text Then
                 'do nothing
             Else
                 MessageBox.Show("The VelroVio data file for data transfer is being changed!", "WELLEZA MYOB Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 My.Computer.Registry.CurrentUser.CreateSubKey("MYOB")
-                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", lblVelroVioDataFile.Text)
+                My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", lblBillQuickDataFile.Text)
             End If
 
             Cursor.Current = Cursors.Default
