@@ -899,7 +899,7 @@ ErrHandler:
                         ' day; the FirstDayOfWeek values 1 to 7 match fg_GetDefaultWeekBeginDay's
                         ' numbers. Whether that week number is even or odd picks the branch that
                         ' sets the 14-day start.
-                        iWeekDelta = DatePart(DateInterval.WeekOfYear, dtGetFromDate, CInt(strWeekBeginDay))
+                        iWeekDelta = DatePart(DateInterval.WeekOfYear, dtGetFromDate, CType(CInt(strWeekBeginDay), FirstDayOfWeek))
                         If iWeekDelta Mod 2 = 0 Then
                             dtGetFromDate = dtFromDateEntry
                             ' right now it goes to Sunday(1), if we set Monday as week begin day (2), it goes to last monday
@@ -1054,7 +1054,7 @@ ErrHandler:
                         dtGetToDate = DateAdd("d", 6, dtGetFromDate)
                     Case 2 ' biweekly
                         dtGetFromDate = dtFromDateEntry
-                        iWeekDelta = DatePart(DateInterval.WeekOfYear, dtGetFromDate, CInt(strWeekBeginDay))
+                        iWeekDelta = DatePart(DateInterval.WeekOfYear, dtGetFromDate, CType(CInt(strWeekBeginDay), FirstDayOfWeek))
                         If iWeekDelta Mod 2 = 0 Then
                             dtGetFromDate = dtFromDateEntry
                             If Weekday(dtGetFromDate, FirstDayOfWeek.Sunday) <> CInt(strWeekBeginDay) Then

@@ -133,7 +133,7 @@ Partial Module mdlGDatabase
 
                 'Start by finding the first number...
                 For lCounter = 0 To 9
-                    lTemp = InStr(1, lRightLeft, lCounter)
+                    lTemp = InStr(1, lRightLeft, CStr(lCounter))
                     If (lTemp < lStart) And (lTemp <> 0) Then lStart = lTemp
                 Next
 
