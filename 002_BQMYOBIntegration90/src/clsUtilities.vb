@@ -453,7 +453,7 @@ Friend Module clsUtilities
 
     ''' <summary>
     ''' The WHERE condition (without WHERE) that the send settings of record type pItem put on its
-    ''' BillQuick table: the date range, the ID ranges, and unless told to ignore the last sync,
+    ''' table in the data file: the date range, the ID ranges, and unless told to ignore the last sync,
     ''' only records changed since the last send. "" for none.
     ''' </summary>
     Public Function gf_BuildSendFilterString(ByVal pItem As String, ByVal pConn As OleDbConnection, ByVal pDataProvider As String) As String

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports BQMYOBIntegration90
 
-' A new BillQuick data file (001's Schema.sql and NewFile.sql) and a new MYOB stand-in company file
+' A new data file (001's Schema.sql and NewFile.sql) and a new MYOB stand-in company file
 ' (stubs/MYOB/MYOB.sql, served by the MYOB_ODBC_AU7 driver that stubs/MYOB/setup.sh registers), and
 ' 001's MYOB menu steps (mdlBQMYOBIntegration) run on them.
 Public Class Harness

@@ -5,7 +5,7 @@ Imports System.Data.Odbc
 
 Namespace BQActivity
 ''' <summary>
-''' Moves activity codes between the BillQuick Activity table (cnGlobal) and MYOB's activities
+''' Moves activity codes between the data file's Activity table (cnGlobal) and MYOB's activities
 ''' (myODBCConn). Activity.MYOBLinkID holds the MYOB ActivityID; the code itself is MYOB's
 ''' ActivityNumber. CheckID, when given, is an ActivityID of the side read, and turns off progress,
 ''' cancel, the do-not setting, the filter and the timestamp.

@@ -5,7 +5,7 @@ Imports System.Data.Odbc
 
 Namespace BQClient
 ''' <summary>
-''' Moves clients between the BillQuick Client table (cnGlobal) and MYOB's customer cards
+''' Moves clients between the data file's Client table (cnGlobal) and MYOB's customer cards
 ''' (myODBCConn). Client.MYOBLinkID holds the card's CustomerID (the same number as its
 ''' CardRecordID). CheckID, when given, is a ClientID for the send and a CustomerID for the get, and
 ''' turns off progress, cancel, the do-not setting, the filter and the timestamp.

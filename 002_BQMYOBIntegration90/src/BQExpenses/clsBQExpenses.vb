@@ -5,7 +5,7 @@ Imports System.Data.Odbc
 
 Namespace BQExpenses
 ''' <summary>
-''' Moves expense codes between the BillQuick Expense table (cnGlobal) and MYOB's items that are
+''' Moves expense codes between the data file's Expense table (cnGlobal) and MYOB's items that are
 ''' bought (myODBCConn). Expense.MYOBLinkID holds the MYOB ItemID; the code itself is MYOB's
 ''' ItemNumber. CheckID, when given, is an ExpID for the send and an ItemID for the get, and turns
 ''' off progress, cancel, the do-not setting, the filter and the timestamp.

@@ -6,7 +6,7 @@ Imports BQMYOBIntegration90.BQClient
 
 Namespace BQProject
 ''' <summary>
-''' Moves projects between the BillQuick Project table (cnGlobal) and MYOB's jobs (myODBCConn).
+''' Moves projects between the data file's Project table (cnGlobal) and MYOB's jobs (myODBCConn).
 ''' Project.MYOBLinkID holds the JobID. CheckID, when given, is a ProjectID for the send and a
 ''' JobID for the get, and turns off progress, cancel, the do-not setting, the filter and the
 ''' timestamp.

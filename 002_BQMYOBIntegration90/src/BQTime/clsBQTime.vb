@@ -8,7 +8,7 @@ Imports BQMYOBIntegration90.BQProject
 
 Namespace BQTime
 ''' <summary>
-''' Moves time entries between the BillQuick TimeEntry table (cnGlobal) and MYOB's activity slips
+''' Moves time entries between the data file's TimeEntry table (cnGlobal) and MYOB's activity slips
 ''' (myODBCConn). TimeEntry.MYOBLinkID holds the ActivitySlipID. An entry's employee (or vendor),
 ''' activity code and project are synced first when they have no link. CheckID, when given, is a
 ''' TEID for the send and an ActivitySlipID for the get, and turns off progress, cancel, the do-not

@@ -6,7 +6,7 @@ Imports System.Data.Odbc
 
 Namespace MakeConnections
 ''' <summary>
-''' Opens and closes the two connections every sync routine shares: the BillQuick data file
+''' Opens and closes the two connections every sync routine shares: the data file
 ''' (cnGlobal, from the connection string the caller put in BQConnection) and the MYOB company file
 ''' over the MYOB ODBC driver (myODBCConn).
 ''' </summary>
@@ -26,7 +26,7 @@ Public Class clsConnection
             cnGlobal.ConnectionString = BQConnection
             cnGlobal.Open()
         Catch ex As Exception
-            MessageBox.Show("Unable to open the BillQuick data file." & vbCrLf & ex.Message, "WELLEZA-MYOB Sync", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Unable to open the data file." & vbCrLf & ex.Message, "WELLEZA-MYOB Sync", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
 
