@@ -16,6 +16,13 @@ Namespace Infragistics.Win.UltraWinEditors
     ''' <summary>A date picker whose Value may be empty (Nothing) when Nullable.</summary>
     Public Class UltraDateTimeEditor
         Inherits DateTimePicker
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private _isNull As Boolean
         Private _format As String = ""
@@ -116,6 +123,13 @@ Namespace Infragistics.Win.UltraWinEditors
     ''' <summary>A combo box whose items are value-list items (data value + display text).</summary>
     Public Class UltraComboEditor
         Inherits ComboBox
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private _filling As Boolean
         Private _lastValue As Object
@@ -203,6 +217,13 @@ Namespace Infragistics.Win.UltraWinEditors
     ''' <summary>A text box holding a number.</summary>
     Public Class UltraNumericEditor
         Inherits TextBox
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Property Appearance As New Appearance()
         Public Property DisplayStyle As EmbeddableElementDisplayStyle
@@ -334,6 +355,13 @@ Namespace Infragistics.Win.UltraWinSchedule
     ''' <summary>A date drop-down whose Value is an Object (a date, or Nothing when cleared).</summary>
     Public Class UltraCalendarCombo
         Inherits DateTimePicker
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private _isNull As Boolean
 
@@ -429,6 +457,13 @@ Namespace Infragistics.Win.Misc
     ''' <summary>A group box that collapses to its caption when its caption is clicked (or Expanded is set).</summary>
     Public Class UltraExpandableGroupBox
         Inherits GroupBox
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private _expanded As Boolean = True
         Private _expandedSize As Size

@@ -1090,6 +1090,13 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>What UltraCombo and UltraDropDown share: a row model over the data source and its display/value members.</summary>
     Public MustInherit Class UltraDropDownBase
         Inherits ComboBox
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public MustOverride Property SelectedRow As UltraGridRow
     End Class
 

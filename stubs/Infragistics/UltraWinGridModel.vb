@@ -2001,7 +2001,15 @@ Namespace Infragistics.Win.UltraWinGrid
             List = ResolveList(source, member)
             Dim old As List(Of UltraGridBand) = Layout.Bands.ToList()
             Layout.Bands.Clear()
-            If List Is Nothing Then Return
+            If List Is Nothing Then
+                ' No data: the bands (or one empty band) stay, with no rows.
+                If old.Count = 0 Then old.Add(New UltraGridBand("", -1) With {.Layout = Layout})
+                For Each band As UltraGridBand In old
+                    Layout.Bands.Add(band)
+                Next
+                Rows = New RowsCollection(Me, old(0), Nothing, New List(Of Object))
+                Return
+            End If
             Dim dv As DataView = TryCast(List, DataView)
             Dim band0 As UltraGridBand = MakeBand(If(dv IsNot Nothing, dv.Table.TableName, ""), ListBindingHelper.GetListItemProperties(List), old, 0)
             If dv IsNot Nothing Then AddChildBands(band0, dv.Table, old, New HashSet(Of DataTable) From {dv.Table})

@@ -326,6 +326,13 @@ Namespace Infragistics.Win.UltraWinTree
     ''' <summary>The tree: a TreeView of UltraTreeNodes.</summary>
     Public Class UltraTree
         Inherits TreeView
+        Implements ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private ReadOnly _ui As New ControlUIElementBase()
 
