@@ -175,4 +175,29 @@ Public Class MYOBSyncTests
         H.RunMYOB(True, "TIME")
         Assert.Equal("1", Company("SELECT COUNT(*) FROM ActivitySlips"))
     End Sub
+    <Fact>
+    Public Sub SendClients_KeepsToTheIDRangeOfTheSendSettings()
+        H.SaveSettings()
+        For Each p As String() In {New String() {"MYOB_CLIENT_SEND_F1ON", "True"}, New String() {"MYOB_CLIENT_SEND_F1FROM", "B"}, New String() {"MYOB_CLIENT_SEND_F1TO", "C"}}
+            Harness.Exec(H.DataFile, "INSERT INTO BQSTable (ParamName, ParamValue) VALUES (@p0, @p1)", p(0), p(1))
+        Next
+        AddClient("ALPHA", "Alpha Co")
+        AddClient("BRAVO", "Bravo Co")
+        AddClient("DELTA", "Delta Co")
+        H.RunMYOB(True, "CLIENT")
+        Assert.Equal("Bravo Co", Company("SELECT group_concat(Name) FROM Customers"))
+    End Sub
+
+    <Fact>
+    Public Sub AnInvoiceMYOBRefuses_StaysUnlinked()
+        H.SaveSettings()
+        Harness.Exec(H.DataFile, "UPDATE BQSTable SET ParamValue = '49999' WHERE ParamName = 'MYOB_INV_SEND_ACCOUNT_NUMBER'")
+        AddClient("ACME", "Acme Pty")
+        Harness.Exec(H.DataFile, "INSERT INTO TransactionTable (TransactionID, ClientID, ProjectID, InvoiceDate, TransactionInvNum, isDraft, ServiceAmt) " &
+                     "VALUES (@p0, 'ACME', 'ACME', '2026-03-02 00:00:00', '1001', 0, 100)", "{" & Guid.NewGuid().ToString() & "}")
+        Harness.Exec(H.CompanyFile, "INSERT INTO Sales (CardRecordID, InvoiceNumber) VALUES (9, '0999')")
+        H.RunMYOB(True, "INVOICE")
+        Assert.Equal("1", Company("SELECT COUNT(*) FROM Sales"))
+        Assert.Equal("", Data("SELECT MYOBLinkID FROM TransactionTable"))
+    End Sub
 End Class
