@@ -107,14 +107,18 @@ End Class
 
 ''' <summary>
 ''' Shows a screen's grid in the print preview, with a header and a footer line on each page.
-''' Unit is the measure of the page settings (1 = inch), which the preview keeps as it has them.
+''' Unit is the measure of the page settings, which the preview keeps as it has them.
 ''' </summary>
 Public Class clsCustomizePrintPreviewControl
+
+    Public Enum BQUnit
+        Inch = 1
+    End Enum
 
     Private fs_Header As String
     Private fs_Footer As String
 
-    Public Sub InfragisticsPrintPreview(ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal Header As String, ByVal Footer As String, ByVal Unit As Integer)
+    Public Sub InfragisticsPrintPreview(ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal Header As String, ByVal Footer As String, ByVal Unit As BQUnit)
         fs_Header = Header
         fs_Footer = Footer
         AddHandler pGrid.InitializePrintPreview, AddressOf fp_InitializePrintPreview

@@ -132,7 +132,7 @@ Public Class frmReportSecurity
                 clsToolbar = New clsCustomizePrintPreviewControl()
                 clsToolbar.InfragisticsPrintPreview(Me.gridReportList, _
                                                     "BillQuick Report List Screen View. - Printed on:" & Today, _
-                                                 "Copyright 2007, 2008 Sample Vendor Co.", UltraPrintPreviewDialog.BQUnit.Inch)
+                                                 "Copyright 2007, 2008 Sample Vendor Co.", clsCustomizePrintPreviewControl.BQUnit.Inch)
 
             Case "kClose"
                 Call Me.Close()
