@@ -709,9 +709,10 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
             MyBase.OnCellValidating(e)
-            If e.Cancel OrElse Not IsCurrentCellInEditMode OrElse Not IsCurrentCellDirty Then Return
+            If e.Cancel OrElse Not IsCurrentCellInEditMode Then Return
             Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
             If cell Is Nothing Then Return
+            If Not IsCurrentCellDirty AndAlso Object.Equals(e.FormattedValue, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).FormattedValue) Then Return
             If Fire(GridEventIds.BeforeExitEditMode) Then
                 Dim x As New BeforeExitEditModeEventArgs()
                 RaiseEvent BeforeExitEditMode(Me, x)
@@ -743,8 +744,9 @@ Namespace Infragistics.Win.UltraWinGrid
             If Not cell.Column.IsBound Then
                 cell.Row.SetValue(cell.Column, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
             End If
-            If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
+            cell.Row.Pending = True
             AfterCellUpdateDone(cell)
+            If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
         End Sub
 
         Protected Overrides Sub OnCurrentCellDirtyStateChanged(e As EventArgs)

@@ -1425,6 +1425,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _hidden As Boolean
         Friend FilteredOut As Boolean
         Friend SelectedFlag As Boolean
+        Friend Pending As Boolean
         Private _expanded As Boolean
 
         Public ReadOnly Property Band As UltraGridBand
@@ -1600,7 +1601,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public ReadOnly Property DataChanged As Boolean
             Get
-                If _original.Count > 0 Then Return True
+                If _original.Count > 0 OrElse Pending Then Return True
                 Dim drv As DataRowView = TryCast(Item, DataRowView)
                 Return drv IsNot Nothing AndAlso (drv.IsEdit OrElse drv.IsNew)
             End Get
@@ -1622,6 +1623,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim drv As DataRowView = TryCast(Item, DataRowView)
             If drv IsNot Nothing AndAlso (drv.IsEdit OrElse drv.IsNew) Then drv.EndEdit()
             _original.Clear()
+            Pending = False
             Return True
         End Function
 
@@ -1631,6 +1633,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 WriteValue(pair.Key, pair.Value)
             Next
             _original.Clear()
+            Pending = False
             Dim drv As DataRowView = TryCast(Item, DataRowView)
             If drv IsNot Nothing AndAlso (drv.IsEdit OrElse drv.IsNew) Then drv.CancelEdit()
             If Data IsNot Nothing Then Data.RowsChanged(Rows)

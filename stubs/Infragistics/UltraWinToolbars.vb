@@ -174,10 +174,22 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     ''' <summary>The properties of one placement of a tool.</summary>
     Public Class InstanceProps
+        Friend Owner As ToolBase
+        Private _visible As DefaultableBoolean
+
         Public Property IsFirstInGroup As Boolean
         Public Property Width As Integer
-        Public Property Visible As DefaultableBoolean
         Public Property RecentlyUsed As Boolean
+
+        Public Property Visible As DefaultableBoolean
+            Get
+                Return _visible
+            End Get
+            Set(value As DefaultableBoolean)
+                _visible = value
+                If Owner IsNot Nothing AndAlso Owner.Manager IsNot Nothing Then Owner.Manager.RefreshTool(Owner.Key)
+            End Set
+        End Property
     End Class
 
     Public Class ToolbarSettings
@@ -207,12 +219,23 @@ Namespace Infragistics.Win.UltraWinToolbars
         Public ReadOnly Property Key As String
         Public ReadOnly Property InstanceProps As New InstanceProps()
         Public Property Tag As Object
-        Public Property CustomizedVisible As DefaultableBoolean
+        Private _customizedVisible As DefaultableBoolean
 
         Protected Sub New(key As String)
             Me.Key = If(key, "")
             _shared.Owner = Me
+            InstanceProps.Owner = Me
         End Sub
+
+        Public Property CustomizedVisible As DefaultableBoolean
+            Get
+                Return _customizedVisible
+            End Get
+            Set(value As DefaultableBoolean)
+                _customizedVisible = value
+                If Manager IsNot Nothing Then Manager.RefreshTool(Key)
+            End Set
+        End Property
 
         Friend ReadOnly Property Manager As UltraToolbarsManager
             Get
@@ -452,7 +475,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
         End Property
 
-        Friend Function Find(key As String) As ToolBase
+        Friend Overridable Function Find(key As String) As ToolBase
             For Each t As ToolBase In Me
                 If String.Equals(t.Key, key, StringComparison.OrdinalIgnoreCase) Then Return t
             Next
@@ -512,8 +535,27 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Get
         End Property
 
+        Private ReadOnly _byKey As New Dictionary(Of String, ToolBase)(StringComparer.OrdinalIgnoreCase)
+
         Protected Overrides Sub Attach(t As ToolBase)
             t.OwnManager = ToolbarsManager
+            _byKey(t.Key) = t
+        End Sub
+
+        Friend Overrides Function Find(key As String) As ToolBase
+            Dim t As ToolBase = Nothing
+            If key IsNot Nothing Then _byKey.TryGetValue(key, t)
+            Return t
+        End Function
+
+        Protected Overrides Sub RemoveItem(index As Integer)
+            _byKey.Remove(Me(index).Key)
+            MyBase.RemoveItem(index)
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            _byKey.Clear()
+            MyBase.ClearItems()
         End Sub
 
         Public Overloads Sub Remove(tool As ToolBase)
@@ -915,7 +957,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             item.Text = sp.Caption
             item.ToolTipText = sp.ToolTipText
             item.Enabled = sp.Enabled AndAlso Enabled
-            item.Visible = sp.Visible AndAlso tool.InstanceProps.Visible <> DefaultableBoolean.False
+            item.Visible = sp.Visible AndAlso tool.InstanceProps.Visible <> DefaultableBoolean.False AndAlso tool.CustomizedVisible <> DefaultableBoolean.False AndAlso tool.Root.CustomizedVisible <> DefaultableBoolean.False
             Dim img As Image = ImageOf(sp.AppearancesSmall.Appearance.Image)
             If img IsNot Nothing AndAlso Not TypeOf item Is ToolStripControlHost Then item.Image = img
             Dim display As ToolDisplayStyle = If(sp.DisplayStyle <> ToolDisplayStyle.DefaultForToolType, sp.DisplayStyle, ToolbarSettings.ToolDisplayStyle)
