@@ -415,13 +415,11 @@ ErrHand:
                 End If
             Next
 
-            ' This drops everything after the last backslash: "C:\DOCS\ACME\X" gives
-            ' "C:\DOCS\ACME". With kACFolders checked a second level goes, giving "C:\DOCS". A
-            ' part with no backslash makes Substring throw, and that error is swallowed by the
-            ' catch below without touching the menu.
-            strDirParts(0) = strDirParts(0).Substring(0, strDirParts(0).LastIndexOf("\"))
+            ' This drops the last part of the path: "C:\DOCS\ACME\X" gives
+            ' "C:\DOCS\ACME". With kACFolders checked a second level goes, giving "C:\DOCS".
+            strDirParts(0) = IO.Path.GetDirectoryName(strDirParts(0))
             If CType(TB.Tools.Item("kACFolders"), StateButtonTool).Checked = True Then
-                strDirParts(0) = strDirParts(0).Substring(0, strDirParts(0).LastIndexOf("\"))
+                strDirParts(0) = IO.Path.GetDirectoryName(strDirParts(0))
             End If
             CSI = New ExplorerLib.CShItem(strDirParts(0).ToString)  ' Makes CShItem object for the path
             ' History and the back button are reset before the new root is shown, so Back cannot
@@ -537,7 +535,7 @@ ErrHand:
                     ' The parent path is kept so that the next mouse down reloads the folder and
                     ' shows the new name.
                     strFlushPath = item.Parent.Path.ToString()
-                    Directory.Move(item.Path.ToString(), item.Path.ToString.Substring(0, item.Path.ToString.LastIndexOf("\")) & "\" & e.Label)
+                    Directory.Move(item.Path.ToString(), IO.Path.GetDirectoryName(item.Path.ToString) & "\" & e.Label)
                     ExplorerView.BeginUpdate()
                     ' The tag and text are replaced so that later actions on this row use the
                     ' renamed folder's path.
@@ -554,7 +552,7 @@ ErrHand:
                     ' The original extension is always appended. Renaming "a.txt" to "b" gives
                     ' "b.txt", and typing "b.txt" gives "b.txt.txt".
                     strTemp = Path.GetExtension(item.Path.ToString)
-                    File.Move(item.Path.ToString(), item.Path.ToString.Substring(0, item.Path.ToString.LastIndexOf("\")) & "\" & e.Label & strTemp)
+                    File.Move(item.Path.ToString(), IO.Path.GetDirectoryName(item.Path.ToString) & "\" & e.Label & strTemp)
                 End If
 
 

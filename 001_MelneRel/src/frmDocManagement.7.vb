@@ -128,7 +128,7 @@ Partial Public Class frmDocManagement
                 End If
             Next
 
-            Dim strNewPath As String = g_item.Path.Substring(0, g_item.Path.LastIndexOf("\"))
+            Dim strNewPath As String = IO.Path.GetDirectoryName(g_item.Path)
             ' A pending empty-folder path overrides the folder derived from g_item.
             If strEmptyDirPath <> "" Then
                 strNewPath = strEmptyDirPath
@@ -229,7 +229,7 @@ Partial Public Class frmDocManagement
         Dim intREturn As Short
         Dim strNewFoldername As String
         Try
-            Dim strNewPath As String = g_item.Path.Substring(0, g_item.Path.LastIndexOf("\"))
+            Dim strNewPath As String = IO.Path.GetDirectoryName(g_item.Path)
             If strEmptyDirPath <> "" Then
                 strNewPath = strEmptyDirPath
             End If

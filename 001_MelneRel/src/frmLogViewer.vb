@@ -315,7 +315,7 @@ Public Class frmLogViewer
         If gs_NetLogPath.Trim = "" Then
             'Get the data path
             If gs_DataProvider.ToUpper = "JET" Then
-                gs_NetLogPath = gs_DBDir.Substring(0, gs_DBDir.LastIndexOf("\"))
+                gs_NetLogPath = IO.Path.GetDirectoryName(gs_DBDir)
             Else
                 MsgBox("The log file location has not been specified. Please do so in Global Settings.", MsgBoxStyle.Information, "BillQuick")
                 Exit Sub

@@ -180,10 +180,8 @@ Partial Public Class frmMain
                         ' "admin" gives "Demo -- C:\Data\Demo.mdb (admin)".
                         DefInstance.sbFrmMain.Items(1).Text = gs_CoName.Trim & " -- " & gs_DBDir.Trim & " (" & gs_UserID & ")"
                         DefInstance.sbFrmMain.Items(1).ToolTipText = gs_CoName.Trim & " -- " & gs_DBDir.Trim & " (" & gs_UserID & ")"
-                        ' Folder part of the path, "C:\Data\Demo.mdb" becomes "C:\Data". The path
-                        ' must contain a backslash; with none, LastIndexOf returns -1 and
-                        ' Substring throws.
-                        gs_directory = gs_DBDir.Substring(0, gs_DBDir.LastIndexOf("\"))
+                        ' Folder part of the path, "C:\Data\Demo.mdb" becomes "C:\Data".
+                        gs_directory = IO.Path.GetDirectoryName(gs_DBDir)
                     Else
                         If gs_DataProvider = "SQL" Then
                             gp_WritetoReg("software\BQE\BQ90", "DataProvider", "SQL")

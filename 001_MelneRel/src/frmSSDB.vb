@@ -439,8 +439,7 @@ Public Class frmSSDB
 
                     Dim sProcessAdd As String
                     ' BQConvert90.exe is expected in the same folder as the running executable.
-                    ' The path is cut at the last backslash.
-                    sProcessAdd = System.Windows.Forms.Application.ExecutablePath.Substring(0, System.Windows.Forms.Application.ExecutablePath.LastIndexOf("\"))
+                    sProcessAdd = IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
                     Dim x As Process = System.Diagnostics.Process.Start(sProcessAdd + "\BQConvert90.exe")
                     ' Blocks until the converter exits. Its outcome is then read back from
                     ' "ConversionResult" in the registry.

@@ -254,7 +254,7 @@ Partial Public Class frmSettings
 
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 ' This removes the file name, leaving the full folder path.
-                strFilePath = .FileName.Substring(0, .FileName.LastIndexOf("\"))
+                strFilePath = IO.Path.GetDirectoryName(.FileName)
                 ' InStrRev is 1-based, so its result used as a 0-based Substring start lands just
                 ' after the last backslash. "C:\BQ\Invoices" gives "Invoices\". For a file at a
                 ' drive root, "C:" has no backslash and stays "C:\".

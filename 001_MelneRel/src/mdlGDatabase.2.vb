@@ -448,9 +448,8 @@ Partial Module mdlGDatabase
             gs_DataProvider = "JET"
             gs_DBDir = sDBDir.Trim
             gs_DBDir = gs_DBDir.Replace(Chr(0), "")
-            ' Keeps the folder of the data file, e.g. "C:\Data\Co.mdb" gives "C:\Data". A path
-            ' with no backslash makes Substring throw.
-            gs_directory = gs_DBDir.Substring(0, gs_DBDir.LastIndexOf("\"))
+            ' Keeps the folder of the data file, e.g. "C:\Data\Co.mdb" gives "C:\Data".
+            gs_directory = IO.Path.GetDirectoryName(gs_DBDir)
         End If
 
     End Sub
@@ -638,7 +637,7 @@ Partial Module mdlGDatabase
             gs_ConnectString = strConn.Trim()
             gs_DBDir = strDBPath.Trim
             gs_DBDir = gs_DBDir.Replace(Chr(0), "")
-            gs_directory = gs_DBDir.Substring(0, gs_DBDir.LastIndexOf("\"))
+            gs_directory = IO.Path.GetDirectoryName(gs_DBDir)
             GetRegistrySettings.gp_WritetoReg("Software\BQE\BQ90", "Database", gs_DBDir)
             GetRegistrySettings.gp_WritetoReg("Software\BQE\BQ90", "DataProvider", "JET")
             Return 0

@@ -19,7 +19,7 @@ Partial Module mdlGDatabase
             If gf_getSecuritySettings(li_SecurityFunction, UserID, ls_AllMainPermissions, ls_SecurityString) = 0 Then
                 li_findPipe = ls_AllMainPermissions.IndexOf("|")
                 If li_findPipe <> -1 Then
-                    ls_Password = ls_AllMainPermissions.Substring(0, li_findPipe)
+                    ls_Password = DoDecrypt(ls_AllMainPermissions.Substring(0, li_findPipe))
                     If UCase(ls_Password) = UCase(tempPassword) Then
                         gs_MainSecurityString = ls_AllMainPermissions.Remove(0, ls_AllMainPermissions.IndexOf("|"))
                         If UserID.Trim.ToUpper <> "SUPERVISOR" Then
@@ -37,7 +37,7 @@ Partial Module mdlGDatabase
                         Return False
                     End If
                 Else
-                    ls_Password = ls_AllMainPermissions
+                    ls_Password = DoDecrypt(ls_AllMainPermissions)
                     If UCase(ls_Password) = UCase(tempPassword) Then
                         Return True
                     Else
@@ -267,7 +267,7 @@ Partial Module mdlGDatabase
                 gs_DBDir = strDBPath.Trim
                 gs_DBDir = gs_DBDir.Replace(vbNullChar, "")
 
-                gs_directory = gs_DBDir.Substring(0, gs_DBDir.LastIndexOf("\"))
+                gs_directory = IO.Path.GetDirectoryName(gs_DBDir)
                 gs_DBName = Dir(gs_DBDir)
             Else
                 '---- first time here set the data entries,

@@ -129,9 +129,8 @@ Partial Module mdlGDatabase
 
                         ' The status bar's second panel shows company, data file path and user ID.
                         frmMain.DefInstance.sbFrmMain.Items(1).Text = gs_CoName.Trim() & " -- " & gs_DBDir.Trim & " (" & gs_UserID & ")"
-                        ' gs_DBDir must contain a backslash, otherwise Substring(0, -1) throws.
                         ' "C:\Data\Co.mdb" gives "C:\Data".
-                        gs_directory = gs_DBDir.Substring(0, gs_DBDir.LastIndexOf("\"))
+                        gs_directory = IO.Path.GetDirectoryName(gs_DBDir)
                     End If
                 Else
                     'If the file is not valid, reset the Connect String to the previous string. 

@@ -280,7 +280,7 @@ Partial Module mdlGDatabase
             Dim mDataSet As DataSet = New DataSet 'Place to store the results.
             ' This sets the global AppPath as a side effect, as the folder part of the executable
             ' path.
-            mdlGDecl.AppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+            mdlGDecl.AppPath = IO.Path.GetDirectoryName(Application.ExecutablePath)
             Dim cmdOleDb As OleDbCommand
             Dim rdrOleDb As OleDbDataReader
             Dim cmdCommandBuilder As OleDbCommandBuilder
@@ -365,7 +365,7 @@ Partial Module mdlGDatabase
             Dim accessCN As OleDbConnection 'Microsoft Access database.
             Dim daAccountType As OleDbDataAdapter 'OleDbDataAdapter generates a db query and fills a dataset.
             Dim mDataSet As DataSet = New DataSet 'Place to store the results.
-            mdlGDecl.AppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+            mdlGDecl.AppPath = IO.Path.GetDirectoryName(Application.ExecutablePath)
             Dim cmdOleDb As OleDbCommand
             Dim rdrOleDb As OleDbDataReader
             Dim cmdCommandBuilder As OleDbCommandBuilder

@@ -322,7 +322,7 @@ Convert:
                         End If
 
                         Dim currentAppPath As String
-                        currentAppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+                        currentAppPath = IO.Path.GetDirectoryName(Application.ExecutablePath)
 
                         ' Blocks this thread until the converter exits. Its outcome is then read
                         ' back from the ConversionResult registry value.
@@ -475,7 +475,7 @@ Convert:
             'Get data from the report catalog file
 
             ds = New System.Data.DataSet
-            AppPath = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+            AppPath = IO.Path.GetDirectoryName(Application.ExecutablePath)
             strReportFile = AppPath & "\Activity.cdb"
 
             strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strReportFile & ""

@@ -150,8 +150,7 @@ Module mdlMain
 
       gb_InitialLoad = True
 
-      AppPath = System.Windows.Forms.Application.ExecutablePath.Substring( _
-                  0, System.Windows.Forms.Application.ExecutablePath.LastIndexOf("\"))
+      AppPath = IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
       gsHelpFilePath = AppPath & "\BILLQUICK9.chm"
 
       Dim lsTheme As String

@@ -54,7 +54,7 @@ Public Class frmMain
                 Try
                     ' The help file is looked up beside the executable; any failure is swallowed
                     ' so a missing help file cannot stop the wizard.
-                    app_path = Application.ExecutablePath.Substring(0, Application.ExecutablePath.LastIndexOf("\"))
+                    app_path = IO.Path.GetDirectoryName(Application.ExecutablePath)
                     Help.ShowHelp(Me, app_path & "\BILLQUICK9.chm", HelpNavigator.TopicId, CStr(411))
                 Catch
                 End Try
