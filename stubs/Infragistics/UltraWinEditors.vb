@@ -71,6 +71,8 @@ Namespace Infragistics.Win.UltraWinEditors
                 Return MyBase.Value
             End Get
             Set(value As Object)
+                Dim wasNull As Boolean = _isNull
+                Dim old As Date = MyBase.Value
                 _setting = True
                 Try
                     If value Is Nothing OrElse TypeOf value Is DBNull OrElse (TypeOf value Is String AndAlso Not IsDate(value)) Then
@@ -84,10 +86,10 @@ Namespace Infragistics.Win.UltraWinEditors
                         _lastDate = d
                     End If
                     ShowValue()
+                    If wasNull <> _isNull AndAlso MyBase.Value = old Then MyBase.OnValueChanged(EventArgs.Empty)
                 Finally
                     _setting = False
                 End Try
-                OnValueChanged(EventArgs.Empty)
             End Set
         End Property
 
@@ -100,19 +102,24 @@ Namespace Infragistics.Win.UltraWinEditors
             End Set
         End Property
 
+        ''' <summary>A change made in the picker clears the empty state (or is undone when read-only).</summary>
         Protected Overrides Sub OnValueChanged(eventargs As EventArgs)
-            If Not _setting AndAlso [ReadOnly] AndAlso MyBase.Value <> _lastDate Then
+            If _setting Then
+                MyBase.OnValueChanged(eventargs)
+                Return
+            End If
+            If [ReadOnly] AndAlso MyBase.Value <> _lastDate Then
                 _setting = True
                 MyBase.Value = _lastDate
                 _setting = False
                 Return
             End If
-            If Not _setting AndAlso _isNull Then
+            If _isNull Then
                 _isNull = False
                 ShowValue()
             End If
             _lastDate = MyBase.Value
-            If Not _setting Then MyBase.OnValueChanged(eventargs)
+            MyBase.OnValueChanged(eventargs)
         End Sub
 
         Public Sub SelectAll()

@@ -436,8 +436,15 @@ Namespace Infragistics.Win.UltraWinGrid
                         gc.Name = col.Key
                         If col.IsBound Then gc.DataPropertyName = col.Key
                         If wantCheck AndAlso col.DataType IsNot GetType(Boolean) Then
+                            ' Yes/No kept in a number column (Jet's True is -1) or as text.
                             Dim cb As DataGridViewCheckBoxColumn = DirectCast(gc, DataGridViewCheckBoxColumn)
-                            cb.TrueValue = True : cb.FalseValue = False
+                            Try
+                                Dim t As Type = If(col.IsBound, col.DataType, GetType(Boolean))
+                                cb.TrueValue = If(t Is GetType(Byte), CObj(CByte(1)), Convert.ChangeType(If(t Is GetType(String), CObj("True"), -1), t))
+                                cb.FalseValue = Convert.ChangeType(If(t Is GetType(String), CObj("False"), 0), t)
+                            Catch ex As Exception
+                                cb.TrueValue = True : cb.FalseValue = False
+                            End Try
                         End If
                         Columns.Insert(Math.Min(at, Columns.Count), gc)
                     End If
@@ -491,7 +498,10 @@ Namespace Infragistics.Win.UltraWinGrid
             gc.ToolTipText = If(col.Header.ToolTipText, "")
             gc.Visible = Not col.Hidden
             If col.Width > 0 Then
-                If _layout.AutoFitStyle = AutoFitStyle.ResizeAllColumns Then gc.FillWeight = col.Width Else gc.Width = col.Width
+                Try
+                    If _layout.AutoFitStyle = AutoFitStyle.ResizeAllColumns Then gc.FillWeight = Math.Min(col.Width, 500) Else gc.Width = col.Width
+                Catch ex As InvalidOperationException
+                End Try
             End If
             gc.ReadOnly = col.CellActivation <> Activation.AllowEdit
             If col.ValueList Is Nothing Then
@@ -818,10 +828,12 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Sub OnDataError(displayErrorDialogIfNoHandler As Boolean, e As DataGridViewDataErrorEventArgs)
+            e.ThrowException = False
+            ' Only a value the user typed and could not be stored is reported; drawing problems are not.
+            If (e.Context And (DataGridViewDataErrorContexts.Commit Or DataGridViewDataErrorContexts.Parsing)) = 0 Then Return
             Dim args As New ErrorEventArgs(New DataErrorInfo(e.Exception))
             If Fire(GridEventIds.Error) Then RaiseEvent [Error](Me, args)
             If Not args.Cancel Then MessageBox.Show(args.DataErrorInfo.ErrorText, "Data Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            e.ThrowException = False
             e.Cancel = True
         End Sub
 
