@@ -1,0 +1,286 @@
+Imports System.Data.OleDb
+Imports Infragistics.Win.UltraWinToolbars
+''' <summary>
+''' The employee screen: lists the employees (the Employee rows that are not vendors), finds one
+''' by its ID, and adds, changes, saves and deletes them.
+''' </summary>
+Partial Public Class frmEmp
+    Inherits System.Windows.Forms.Form
+
+    Private Shared m_vb6FormDefInstance As frmEmp
+    Private Shared m_InitializingDefInstance As Boolean
+    Private Shared fbAllowRead As Boolean
+
+    Friend dsEmp As New DataSet()
+    Private EmpCrcyMgr As CurrencyManager
+    Private fo_CmdBuilder As OleDbCommandBuilder
+    Private fbAllowAddNew As Boolean = True
+    Private fbAllowUpdate As Boolean = True
+    Private fbAllowDelete As Boolean = True
+    Private fi_AddNew As Boolean
+    Private fs_FilterString As String = ""
+    Private fs_FilterValues As New List(Of String)
+
+    Public Shared Property DefInstance() As frmEmp
+        Get
+            If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
+                m_InitializingDefInstance = True
+                m_vb6FormDefInstance = New frmEmp()
+                m_InitializingDefInstance = False
+            End If
+            ' Without read permission the screen is not handed out.
+            If Not fbAllowRead Then
+                m_vb6FormDefInstance.Dispose()
+                m_vb6FormDefInstance = Nothing
+            End If
+            DefInstance = m_vb6FormDefInstance
+        End Get
+        Set(ByVal Value As frmEmp)
+            m_vb6FormDefInstance = Value
+        End Set
+    End Property
+
+    ''' <summary>Employee security flags: 0 read, 1 modify, 2 delete, 3 add new.</summary>
+    Private Function ff_SetEmpSecurity() As Boolean
+        fbAllowRead = True
+        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
+        If gi_EmployeeSec(0) = 0 Or gi_MainSec(9) = 0 Then
+            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            fbAllowRead = False
+            Return False
+        End If
+        fbAllowUpdate = (gi_EmployeeSec(1) <> 0)
+        fbAllowDelete = (gi_EmployeeSec(2) = 1)
+        fbAllowAddNew = (gi_EmployeeSec(3) <> 0)
+        Return True
+    End Function
+
+    Private Sub subInitializeForm()
+        If Not ff_SetEmpSecurity() Then Exit Sub
+        If gs_Employee_CusLabels(0) IsNot Nothing AndAlso gs_Employee_CusLabels(0).Trim <> "" Then
+            Me.Text = gs_Employee_CusLabels(0)
+            lblEmpID.Text = gs_Employee_CusLabels(0) & " ID:"
+        End If
+        fp_PopulateGrid()
+    End Sub
+
+    ''' <summary>Reads the employees that the filter lets through and shows them.</summary>
+    Sub fp_PopulateGrid()
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            gp_cnGlobal(True)
+            OleDbSelectCommand1.Connection = cnGlobal
+            OleDbSelectCommand1.CommandText = "SELECT * FROM Employee WHERE (IsSub = 0 OR IsSub IS NULL)" & fs_FilterString & " ORDER BY EmployeeID"
+            OleDbSelectCommand1.Parameters.Clear()
+            For Each lsValue As String In fs_FilterValues
+                OleDbSelectCommand1.Parameters.AddWithValue("@ID", lsValue)
+            Next
+            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(OleDbDataAdapter1)
+            fo_CmdBuilder.RefreshSchema()
+            If dsEmp.Tables("Employees") IsNot Nothing Then dsEmp.Tables("Employees").Clear()
+            OleDbDataAdapter1.Fill(dsEmp, "Employees")
+            If gridEmp.DataSource Is Nothing Then gridEmp.DataSource = dsEmp.Tables("Employees").DefaultView
+            fp_BindControls()
+            fi_AddNew = False
+            subEnableDisable()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    Private Sub fp_BindControls()
+        If txtEmpID.DataBindings.Count > 0 Then Exit Sub
+        Dim dv As DataView = dsEmp.Tables("Employees").DefaultView
+        txtEmpID.DataBindings.Add("Text", dv, "EmployeeID")
+        txtLName.DataBindings.Add("Text", dv, "EmpLName")
+        txtFName.DataBindings.Add("Text", dv, "EmpFName")
+        txtTitle.DataBindings.Add("Text", dv, "EmpTitle")
+        cmbStatus.DataBindings.Add("Text", dv, "Status")
+        txtBillRate.DataBindings.Add("Text", dv, "EmpBillRate", True, DataSourceUpdateMode.OnValidation, "")
+        txtCostRate.DataBindings.Add("Text", dv, "EmpCostRate", True, DataSourceUpdateMode.OnValidation, "")
+        ssdateNextImpDate.DataBindings.Add("Value", dv, "EmpNextImpDate", True)
+        txtReminderMemo.DataBindings.Add("Text", dv, "EmpMemo")
+        EmpCrcyMgr = CType(Me.BindingContext(dv), CurrencyManager)
+    End Sub
+
+    ''' <summary>Record tools and the ID box follow the rows, the add-new state and the permissions.</summary>
+    Private Sub subEnableDisable()
+        Dim lbHasRows As Boolean = EmpCrcyMgr IsNot Nothing AndAlso EmpCrcyMgr.Count > 0
+        TB.Tools("kNew").SharedProps.Enabled = fbAllowAddNew And Not fi_AddNew
+        TB.Tools("kSave").SharedProps.Enabled = fbAllowUpdate And (lbHasRows Or fi_AddNew)
+        TB.Tools("kCancel").SharedProps.Enabled = fi_AddNew
+        TB.Tools("kDelete").SharedProps.Enabled = fbAllowDelete And lbHasRows And Not fi_AddNew
+        ssTabEmployee.Enabled = lbHasRows Or fi_AddNew
+        gridEmp.Enabled = Not fi_AddNew
+        txtEmpID.ReadOnly = Not fi_AddNew
+        txtEmpID.BackColor = IIf(fi_AddNew, System.Drawing.Color.White, System.Drawing.Color.AliceBlue)
+    End Sub
+
+    ''' <summary>Moves to the employee whose ID is in the search box.</summary>
+    Public Function fp_FindRow() As Boolean
+        Dim lsID As String = CType(TB.Tools("kSearch"), TextBoxTool).Text.Trim
+        If lsID = "" Or EmpCrcyMgr Is Nothing Then Return False
+        For i As Integer = 0 To gridEmp.Rows.Count - 1
+            If String.Compare(gridEmp.Rows(i).Cells("EmployeeID").Text, lsID, True) = 0 Then
+                gridEmp.Rows(i).Activated = True
+                gridEmp.Rows(i).Selected = True
+                EmpCrcyMgr.Position = gridEmp.Rows(i).ListIndex
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Applies the employee filter saved by the filter screen (its employee list) or, when the
+    ''' filter is off, lists every employee.
+    ''' </summary>
+    Friend Sub fp_SetFilters(ByVal blnRefresh As Boolean)
+        If blnRefresh Then CType(TB.Tools("kFilters"), StateButtonTool).Checked = True
+        fs_FilterString = ""
+        fs_FilterValues.Clear()
+        If CType(TB.Tools("kFilters"), StateButtonTool).Checked Then
+            fs_FilterString = mdlScreenTools.gf_FilterIn("frmEmp", "EmployeeEmployeeCheckBox", "EmployeeUltraGrid", "EmployeeID", fs_FilterValues)
+        End If
+        fp_PopulateGrid()
+    End Sub
+
+    Public Sub cmdNew_Click()
+        If fi_AddNew Or Not fbAllowAddNew Then Exit Sub
+        Try
+            fp_CheckForChanges()
+            EmpCrcyMgr.AddNew()
+            fi_AddNew = True
+            Dim drv As DataRowView = CType(EmpCrcyMgr.Current, DataRowView)
+            drv("Status") = "Active"
+            drv("IsSub") = 0
+            drv("BQUser") = 0
+            drv("OverheadFactor") = 1
+            drv("EmpDateHired") = Today
+            EmpCrcyMgr.Refresh()
+            subEnableDisable()
+            ssTabEmployee.SelectedTab = ssTabEmployee.Tabs("General")
+            txtEmpID.Focus()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        End Try
+    End Sub
+
+    Private Sub cmdCancel_Click()
+        If Not fi_AddNew Then Exit Sub
+        EmpCrcyMgr.CancelCurrentEdit()
+        fi_AddNew = False
+        subEnableDisable()
+    End Sub
+
+    ''' <summary>The ID may not be empty, reserved or already used by another employee or vendor.</summary>
+    Private Function ff_CheckCriticalFields() As Boolean
+        txtEmpID.Text = txtEmpID.Text.Trim()
+        If txtEmpID.Text = "" Then
+            MessageBox.Show(gs_Employee_CusLabels(0) & " ID is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            ssTabEmployee.SelectedTab = ssTabEmployee.Tabs("General")
+            txtEmpID.Focus()
+            Return False
+        ElseIf txtEmpID.Text = "_Add New ..." Then
+            MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            txtEmpID.Text = ""
+            txtEmpID.Focus()
+            Return False
+        ElseIf fi_AddNew AndAlso mdlScreenTools.gf_IDExists("Employee", "EmployeeID", txtEmpID.Text) Then
+            MessageBox.Show("The ID " & txtEmpID.Text & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            txtEmpID.Focus()
+            Return False
+        End If
+        Return True
+    End Function
+
+    Private Sub cmdUpdate_Click()
+        If EmpCrcyMgr Is Nothing OrElse EmpCrcyMgr.Count = 0 Then Exit Sub
+        If Not fbAllowUpdate Then Exit Sub
+        If Not ff_CheckCriticalFields() Then Exit Sub
+        Try
+            Me.Validate()
+            EmpCrcyMgr.EndCurrentEdit()
+            CType(EmpCrcyMgr.Current, DataRowView).Row("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
+            If dsEmp.HasChanges Then
+                OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
+                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Employee~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & txtEmpID.Text)
+                gp_ShowConfirmMessage("Data Updated Successfully!", True)
+            End If
+            fi_AddNew = False
+            subEnableDisable()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        End Try
+    End Sub
+
+    ''' <summary>Offers to save edits of the current employee before another one is shown.</summary>
+    Private Sub fp_CheckForChanges()
+        If EmpCrcyMgr Is Nothing OrElse EmpCrcyMgr.Count = 0 Then Exit Sub
+        EmpCrcyMgr.EndCurrentEdit()
+        If Not dsEmp.HasChanges(DataRowState.Modified) Then Exit Sub
+        If fbAllowUpdate AndAlso MessageBox.Show("Save Changes to previous record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+            OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
+        Else
+            dsEmp.Tables("Employees").RejectChanges()
+        End If
+    End Sub
+
+    ''' <summary>Deletes the current employee after asking; one who has time or expenses stays.</summary>
+    Private Sub cmdDelete_Click()
+        If EmpCrcyMgr Is Nothing OrElse EmpCrcyMgr.Count = 0 Or fi_AddNew Then Exit Sub
+        Dim lsID As String = CStr(CType(EmpCrcyMgr.Current, DataRowView)("EmployeeID"))
+        If MessageBox.Show("Are you sure you want to delete this " & gs_Employee_CusLabels(0) & " record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
+        Try
+            If mdlScreenTools.gf_IDExists("TimeEntry", "EmployeeID", lsID) Or mdlScreenTools.gf_IDExists("ExpenseLog", "EmployeeID", lsID) Then
+                MessageBox.Show(gs_BQAPPName & " has detected time or expense entries of this " & gs_Employee_CusLabels(0) & "." & Chr(10) & "You must delete them prior to deleting the " & gs_Employee_CusLabels(0) & ".", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+            EmpCrcyMgr.RemoveAt(EmpCrcyMgr.Position)
+            OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
+            mdlScreenTools.gf_ExecuteWithID("DELETE FROM EmployeeGroupDetail WHERE EmployeeID = ?", lsID)
+            WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Employee~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
+            subEnableDisable()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        End Try
+    End Sub
+
+    Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles TB.ToolClick
+        Select Case e.Tool.Key
+            Case "kNew" : cmdNew_Click()
+            Case "kSave" : cmdUpdate_Click()
+            Case "kCancel" : cmdCancel_Click()
+            Case "kDelete" : cmdDelete_Click()
+            Case "kGo" : fp_FindRow()
+            Case "kFilters" : fp_SetFilters(False)
+            Case "kSetFilter" : mdlScreenTools.gp_ShowFilter(Me, TB)
+            Case "kClose" : Me.Close()
+        End Select
+    End Sub
+
+    Private Sub TB_ToolKeyPress(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolKeyPressEventArgs) Handles TB.ToolKeyPress
+        If e.Tool.Key = "kSearch" AndAlso e.KeyChar = Chr(13) Then fp_FindRow()
+    End Sub
+
+    Private Sub gridEmp_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridEmp.AfterRowActivate
+        If gridEmp.ActiveRow Is Nothing Or EmpCrcyMgr Is Nothing Or fi_AddNew Then Exit Sub
+        If EmpCrcyMgr.Position <> gridEmp.ActiveRow.ListIndex Then
+            fp_CheckForChanges()
+            EmpCrcyMgr.Position = gridEmp.ActiveRow.ListIndex
+        End If
+    End Sub
+
+    Private Sub gridEmp_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridEmp.InitializeLayout
+        mdlScreenTools.gp_ShowColumns(e.Layout.Bands(0), "EmployeeID", "EmpLName", "EmpFName", "Status")
+        e.Layout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.False
+    End Sub
+
+    Private Sub frmEmp_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If fi_AddNew Then cmdCancel_Click()
+        fp_CheckForChanges()
+    End Sub
+
+End Class
