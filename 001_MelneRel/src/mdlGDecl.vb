@@ -434,14 +434,12 @@ Module mdlGDecl
         Dim DeskWin As Integer
         Dim DC As Integer
         Dim RetNum As Integer
-        DeskWin = GetDesktopWindow()
-        DC = GetDC(DeskWin)
         ' Only the horizontal DPI is read and used for both axes. It is 96 at 100% Windows scaling
-        ' and 144 at 150%.
-        RetNum = GetDeviceCaps((DC), LOGPIXELSX)
-        ' The screen DC must go back to the same window it came from. Skipping this leaks a device
-        ' context on every call.
-        Dim r As Integer = ReleaseDC(DeskWin, DC)
+        ' and 144 at 150%. The screen is read through GDI+, as user32's GetDesktopWindow and GetDC
+        ' exist only on Windows.
+        Using lo_Screen As Graphics = Graphics.FromHwnd(IntPtr.Zero)
+            RetNum = CInt(lo_Screen.DpiX)
+        End Using
         gf_GetScreenDpi = RetNum
         ' Besides returning the value, this stores it in mdlGProc.gi_CurrentDpi, so calling it
         ' also changes shared state that other code reads.
