@@ -366,6 +366,28 @@ Friend Module clsUtilities
         End Try
     End Function
 
+    ''' <summary>
+    ''' The number (Card ID, job, activity or item number) a record goes to MYOB under: a linked
+    ''' record's own, or for a new one pValue cut to pLength, with a count added when MYOB already
+    ''' has it (as gf_ValidateID does for IDs). "" for a linked record that has none.
+    ''' </summary>
+    Public Function gf_MYOBNumber(ByRef MYOBConn As OdbcConnection, ByVal TableName As String, ByVal KeyField As String, ByVal pLink As String, ByVal NumberField As String, ByVal pLength As Integer, ByVal pValue As String) As String
+        If pLink <> "" Then
+            Dim sNumber As String = gf_ExecuteQueryScalarODBC("SELECT " & NumberField & " FROM " & TableName & " WHERE " & KeyField & " = ?;", MYOBConn, CLng(pLink))
+            If sNumber = "*None" Then sNumber = ""
+            Return sNumber
+        End If
+        Dim ID As String = CheckIt(pValue, pLength)
+        Dim sCnt As Integer = 0
+        Do
+            Dim sFound As String = gf_ExecuteQueryScalarODBC("SELECT COUNT(*) FROM " & TableName & " WHERE " & NumberField & " = ?;", MYOBConn, ID)
+            If sFound = "0" Or sFound = "" Then Exit Do
+            sCnt = sCnt + 1
+            ID = CheckIt(pValue, pLength - sCnt.ToString.Length) & sCnt
+        Loop
+        Return ID
+    End Function
+
     ' - returns TRUE if found, FALSE if not found
     Function gf_FindLinkinBQ(ByRef BQConn As OleDb.OleDbConnection, TableName As String, searchID As String, Optional SearchField As String = "PTLinkID", Optional FieldType As String = "GUID") As Boolean
         Dim strQ As String

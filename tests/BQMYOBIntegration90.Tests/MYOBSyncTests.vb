@@ -200,4 +200,13 @@ Public Class MYOBSyncTests
         Assert.Equal("1", Company("SELECT COUNT(*) FROM Sales"))
         Assert.Equal("", Data("SELECT MYOBLinkID FROM TransactionTable"))
     End Sub
+    <Fact>
+    Public Sub SendProjects_LongIDsCutToTheSameJobNumber_GetJobsOfTheirOwn()
+        H.SaveSettings()
+        AddClient("ACME", "Acme Pty")
+        Harness.Exec(H.DataFile, "INSERT INTO Project (ProjectID, ProjectName, ClientID) VALUES ('ACME-FITOUT-2026:01', 'Stage 1', 'ACME'), ('ACME-FITOUT-2026:02', 'Stage 2', 'ACME')")
+        H.RunMYOB(True, "PROJECT")
+        Assert.Equal("ACME-FITOUT-202|Stage 1,ACME-FITOUT-201|Stage 2", Company("SELECT group_concat(JobNumber || '|' || JobName) FROM (SELECT * FROM Jobs ORDER BY JobID)"))
+        Assert.Equal("1,2", Data("SELECT group_concat(MYOBLinkID) FROM (SELECT MYOBLinkID FROM Project ORDER BY ProjectID)"))
+    End Sub
 End Class

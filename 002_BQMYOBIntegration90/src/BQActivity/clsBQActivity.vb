@@ -21,7 +21,7 @@ Public Class clsBQActivity
     ''' </summary>
     Public Sub SendActivity(ByRef objProg As frmProgess, Optional ByVal CheckID As String = "")
         Dim dtSend As DataTable
-        Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sActivityID, sIncomeAccount, sTaxCode As String
+        Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sActivityID, sActivityNumber, sIncomeAccount, sTaxCode As String
         Dim bBillable As Boolean
         Dim i As Integer
 
@@ -55,6 +55,8 @@ Public Class clsBQActivity
                 sMYOBLinkID = dtSend.Rows(i).Item("MYOBLinkID") & ""
                 If sMYOBLinkID <> "" AndAlso Not gf_FindLinkinMYOB(myODBCConn, "Activities", sMYOBLinkID, "ActivityID", "NUMBER") Then sMYOBLinkID = ""
                 If sMYOBLinkID <> "" And sOverWrite = "1" Then Continue For
+                sActivityNumber = gf_MYOBNumber(myODBCConn, "Activities", "ActivityID", sMYOBLinkID, "ActivityNumber", 30, sActivityID)
+                If sActivityNumber = "" Then Continue For
 
                 bBillable = (dtSend.Rows(i).Item("ActivityBillable") & "") <> "" AndAlso (dtSend.Rows(i).Item("ActivityBillable") & "") <> "0"
                 If bBillable And sIncomeAccount = "" Then
@@ -63,7 +65,7 @@ Public Class clsBQActivity
                 End If
 
                 sSQL = "INSERT INTO Import_Activities(ActivityID,ActivityName,Description,ActivityType,UnitOfMeasure,Status,Rate,IncomeAccount,TaxCode,Inactive) VALUES (?,?,?,?,?,?,?,?,?,?);"
-                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sActivityID, 30), CheckIt(dtSend.Rows(i).Item("ActivityDescription") & "", 30), _
+                If gf_ExecuteQueryODBC(sSQL, myODBCConn, sActivityNumber, CheckIt(dtSend.Rows(i).Item("ActivityDescription") & "", 30), _
                         dtSend.Rows(i).Item("ActivityDescription") & "", "H", "Hour", IIf(bBillable, "C", "N"), dtSend.Rows(i).Item("AC_BillRate"), _
                         IIf(bBillable, sIncomeAccount, ""), sTaxCode, IIf((dtSend.Rows(i).Item("IsInActive") & "") = "-1", "Y", "N")) Then
                     If sMYOBLinkID = "" Then

@@ -20,7 +20,7 @@ Public Class clsBQClient
     Public Sub SendClients(ByRef objProg As frmProgess, Optional ByVal CheckID As String = "")
         Dim dtSend As DataTable
         Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sClientID As String
-        Dim sCoLastName, sFirstName As String
+        Dim sCoLastName, sFirstName, sCardID As String
         Dim i As Integer
 
         Try
@@ -52,6 +52,8 @@ Public Class clsBQClient
                 ' A link whose card is gone counts as no link.
                 If sMYOBLinkID <> "" AndAlso Not gf_FindLinkinMYOB(myODBCConn, "Customers", sMYOBLinkID, "CustomerID", "NUMBER") Then sMYOBLinkID = ""
                 If sMYOBLinkID <> "" And sOverWrite = "1" Then Continue For
+                sCardID = gf_MYOBNumber(myODBCConn, "Cards", "CardRecordID", sMYOBLinkID, "CardIdentification", 15, sClientID)
+                If sCardID = "" Then Continue For
 
                 ' A company card is named by the company; a person's card by surname and first name.
                 If (dtSend.Rows(i).Item("ClientCompany") & "").Trim <> "" Then
@@ -64,7 +66,7 @@ Public Class clsBQClient
                 If sCoLastName.Trim = "" Then sCoLastName = sClientID
 
                 sSQL = "INSERT INTO Import_Customer_Cards(CoLastName,FirstName,CardID,Phone1,Email,Notes) VALUES (?,?,?,?,?,?);"
-                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sCoLastName, 50), CheckIt(sFirstName, 20), CheckIt(sClientID, 15), _
+                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sCoLastName, 50), CheckIt(sFirstName, 20), sCardID, _
                         CheckIt(dtSend.Rows(i).Item("ClientPhone") & "", 21), CheckIt(dtSend.Rows(i).Item("ClientEmail") & "", 255), _
                         dtSend.Rows(i).Item("ClientMemo") & "") Then
                     If sMYOBLinkID = "" Then

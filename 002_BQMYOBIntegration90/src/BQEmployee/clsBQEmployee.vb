@@ -38,7 +38,7 @@ Public Class clsBQEmployee
     Private Sub lp_SendCards(ByRef objProg As frmProgess, ByVal CheckID As String, ByVal bVendor As Boolean)
         Dim dtSend As DataTable
         Dim sItem, sCaption, sMYOBTable, sMYOBKey, sImportTable As String
-        Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sEmployeeID, sCoLastName, sFirstName As String
+        Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sEmployeeID, sCoLastName, sFirstName, sCardID As String
         Dim i As Integer
 
         If bVendor Then
@@ -78,6 +78,8 @@ Public Class clsBQEmployee
                 sMYOBLinkID = dtSend.Rows(i).Item("MYOBLinkID") & ""
                 If sMYOBLinkID <> "" AndAlso Not gf_FindLinkinMYOB(myODBCConn, sMYOBTable, sMYOBLinkID, sMYOBKey, "NUMBER") Then sMYOBLinkID = ""
                 If sMYOBLinkID <> "" And sOverWrite = "1" Then Continue For
+                sCardID = gf_MYOBNumber(myODBCConn, "Cards", "CardRecordID", sMYOBLinkID, "CardIdentification", 15, sEmployeeID)
+                If sCardID = "" Then Continue For
 
                 ' A vendor with a company name is a company card; anyone else a person's card.
                 If bVendor AndAlso (dtSend.Rows(i).Item("EmpCompany") & "").Trim <> "" Then
@@ -90,7 +92,7 @@ Public Class clsBQEmployee
                 If sCoLastName.Trim = "" Then sCoLastName = sEmployeeID
 
                 sSQL = "INSERT INTO " & sImportTable & "(CoLastName,FirstName,CardID,Phone1,Email,Notes) VALUES (?,?,?,?,?,?);"
-                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sCoLastName, 50), CheckIt(sFirstName, 20), CheckIt(sEmployeeID, 15), _
+                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sCoLastName, 50), CheckIt(sFirstName, 20), sCardID, _
                         CheckIt(dtSend.Rows(i).Item("EmpHPhone") & "", 21), CheckIt(dtSend.Rows(i).Item("EmpEmail") & "", 255), _
                         dtSend.Rows(i).Item("EmpMemo") & "") Then
                     If sMYOBLinkID = "" Then

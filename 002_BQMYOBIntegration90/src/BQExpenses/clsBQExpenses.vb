@@ -21,7 +21,7 @@ Public Class clsBQExpenses
     ''' </summary>
     Public Sub SendExpenses(ByRef objProg As frmProgess, Optional ByVal CheckID As String = "")
         Dim dtSend As DataTable
-        Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sExpID, sExpenseAccount, sIncomeAccount, sTaxCode As String
+        Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sExpID, sItemNumber, sExpenseAccount, sIncomeAccount, sTaxCode As String
         Dim bBillable As Boolean
         Dim i As Integer
 
@@ -60,11 +60,13 @@ Public Class clsBQExpenses
                 sMYOBLinkID = dtSend.Rows(i).Item("MYOBLinkID") & ""
                 If sMYOBLinkID <> "" AndAlso Not gf_FindLinkinMYOB(myODBCConn, "Items", sMYOBLinkID, "ItemID", "NUMBER") Then sMYOBLinkID = ""
                 If sMYOBLinkID <> "" And sOverWrite = "1" Then Continue For
+                sItemNumber = gf_MYOBNumber(myODBCConn, "Items", "ItemID", sMYOBLinkID, "ItemNumber", 30, sExpID)
+                If sItemNumber = "" Then Continue For
 
                 bBillable = (dtSend.Rows(i).Item("ExpBillable") & "") <> "" AndAlso (dtSend.Rows(i).Item("ExpBillable") & "") <> "0"
 
                 sSQL = "INSERT INTO Import_Items(ItemNumber,ItemName,Description,Buy,Sell,ExpenseAccount,IncomeAccount,StandardCost,TaxCodeWhenBought,Inactive) VALUES (?,?,?,?,?,?,?,?,?,?);"
-                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sExpID, 30), CheckIt(dtSend.Rows(i).Item("ExpDescription") & "", 30), _
+                If gf_ExecuteQueryODBC(sSQL, myODBCConn, sItemNumber, CheckIt(dtSend.Rows(i).Item("ExpDescription") & "", 30), _
                         dtSend.Rows(i).Item("Exp_Memo") & "", "B", IIf(bBillable, "S", ""), sExpenseAccount, IIf(bBillable, sIncomeAccount, ""), _
                         dtSend.Rows(i).Item("ExpCost"), sTaxCode, IIf((dtSend.Rows(i).Item("isInActive") & "") = "-1", "Y", "N")) Then
                     If sMYOBLinkID = "" Then

@@ -22,7 +22,7 @@ Public Class clsBQProject
     Public Sub SendProjects(ByRef objProg As frmProgess, Optional ByVal CheckID As String = "")
         Dim dtSend As DataTable
         Dim sSQL, sFilter, sOverWrite, sMYOBLinkID, sProjectID, sClientID, sCustomerID As String
-        Dim sCoLastName, sFirstName As String
+        Dim sCoLastName, sFirstName, sJobNumber As String
         Dim objClient As clsBQClient
         Dim i As Integer
 
@@ -54,6 +54,8 @@ Public Class clsBQProject
                 sMYOBLinkID = dtSend.Rows(i).Item("MYOBLinkID") & ""
                 If sMYOBLinkID <> "" AndAlso Not gf_FindLinkinMYOB(myODBCConn, "Jobs", sMYOBLinkID, "JobID", "NUMBER") Then sMYOBLinkID = ""
                 If sMYOBLinkID <> "" And sOverWrite = "1" Then Continue For
+                sJobNumber = gf_MYOBNumber(myODBCConn, "Jobs", "JobID", sMYOBLinkID, "JobNumber", 15, sProjectID)
+                If sJobNumber = "" Then Continue For
 
                 ' The job's customer: the client's card, sent first when it has none.
                 sClientID = dtSend.Rows(i).Item("ClientID") & ""
@@ -73,7 +75,7 @@ Public Class clsBQProject
                 End If
 
                 sSQL = "INSERT INTO Import_Jobs(JobNumber,JobName,Description,StartDate,CustomerCoLastName,CustomerFirstName) VALUES (?,?,?,?,?,?);"
-                If gf_ExecuteQueryODBC(sSQL, myODBCConn, CheckIt(sProjectID, 15), CheckIt(dtSend.Rows(i).Item("ProjectName") & "", 30), _
+                If gf_ExecuteQueryODBC(sSQL, myODBCConn, sJobNumber, CheckIt(dtSend.Rows(i).Item("ProjectName") & "", 30), _
                         dtSend.Rows(i).Item("ProjectMemo") & "", dtSend.Rows(i).Item("ProjectStartDate"), sCoLastName, sFirstName) Then
                     If sMYOBLinkID = "" Then
                         ' The new job is taken to be the one with the highest JobID.
