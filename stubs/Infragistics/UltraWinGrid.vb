@@ -22,10 +22,8 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Class InitializeRowEventArgs
         Inherits EventArgs
         Public ReadOnly Property Row As UltraGridRow
-        Public ReadOnly Property ReInitialize As Boolean
         Public Sub New(row As UltraGridRow, reInitialize As Boolean)
             Me.Row = row
-            Me.ReInitialize = reInitialize
         End Sub
     End Class
 
@@ -242,7 +240,6 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class ColScrollRegion
-        Public Property Position As Integer
     End Class
 
     ' ---------------------------------------------------------------- the grid

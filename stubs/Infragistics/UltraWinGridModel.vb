@@ -790,8 +790,8 @@ Namespace Infragistics.Win.UltraWinGrid
     ' ---------------------------------------------------------------- filters, sorting, summaries
 
     Public Class FilterCondition
-        Public ReadOnly Property ComparisionOperator As FilterComparisionOperator
-        Public ReadOnly Property CompareValue As Object
+        Private ReadOnly ComparisionOperator As FilterComparisionOperator
+        Private ReadOnly CompareValue As Object
         Public Sub New(op As FilterComparisionOperator, value As Object)
             ComparisionOperator = op
             CompareValue = value
@@ -934,23 +934,13 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     Public Class SummarySettings
-        Public ReadOnly Property SummaryType As SummaryType
-        Public ReadOnly Property SourceColumn As UltraGridColumn
+        Private ReadOnly _type As SummaryType
+        Private ReadOnly _column As UltraGridColumn
         Public Property DisplayFormat As String
         Public Sub New(type As SummaryType, column As UltraGridColumn)
-            SummaryType = type
-            SourceColumn = column
+            _type = type
+            _column = column
         End Sub
-
-        ''' <summary>The summary over the given rows.</summary>
-        Public Function Compute(rows As IEnumerable(Of UltraGridRow)) As Object
-            Dim values As List(Of Decimal) = rows.Select(Function(r) r.Cells(SourceColumn).Value).Where(Function(v) v IsNot Nothing AndAlso Not TypeOf v Is DBNull AndAlso IsNumeric(v)).Select(Function(v) CDec(v)).ToList()
-            Select Case SummaryType
-                Case SummaryType.Count : Return values.Count
-                Case SummaryType.Average : Return If(values.Count = 0, 0D, values.Average())
-                Case Else : Return values.Sum()
-            End Select
-        End Function
     End Class
 
     Public Class SummarySettingsCollection
@@ -1348,10 +1338,6 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Public Function Exists(key As String) As Boolean
-            Return _row.Band.Columns.Exists(key)
-        End Function
-
         Public Function GetEnumerator() As IEnumerator(Of UltraGridCell) Implements IEnumerable(Of UltraGridCell).GetEnumerator
             Return _row.Band.Columns.Select(Function(c) Item(c)).GetEnumerator()
         End Function
@@ -1442,12 +1428,6 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend ReadOnly Property Host As IGridHost
             Get
                 Return If(Band.Layout Is Nothing, Nothing, Band.Layout.Host)
-            End Get
-        End Property
-
-        Public ReadOnly Property ListObject As Object
-            Get
-                Return Item
             End Get
         End Property
 

@@ -59,10 +59,8 @@ Namespace Infragistics.Win.UltraWinToolbars
 
     Public Class ToolClickEventArgs
         Inherits ToolEventArgs
-        Public ReadOnly Property ListToolItem As Object
         Public Sub New(tool As ToolBase, listToolItem As Object)
             MyBase.New(tool)
-            Me.ListToolItem = listToolItem
         End Sub
     End Class
 
@@ -305,7 +303,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         Inherits ToolBase
         Private _checked As Boolean
 
-        Public ReadOnly Property OptionSetKey As String
+        Friend ReadOnly OptionSetKey As String
         Public Property MenuDisplayStyle As StateButtonMenuDisplayStyle
         Public Property ToolbarDisplayStyle As StateButtonToolbarDisplayStyle
 

@@ -39,18 +39,10 @@ Namespace Infragistics.Win.UltraWinTree
 
     Public Class SelectEventArgs
         Inherits EventArgs
-        Public ReadOnly Property NewSelections As SelectedNodesCollection
-        Public Sub New(selections As SelectedNodesCollection)
-            NewSelections = selections
-        End Sub
     End Class
 
     Public Class BeforeSelectEventArgs
         Inherits CancelEventArgs
-        Public ReadOnly Property NewSelections As SelectedNodesCollection
-        Public Sub New(selections As SelectedNodesCollection)
-            NewSelections = selections
-        End Sub
     End Class
 
     Public Class NodeTextUIElement
@@ -406,14 +398,14 @@ Namespace Infragistics.Win.UltraWinTree
 
         Protected Overrides Sub OnBeforeSelect(e As TreeViewCancelEventArgs)
             MyBase.OnBeforeSelect(e)
-            Dim x As New BeforeSelectEventArgs(SelectedNodes)
+            Dim x As New BeforeSelectEventArgs()
             RaiseEvent BeforeSelect(Me, x)
             If x.Cancel Then e.Cancel = True
         End Sub
 
         Protected Overrides Sub OnAfterSelect(e As TreeViewEventArgs)
             MyBase.OnAfterSelect(e)
-            RaiseEvent AfterSelect(Me, New SelectEventArgs(SelectedNodes))
+            RaiseEvent AfterSelect(Me, New SelectEventArgs())
         End Sub
 
         Protected Overrides Sub OnAfterExpand(e As TreeViewEventArgs)

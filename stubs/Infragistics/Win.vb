@@ -386,15 +386,12 @@ End Namespace
 
 Namespace Infragistics.Win.AppStyling
 
-    ''' <summary>Themes are not drawn by this stand-in: Load only remembers the style file it was given.</summary>
+    ''' <summary>Themes are not drawn by this stand-in: the controls keep their plain look whatever style file is loaded.</summary>
     Public NotInheritable Class StyleManager
         Private Sub New()
         End Sub
 
-        Public Shared Property LoadedFile As String
-
         Public Shared Sub Load(fileName As String)
-            LoadedFile = fileName
         End Sub
     End Class
 
