@@ -115,14 +115,6 @@ Public Class WizardTests
     End Sub
 
     <Fact>
-    Public Sub Wind2Page_TakesTheSampleAndItsCardFile()
-        Dim w As frmMain = FilledWizard(NewDataFile(), SampleSource())
-        Assert.Empty(Messages)
-        Assert.Same(w.tabBQWind2Wizard.Tabs("kFinish"), w.tabBQWind2Wizard.SelectedTab)
-        w.Close()
-    End Sub
-
-    <Fact>
     Public Sub Wind2Page_RefusesAFolderThatIsNotWind2()
         Dim sFolder As String = Path.Combine(WorkDir, "Other")
         Directory.CreateDirectory(sFolder)
@@ -141,6 +133,7 @@ Public Class WizardTests
     Public Sub Finish_ConvertsTheSampleIntoTheDataFile()
         Dim sFile As String = NewDataFile()
         Dim w As frmMain = FilledWizard(sFile, SampleSource())
+        Assert.Same(w.tabBQWind2Wizard.Tabs("kFinish"), w.tabBQWind2Wizard.SelectedTab)
         Press(w, "kFinish")
         Assert.Empty(Messages)
         GlbProc.cnBQ.Close()
