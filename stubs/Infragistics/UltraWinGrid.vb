@@ -1516,7 +1516,6 @@ Namespace Infragistics.Win.UltraWinGrid
             _layout.Host = Me
             _data = New GridData(_layout)
             _data.Bind(Nothing, "")
-            Visible = False
         End Sub
 
         Public ReadOnly Property DisplayLayout As UltraGridLayout
@@ -1568,6 +1567,11 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return False
             End Get
         End Property
+
+        ''' <summary>A drop-down shows only from the grid cells that use it, never on its own.</summary>
+        Protected Overrides Sub SetVisibleCore(value As Boolean)
+            MyBase.SetVisibleCore(False)
+        End Sub
 
         Private Function Member(name As String) As UltraGridColumn
             If _layout.Bands.Count = 0 OrElse _layout.Bands(0).Columns.Count = 0 Then Return Nothing
