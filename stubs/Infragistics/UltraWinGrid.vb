@@ -1219,7 +1219,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 _source = value
                 Dim keep As Object = _lastValue
                 _data.Bind(value, "")
-                If EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                If value IsNot Nothing AndAlso EventManager.IsEnabled(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
                 _data.Rows.Current()
                 Fill()
                 If keep IsNot Nothing Then SetValue(keep)
