@@ -208,8 +208,28 @@ Namespace Infragistics.Win.UltraWinTabControl
         Public ReadOnly Property SharedControls As New List(Of Control)
         Public ReadOnly Property EventManager As New TabEventManager()
         Public Property TabHeaderAreaAppearance As New Appearance()
+        Private _layoutStyle As Infragistics.Win.UltraWinTabs.TabLayoutStyle
+        Private _orientation As Infragistics.Win.UltraWinTabs.TabOrientation
+
         Public Property TabLayoutStyle As Infragistics.Win.UltraWinTabs.TabLayoutStyle
+            Get
+                Return _layoutStyle
+            End Get
+            Set(value As Infragistics.Win.UltraWinTabs.TabLayoutStyle)
+                _layoutStyle = value
+                Multiline = (value = Infragistics.Win.UltraWinTabs.TabLayoutStyle.MultiLine)
+            End Set
+        End Property
+
         Public Property TabOrientation As Infragistics.Win.UltraWinTabs.TabOrientation
+            Get
+                Return _orientation
+            End Get
+            Set(value As Infragistics.Win.UltraWinTabs.TabOrientation)
+                _orientation = value
+                Alignment = If(value = Infragistics.Win.UltraWinTabs.TabOrientation.BottomLeft, TabAlignment.Bottom, TabAlignment.Top)
+            End Set
+        End Property
         Public Property ShowTabListButton As DefaultableBoolean
         Public Property ViewStyle As ViewStyle
         Public Property BackColorInternal As Color
