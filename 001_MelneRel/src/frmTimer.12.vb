@@ -201,12 +201,15 @@ Partial Public Class frmTimer
 #End Region
 
 #Region "Filters and help"
+    Private fs_LastTabKey As String = ""
+
     ''' <summary>Leaving the filter tab applies the filters chosen there.</summary>
     Private Sub TabControl1_SelectedTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles TabControl1.SelectedTabChanged
-        If e.PreviousSelectedTab IsNot Nothing AndAlso e.PreviousSelectedTab.Key = "Filters" Then
+        If fs_LastTabKey = "Filters" AndAlso e.Tab.Key <> "Filters" Then
             fsFilterPanelString = ff_FilterPanelString()
         End If
         If e.Tab.Key = "Filters" Then fbFilterTabVisited = True
+        fs_LastTabKey = e.Tab.Key
     End Sub
 
     Private Sub chkFilterStatus_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFilterStatus.CheckedChanged
