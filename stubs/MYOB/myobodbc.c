@@ -3,7 +3,7 @@
    driver manager finds all other functions there) and takes the one form of MYOB's SQL that SQLite
    doesn't: an import of several rows at once, INSERT ... VALUES ((row 1),(row 2),...), which MYOB
    takes as the lines of one record. It becomes SQLite's INSERT ... VALUES (row 1),(row 2),...
-   Built and registered by setup.sh. */
+   MYOB's UCASE() and LCASE() become SQLite's UPPER() and LOWER(). Built and registered by setup.sh. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <stdlib.h>
@@ -37,6 +37,30 @@ static long closing(const int *u, long n, long j)
         else if (c == ')' && --depth == 0) return m;
     }
     return -1;
+}
+
+/* UCASE( and LCASE( become UPPER( and LOWER( in place; returns whether any did. */
+static int functions(int *u, long n)
+{
+    int q = 0, changed = 0;
+    for (long i = 0; i + 5 <= n; i++) {
+        int c = u[i];
+        if (q) { if (c == q) q = 0; continue; }
+        if (c == '\'' || c == '"') { q = c; continue; }
+        if (i > 0 && word_char(u[i - 1])) continue;
+        for (int w = 0; w < 2; w++) {
+            const char *from = w ? "LCASE" : "UCASE", *to = w ? "LOWER" : "UPPER";
+            int k;
+            for (k = 0; k < 5 && u[i + k] < 128 && toupper(u[i + k]) == from[k]; k++) ;
+            if (k < 5) continue;
+            long j = i + 5;
+            while (j < n && u[j] < 128 && isspace(u[j])) j++;
+            if (j >= n || u[j] != '(') continue;
+            for (k = 0; k < 5; k++) u[i + k] = to[k];
+            changed = 1;
+        }
+    }
+    return changed;
 }
 
 /* Rewrites VALUES ((...),(...)) in place to VALUES (...),(...); returns the new length. */
@@ -87,8 +111,9 @@ static long rewrite(int *u, long n)
         SQLRETURN r;                                                                       \
         if (!u) return real(stmt, text, len);                                              \
         for (long i = 0; i < n; i++) u[i] = text[i];                                       \
+        int renamed = functions(u, n);                                                     \
         m = rewrite(u, n);                                                                 \
-        if (m == n) { free(u); return real(stmt, text, len); }                             \
+        if (m == n && !renamed) { free(u); return real(stmt, text, len); }                 \
         t = malloc((m + 1) * sizeof(CHAR));                                                \
         for (long i = 0; i < m; i++) t[i] = (CHAR)u[i];                                    \
         t[m] = 0;                                                                          \

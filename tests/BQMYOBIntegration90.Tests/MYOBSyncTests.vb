@@ -43,6 +43,7 @@ Public Class MYOBSyncTests
                         strip.Items("Save").PerformClick()
                         f.Close()
                     End Sub)
+        Assert.DoesNotContain(H.Messages, Function(m) m.Contains("Error"))
         Assert.Contains("Connection To MYOB Successful!", H.Messages)
         Assert.Contains("Sync Settings Saved Successfully!", H.Messages)
         Assert.Equal(H.CompanyFile, Data("SELECT ParamValue FROM BQSTable WHERE ParamName = 'MYOB_DBPath'"))
