@@ -130,5 +130,6 @@ Public Class Harness
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim MakeConn As New MakeConnections.clsConnection
         MakeConn.CloseBQConnection()
+        Directory.Delete(WorkDir, True)
     End Sub
 End Class
