@@ -15,7 +15,7 @@ Imports System.IO
 Friend Module clsUtilities
 
     ''' <summary>
-    ''' Keys of the sync settings that name one record type, as the settings form stores them.
+    ''' The section the sync settings form keeps its settings under.
     ''' </summary>
     Private Const SETTINGS_SECTION As String = "MYOB"
 
@@ -23,7 +23,7 @@ Friend Module clsUtilities
         For Each v As Object In pValues
             If v Is Nothing OrElse (TypeOf v Is String AndAlso CStr(v) = "") Then v = DBNull.Value
             If TypeOf pCommand Is OdbcCommand Then
-                ' The MYOB driver takes amounts as Double.
+                ' Amounts go to the ODBC driver as Double (Mono binds Decimal as SQL_NUMERIC).
                 If TypeOf v Is Decimal Then v = CDbl(v)
                 CType(pCommand, OdbcCommand).Parameters.Add(New OdbcParameter("?", v))
             Else
