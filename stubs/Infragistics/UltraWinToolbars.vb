@@ -681,13 +681,12 @@ Namespace Infragistics.Win.UltraWinToolbars
     ''' <summary>Builds real menus and toolbars on its container from its tools and raises their events.</summary>
     Public Class UltraToolbarsManager
         Inherits Component
-        Implements ISupportInitialize, IMessageFilter
+        Implements ISupportInitialize
 
         Private _initializing As Boolean
         Private _updating As Integer
         Private _dirty As Boolean
         Private _container As Control
-        Private _filterAdded As Boolean
         Private ReadOnly _areas As New List(Of UltraToolbarsDockArea)
         Private ReadOnly _strips As New Dictionary(Of UltraToolbar, ToolStrip)
         Private ReadOnly _items As New Dictionary(Of String, List(Of KeyValuePair(Of ToolBase, ToolStripItem)))(StringComparer.OrdinalIgnoreCase)
@@ -862,15 +861,18 @@ Namespace Infragistics.Win.UltraWinToolbars
             For Each pair As KeyValuePair(Of Control, String) In _contextMenus.ToList()
                 SetContextMenuUltra(pair.Key, pair.Value)
             Next
-            If Not _filterAdded Then
-                Application.AddMessageFilter(Me)
-                _filterAdded = True
+            If Not _live.Contains(Me) Then _live.Add(Me)
+            If _filter Is Nothing Then
+                _filter = New ShortcutFilter()
+                Application.AddMessageFilter(_filter)
             End If
         End Sub
 
         Private Function IsDisposed() As Boolean
             Return _container.IsDisposed
         End Function
+
+        Private ReadOnly _openMenus As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
         Private Sub AddItems(items As ToolStripItemCollection, tools As ToolsCollection, inMenu As Boolean)
             For Each tool As ToolBase In tools
@@ -885,7 +887,11 @@ Namespace Infragistics.Win.UltraWinToolbars
             If TypeOf root Is PopupMenuTool Then
                 Dim menu As PopupMenuTool = DirectCast(tool, PopupMenuTool)
                 Dim dd As ToolStripDropDownItem = If(inMenu, CType(New ToolStripMenuItem(), ToolStripDropDownItem), New ToolStripDropDownButton())
-                AddItems(dd.DropDownItems, menu.MenuTools, True)
+                ' A menu that (through its submenus) holds itself is shown once.
+                If _openMenus.Add(menu.Key) Then
+                    AddItems(dd.DropDownItems, menu.MenuTools, True)
+                    _openMenus.Remove(menu.Key)
+                End If
                 AddHandler dd.DropDownOpening, Sub(s, e) OnBeforeToolDropdown(tool)
                 item = dd
             ElseIf TypeOf root Is ComboBoxTool Then
@@ -969,11 +975,11 @@ Namespace Infragistics.Win.UltraWinToolbars
             End If
             Dim mi As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
             If mi IsNot Nothing Then
-                If sp.Shortcut <> Shortcut.None Then
+                Try
+                    mi.ShortcutKeys = If(mi.DropDownItems.Count = 0, CType(sp.Shortcut, Keys), Keys.None)
+                Catch ex As ComponentModel.InvalidEnumArgumentException
                     mi.ShortcutKeyDisplayString = New KeysConverter().ConvertToString(CType(sp.Shortcut, Keys))
-                Else
-                    mi.ShortcutKeyDisplayString = Nothing
-                End If
+                End Try
                 If TypeOf tool Is StateButtonTool Then mi.Checked = tool.Checked
             End If
             Dim btn As ToolStripButton = TryCast(item, ToolStripButton)
@@ -1038,13 +1044,9 @@ Namespace Infragistics.Win.UltraWinToolbars
             control.ContextMenuStrip = strip
         End Sub
 
-        ''' <summary>Shortcut keys of tools (menus and toolbar buttons alike) while the container's form is active.</summary>
-        Private Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
-            Const WM_KEYDOWN As Integer = &H100, WM_SYSKEYDOWN As Integer = &H104
-            If (m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN) OrElse _container Is Nothing OrElse Not Enabled Then Return False
-            Dim form As Form = _container.FindForm()
-            If form Is Nothing OrElse Not form.ContainsFocus Then Return False
-            Dim keyData As Keys = CType(CInt(m.WParam.ToInt64() And &HFFFF), Keys) Or Control.ModifierKeys
+        ''' <summary>Runs the tool whose shortcut is the key, if this manager has one that can run.</summary>
+        Private Function TryShortcut(keyData As Keys) As Boolean
+            If Not Enabled Then Return False
             For Each tool As ToolBase In Tools
                 If tool.SharedProps.Shortcut <> Shortcut.None AndAlso CType(tool.SharedProps.Shortcut, Keys) = keyData AndAlso tool.SharedProps.Enabled AndAlso tool.SharedProps.Visible Then
                     Clicked(tool)
@@ -1054,11 +1056,37 @@ Namespace Infragistics.Win.UltraWinToolbars
             Return False
         End Function
 
+        Private Shared ReadOnly _live As New List(Of UltraToolbarsManager)
+        Private Shared _filter As ShortcutFilter
+
+        ''' <summary>Gives a pressed key to the managers of the active form: the active MDI child's first, then the parent's.</summary>
+        Private Class ShortcutFilter
+            Implements IMessageFilter
+
+            Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+                Const WM_KEYDOWN As Integer = &H100, WM_SYSKEYDOWN As Integer = &H104
+                If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN Then Return False
+                Dim active As Form = Form.ActiveForm
+                Dim forms As New List(Of Form)
+                If active IsNot Nothing Then
+                    If active.ActiveMdiChild IsNot Nothing Then forms.Add(active.ActiveMdiChild)
+                    forms.Add(active)
+                Else
+                    ' No window manager tells which form is active: take the forms holding the focus, inner ones first.
+                    forms = _live.Where(Function(x) x._container IsNot Nothing).Select(Function(x) x._container.FindForm()).Where(Function(x) x IsNot Nothing AndAlso x.ContainsFocus).Distinct().OrderByDescending(Function(x) x.IsMdiChild).ToList()
+                End If
+                Dim keyData As Keys = CType(CInt(m.WParam.ToInt64() And &HFFFF), Keys) Or Control.ModifierKeys
+                For Each f As Form In forms
+                    For Each mgr As UltraToolbarsManager In _live.ToList()
+                        If mgr._container IsNot Nothing AndAlso mgr._container.FindForm() Is f AndAlso mgr.TryShortcut(keyData) Then Return True
+                    Next
+                Next
+                Return False
+            End Function
+        End Class
+
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso _filterAdded Then
-                Application.RemoveMessageFilter(Me)
-                _filterAdded = False
-            End If
+            If disposing Then _live.Remove(Me)
             MyBase.Dispose(disposing)
         End Sub
     End Class
