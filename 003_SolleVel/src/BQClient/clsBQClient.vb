@@ -1,10 +1,10 @@
 Namespace BQClient
     ''' <summary>
-    ''' Copies the clients of a Wind2 or Deltek FMS database into the BillQuick Client table, one
+    ''' Copies the clients of a Wind2 or Deltek FMS database into the Client table of the data file, one
     ''' INSERT per client. Projects and invoices find their client by its CCLIENTID.
     ''' </summary>
     Public Class clsBQClient
-        ''''<param name="BQConn">OLEDBConnection for BillQuick database</param>
+        ''''<param name="BQConn">OLEDBConnection for the data file</param>
         ''''<param name="W2Conn">OLEDBConnection for Deltek Wind database</param>
         ''''<param name="objProg">Referance to Progress Form</param>
         ''''<remarks>This method inserts the clients into table Client</remarks>
