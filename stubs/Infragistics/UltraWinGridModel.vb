@@ -753,7 +753,13 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Adds an unbound column.</summary>
         Public Function Add(key As String, Optional caption As String = Nothing) As UltraGridColumn
-            Dim c As New UltraGridColumn(key)
+            ' An unbound column kept from an earlier binding is handed back rather than added twice.
+            Dim c As UltraGridColumn = Find(key)
+            If c IsNot Nothing AndAlso Not c.IsBound Then
+                If caption IsNot Nothing Then c.Header.Caption = caption
+                Return c
+            End If
+            c = New UltraGridColumn(key)
             If caption IsNot Nothing Then c.Header.Caption = caption
             Insert(c)
             Return c
