@@ -801,9 +801,11 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim col As UltraGridColumn = If(CurrentCell Is Nothing, Nothing, ModelColumn(Columns(CurrentCell.ColumnIndex)))
             If box Is Nothing OrElse col Is Nothing Then Return
             Dim vl As ValueList = TryCast(col.ValueList, ValueList)
-            If vl IsNot Nothing Then
+            Dim dd As UltraDropDown = TryCast(col.ValueList, UltraDropDown)
+            If vl IsNot Nothing OrElse dd IsNot Nothing Then
+                ' The list's texts are offered as the user types.
                 Dim src As New AutoCompleteStringCollection()
-                src.AddRange(vl.ValueListItems.Select(Function(i) i.DisplayText).ToArray())
+                src.AddRange(If(vl IsNot Nothing, vl.ValueListItems.Select(Function(i) i.DisplayText).ToArray(), dd.DisplayTexts()))
                 box.AutoCompleteCustomSource = src
                 box.AutoCompleteSource = AutoCompleteSource.CustomSource
                 box.AutoCompleteMode = AutoCompleteMode.SuggestAppend
@@ -1597,6 +1599,12 @@ Namespace Infragistics.Win.UltraWinGrid
                 If Object.Equals(v, dataValue) OrElse Convert.ToString(v) = Convert.ToString(dataValue) Then Return Convert.ToString(r.Cells(dc).Value)
             Next
             Return Nothing
+        End Function
+
+        Friend Function DisplayTexts() As String()
+            Dim dc As UltraGridColumn = Member(If(DisplayMember <> "", DisplayMember, ValueMember))
+            If dc Is Nothing Then Return New String() {}
+            Return _data.Rows.Current().Select(Function(r) Convert.ToString(r.Cells(dc).Value)).ToArray()
         End Function
 
         Public Function GetValue(text As String, ByRef found As Boolean) As Object Implements IValueList.GetValue
