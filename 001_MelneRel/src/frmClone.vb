@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Imports Infragistics.Win
 ''' <summary>
 ''' Modal clone dialog. Before showing it, the caller sets callingForm, dataSource, tableSource and
 ''' the dialog position, and optionally selectedID. After it closes, the caller reads OKSelected,
