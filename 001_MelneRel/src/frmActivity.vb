@@ -113,6 +113,7 @@ Partial Public Class frmActivity
         Try
             gridActivity.UpdateData()
             Dim ltbl As DataTable = dsActivity.Tables("Activity")
+            Dim lsNewIDs As New List(Of String)
             For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added)
                 Dim lsCode As String = (lRow("ActivityCode") & "").Trim
                 Dim lsSub As String = (lRow("ActivitySub") & "").Trim
@@ -131,6 +132,7 @@ Partial Public Class frmActivity
                 lRow("ActivityCode") = lsCode
                 If lsSub = "" Then lRow("ActivitySub") = DBNull.Value Else lRow("ActivitySub") = lsSub
                 lRow("ActivityID") = lsCode & ":" & lsSub
+                lsNewIDs.Add(lsCode & ":" & lsSub)
             Next
             For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
                 lRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
@@ -138,6 +140,10 @@ Partial Public Class frmActivity
             Next
             If dsActivity.HasChanges Then
                 OleDbDataAdapter1.Update(ltbl)
+                ' New codes join the groups that include all.
+                For Each lsID As String In lsNewIDs
+                    gp_UpdateGroupTables(lsID, "Activity")
+                Next
                 gp_ShowConfirmMessage("Data Updated Successfully!", True)
             End If
         Catch ex As Exception

@@ -206,6 +206,8 @@ Partial Public Class frmEmp
             CType(EmpCrcyMgr.Current, DataRowView).Row("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             If dsEmp.HasChanges Then
                 OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
+                ' A new record joins the groups that include all.
+                If fi_AddNew Then gp_UpdateGroupTables(txtEmpID.Text, "Employee")
                 WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Employee~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & txtEmpID.Text)
                 gp_ShowConfirmMessage("Data Updated Successfully!", True)
             End If

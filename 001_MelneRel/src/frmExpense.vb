@@ -113,6 +113,7 @@ Partial Public Class frmExpense
         Try
             gridExpense.UpdateData()
             Dim ltbl As DataTable = dsExpense.Tables("Expense")
+            Dim lsNewIDs As New List(Of String)
             For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added)
                 Dim lsCode As String = (lRow("ExpCode") & "").Trim
                 Dim lsSub As String = (lRow("ExpSub") & "").Trim
@@ -131,6 +132,7 @@ Partial Public Class frmExpense
                 lRow("ExpCode") = lsCode
                 If lsSub = "" Then lRow("ExpSub") = DBNull.Value Else lRow("ExpSub") = lsSub
                 lRow("ExpID") = lsCode & ":" & lsSub
+                lsNewIDs.Add(lsCode & ":" & lsSub)
             Next
             For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
                 lRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
@@ -138,6 +140,10 @@ Partial Public Class frmExpense
             Next
             If dsExpense.HasChanges Then
                 OleDbDataAdapter1.Update(ltbl)
+                ' New codes join the groups that include all.
+                For Each lsID As String In lsNewIDs
+                    gp_UpdateGroupTables(lsID, "Expense")
+                Next
                 gp_ShowConfirmMessage("Data Updated Successfully!", True)
             End If
         Catch ex As Exception

@@ -250,6 +250,8 @@ Partial Public Class frmProject
             ProjCrcyMgr.EndCurrentEdit()
             If dsProject.HasChanges Then
                 OleDbDataAdapter1.Update(dsProject.Tables("Projects"))
+                ' A new record joins the groups that include all.
+                If fi_AddNew Then gp_UpdateGroupTables(CStr(drv("ProjectID")), "Project")
                 WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Project~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & CStr(drv("ProjectID")))
                 gp_ShowConfirmMessage("Data Updated Successfully!", True)
             End If

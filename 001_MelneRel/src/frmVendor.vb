@@ -206,6 +206,8 @@ Partial Public Class frmVendor
             CType(VendorCrcyMgr.Current, DataRowView).Row("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             If dsVendor.HasChanges Then
                 OleDbDataAdapter1.Update(dsVendor.Tables("Vendors"))
+                ' A new record joins the groups that include all.
+                If fi_AddNew Then gp_UpdateGroupTables(txtVendorID.Text, "Vendor")
                 WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Vendor~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & txtVendorID.Text)
                 gp_ShowConfirmMessage("Data Updated Successfully!", True)
             End If
