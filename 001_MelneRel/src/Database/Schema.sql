@@ -772,7 +772,12 @@ CREATE TABLE [ProjectGroupDetail] (
 CREATE TABLE [ProjectJournal] (
   [EmployeeID] TEXT(65) COLLATE NOCASE,
   [LinkID] TEXT(95) COLLATE NOCASE,
-  [ProjectID] TEXT(65) COLLATE NOCASE
+  [ProjectID] TEXT(65) COLLATE NOCASE,
+  [JournalID] GUID COLLATE NOCASE,
+  [JournalType] SHORT,
+  [JournalDate] DATETIME,
+  [JournalNote] LONGTEXT COLLATE NOCASE,
+  PRIMARY KEY ([JournalID])
 );
 
 CREATE TABLE [PurchaseOrder] (
@@ -1069,6 +1074,9 @@ CREATE TABLE [VendorBill] (
   [MYOBLinkID] LONG,
   [VendorID] TEXT(65) COLLATE NOCASE,
   [VendorBillID] GUID COLLATE NOCASE,
+  [BillDate] DATETIME,
+  [BillNumber] TEXT(50) COLLATE NOCASE,
+  [BillMemo] LONGTEXT COLLATE NOCASE,
   PRIMARY KEY ([VendorBillID])
 );
 
