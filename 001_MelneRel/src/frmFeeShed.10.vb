@@ -421,6 +421,7 @@ Partial Public Class frmFeeShed
                         With frmGrouping.DefInstance
                             .MdiParent = frmMain.DefInstance
                             .Text = gs_Employee_CusLabels(0) & " Group"
+                            .Show()
                             .BringToFront()
                             .cmdNew_Click()
                         End With
@@ -470,6 +471,7 @@ Partial Public Class frmFeeShed
                         With frmGrouping.DefInstance
                             .MdiParent = frmMain.DefInstance
                             .Text = gs_ActivityCode_CusLabels(0) & " Group"
+                            .Show()
                             .BringToFront()
                             .cmdNew_Click()
                         End With
