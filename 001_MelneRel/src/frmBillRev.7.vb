@@ -1039,7 +1039,7 @@ Partial Public Class frmBillRev
                             ' AmtOwed is NULL when either sum is NULL, so the owed amount is
                             ' worked out here from whichever side exists.
                             fs_AmtOwed(k) = CDec(fs_AmtBilled(k)) - CDec(fs_AmtPaid(k))
-                            If Math.Abs(fs_AmtOwed(k)) < 0.01 Then
+                            If Math.Abs(CDbl(fs_AmtOwed(k))) < 0.01 Then
                                 fs_AmtOwed(k) = "0"
                             End If
                         End If
@@ -1320,22 +1320,22 @@ SkipRecurring:
                         End If
 
                         ' Sub-cent residues from the divisions above are shown as 0.
-                        If Math.Abs(fs_ExtraAmount(k)) < 0.01 Then
+                        If Math.Abs(CDbl(fs_ExtraAmount(k))) < 0.01 Then
                             fs_ExtraAmount(k) = "0"
                         End If
-                        If Math.Abs(fs_ExtraAmountBilledToDate(k)) < 0.01 Then
+                        If Math.Abs(CDbl(fs_ExtraAmountBilledToDate(k))) < 0.01 Then
                             fs_ExtraAmountBilledToDate(k) = "0"
                         End If
-                        If Math.Abs(fs_ServiceAmt(k)) < 0.01 Then
+                        If Math.Abs(CDbl(fs_ServiceAmt(k))) < 0.01 Then
                             fs_ServiceAmt(k) = "0"
                         End If
-                        If Math.Abs(fs_ExpAmt(k)) < 0.01 Then
+                        If Math.Abs(CDbl(fs_ExpAmt(k))) < 0.01 Then
                             fs_ExpAmt(k) = "0"
                         End If
-                        If Math.Abs(fs_ServiceTaxAmt(k)) < 0.01 Then
+                        If Math.Abs(CDbl(fs_ServiceTaxAmt(k))) < 0.01 Then
                             fs_ServiceTaxAmt(k) = "0"
                         End If
-                        If Math.Abs(fs_ExpTaxAmt(k)) < 0.01 Then
+                        If Math.Abs(CDbl(fs_ExpTaxAmt(k))) < 0.01 Then
                             fs_ExpTaxAmt(k) = "0"
                         End If
                         ' The invoice date is today, in the current culture's short date format.

@@ -242,4 +242,14 @@ Partial Public Class frmPayment
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
     End Sub
 
+    ''' <summary>The payment grid follows the auto-fit button; auto fit and best fit exclude each other.</summary>
+    Private Sub chkAutoFitColumns_CheckedChanged()
+        If CType(TB.Tools("kAutofit"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked Then
+            CType(TB.Tools("kBestFit"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = False
+            gridP.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
+        Else
+            gridP.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.None
+        End If
+    End Sub
+
 End Class

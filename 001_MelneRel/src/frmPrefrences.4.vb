@@ -87,13 +87,13 @@ Partial Public Class frmPrefrences
                 Case "Verdana"
                     ' lblFontSize.Text is converted to the Single size at run time, so text that
                     ' is not a number throws InvalidCastException.
-                    lFont = New System.Drawing.Font(lblFontName.Text, lblFontSize.Text, FontStyle.Regular)
+                    lFont = New System.Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Regular)
                 Case "Bold"
-                    lFont = New System.Drawing.Font(lblFontName.Text, lblFontSize.Text, FontStyle.Bold)
+                    lFont = New System.Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Bold)
                 Case "Italic"
-                    lFont = New System.Drawing.Font(lblFontName.Text, lblFontSize.Text, FontStyle.Italic)
+                    lFont = New System.Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Italic)
                 Case "Bold Italic"
-                    lFont = New System.Drawing.Font(lblFontName.Text, lblFontSize.Text, FontStyle.Bold Or FontStyle.Italic)
+                    lFont = New System.Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Bold Or FontStyle.Italic)
             End Select
 
             ' Only the row appearance of band 0 is set, so other bands of the sample keep their
