@@ -151,8 +151,9 @@ Partial Public Class frmEmp
         If fi_AddNew Or Not fbAllowAddNew Then Exit Sub
         Try
             fp_CheckForChanges()
-            EmpCrcyMgr.AddNew()
+            ' Set first, so the grid's row change does not end the new row's edit.
             fi_AddNew = True
+            EmpCrcyMgr.AddNew()
             Dim drv As DataRowView = CType(EmpCrcyMgr.Current, DataRowView)
             drv("Status") = "Active"
             drv("IsSub") = 0
@@ -164,6 +165,7 @@ Partial Public Class frmEmp
             ssTabEmployee.SelectedTab = ssTabEmployee.Tabs("General")
             txtEmpID.Focus()
         Catch ex As Exception
+            fi_AddNew = False
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub
@@ -202,8 +204,8 @@ Partial Public Class frmEmp
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
             Me.Validate()
+            CType(EmpCrcyMgr.Current, DataRowView)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             EmpCrcyMgr.EndCurrentEdit()
-            CType(EmpCrcyMgr.Current, DataRowView).Row("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             If dsEmp.HasChanges Then
                 OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
                 ' A new record joins the groups that include all.

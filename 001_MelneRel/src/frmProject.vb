@@ -191,8 +191,9 @@ Partial Public Class frmProject
         If fi_AddNew Or Not fbAllowAddNew Then Exit Sub
         Try
             fp_CheckForChanges()
-            ProjCrcyMgr.AddNew()
+            ' Set first, so the grid's row change does not end the new row's edit.
             fi_AddNew = True
+            ProjCrcyMgr.AddNew()
             Dim drv As DataRowView = CType(ProjCrcyMgr.Current, DataRowView)
             drv("ProjectStatus") = "Active"
             drv("ProjectIsPhase") = 0
@@ -201,6 +202,7 @@ Partial Public Class frmProject
             subEnableDisable()
             txtCode.Focus()
         Catch ex As Exception
+            fi_AddNew = False
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub

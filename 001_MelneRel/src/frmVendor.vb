@@ -152,8 +152,9 @@ Partial Public Class frmVendor
         If fi_AddNew Or Not fbAllowAddNew Then Exit Sub
         Try
             fp_CheckForChanges()
-            VendorCrcyMgr.AddNew()
+            ' Set first, so the grid's row change does not end the new row's edit.
             fi_AddNew = True
+            VendorCrcyMgr.AddNew()
             Dim drv As DataRowView = CType(VendorCrcyMgr.Current, DataRowView)
             drv("Status") = "Active"
             drv("IsSub") = -1
@@ -164,6 +165,7 @@ Partial Public Class frmVendor
             tabVendor.SelectedTab = tabVendor.Tabs("General")
             txtVendorID.Focus()
         Catch ex As Exception
+            fi_AddNew = False
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub
@@ -202,8 +204,8 @@ Partial Public Class frmVendor
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
             Me.Validate()
+            CType(VendorCrcyMgr.Current, DataRowView)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             VendorCrcyMgr.EndCurrentEdit()
-            CType(VendorCrcyMgr.Current, DataRowView).Row("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             If dsVendor.HasChanges Then
                 OleDbDataAdapter1.Update(dsVendor.Tables("Vendors"))
                 ' A new record joins the groups that include all.
