@@ -48,6 +48,7 @@ Partial Public Class frmClient
     ''' <summary>Opens the grouping screen for client groups.</summary>
     Private Sub cmdGrouping_Click()
         If Not fbAllowGroupRead Then Exit Sub
+        gs_GroupingType = "CLIENT"
         With frmGrouping.DefInstance
             .MdiParent = frmMain.DefInstance
             .Text = gs_Client_CusLabels(0) & " Group"

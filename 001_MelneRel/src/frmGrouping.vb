@@ -71,6 +71,11 @@ Partial Public Class frmGrouping
         fp_LoadGroups("")
     End Sub
 
+    ''' <summary>An open screen asked for another kind of group follows it.</summary>
+    Private Sub frmGrouping_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        If Not fi_AddNew Then fp_SetType()
+    End Sub
+
     ''' <summary>Lists the groups and shows the one with ID pSelect (or the first).</summary>
     Private Sub fp_LoadGroups(ByVal pSelect As String)
         Try
