@@ -275,7 +275,7 @@ Partial Public Class frmExpLog
                     For Each lsCol As String In New String() {"ELMemoFlag", "ELFlag1", "ELFlag2", "ELFlag3", "ELTaxFlag", "ELPaid", "isSub"}
                         If IsDBNull(loRow(lsCol)) Then loRow(lsCol) = 0
                     Next
-                    If gf_ExecuteQueryScalar("SELECT AutoApproveEL FROM Project WHERE ProjectID = '" & Replace(loRow("ProjectID"), "'", "''") & "';", cnGlobal) = "-1" Then
+                    If frmTimeCard.ff_Scalar("SELECT AutoApproveEL FROM Project WHERE ProjectID = ?;", loRow("ProjectID")) = "-1" Then
                         loRow("ELPosted") = -1
                         loRow("ApprovalStatus") = 2
                     Else
@@ -339,20 +339,17 @@ Partial Public Class frmExpLog
     End Sub
 
     ''' <summary>Pastes the copied entries as new ones, with the date, project or employee the dialog sets.</summary>
-    Friend Sub cmdPaste_Click(Optional ByVal pDialog As frmExpLogDialog = Nothing)
+    Private Sub cmdPaste_Click()
         If fo_Copied.Count = 0 Or Not fbAllowAddNew Then Exit Sub
-        Dim dlg As frmExpLogDialog = pDialog
-        If dlg Is Nothing Then
-            dlg = New frmExpLogDialog
-            dlg.DialogType = "PASTE"
-            dlg.fi_TEDateLimit = CShort(Math.Min(fi_ELDateLimit, Short.MaxValue))
-            dlg.fbAllowAdjustDateBSS = fbAllowBeyondSysTime
-            dlg.ShowDialog(Me)
-        End If
+        Dim dlg As New frmExpLogDialog
+        dlg.DialogType = "PASTE"
+        dlg.fi_TEDateLimit = CShort(Math.Min(fi_ELDateLimit, Short.MaxValue))
+        dlg.fbAllowAdjustDateBSS = fbAllowBeyondSysTime
+        dlg.ShowDialog(Me)
         If Not dlg.OKClicked Then Exit Sub
         Dim loEmps As New List(Of String)
         If dlg.chkPasteEG.Checked And dlg.cmbPasteEG.Text.Trim <> "" Then
-            For Each loEG As DataRow In gf_GetDataTable("SELECT EmployeeID FROM EmployeeGroupDetail WHERE EGID = '" & dlg.cmbPasteEG.Text.Trim.Replace("'", "''") & "';", cnGlobal).Rows
+            For Each loEG As DataRow In frmTimeCard.ff_Table("SELECT EmployeeID FROM EmployeeGroupDetail WHERE EGID = ?;", dlg.cmbPasteEG.Text.Trim).Rows
                 loEmps.Add(loEG("EmployeeID") & "")
             Next
         ElseIf dlg.chkELEmpID.Checked Then
@@ -380,15 +377,12 @@ Partial Public Class frmExpLog
     End Sub
 
     ''' <summary>Applies the values the Change dialog sets to the selected entries.</summary>
-    Friend Sub cmdChange_Click(Optional ByVal pDialog As frmExpLogDialog = Nothing)
+    Private Sub cmdChange_Click()
         Dim loRows As List(Of DataRow) = ff_SelectedRows()
         If loRows.Count = 0 Or Not fbAllowUpdate Then Exit Sub
-        Dim dlg As frmExpLogDialog = pDialog
-        If dlg Is Nothing Then
-            dlg = New frmExpLogDialog
-            dlg.DialogType = "CHANGE"
-            dlg.ShowDialog(Me)
-        End If
+        Dim dlg As New frmExpLogDialog
+        dlg.DialogType = "CHANGE"
+        dlg.ShowDialog(Me)
         If Not dlg.OKClicked Then Exit Sub
         For Each loRow As DataRow In loRows
             If (loRow("ELBilled") & "") = "P" Then Continue For

@@ -157,6 +157,26 @@ Partial Public Class frmTimeCard
         End Try
     End Sub
 
+    ''' <summary>The rows a statement gives for its "?" values, in order.</summary>
+    Friend Shared Function ff_Table(ByVal pSQL As String, ByVal ParamArray pValues() As Object) As DataTable
+        Dim loTable As New DataTable
+        gp_cnGlobal(True)
+        Using da As New OleDbDataAdapter(pSQL, cnGlobal)
+            For Each loValue As Object In pValues
+                da.SelectCommand.Parameters.AddWithValue("?", loValue)
+            Next
+            da.Fill(loTable)
+        End Using
+        Return loTable
+    End Function
+
+    ''' <summary>The first value a statement gives for its "?" values, "" when none.</summary>
+    Friend Shared Function ff_Scalar(ByVal pSQL As String, ByVal ParamArray pValues() As Object) As String
+        Dim loTable As DataTable = ff_Table(pSQL, pValues)
+        If loTable.Rows.Count = 0 Then Return ""
+        Return loTable.Rows(0)(0) & ""
+    End Function
+
     Private Sub fp_AddCondition(ByRef pSQL As String, ByVal pValues As List(Of Object), ByVal pCondition As String, ByVal pValue As Object)
         pSQL &= pCondition
         pValues.Add(pValue)
@@ -206,9 +226,9 @@ Partial Public Class frmTimeCard
         Dim lsEmp As String = pRow("EmployeeID") & "", lsProj As String = pRow("ProjectID") & "", lsAC As String = pRow("ActivityID") & ""
         Dim lbOT As Boolean = CInt(pRow("TEOT") & "0") <> 0
         Dim ldBR As Double = 0, ldCR As Double = 0
-        Dim loEmp As DataTable = gf_GetDataTable("SELECT EmpBillRate, EmpCostRate*OverheadFactor AS EmpCostRate, IsSub FROM Employee WHERE EmployeeID = '" & lsEmp.Replace("'", "''") & "';", cnGlobal)
-        Dim loProj As DataTable = gf_GetDataTable("SELECT ProjectName, ACRateSwitch, ProjectConType FROM Project WHERE ProjectID = '" & lsProj.Replace("'", "''") & "';", cnGlobal)
-        Dim loAC() As DataRow = gf_GetDataTable("SELECT * FROM Activity WHERE ActivityID = '" & lsAC.Replace("'", "''") & "';", cnGlobal).Select()
+        Dim loEmp As DataTable = ff_Table("SELECT EmpBillRate, EmpCostRate*OverheadFactor AS EmpCostRate, IsSub FROM Employee WHERE EmployeeID = ?;", lsEmp)
+        Dim loProj As DataTable = ff_Table("SELECT ProjectName, ACRateSwitch, ProjectConType FROM Project WHERE ProjectID = ?;", lsProj)
+        Dim loAC() As DataRow = ff_Table("SELECT * FROM Activity WHERE ActivityID = ?;", lsAC).Select()
         Dim ls_sql As String = "SELECT fsd.FSBillRate, fsd.FSCostRate, fsd.FSOTMulti, fsd.FSDirectMulti, fsd.FSBRMarkup, "
         ls_sql &= "Employee.EmpBillRate, Employee.EmpCostRate*Employee.OverheadFactor AS EmpCostRate, Employee_1.EmpBillRate AS EmpBillRate1, Employee_1.EmpOTCostRate*Employee_1.OverheadFactor AS EmpOTCostRate "
         ls_sql &= " FROM Employee RIGHT JOIN (((FeeScheduleDetail AS fsd LEFT JOIN ActivityGroupDetail ON fsd.AGID = ActivityGroupDetail.AGID) LEFT JOIN EmployeeGroupDetail ON "
@@ -262,7 +282,7 @@ Partial Public Class frmTimeCard
         ' Taxes and billable follow the activity; overhead and marketing time is never billable.
         Dim lbExempt As Boolean = gf_IsProjectTaxExempted(lsProj)
         For i As Integer = 1 To 3
-            pRow("TETax" & i) = IIf(lbExempt Or loAC.Length = 0, 0, Val(IIf(loAC.Length > 0, loAC(0)("Tax" & i & "_Rate") & "", "")))
+            pRow("TETax" & i) = If(lbExempt Or loAC.Length = 0, 0, Val(loAC(0)("Tax" & i & "_Rate") & ""))
         Next
         pRow("TEBill") = IIf(loAC.Length > 0 AndAlso CInt(loAC(0)("ActivityBillable") & "0") <> 0, -1, 0)
         If loProj.Rows.Count > 0 Then
@@ -322,7 +342,7 @@ Partial Public Class frmTimeCard
         For Each lsCol As String In New String() {"TEOT", "TEXtraWork", "TEFlag1", "TEFlag2", "TEFlag3", "TECompTime", "TETaxFlag"}
             If IsDBNull(pRow(lsCol)) Then pRow(lsCol) = 0
         Next
-        If gf_ExecuteQueryScalar("SELECT AutoApproveTE FROM Project WHERE ProjectID = '" & Replace(pRow("ProjectID"), "'", "''") & "';", cnGlobal) = "-1" Then
+        If ff_Scalar("SELECT AutoApproveTE FROM Project WHERE ProjectID = ?;", pRow("ProjectID")) = "-1" Then
             pRow("TEPosted") = -1
             pRow("ApprovalStatus") = 2
         Else
@@ -372,20 +392,17 @@ Partial Public Class frmTimeCard
     End Sub
 
     ''' <summary>Pastes the copied entries as new ones, with the date, project or employee the dialog sets.</summary>
-    Friend Sub cmdPaste_Click(Optional ByVal pDialog As frmTimeEntryDialog = Nothing)
+    Private Sub cmdPaste_Click()
         If fo_Copied.Count = 0 Or Not fbAllowAddNew Then Exit Sub
-        Dim dlg As frmTimeEntryDialog = pDialog
-        If dlg Is Nothing Then
-            dlg = New frmTimeEntryDialog
-            dlg.DialogType = "TEPASTE"
-            dlg.fi_TEDateLimit = fi_TEDateLimit
-            dlg.fbAllowBeyondSysTime = fbAllowBeyondSysTime
-            dlg.ShowDialog(Me)
-        End If
+        Dim dlg As New frmTimeEntryDialog
+        dlg.DialogType = "TEPASTE"
+        dlg.fi_TEDateLimit = fi_TEDateLimit
+        dlg.fbAllowBeyondSysTime = fbAllowBeyondSysTime
+        dlg.ShowDialog(Me)
         If Not dlg.OKClicked Then Exit Sub
         Dim loEmps As New List(Of String)
         If dlg.chkPasteEG.Checked And dlg.cmbPasteEG.Text.Trim <> "" Then
-            For Each loEG As DataRow In gf_GetDataTable("SELECT EmployeeID FROM EmployeeGroupDetail WHERE EGID = '" & dlg.cmbPasteEG.Text.Trim.Replace("'", "''") & "';", cnGlobal).Rows
+            For Each loEG As DataRow In ff_Table("SELECT EmployeeID FROM EmployeeGroupDetail WHERE EGID = ?;", dlg.cmbPasteEG.Text.Trim).Rows
                 loEmps.Add(loEG("EmployeeID") & "")
             Next
         ElseIf dlg.chkPasteEmpID.Checked Then
@@ -413,15 +430,12 @@ Partial Public Class frmTimeCard
     End Sub
 
     ''' <summary>Applies the values the Change dialog sets to the selected entries.</summary>
-    Friend Sub cmdChange_Click(Optional ByVal pDialog As frmTimeEntryDialog = Nothing)
+    Private Sub cmdChange_Click()
         Dim loRows As List(Of DataRow) = ff_SelectedRows()
         If loRows.Count = 0 Or Not fbAllowUpdate Then Exit Sub
-        Dim dlg As frmTimeEntryDialog = pDialog
-        If dlg Is Nothing Then
-            dlg = New frmTimeEntryDialog
-            dlg.DialogType = "CHANGE"
-            dlg.ShowDialog(Me)
-        End If
+        Dim dlg As New frmTimeEntryDialog
+        dlg.DialogType = "CHANGE"
+        dlg.ShowDialog(Me)
         If Not dlg.OKClicked Then Exit Sub
         For Each loRow As DataRow In loRows
             If (loRow("TEBillStatus") & "") = "P" Then Continue For
