@@ -222,7 +222,7 @@ Err_IsDuplicateProjectID:
         ElseIf DialogType = "CHANGE" Then
             Try
                 C1Spell1.CustomDictFilesCount = 1
-                C1Spell1.CustomDictFiles.Item(0) = AppPath & "\CustDict.txt"
+                C1Spell1.CustomDictFiles(0) = AppPath & "\CustDict.txt"
                 C1Spell1.UnderlineStyle = UnderlineStyleEnum.Wavy
                 C1Spell1.UnderlineColor = Color.Blue 'The color of the spelling error line
                 C1Spell1.TypingErrorAction = TypingErrorActionEnum.HighlightIncorrectWordOnTyping
