@@ -160,6 +160,7 @@ Partial Class frmExpLog
         '
         Me.OleDbSelectCommand1.CommandText = "SELECT * FROM ExpenseLog"
         Me.f_daExpenseLog.SelectCommand = Me.OleDbSelectCommand1
+        Me.f_daExpenseLog.MissingSchemaAction = System.Data.MissingSchemaAction.AddWithKey
         Me.daELUpdate.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM ExpenseLog")
         '
         'frmExpLog

@@ -65,14 +65,17 @@ Partial Public Class frmExpLog
     Private Sub subInitializeForm()
         If Not ff_SetSecurity() Then Exit Sub
         If gs_ExpenseLog_CusLabels(0) IsNot Nothing AndAlso gs_ExpenseLog_CusLabels(0).Trim <> "" Then Me.Text = gs_ExpenseLog_CusLabels(0)
-        cmbViewBy.Items.AddRange(New Object() {gs_Employee_CusLabels(0), gs_Project_CusLabels(0)})
+        cmbViewBy.Items.AddRange(New Object() {If(gs_Employee_CusLabels(0), "Employee"), If(gs_Project_CusLabels(0), "Project")})
         gp_cnGlobal(True)
         cmbEmp.DataSource = gf_GetDataTable("SELECT EmployeeID, EmpLName, EmpFName FROM Employee WHERE Status = 'Active' OR Status IS NULL ORDER BY EmployeeID;", cnGlobal)
         cmbProj.DataSource = gf_GetDataTable("SELECT ProjectID, ProjectName FROM Project ORDER BY ProjectID;", cnGlobal)
         cmbEmp.ValueMember = "EmployeeID" : cmbEmp.DisplayMember = "EmployeeID"
         cmbProj.ValueMember = "ProjectID" : cmbProj.DisplayMember = "ProjectID"
-        f_dsExpense.Tables.Add(gf_GetDataTable("SELECT * FROM Expense ORDER BY ExpID;", cnGlobal))
-        f_dsExpense.Tables(0).TableName = "ECSch"
+        ' The change dialog takes the description's length from this table's schema.
+        Using da As New OleDbDataAdapter("SELECT * FROM Expense ORDER BY ExpID;", cnGlobal)
+            da.MissingSchemaAction = MissingSchemaAction.AddWithKey
+            da.Fill(f_dsExpense, "ECSch")
+        End Using
         ' The last choices (or those another screen wrote before opening this one) come back.
         cmbViewBy.Text = ff_Pref("CMBVIEWBY", gs_Employee_CusLabels(0))
         If cmbViewBy.Text = "Employee" Then cmbViewBy.Text = gs_Employee_CusLabels(0)
@@ -284,7 +287,7 @@ Partial Public Class frmExpLog
                 End If
                 loRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             Next
-            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(daELUpdate)
+            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(daELUpdate) With {.ConflictOption = ConflictOption.OverwriteChanges}
             daELUpdate.SelectCommand.Connection = cnGlobal
             For Each loRow As DataRow In loTable.GetChanges().Rows
                 If loRow.RowState <> DataRowState.Deleted Then WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Expense Log~" & Chr(246) & "~" & IIf(loRow.RowState = DataRowState.Added, "New", "Modify") & "~" & Chr(246) & "~" & loRow("ELDate") & ":" & loRow("EmployeeID") & ":" & loRow("ProjectID") & ":" & loRow("ExpID") & ":" & loRow("ELChgAmt"))

@@ -158,6 +158,7 @@ Partial Class frmTimeCard
         '
         Me.OleDbSelectCommand1.CommandText = "SELECT * FROM TimeEntry"
         Me.OleDbDataAdapter1.SelectCommand = Me.OleDbSelectCommand1
+        Me.OleDbDataAdapter1.MissingSchemaAction = System.Data.MissingSchemaAction.AddWithKey
         Me.daTEUpdate.SelectCommand = New System.Data.OleDb.OleDbCommand("SELECT * FROM TimeEntry")
         '
         'frmTimeCard

@@ -65,7 +65,7 @@ Partial Public Class frmTimeCard
     Private Sub subInitializeForm()
         If Not ff_SetSecurity() Then Exit Sub
         If gs_TimeEntry_CusLabels(0) IsNot Nothing AndAlso gs_TimeEntry_CusLabels(0).Trim <> "" Then Me.Text = gs_TimeEntry_CusLabels(0)
-        cmbViewBy.Items.AddRange(New Object() {gs_Employee_CusLabels(0), gs_Project_CusLabels(0)})
+        cmbViewBy.Items.AddRange(New Object() {If(gs_Employee_CusLabels(0), "Employee"), If(gs_Project_CusLabels(0), "Project")})
         gp_cnGlobal(True)
         cmbEmp.DataSource = gf_GetDataTable("SELECT EmployeeID, EmpLName, EmpFName FROM Employee WHERE Status = 'Active' OR Status IS NULL ORDER BY EmployeeID;", cnGlobal)
         cmbProj.DataSource = gf_GetDataTable("SELECT ProjectID, ProjectName FROM Project ORDER BY ProjectID;", cnGlobal)
@@ -318,7 +318,7 @@ Partial Public Class frmTimeCard
                 If loRow.RowState = DataRowState.Added Then fp_NewTEDefaults(loRow)
                 loRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             Next
-            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(daTEUpdate)
+            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(daTEUpdate) With {.ConflictOption = ConflictOption.OverwriteChanges}
             daTEUpdate.SelectCommand.Connection = cnGlobal
             For Each loRow As DataRow In loTable.GetChanges().Rows
                 If loRow.RowState <> DataRowState.Deleted Then WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Time Entry ~" & Chr(246) & "~" & IIf(loRow.RowState = DataRowState.Added, "New", "Modify") & "~" & Chr(246) & "~" & loRow("TEDate") & ":" & loRow("EmployeeID") & ":" & loRow("ProjectID") & ":" & loRow("ActivityID") & ":" & loRow("TEHours"))
