@@ -35,7 +35,8 @@ Partial Module mdlGProc
 		Try
 			BinaryBytes = New Byte((1000) - 1) {}
 			
-			Request = System.Net.WebRequest.Create(URL)
+			' The update server is answered by its stand-in on this machine (frmUpdate.gf_StandInURL).
+			Request = System.Net.WebRequest.Create(frmUpdate.gf_StandInURL(URL))
 			
 			If UseProxy = True Then
 				objProxy = New System.Net.WebProxy(ProxyAddress, ProxyPort)
