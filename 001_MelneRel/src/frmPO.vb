@@ -24,6 +24,8 @@ Partial Public Class frmPO
     Friend dsPO As New DataSet()
     Private daPO As New OleDbDataAdapter()
     Private daDetail As New OleDbDataAdapter()
+    Private fo_cbPO As OleDbCommandBuilder
+    Private fo_cbDetail As OleDbCommandBuilder
     Private fb_Loaded As Boolean
     Private fb_Filling As Boolean
 
@@ -146,13 +148,17 @@ Partial Public Class frmPO
 
     ''' <summary>Reads one order and its lines (an empty POID gives empty tables to add to).</summary>
     Private Sub fp_LoadPO(ByVal pPOID As Object)
-        Dim loID As Guid = IIf(TypeOf pPOID Is Guid, pPOID, New Guid(CStr(pPOID)))
-        daPO.SelectCommand = New OleDbCommand("SELECT * FROM PurchaseOrder WHERE POID = ?", _myConn)
-        daPO.SelectCommand.Parameters.AddWithValue("@POID", loID)
-        daDetail.SelectCommand = New OleDbCommand("SELECT * FROM PurchaseOrderDetail WHERE POID = ?", _myConn)
-        daDetail.SelectCommand.Parameters.AddWithValue("@POID", loID)
-        Dim cbPO As New OleDbCommandBuilder(daPO)
-        Dim cbDetail As New OleDbCommandBuilder(daDetail)
+        Dim loID As Guid = If(TypeOf pPOID Is Guid, CType(pPOID, Guid), New Guid(CStr(pPOID)))
+        If daPO.SelectCommand Is Nothing Then
+            daPO.SelectCommand = New OleDbCommand("SELECT * FROM PurchaseOrder WHERE POID = ?", _myConn)
+            daPO.SelectCommand.Parameters.AddWithValue("@POID", loID)
+            daDetail.SelectCommand = New OleDbCommand("SELECT * FROM PurchaseOrderDetail WHERE POID = ?", _myConn)
+            daDetail.SelectCommand.Parameters.AddWithValue("@POID", loID)
+            fo_cbPO = New OleDbCommandBuilder(daPO)
+            fo_cbDetail = New OleDbCommandBuilder(daDetail)
+        End If
+        daPO.SelectCommand.Parameters(0).Value = loID
+        daDetail.SelectCommand.Parameters(0).Value = loID
         dsPO.Clear()
         daPO.Fill(dsPO, "PO")
         daDetail.Fill(dsPO, "Detail")
@@ -206,7 +212,7 @@ Partial Public Class frmPO
         txtMemo.Text = ""
     End Sub
 
-    Private Sub fp_AddLine()
+    Friend Sub fp_AddLine()
         If dsPO.Tables("PO").Rows.Count = 0 Then Exit Sub
         Dim dr As DataRow = dsPO.Tables("Detail").NewRow()
         dr("PODetailID") = Guid.NewGuid

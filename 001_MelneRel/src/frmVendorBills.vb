@@ -51,7 +51,7 @@ Partial Public Class frmVendorBills
             "PurchaseOrderReceived.UnitsReceived, PurchaseOrderDetail.Rate, PurchaseOrderReceived.UnitsReceived * PurchaseOrderDetail.Rate AS Amount " & _
             "FROM (PurchaseOrderReceived INNER JOIN PurchaseOrderDetail ON PurchaseOrderReceived.PODetailID = PurchaseOrderDetail.PODetailID) " & _
             "INNER JOIN PurchaseOrder ON PurchaseOrderDetail.POID = PurchaseOrder.POID WHERE PurchaseOrderReceived.VendorBillID = ?", cnGlobal)
-        cmd.Parameters.AddWithValue("@Bill", IIf(gridBills.ActiveRow Is Nothing, Guid.Empty, gridBills.ActiveRow.Cells("VendorBillID").Value))
+        cmd.Parameters.AddWithValue("@Bill", If(gridBills.ActiveRow Is Nothing, CObj(Guid.Empty), gridBills.ActiveRow.Cells("VendorBillID").Value))
         Dim dt As New DataTable("Lines")
         Using da As New OleDbDataAdapter(cmd)
             da.Fill(dt)
