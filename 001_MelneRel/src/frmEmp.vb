@@ -92,16 +92,17 @@ Partial Public Class frmEmp
 
     Private Sub fp_BindControls()
         If txtEmpID.DataBindings.Count > 0 Then Exit Sub
-        Dim dv As DataView = dsEmp.Tables("Employees").DefaultView
-        txtEmpID.DataBindings.Add("Text", dv, "EmployeeID")
-        txtLName.DataBindings.Add("Text", dv, "EmpLName")
-        txtFName.DataBindings.Add("Text", dv, "EmpFName")
-        txtTitle.DataBindings.Add("Text", dv, "EmpTitle")
-        cmbStatus.DataBindings.Add("Text", dv, "Status")
-        txtBillRate.DataBindings.Add("Text", dv, "EmpBillRate", True, DataSourceUpdateMode.OnValidation, "")
-        txtCostRate.DataBindings.Add("Text", dv, "EmpCostRate", True, DataSourceUpdateMode.OnValidation, "")
-        ssdateNextImpDate.DataBindings.Add("Value", dv, "EmpNextImpDate", True)
-        txtReminderMemo.DataBindings.Add("Text", dv, "EmpMemo")
+        ' The boxes show their own view of the rows, so a new row stays out of the grid until it is saved.
+        Dim dv As New DataView(dsEmp.Tables("Employees"))
+        mdlScreenTools.gp_Bind(txtEmpID, "Text", dv, "EmployeeID")
+        mdlScreenTools.gp_Bind(txtLName, "Text", dv, "EmpLName")
+        mdlScreenTools.gp_Bind(txtFName, "Text", dv, "EmpFName")
+        mdlScreenTools.gp_Bind(txtTitle, "Text", dv, "EmpTitle")
+        mdlScreenTools.gp_Bind(cmbStatus, "Text", dv, "Status")
+        mdlScreenTools.gp_Bind(txtBillRate, "Text", dv, "EmpBillRate")
+        mdlScreenTools.gp_Bind(txtCostRate, "Text", dv, "EmpCostRate")
+        mdlScreenTools.gp_Bind(ssdateNextImpDate, "Value", dv, "EmpNextImpDate")
+        mdlScreenTools.gp_Bind(txtReminderMemo, "Text", dv, "EmpMemo")
         EmpCrcyMgr = CType(Me.BindingContext(dv), CurrencyManager)
     End Sub
 
@@ -126,7 +127,7 @@ Partial Public Class frmEmp
             If String.Compare(gridEmp.Rows(i).Cells("EmployeeID").Text, lsID, True) = 0 Then
                 gridEmp.Rows(i).Activated = True
                 gridEmp.Rows(i).Selected = True
-                EmpCrcyMgr.Position = gridEmp.Rows(i).ListIndex
+                fp_ShowRow(gridEmp.Rows(i))
                 Return True
             End If
         Next
@@ -203,7 +204,6 @@ Partial Public Class frmEmp
         If Not fbAllowUpdate Then Exit Sub
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
-            Me.Validate()
             CType(EmpCrcyMgr.Current, DataRowView)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             EmpCrcyMgr.EndCurrentEdit()
             If dsEmp.HasChanges Then
@@ -269,12 +269,24 @@ Partial Public Class frmEmp
         If e.Tool.Key = "kSearch" AndAlso e.KeyChar = Chr(13) Then fp_FindRow()
     End Sub
 
+    ''' <summary>Shows the grid row's record in the boxes, after offering to save the one shown.</summary>
+    Private Sub fp_ShowRow(ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow)
+        Dim lRow As DataRow = dsEmp.Tables("Employees").DefaultView(pRow.ListIndex).Row
+        Dim dv As DataView = CType(EmpCrcyMgr.List, DataView)
+        For i As Integer = 0 To dv.Count - 1
+            If dv(i).Row Is lRow Then
+                If EmpCrcyMgr.Position <> i Then
+                    fp_CheckForChanges()
+                    EmpCrcyMgr.Position = i
+                End If
+                Exit For
+            End If
+        Next
+    End Sub
+
     Private Sub gridEmp_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridEmp.AfterRowActivate
         If gridEmp.ActiveRow Is Nothing Or EmpCrcyMgr Is Nothing Or fi_AddNew Then Exit Sub
-        If EmpCrcyMgr.Position <> gridEmp.ActiveRow.ListIndex Then
-            fp_CheckForChanges()
-            EmpCrcyMgr.Position = gridEmp.ActiveRow.ListIndex
-        End If
+        fp_ShowRow(gridEmp.ActiveRow)
     End Sub
 
     Private Sub gridEmp_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridEmp.InitializeLayout

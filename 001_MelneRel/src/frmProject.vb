@@ -116,15 +116,16 @@ Partial Public Class frmProject
 
     Private Sub fp_BindControls()
         If txtCode.DataBindings.Count > 0 Then Exit Sub
-        Dim dv As DataView = dsProject.Tables("Projects").DefaultView
-        txtCode.DataBindings.Add("Text", dv, "ProjectCode")
-        txtPhase.DataBindings.Add("Text", dv, "ProjectPhase")
-        txtName.DataBindings.Add("Text", dv, "ProjectName")
-        cmbClient.DataBindings.Add("SelectedValue", dv, "ClientID")
-        cmbManager.DataBindings.Add("SelectedValue", dv, "EmployeeID")
-        cmbStatus.DataBindings.Add("Text", dv, "ProjectStatus")
-        mskContractAmt.DataBindings.Add("Text", dv, "ProjectConAmt", True, DataSourceUpdateMode.OnValidation, "")
-        txtOther1.DataBindings.Add("Text", dv, "ProjectOther1")
+        ' The boxes show their own view of the rows, so a new row stays out of the grid until it is saved.
+        Dim dv As New DataView(dsProject.Tables("Projects"))
+        mdlScreenTools.gp_Bind(txtCode, "Text", dv, "ProjectCode")
+        mdlScreenTools.gp_Bind(txtPhase, "Text", dv, "ProjectPhase")
+        mdlScreenTools.gp_Bind(txtName, "Text", dv, "ProjectName")
+        mdlScreenTools.gp_Bind(cmbClient, "SelectedValue", dv, "ClientID")
+        mdlScreenTools.gp_Bind(cmbManager, "SelectedValue", dv, "EmployeeID")
+        mdlScreenTools.gp_Bind(cmbStatus, "Text", dv, "ProjectStatus")
+        mdlScreenTools.gp_Bind(mskContractAmt, "Text", dv, "ProjectConAmt")
+        mdlScreenTools.gp_Bind(txtOther1, "Text", dv, "ProjectOther1")
         ProjCrcyMgr = CType(Me.BindingContext(dv), CurrencyManager)
     End Sub
 
@@ -151,7 +152,7 @@ Partial Public Class frmProject
             If String.Compare(gridProject.Rows(i).Cells("ProjectID").Text, lsID, True) = 0 Then
                 gridProject.Rows(i).Activated = True
                 gridProject.Rows(i).Selected = True
-                ProjCrcyMgr.Position = gridProject.Rows(i).ListIndex
+                fp_ShowRow(gridProject.Rows(i))
                 Return True
             End If
         Next
@@ -244,7 +245,6 @@ Partial Public Class frmProject
         If Not fbAllowUpdate Then Exit Sub
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
-            Me.Validate()
             Dim drv As DataRowView = CType(ProjCrcyMgr.Current, DataRowView)
             ' Project IDs take the form code:phase.
             If fi_AddNew Then drv("ProjectID") = txtCode.Text & ":" & txtPhase.Text
@@ -318,12 +318,24 @@ Partial Public Class frmProject
         e.Layout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.False
     End Sub
 
+    ''' <summary>Shows the grid row's record in the boxes, after offering to save the one shown.</summary>
+    Private Sub fp_ShowRow(ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow)
+        Dim lRow As DataRow = dsProject.Tables("Projects").DefaultView(pRow.ListIndex).Row
+        Dim dv As DataView = CType(ProjCrcyMgr.List, DataView)
+        For i As Integer = 0 To dv.Count - 1
+            If dv(i).Row Is lRow Then
+                If ProjCrcyMgr.Position <> i Then
+                    fp_CheckForChanges()
+                    ProjCrcyMgr.Position = i
+                End If
+                Exit For
+            End If
+        Next
+    End Sub
+
     Private Sub gridProject_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridProject.AfterRowActivate
         If gridProject.ActiveRow Is Nothing Or ProjCrcyMgr Is Nothing Or fi_AddNew Then Exit Sub
-        If ProjCrcyMgr.Position <> gridProject.ActiveRow.ListIndex Then
-            fp_CheckForChanges()
-            ProjCrcyMgr.Position = gridProject.ActiveRow.ListIndex
-        End If
+        fp_ShowRow(gridProject.ActiveRow)
     End Sub
 
     Private Sub frmProject_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -94,15 +94,16 @@ Partial Public Class frmVendor
 
     Private Sub fp_BindControls()
         If txtVendorID.DataBindings.Count > 0 Then Exit Sub
-        Dim dv As DataView = dsVendor.Tables("Vendors").DefaultView
-        txtVendorID.DataBindings.Add("Text", dv, "EmployeeID")
-        txtLName.DataBindings.Add("Text", dv, "EmpLName")
-        txtFName.DataBindings.Add("Text", dv, "EmpFName")
-        txtCompany.DataBindings.Add("Text", dv, "EmpCompany")
-        cmbStatus.DataBindings.Add("Text", dv, "Status")
-        txtCostRate.DataBindings.Add("Text", dv, "EmpCostRate", True, DataSourceUpdateMode.OnValidation, "")
-        ssDateNextImpDate.DataBindings.Add("Value", dv, "EmpNextImpDate", True)
-        txtReminderMemo.DataBindings.Add("Text", dv, "EmpMemo")
+        ' The boxes show their own view of the rows, so a new row stays out of the grid until it is saved.
+        Dim dv As New DataView(dsVendor.Tables("Vendors"))
+        mdlScreenTools.gp_Bind(txtVendorID, "Text", dv, "EmployeeID")
+        mdlScreenTools.gp_Bind(txtLName, "Text", dv, "EmpLName")
+        mdlScreenTools.gp_Bind(txtFName, "Text", dv, "EmpFName")
+        mdlScreenTools.gp_Bind(txtCompany, "Text", dv, "EmpCompany")
+        mdlScreenTools.gp_Bind(cmbStatus, "Text", dv, "Status")
+        mdlScreenTools.gp_Bind(txtCostRate, "Text", dv, "EmpCostRate")
+        mdlScreenTools.gp_Bind(ssDateNextImpDate, "Value", dv, "EmpNextImpDate")
+        mdlScreenTools.gp_Bind(txtReminderMemo, "Text", dv, "EmpMemo")
         VendorCrcyMgr = CType(Me.BindingContext(dv), CurrencyManager)
     End Sub
 
@@ -127,7 +128,7 @@ Partial Public Class frmVendor
             If String.Compare(gridVendor.Rows(i).Cells("EmployeeID").Text, lsID, True) = 0 Then
                 gridVendor.Rows(i).Activated = True
                 gridVendor.Rows(i).Selected = True
-                VendorCrcyMgr.Position = gridVendor.Rows(i).ListIndex
+                fp_ShowRow(gridVendor.Rows(i))
                 Return True
             End If
         Next
@@ -203,7 +204,6 @@ Partial Public Class frmVendor
         If Not fbAllowUpdate Then Exit Sub
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
-            Me.Validate()
             CType(VendorCrcyMgr.Current, DataRowView)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
             VendorCrcyMgr.EndCurrentEdit()
             If dsVendor.HasChanges Then
@@ -269,12 +269,24 @@ Partial Public Class frmVendor
         If e.Tool.Key = "kSearch" AndAlso e.KeyChar = Chr(13) Then fp_FindRow()
     End Sub
 
+    ''' <summary>Shows the grid row's record in the boxes, after offering to save the one shown.</summary>
+    Private Sub fp_ShowRow(ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow)
+        Dim lRow As DataRow = dsVendor.Tables("Vendors").DefaultView(pRow.ListIndex).Row
+        Dim dv As DataView = CType(VendorCrcyMgr.List, DataView)
+        For i As Integer = 0 To dv.Count - 1
+            If dv(i).Row Is lRow Then
+                If VendorCrcyMgr.Position <> i Then
+                    fp_CheckForChanges()
+                    VendorCrcyMgr.Position = i
+                End If
+                Exit For
+            End If
+        Next
+    End Sub
+
     Private Sub gridVendor_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridVendor.AfterRowActivate
         If gridVendor.ActiveRow Is Nothing Or VendorCrcyMgr Is Nothing Or fi_AddNew Then Exit Sub
-        If VendorCrcyMgr.Position <> gridVendor.ActiveRow.ListIndex Then
-            fp_CheckForChanges()
-            VendorCrcyMgr.Position = gridVendor.ActiveRow.ListIndex
-        End If
+        fp_ShowRow(gridVendor.ActiveRow)
     End Sub
 
     Private Sub gridVendor_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridVendor.InitializeLayout

@@ -47,13 +47,13 @@ Partial Public Class frmchgClientaddress
                 Exit Sub
             End If
             Dim dt As DataTable = dsClient.Tables("Client")
-            txtCompany.DataBindings.Add("Text", dt, "ClientCompany")
-            txtStreet.DataBindings.Add("Text", dt, "ClientStreet")
-            txtStreet2.DataBindings.Add("Text", dt, "ClientStreet2")
-            txtCity.DataBindings.Add("Text", dt, "ClientCity")
-            txtState.DataBindings.Add("Text", dt, "ClientState")
-            txtZip.DataBindings.Add("Text", dt, "ClientZip")
-            txtCountry.DataBindings.Add("Text", dt, "ClientCountry")
+            mdlScreenTools.gp_Bind(txtCompany, "Text", dt, "ClientCompany")
+            mdlScreenTools.gp_Bind(txtStreet, "Text", dt, "ClientStreet")
+            mdlScreenTools.gp_Bind(txtStreet2, "Text", dt, "ClientStreet2")
+            mdlScreenTools.gp_Bind(txtCity, "Text", dt, "ClientCity")
+            mdlScreenTools.gp_Bind(txtState, "Text", dt, "ClientState")
+            mdlScreenTools.gp_Bind(txtZip, "Text", dt, "ClientZip")
+            mdlScreenTools.gp_Bind(txtCountry, "Text", dt, "ClientCountry")
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -61,7 +61,6 @@ Partial Public Class frmchgClientaddress
 
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-            Me.Validate()
             Me.BindingContext(dsClient.Tables("Client")).EndCurrentEdit()
             If dsClient.HasChanges Then
                 dsClient.Tables("Client").Rows(0)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)

@@ -7,13 +7,14 @@ Friend Module mdlScreenTools
 
     ''' <summary>
     ''' Adds one tool per "key|caption" to the manager and an instance of it to the toolbar.
-    ''' kSearch is a text box, kFilters a state button, every other key a button.
+    ''' kSearch is a text box (its caption unused), kFilters a state button, every other key a button.
     ''' </summary>
     Friend Sub gp_AddTools(ByVal pTB As UltraToolbarsManager, ByVal pBar As UltraToolbar, ByVal ParamArray pTools() As String)
         For Each lsTool As String In pTools
             Dim lsPart() As String = lsTool.Split("|"c)
             Dim loRoot As ToolBase = fp_NewTool(lsPart(0))
-            loRoot.SharedProps.Caption = lsPart(1)
+            ' A text box shows its text, not a caption.
+            If Not TypeOf loRoot Is TextBoxTool Then loRoot.SharedProps.Caption = lsPart(1)
             pTB.Tools.Add(loRoot)
             pBar.Tools.Add(fp_NewTool(lsPart(0)))
         Next
@@ -98,6 +99,14 @@ Friend Module mdlScreenTools
         FrmObj.Show()
         FrmObj.BringToFront()
         pTB.Tools("kSetFilter").SharedProps.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' Binds a control's property to a column. Each change goes to the row at once: a toolbar click
+    ''' takes no focus, so no validation would carry the last edit over before a save.
+    ''' </summary>
+    Friend Sub gp_Bind(ByVal pControl As Control, ByVal pProperty As String, ByVal pSource As Object, ByVal pColumn As String)
+        pControl.DataBindings.Add(pProperty, pSource, pColumn, True, DataSourceUpdateMode.OnPropertyChanged, "")
     End Sub
 
 End Module
