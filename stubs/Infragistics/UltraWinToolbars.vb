@@ -958,7 +958,8 @@ Namespace Infragistics.Win.UltraWinToolbars
         Private Sub ApplyProps(tool As ToolBase, item As ToolStripItem)
             Dim sp As SharedProps = tool.SharedProps
             Dim inMenu As Boolean = TypeOf item Is ToolStripMenuItem
-            item.Text = sp.Caption
+            ' A text box shows the tool's text (set below), not its caption.
+            If Not TypeOf item Is ToolStripTextBox Then item.Text = sp.Caption
             item.ToolTipText = sp.ToolTipText
             item.Enabled = sp.Enabled AndAlso Enabled
             item.Visible = sp.Visible AndAlso tool.InstanceProps.Visible <> DefaultableBoolean.False AndAlso tool.CustomizedVisible <> DefaultableBoolean.False AndAlso tool.Root.CustomizedVisible <> DefaultableBoolean.False
