@@ -17,6 +17,8 @@ Partial Module mdlGDatabase
         End If
 
         gp_SetDecFormat()
+        ' The memo boxes' auto-complete lists, of the user now logged in.
+        g_objAutoComp = New BQAutoComplete90.clsAutoComplete(gs_ConnectString, gs_UserID)
 
         If gf_GetSettings("OTHER2", "HIDEDBLOC") = "-1" Then
             ls_Status = Trim(gs_CoName) & " (" & gs_UserID & ")"

@@ -70,7 +70,8 @@ CREATE TABLE [ActivityGroupDetail] (
 );
 
 CREATE TABLE [AutoComplete] (
-  [EmployeeID] TEXT(65) COLLATE NOCASE
+  [EmployeeID] TEXT(65) COLLATE NOCASE,
+  [AutoCompleteText] LONGTEXT COLLATE NOCASE
 );
 
 CREATE TABLE [BillingScheduleDetail] (
