@@ -23,8 +23,10 @@ Public Class ScreensPart3Tests
         Directory.Delete(_dir, True)
     End Sub
 
+    ''' <summary>Writes the rows a test starts from, on a connection of its own to the data file.</summary>
     Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cmd As New OleDbCommand(sql, cnGlobal)
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
             For Each v As Object In values
                 cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
             Next
@@ -87,6 +89,7 @@ Public Class ScreensPart3Tests
         End Using
         gs_UserID = "EMP1"
         gp_fillSecurityArrays()
+        Assert.Equal("1", gi_VendorSec(0))
         Assert.Equal("0", gi_VendorSec(1))
     End Sub
 
