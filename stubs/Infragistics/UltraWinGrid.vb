@@ -1061,6 +1061,11 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ' ---- printing
 
+        ''' <summary>Shows a print preview of the visible rows; the layout given is the grid's own.</summary>
+        Public Sub PrintPreview(ByVal layout As UltraGridLayout)
+            PrintPreview()
+        End Sub
+
         ''' <summary>Shows a print preview of the visible rows (InitializePrintPreview first).</summary>
         Public Sub PrintPreview()
             Using doc As New PrintDocument()

@@ -1290,11 +1290,15 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
-        Public ReadOnly Property Activated As Boolean
+        ''' <summary>Set True, the cell becomes the active cell.</summary>
+        Public Property Activated As Boolean
             Get
                 Dim g As UltraGrid = TryCast(_row.Host, UltraGrid)
                 Return g IsNot Nothing AndAlso g.ActiveCell Is Me
             End Get
+            Set(value As Boolean)
+                If value Then Activate()
+            End Set
         End Property
 
         Public Sub Activate()

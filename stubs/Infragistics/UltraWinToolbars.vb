@@ -358,16 +358,23 @@ Namespace Infragistics.Win.UltraWinToolbars
             End Set
         End Property
 
-        Public ReadOnly Property IsActiveTool As Boolean
+        ''' <summary>Set True, the tool becomes the manager's active tool.</summary>
+        Public Property IsActiveTool As Boolean
             Get
                 Return Manager IsNot Nothing AndAlso Manager.ActiveTool IsNot Nothing AndAlso Manager.ActiveTool.Key = Key
             End Get
+            Set(value As Boolean)
+                If Manager IsNot Nothing AndAlso value Then Manager.ActiveTool = Me
+            End Set
         End Property
 
-        Public ReadOnly Property IsInEditMode As Boolean
+        Public Property IsInEditMode As Boolean
             Get
                 Return IsActiveTool
             End Get
+            Set(value As Boolean)
+                IsActiveTool = value
+            End Set
         End Property
     End Class
 
