@@ -4,7 +4,6 @@ Imports System.Data.OleDb
 Imports CrystalDecisions.CrystalReports.Engine
 Imports BQCCProcess90.clsCCProcess
 Imports CrystalDecisions.Shared
-Imports Interop.BQQBClient90
 Imports Infragistics.Win.UltraWinGrid
 
 #End Region

@@ -15,7 +15,6 @@ Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win.UltraWinMaskedEdit
 Imports Infragistics.Win.UltraWinStatusBar
 Imports BQCCProcess90.clsccprocess
-Imports Interop
 #End Region
 Partial Class frmSettings
     Inherits System.Windows.Forms.Form
