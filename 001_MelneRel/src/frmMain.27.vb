@@ -345,4 +345,71 @@ Partial Public Class frmMain
 
 #End Region
 
+#Region "File menu: server databases"
+
+    ''' <summary>
+    ''' File > New > SQL Server / MSDE database: as for a new Access file, the open screens close,
+    ''' the module's create path runs (server dialog, new database, company and setup wizards)
+    ''' and the navigator opens on the new database.
+    ''' </summary>
+    Private Sub NewDatabase(ByVal sProvider As String)
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        sbFrmMain.Items(0).Text = ""
+        fp_CloseOpenForms()
+        fp_createNewFile(sProvider)
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        If Not IsLoaded(fp_GetDefaultNavigator, False) Then fp_LoadNavigator(fp_GetDefaultNavigator, "")
+        If IsLoaded("frmCompany", False) Then frmCompany.DefInstance.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' File > Open > SQL Server / MSDE database: the module's open path (server dialog), then the
+    ''' same time lock check, login and reloads as opening an Access file. A failed time lock or
+    ''' login goes back to the data file that was open before.
+    ''' </summary>
+    Private Sub openDatabase(ByVal sProvider As String)
+        Dim ls_PrevProvider As String = gs_DataProvider
+        Dim ls_PrevConnect As String = gs_ConnectString
+        Dim ls_PrevDBDir As String = gs_DBDir
+        Dim ls_PrevCaption As String = sbFrmMain.Items(1).Text
+        Dim li_Resp As Integer
+
+        sbFrmMain.Items(0).Text = ""
+        fp_CloseOpenForms()
+        ' 2 is a cancelled server dialog: nothing was changed.
+        If fp_openDB(sProvider) <> 0 Then Exit Sub
+        If gs_ConnectString = ls_PrevConnect Then Exit Sub
+
+        li_Resp = gf_LicKeyCheck60()
+        If (li_Resp <> 0) And (li_Resp <> 999) Then
+            MsgBox("BillQuick CheckTimeLock returned the error number " & li_Resp, MsgBoxStyle.Critical, "TimeLock Error")
+        Else
+            gb_InEvalMode = (li_Resp = 999)
+            Call dbSet()
+            gp_SecurityCheck()
+        End If
+        If (li_Resp <> 0 And li_Resp <> 999) OrElse gb_LoginFailed Then
+            If gb_LoginFailed Then sbFrmMain.Items(0).Text = " Login failed ..."
+            If UCase(ls_PrevProvider) = "SQL" Then
+                gs_DataProvider = ls_PrevProvider
+                gs_ConnectString = ls_PrevConnect
+                gs_DBDir = ls_PrevDBDir
+                sbFrmMain.Items(1).Text = ls_PrevCaption
+                sbFrmMain.Items(1).ToolTipText = ls_PrevCaption
+            Else
+                fp_OpenAccessDB(True, ls_PrevDBDir)
+            End If
+        End If
+        gp_LoadSaveToolbar(Me, True)
+        Call gp_GetReportDir()
+        Call frmSettings.gp_GetDefInvNames()
+        gp_GetLastInvNum(-1)
+        gp_FloodCustomLabels("ALL")
+        System.Windows.Forms.Application.DoEvents()
+        If gf_GetRegSetting("BQ90", "GENERAL", "START_REMINDER", "0") <> "0" Then fp_viewReminders()
+        If Not IsLoaded("frmNavCompany", False) Then mnuView(MainMenu, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(MainMenu.Tools("mnuViewNavigator"), Nothing))
+    End Sub
+
+#End Region
+
 End Class
