@@ -22,12 +22,13 @@ Public Class QBSyncTests
     End Sub
 
     ' The bridge as 001 sets it up before a send or get.
-    Private Function Run(pSend As Boolean, pTable As enTables) As Boolean
+    Private Function Run(pSend As Boolean, pTable As enTables, Optional pOn As LinkHarness = Nothing) As Boolean
+        If pOn Is Nothing Then pOn = H
         Dim bRet As Boolean
         H.Answering(Sub()
                         Dim objBQClient As New CBQQBBridge
                         objBQClient.UseBQSTable = True
-                        objBQClient.ConnectString = H.ConnectString
+                        objBQClient.ConnectString = pOn.ConnectString
                         objBQClient.UsePreferencesBQ = True
                         objBQClient.PassedID = ""
                         If Not objBQClient.ConnectToQB(True) Then Exit Sub
@@ -77,5 +78,33 @@ Public Class QBSyncTests
         Assert.Equal("New Co", H.Data("SELECT ClientCompany FROM Client WHERE ClientID = 'NEWCO' AND QBLinkID = @p0 AND Status = 'Active'", customer("ListID")))
         Run(False, enTables.tblClient)
         Assert.Equal("1", H.Data("SELECT COUNT(*) FROM Client"))
+    End Sub
+
+    <Fact>
+    Public Sub SendAllThenGetAllIntoAnotherDataFile_BringsEveryList()
+        SaveSettings()
+        H.AddClient("ACME", "Acme Ltd")
+        H.Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID) VALUES ('P1', 'Fit-out', 'ACME')")
+        H.Exec("INSERT INTO Employee (EmployeeID, EmpLName, IsSub) VALUES ('JD', 'Doe', 0)")
+        H.Exec("INSERT INTO Employee (EmployeeID, EmpCompany, IsSub) VALUES ('SUB1', 'Subs Inc', -1)")
+        H.Exec("INSERT INTO Activity (ActivityID, AC_BillRate) VALUES ('DESIGN', 120)")
+        H.Exec("INSERT INTO Expense (ExpID, ExpCost) VALUES ('TRAVEL', 10.5)")
+        H.Exec("INSERT INTO TimeEntry (TEID, TEDate, EmployeeID, ProjectID, ActivityID, TEHours) VALUES (@p0, '2026-02-01 00:00:00', 'JD', 'P1', 'DESIGN', 2.5)", "{" & Guid.NewGuid.ToString & "}")
+        H.Exec("INSERT INTO ExpenseLog (ELID, ELDate, EmployeeID, ProjectID, ExpID, ELChgAmt) VALUES (@p0, '2026-02-02 00:00:00', 'JD', 'P1', 'TRAVEL', 31.5)", "{" & Guid.NewGuid.ToString & "}")
+        H.Exec("INSERT INTO TransactionTable (TransactionID, ClientID, InvoiceDate, TransactionInvNum, ServiceAmt) VALUES (@p0, 'ACME', '2026-02-28 00:00:00', '1001', 300)", "{" & Guid.NewGuid.ToString & "}")
+        H.Exec("INSERT INTO Payment (PayID, ClientID, PayDate, PayAmt) VALUES (@p0, 'ACME', '2026-03-05 00:00:00', 331.5)", "{" & Guid.NewGuid.ToString & "}")
+        H.Exec("INSERT INTO AccountList (AccountID, AccountName) VALUES ('4000', 'Fees')")
+        Assert.True(Run(True, enTables.tblAll))
+        Using other As New LinkHarness()
+            other.Exec("INSERT INTO BQSTable (ParamName, ParamValue) VALUES ('QB_COMPANYFILE', @p0)", H.CompanyFile)
+            Assert.True(Run(False, enTables.tblAll, other))
+            Assert.Equal("1", other.Data("SELECT COUNT(*) FROM Client c JOIN Project p ON p.ClientID = c.ClientID JOIN TimeEntry t ON t.ProjectID = p.ProjectID " &
+                "JOIN Employee e ON e.EmployeeID = t.EmployeeID AND e.IsSub = 0 JOIN Activity a ON a.ActivityID = t.ActivityID AND a.AC_BillRate = 120 " &
+                "WHERE t.TEHours = 2.5 AND t.TEDate LIKE '2026-02-01%' AND t.QBLinkID IS NOT NULL"))
+            Assert.Equal("1|1|1|1|1|1", other.Data("SELECT (SELECT COUNT(*) FROM Employee WHERE IsSub = -1 AND EmpCompany = 'Subs Inc') || '|' || " &
+                "(SELECT COUNT(*) FROM Expense WHERE ExpCost = 10.5) || '|' || (SELECT COUNT(*) FROM ExpenseLog WHERE ELChgAmt = 31.5) || '|' || " &
+                "(SELECT COUNT(*) FROM TransactionTable WHERE TransactionInvNum = '1001' AND ServiceAmt = 300) || '|' || " &
+                "(SELECT COUNT(*) FROM Payment WHERE PayAmt = 331.5 AND ClientID = 'ACME') || '|' || (SELECT COUNT(*) FROM AccountList WHERE AccountName = 'Fees')"))
+        End Using
     End Sub
 End Class
