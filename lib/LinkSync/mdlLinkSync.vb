@@ -9,8 +9,8 @@ Namespace LinkSync
 
 ''' <summary>
 ''' How one record type of the data file meets a list of the accounting program: the table, its key
-''' and the rows that belong to the type, the list, the list field that carries the key (a list
-''' record of a table without a link column is found by it), the fields copied both ways
+''' and the rows that belong to the type, the list, the list field that carries the key (a record
+''' not linked yet is found by it), the fields copied both ways
 ''' ("Column=Field"), and the values a record got from the program starts with ("Column=Value").
 ''' </summary>
 Friend Class clsLinkMap
@@ -94,7 +94,8 @@ Friend Module mdlLinkSync
 
     ''' <summary>
     ''' Sends the rows of pMap's type to pList, the program's list: all of them, those of pFilter (a
-    ''' WHERE condition) or, when pID is given, the one with that key. Returns how many records the
+    ''' WHERE condition) or, when pID is given, the one with that key. A record is found in the list
+    ''' by its link, else by name, and updated unless the settings keep it. Returns how many records the
     ''' list gained, or -1 when the user cancelled; pLastLink gets the program's ID of the last record.
     ''' </summary>
     Friend Function gf_SendRecords(ByVal pConn As OleDbConnection, ByVal pSection As String, ByVal pLinkField As String, ByVal pMap As clsLinkMap, ByVal pList As DataTable, ByVal pNewID As Func(Of String, String), ByVal pProg As frmProgess, ByVal pFilter As String, ByVal pID As String, ByRef pLastLink As String) As Integer
@@ -120,8 +121,8 @@ Friend Module mdlLinkSync
             Dim ls_Link As String = If(lb_HasLink, lf_ToText(r(pLinkField)), "")
             Dim lo_Rec As DataRow = Nothing
             If ls_Link <> "" Then lo_Rec = pList.Rows.Find(ls_Link)
-            ' A table without a link column meets the program's record by name.
-            If lo_Rec Is Nothing AndAlso Not lb_HasLink Then lo_Rec = lf_FindByName(pList, pMap.NameField, lf_ToText(r(pMap.BQKey)))
+            ' A record not linked (or whose table has no link column) meets the program's record by name.
+            If lo_Rec Is Nothing Then lo_Rec = lf_FindByName(pList, pMap.NameField, lf_ToText(r(pMap.BQKey)))
             If lo_Rec Is Nothing Then
                 lo_Rec = pList.NewRow
                 lo_Rec(ls_Key) = pNewID(pList.TableName)
@@ -149,9 +150,9 @@ Friend Module mdlLinkSync
 
     ''' <summary>
     ''' Brings the records of pList, the program's list, into pMap's table: a record already there
-    ''' (by link, or by name where the table has no link column) is updated unless the settings keep
-    ''' it; a new one is added under its name (made unique) or a new GUID. Returns how many rows the
-    ''' data file gained, or -1 when the user cancelled.
+    ''' (by link, else by a name linked to nothing) is updated unless the settings keep it; a new
+    ''' one is added under its name (made unique) or a new GUID, with the map's values where the
+    ''' program has none. Returns how many rows the data file gained, or -1 when the user cancelled.
     ''' </summary>
     Friend Function gf_GetRecords(ByVal pConn As OleDbConnection, ByVal pSection As String, ByVal pLinkField As String, ByVal pMap As clsLinkMap, ByVal pList As DataTable, ByVal pProg As frmProgess) As Integer
         Dim dtSchema As DataTable = gf_GetDataTable(pConn, "SELECT * FROM " & pMap.BQTable & " WHERE 1 = 0;")
@@ -168,11 +169,16 @@ Friend Module mdlLinkSync
             Dim ls_ID As String = lo_Rec(ls_Key) & ""
             Dim lo_Link As Object = If(lb_HasLink, lf_ToColumn(ls_ID, dtSchema.Columns(pLinkField).DataType), DBNull.Value)
             Dim ls_Name As String = If(pMap.NameField = "", "", lo_Rec(pMap.NameField) & "")
-            Dim lo_Found As Object
+            Dim lo_Found As Object = Nothing
+            Dim lb_Unlinked As Boolean = False
             If lb_HasLink Then
                 lo_Found = gf_ExecuteQueryScalar("SELECT " & pMap.BQKey & " FROM " & pMap.BQTable & " WHERE " & pLinkField & " = ?" & ls_Where & ";", pConn, lo_Link)
-            Else
-                lo_Found = gf_ExecuteQueryScalar("SELECT " & pMap.BQKey & " FROM " & pMap.BQTable & " WHERE " & pMap.BQKey & " = ?" & ls_Where & ";", pConn, ls_Name)
+            End If
+            ' Not linked yet: a record of the same name that is linked to nothing is this one.
+            If lo_Found Is Nothing AndAlso ls_Name <> "" Then
+                lo_Found = gf_ExecuteQueryScalar("SELECT " & pMap.BQKey & " FROM " & pMap.BQTable & " WHERE " & pMap.BQKey & " = ?" & _
+                    If(lb_HasLink, " AND " & pLinkField & " IS NULL", "") & ls_Where & ";", pConn, ls_Name)
+                lb_Unlinked = lb_HasLink
             End If
 
             Dim lo_Columns As New List(Of String)
@@ -188,15 +194,26 @@ Friend Module mdlLinkSync
             lo_Values.Add(System.TimeZone.CurrentTimeZone.ToUniversalTime(Now))
 
             If lo_Found IsNot Nothing Then
-                If Not lb_Overwrite Then Continue For
+                If Not lb_Overwrite AndAlso Not lb_Unlinked Then Continue For
+                If Not lb_Overwrite Then
+                    lo_Columns.Clear()
+                    lo_Values.Clear()
+                End If
+                If lb_Unlinked Then
+                    lo_Columns.Add(pLinkField)
+                    lo_Values.Add(lo_Link)
+                End If
                 lo_Values.Add(lo_Found)
                 gf_ExecuteQuery("UPDATE " & pMap.BQTable & " SET " & String.Join(" = ?, ", lo_Columns) & " = ? WHERE " & pMap.BQKey & " = ?;", pConn, lo_Values.ToArray)
             Else
                 For Each ls_Pair As String In pMap.Defaults
                     Dim ls_Part() As String = ls_Pair.Split("="c)
-                    If Not lo_Columns.Contains(ls_Part(0)) AndAlso dtSchema.Columns.Contains(ls_Part(0)) Then
+                    Dim li_Index As Integer = lo_Columns.IndexOf(ls_Part(0))
+                    If li_Index < 0 AndAlso dtSchema.Columns.Contains(ls_Part(0)) Then
                         lo_Columns.Add(ls_Part(0))
                         lo_Values.Add(lf_ToColumn(ls_Part(1), dtSchema.Columns(ls_Part(0)).DataType))
+                    ElseIf li_Index >= 0 AndAlso IsDBNull(lo_Values(li_Index)) Then
+                        lo_Values(li_Index) = lf_ToColumn(ls_Part(1), dtSchema.Columns(ls_Part(0)).DataType)
                     End If
                 Next
                 If lb_HasLink Then
