@@ -32,13 +32,16 @@ Public Class ScreensPart2Tests
         Directory.Delete(_dir, True)
     End Sub
 
+    ''' <summary>Runs a statement on a connection of the test's own to the same data file.</summary>
     Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        gp_cnGlobal(True)
-        Using cmd As New OleDbCommand(sql, cnGlobal)
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("?", v)
-            Next
-            cmd.ExecuteNonQuery()
+        Using cn As New OleDbConnection(gs_ConnectString)
+            cn.Open()
+            Using cmd As New OleDbCommand(sql, cn)
+                For Each v As Object In values
+                    cmd.Parameters.AddWithValue("?", v)
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
         End Using
     End Sub
 
