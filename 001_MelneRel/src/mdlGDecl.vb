@@ -270,7 +270,9 @@ Module mdlGDecl
     ''' This blocks the calling thread. On the UI thread, the form stops repainting until it
     ''' returns.
     ''' </summary>
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
+    Public Sub Sleep(ByVal dwMilliseconds As Integer)
+        System.Threading.Thread.Sleep(dwMilliseconds) ' kernel32's Sleep exists only on Windows
+    End Sub
     Public Declare Function GetWindow Lib "user32" (ByVal hwnd As Integer, ByVal wCmd As Integer) As Integer
     Public Declare Function MoveWindow Lib "user32" (ByVal hwnd As Integer, ByVal X As Integer, ByVal Y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal bRepaint As Integer) As Integer
     Public Declare Function GetSystemMenu Lib "user32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
