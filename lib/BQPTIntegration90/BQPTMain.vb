@@ -55,7 +55,7 @@ Public Class BQPTMain
             Dim lo_List As DataTable = lo_Company.List(lo_Map.ListName)
             Dim li_Result As Integer
             Try
-                lo_Progress = New BQMYOBIntegration90.frmProgess
+                lo_Progress = gf_NamedProgress(New BQMYOBIntegration90.frmProgess, "Peachtree")
                 lo_Progress.Show()
                 If pSend Then
                     li_Result = gf_SendRecords(cn, cs_Section, cs_LinkField, lo_Map, lo_List, AddressOf lo_Company.NewID, lo_Progress, "", "", "")

@@ -159,7 +159,7 @@ Public Class CBQQBBridge
         Dim li_Result As Integer = 0
 
         If Not NoProgressBar AndAlso mo_Progress Is Nothing Then
-            mo_Progress = New BQMYOBIntegration90.frmProgess
+            mo_Progress = gf_NamedProgress(New BQMYOBIntegration90.frmProgess, "QuickBooks")
             mo_Progress.Show()
         End If
         Try

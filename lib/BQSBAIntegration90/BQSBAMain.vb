@@ -41,6 +41,11 @@ End Class
 ''' <summary>The progress window of a send or get (the MYOB link's own, with its Cancel button).</summary>
 Public Class frmProgess
     Inherits BQMYOBIntegration90.frmProgess
+
+    Public Sub New()
+        MyBase.New()
+        gf_NamedProgress(Me, "OA")
+    End Sub
 End Class
 
 Namespace MakeConnections

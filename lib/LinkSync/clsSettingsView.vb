@@ -55,12 +55,28 @@ Friend Class clsSettingsView
             txtFile.Text = gf_GetSettings(ms_Section, ms_FileKey, cn, "")
             grdTypes.Rows.Clear()
             For Each ls_Type As String In ms_Types
-                grdTypes.Rows.Add(ls_Type, gf_GetSettings(ms_Section, ls_Type & "_SEND_DONOT", cn, "False") <> "True", _
+                grdTypes.Rows(grdTypes.Rows.Add(lf_Caption(ls_Type), gf_GetSettings(ms_Section, ls_Type & "_SEND_DONOT", cn, "False") <> "True", _
                     gf_GetSettings(ms_Section, ls_Type & "_GET_DONOT", cn, "False") <> "True", _
-                    gf_GetSettings(ms_Section, ls_Type & "_OVERWRITE", cn, "True") = "True")
+                    gf_GetSettings(ms_Section, ls_Type & "_OVERWRITE", cn, "True") = "True")).Tag = ls_Type
             Next
         End Using
     End Sub
+
+    Private Shared Function lf_Caption(ByVal pType As String) As String
+        Select Case pType
+            Case "EMPLOYEE" : Return "Employees"
+            Case "VENDOR" : Return "Vendors"
+            Case "CLIENT" : Return "Clients"
+            Case "PROJECT" : Return "Projects"
+            Case "ACTIVITY" : Return "Activities"
+            Case "EXPENSEITEM" : Return "Expense items"
+            Case "TE" : Return "Time entries"
+            Case "EL" : Return "Expense log"
+            Case "INVOICE" : Return "Invoices"
+            Case "PAYMENT" : Return "Payments"
+        End Select
+        Return "Accounts"
+    End Function
 
     Friend Sub SaveSettings()
         grdTypes.EndEdit()
@@ -68,9 +84,9 @@ Friend Class clsSettingsView
             cn.Open()
             gp_WriteSettings(ms_Section, ms_FileKey, txtFile.Text.Trim, cn)
             For Each r As DataGridViewRow In grdTypes.Rows
-                gp_WriteSettings(ms_Section, r.Cells(0).Value & "_SEND_DONOT", (Not CBool(r.Cells(1).Value)).ToString, cn)
-                gp_WriteSettings(ms_Section, r.Cells(0).Value & "_GET_DONOT", (Not CBool(r.Cells(2).Value)).ToString, cn)
-                gp_WriteSettings(ms_Section, r.Cells(0).Value & "_OVERWRITE", CBool(r.Cells(3).Value).ToString, cn)
+                gp_WriteSettings(ms_Section, r.Tag & "_SEND_DONOT", (Not CBool(r.Cells(1).Value)).ToString, cn)
+                gp_WriteSettings(ms_Section, r.Tag & "_GET_DONOT", (Not CBool(r.Cells(2).Value)).ToString, cn)
+                gp_WriteSettings(ms_Section, r.Tag & "_OVERWRITE", CBool(r.Cells(3).Value).ToString, cn)
             Next
         End Using
     End Sub

@@ -283,6 +283,20 @@ Friend Module mdlLinkSync
         Return False
     End Function
 
+    ''' <summary>The MYOB link's progress window, shown for the accounting program pProgram: its captions name that program.</summary>
+    Friend Function gf_NamedProgress(ByVal pProg As frmProgess, ByVal pProgram As String) As frmProgess
+        pProg.Text = pProg.Text.Replace("MYOB", pProgram)
+        Dim lo_Controls As New Stack(Of Control)(pProg.Controls.Cast(Of Control))
+        Do While lo_Controls.Count > 0
+            Dim c As Control = lo_Controls.Pop()
+            c.Text = c.Text.Replace("MYOB", pProgram)
+            For Each lo_Child As Control In c.Controls
+                lo_Controls.Push(lo_Child)
+            Next
+        Loop
+        Return pProg
+    End Function
+
     Friend Function gf_ExecuteQuery(ByVal pSQL As String, ByVal pConn As OleDbConnection, ByVal ParamArray pValues() As Object) As Integer
         Using lo_Command As New OleDbCommand(pSQL, pConn)
             For Each v As Object In pValues
