@@ -103,13 +103,15 @@ Partial Public Class frmExpLog
         Return cmbViewBy.Text = gs_Project_CusLabels(0) Or cmbViewBy.Text = "Project"
     End Function
 
-    ''' <summary>The first and last day of the time frame; False for "All".</summary>
+    ''' <summary>The first and last day of the time frame (the day, week or month of dateFrom); False for "All".</summary>
     Private Function ff_DateRange(ByRef pFrom As Date, ByRef pTo As Date) As Boolean
         pFrom = dateFrom.Value.Date
         Select Case cmbTimeFrame1.Text
             Case "All" : Return False
             Case "Day" : pTo = pFrom
-            Case "Week" : pTo = pFrom.AddDays(6)
+            Case "Week"
+                pFrom = pFrom.AddDays(-Weekday(pFrom) + 1)
+                pTo = pFrom.AddDays(6)
             Case "Month"
                 pFrom = New Date(pFrom.Year, pFrom.Month, 1)
                 pTo = pFrom.AddMonths(1).AddDays(-1)
