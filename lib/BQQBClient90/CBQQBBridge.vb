@@ -145,6 +145,7 @@ Public Class CBQQBBridge
             Case enTables.tblTimeEntry : Return "TE"
             Case enTables.tblInvoice : Return "INVOICE"
             Case enTables.tblPayment : Return "PAYMENT"
+            Case enTables.tblTerms : Return "TERMS"
             Case enTables.tblAll : Return "ALL"
         End Select
         Return ""

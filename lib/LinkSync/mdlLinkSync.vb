@@ -9,16 +9,18 @@ Namespace LinkSync
 
 ''' <summary>
 ''' How one record type of the data file meets a list of the accounting program: the table, its key
-''' and the rows that belong to the type, the list, the list field that carries the key (a record
-''' not linked yet is found by it), the fields copied both ways
-''' ("Column=Field"), and the values a record got from the program starts with ("Column=Value").
+''' and the rows that belong to the type, the list, the list field that carries the record's name
+''' (a record not linked yet is found by it; the name is the key unless BQName says which column
+''' holds it), the fields copied both ways ("Column=Field"), and the values a record got from the
+''' program starts with ("Column=Value").
 ''' </summary>
 Friend Class clsLinkMap
-    Public TypeKey, BQTable, BQKey, BQWhere, ListName, NameField As String
+    Public TypeKey, BQTable, BQKey, BQName, BQWhere, ListName, NameField As String
     Public Fields(), Defaults() As String
 
-    Public Sub New(ByVal pTypeKey As String, ByVal pBQTable As String, ByVal pBQKey As String, ByVal pBQWhere As String, ByVal pListName As String, ByVal pNameField As String, ByVal pFields As String, Optional ByVal pDefaults As String = "")
+    Public Sub New(ByVal pTypeKey As String, ByVal pBQTable As String, ByVal pBQKey As String, ByVal pBQWhere As String, ByVal pListName As String, ByVal pNameField As String, ByVal pFields As String, Optional ByVal pDefaults As String = "", Optional ByVal pBQName As String = "")
         TypeKey = pTypeKey : BQTable = pBQTable : BQKey = pBQKey : BQWhere = pBQWhere
+        BQName = If(pBQName = "", pBQKey, pBQName)
         ListName = pListName : NameField = pNameField
         Fields = pFields.Split(","c)
         Defaults = If(pDefaults = "", New String() {}, pDefaults.Split(","c))
@@ -85,6 +87,8 @@ Friend Module mdlLinkSync
             Case "PAYMENT"
                 Return New clsLinkMap(pType, "Payment", "PayID", "", "Payment", "", _
                     "ClientID=Customer,PayDate=Date,PayAmt=Amount,PayRef=RefNumber,PayMethod=Method,PayMemo=Memo")
+            Case "TERMS"
+                Return New clsLinkMap(pType, "TermsTable", "TermID", "", "Terms", "Name", "GraceDays=DueDays", "", "Name")
             Case "ACCOUNT"
                 Return New clsLinkMap(pType, "AccountList", "AccountID", "", "Account", "Name", _
                     "AccountName=Description,AccountTypeID=AccountType,ParentAccountID=Parent,AccountDesc=Notes")
@@ -122,7 +126,7 @@ Friend Module mdlLinkSync
             Dim lo_Rec As DataRow = Nothing
             If ls_Link <> "" Then lo_Rec = pList.Rows.Find(ls_Link)
             ' A record not linked (or whose table has no link column) meets the program's record by name.
-            If lo_Rec Is Nothing Then lo_Rec = lf_FindByName(pList, pMap.NameField, lf_ToText(r(pMap.BQKey)))
+            If lo_Rec Is Nothing Then lo_Rec = lf_FindByName(pList, pMap.NameField, lf_ToText(r(pMap.BQName)))
             If lo_Rec Is Nothing Then
                 lo_Rec = pList.NewRow
                 lo_Rec(ls_Key) = pNewID(pList.TableName)
@@ -132,7 +136,7 @@ Friend Module mdlLinkSync
                 lo_Rec = Nothing
             End If
             If lo_Rec IsNot Nothing Then
-                If pMap.NameField <> "" Then lo_Rec(pMap.NameField) = lf_ToText(r(pMap.BQKey))
+                If pMap.NameField <> "" Then lo_Rec(pMap.NameField) = lf_ToText(r(pMap.BQName))
                 For Each ls_Pair As String In pMap.Fields
                     Dim ls_Part() As String = ls_Pair.Split("="c)
                     If Not pList.Columns.Contains(ls_Part(1)) Then pList.Columns.Add(ls_Part(1))
@@ -176,7 +180,7 @@ Friend Module mdlLinkSync
             End If
             ' Not linked yet: a record of the same name that is linked to nothing is this one.
             If lo_Found Is Nothing AndAlso ls_Name <> "" Then
-                lo_Found = gf_ExecuteQueryScalar("SELECT " & pMap.BQKey & " FROM " & pMap.BQTable & " WHERE " & pMap.BQKey & " = ?" & _
+                lo_Found = gf_ExecuteQueryScalar("SELECT " & pMap.BQKey & " FROM " & pMap.BQTable & " WHERE " & pMap.BQName & " = ?" & _
                     If(lb_HasLink, " AND " & pLinkField & " IS NULL", "") & ls_Where & ";", pConn, ls_Name)
                 lb_Unlinked = lb_HasLink
             End If
@@ -223,6 +227,10 @@ Friend Module mdlLinkSync
                 lo_Columns.Add(pMap.BQKey)
                 If dtSchema.Columns(pMap.BQKey).DataType Is GetType(Guid) Then
                     lo_Values.Add(Guid.NewGuid)
+                    If pMap.BQName <> pMap.BQKey Then
+                        lo_Columns.Add(pMap.BQName)
+                        lo_Values.Add(ls_Name)
+                    End If
                 Else
                     If ls_Name = "" Then ls_Name = ls_ID
                     lo_Values.Add(gf_ValidateID(pMap.BQTable, pMap.BQKey, dtSchema.Columns(pMap.BQKey).MaxLength, ls_Name, pConn))
