@@ -6,6 +6,13 @@ INSERT INTO [Miscellaneous] ([VersionNum], [LastInvNum]) VALUES ('9.00', '1000')
 INSERT INTO [Company] ([CoName], [CoAddress], [CoAddress2], [CoCity], [CoState], [CoZip], [CoEmail], [CoPhone], [CoFax], [MainServiceTax], [MainExpenseTax])
 VALUES ('', '', '', '', '', '', '', '', '', 0, 0);
 
+-- One licence row per edition (gf_CheckLicensing reads BQ08E, BQ08P, BQ08B, BQ08L): the Company
+-- screen's licence grid shows them with the product code locked and takes the key typed in.
+INSERT INTO [BQLicense] ([ProductCode], [LicKey], [NumofUsers]) VALUES ('BQ08E', '', 0);
+INSERT INTO [BQLicense] ([ProductCode], [LicKey], [NumofUsers]) VALUES ('BQ08P', '', 0);
+INSERT INTO [BQLicense] ([ProductCode], [LicKey], [NumofUsers]) VALUES ('BQ08B', '', 0);
+INSERT INTO [BQLicense] ([ProductCode], [LicKey], [NumofUsers]) VALUES ('BQ08L', '', 0);
+
 -- The 'ALL' groups that take every new activity, expense, employee, vendor, client and project
 -- (gp_UpdateGroupTables adds the detail rows of groups with IncludesAll = -1).
 INSERT INTO [ActivityGroup] ([AGID], [AGDesc], [IncludesAll], [IsInActive]) VALUES ('ALL', 'All Activities', -1, 0);

@@ -96,10 +96,12 @@ CREATE TABLE [BillingScheduleDetail] (
   PRIMARY KEY ([BSDCounter])
 );
 
+-- frmCompany's licence grid reads the columns by position: product code, key, users; it hides LastUpdated.
 CREATE TABLE [BQLicense] (
+  [ProductCode] TEXT(50) COLLATE NOCASE,
   [LicKey] TEXT(50) COLLATE NOCASE,
   [NumofUsers] SHORT,
-  [ProductCode] TEXT(50) COLLATE NOCASE,
+  [LastUpdated] DATETIME,
   PRIMARY KEY ([ProductCode], [LicKey])
 );
 
