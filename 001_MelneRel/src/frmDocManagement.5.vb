@@ -6,7 +6,7 @@ Imports System.Runtime.InteropServices
 Imports System.io
 Partial Public Class frmDocManagement
     Inherits System.Windows.Forms.Form
-    Private Sub frmDocManagement_Closed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmDocManagement_Closed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         On Error GoTo Err_Renamed
         Dim VarR, VarT As String
         ' A minimized window reports off-screen bounds, so it is restored first so that the saved

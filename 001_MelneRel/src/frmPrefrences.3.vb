@@ -229,6 +229,8 @@ Partial Public Class frmPrefrences
         Dim n As UltraTreeNode
         ' If no node is active, n is Nothing and reading n.Text throws.
         n = TreeUP.ActiveNode
+        ' Before the form is shown no node may be active yet; no node's text matches then either.
+        If n Is Nothing Then Exit Sub
 
         ' Nodes are matched by their display text. Labels from the custom label arrays follow user
         ' renaming, so text typed by the user has to line up with these cases. The first matching

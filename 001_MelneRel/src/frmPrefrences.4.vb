@@ -16,6 +16,8 @@ Partial Public Class frmPrefrences
         ' match depends on those labels. Select Case runs only the first matching Case, so if a
         ' custom label equals a later literal or another label, only the earlier branch runs. A
         ' node with no matching case changes nothing here.
+        ' Before the form is shown no node may be active yet; no node's text matches then either.
+        If TreeUP.ActiveNode Is Nothing Then Exit Sub
         Select Case TreeUP.ActiveNode.Text
             Case "Billing Review"
                 fp_SetGridFont_C(fs_CBEVENbillrev_C, fs_CFEVENbillrev_C, fs_CBODDbillrev_C, fs_CFODDbillrev_C, fs_FNbillrev_C, fs_FSZbillrev_C, fs_FSTbillrev_C, fdbl_ROWHEIGHTbillrev_C)

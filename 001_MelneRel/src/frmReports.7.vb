@@ -28,7 +28,7 @@ Partial Public Class frmReports
         Dim lo_Reports As DataTable = lo_Ds.Tables.Add("Reports")
         lo_Reports.Columns.Add("Report")
         lo_Reports.Columns.Add("Folder")
-        Dim ls_Root As String = pReportDir.Trim.TrimEnd("\"c, "/"c)
+        Dim ls_Root As String = Trim(pReportDir).TrimEnd("\"c, "/"c)
         If ls_Root = "" OrElse Not IO.Directory.Exists(ls_Root) Then
             gridFileList.DataSource = lo_Ds
             Exit Sub

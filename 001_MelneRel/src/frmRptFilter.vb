@@ -755,7 +755,7 @@ Public Class frmRptFilter
         Me.Tag = "Report Filters"
     End Sub
 
-    Private Sub chkUseArchiveFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkUseArchiveFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUseArchiveFile.Click
         fp_formActivate()
     End Sub
 

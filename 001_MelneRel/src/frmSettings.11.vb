@@ -123,7 +123,7 @@ Partial Public Class frmSettings
         End With
 
     End Sub
-    Private Sub gridForms_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridForms_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridForms.AfterRowActivate
 
         ' Any error raised while the grids are refreshed is ignored, so activating a row never
         ' raises.
@@ -131,13 +131,13 @@ Partial Public Class frmSettings
         fp_SetGrids()
 
     End Sub
-    Private Sub gridSample_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridSample_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridSample.AfterRowActivate
 
         On Error Resume Next
         fp_SetGrids()
 
     End Sub
-    Private Sub gridSample_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridSample_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridSample.Enter
 
         ' This needs gridForms to have an active row, because it reads the first cell of that row.
         fs_FormGotFocus = CStr(gridForms.ActiveRow.Cells(0).Value)
@@ -162,7 +162,7 @@ Partial Public Class frmSettings
         Dispose()
     End Sub
 
-    Private Sub cmdDIFix_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDIFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDIFix.Click
 
         ' The value is cleared first, so a sender that lp_makeDefaultChoice does not list leaves
         ' it empty.
@@ -277,34 +277,34 @@ L0:
 L1:
 75:     MsgBox(msgtext)
     End Sub
-    Private Sub cmdDSFix_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSFix.Click
         Call fp_OpenFile(txtDSFix, 0)
     End Sub
-    Private Sub cmdDSHr_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSHr_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSHr.Click
         Call fp_OpenFile(txtDSHr, 0)
     End Sub
-    Private Sub cmdDSHNTE_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSHNTE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSHNTE.Click
         Call fp_OpenFile(txtDSHNTE, 0)
     End Sub
-    Private Sub cmdDSMrk_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSMrk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSMrk.Click
         Call fp_OpenFile(txtDSMrk, 0)
     End Sub
-    Private Sub cmdDSOH_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSOH_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSOH.Click
         Call fp_OpenFile(txtDSOH, 0)
     End Sub
-    Private Sub cmdDSPr_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSPr_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSPr.Click
         Call fp_OpenFile(txtDSPr, 0)
     End Sub
-    Private Sub cmdDSRe_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSRe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSRe.Click
         Call fp_OpenFile(txtDSRe, 0)
     End Sub
-    Private Sub cmdDSRNTE_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSRNTE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSRNTE.Click
         Call fp_OpenFile(txtDSRNTE, 0)
     End Sub
-    Private Sub cmdDSMan_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSMan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDSMan.Click
         Call fp_OpenFile(txtDSMan, 0)
     End Sub
-    Private Sub cmdGo_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdGo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdGo.Click
         Dim varResponse As Integer
         Dim varContinue As Integer
         Dim strMessage As String

@@ -11,7 +11,7 @@ Partial Public Class frmSettings
     ''' or in the Access file, then stores the encrypted form and updates the in-memory password and
     ''' connection string.
     ''' </summary>
-    Private Sub cmdChange_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdChange_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdChange.Click
         Dim sNewPwdRev As String
         Dim sNewPwdValidate As String, sNewPwdEnc As String
         Dim eMsg As String
@@ -133,7 +133,7 @@ PROC_ERR:
         Cursor.Current = Cursors.Default
         gp_ErrHandler(Err.Number, ErrorToString(), "cmdChange_Click", False, True)
     End Sub
-    Private Sub cmdbackupdir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdbackupdir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdbackupdir.Click
         On Error GoTo PROC_ERR
         Dim sDestFolder As String
         sDestFolder = Space(512)

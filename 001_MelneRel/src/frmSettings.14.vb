@@ -353,7 +353,7 @@ Partial Public Class frmSettings
         End If
 	End Sub
 	
-	Private Sub txtMST_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtMST_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtMST.KeyPress
 		' Purpose : This function strips alpabets from the input
 		'           and allows only numbers to be entered for Tax Values
 		
@@ -371,7 +371,7 @@ Partial Public Class frmSettings
 	
 	
 	
-	Private Sub cmdApplyTaxes_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+	Private Sub cmdApplyTaxes_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdApplyTaxes.Click
 		' Purpose : This function updates taxes in all Clients
 		'           and all projects with specified values
 		
@@ -456,13 +456,13 @@ OnError:
 	End Sub
 	
 	
-	Private Sub txtLastInvNum_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+	Private Sub txtLastInvNum_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles txtLastInvNum.Leave
 		' Set on every Leave, even when the text is unchanged.
 		fi_InvNumChanged = - 1 'This field has changed so set change
 	End Sub
 	
 	
-	Private Sub txtLastProjectID_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+	Private Sub txtLastProjectID_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles txtLastProjectID.Leave
 		fi_LastProjectIDChanged = - 1 'This field has changed so set change  187
 	End Sub
 	
@@ -470,7 +470,7 @@ OnError:
 	''' <summary>
 	''' Keeps the number as it was when the box was entered, before any editing.
 	''' </summary>
-	Private Sub txtLastInvNum_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+	Private Sub txtLastInvNum_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles txtLastInvNum.Enter
 		fi_CurrentInvNum = txtLastInvNum.Text
 	End Sub
 	
@@ -516,7 +516,7 @@ OnError:
         End If
     End Sub
 	
-	Private Sub txtIR_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtIR_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtIR.KeyPress
 		' Purpose : This function strips alpabets from the input
 		'           and allows only numbers to be entered for Taking IR
 		
@@ -528,7 +528,7 @@ OnError:
 		
 	End Sub
 	
-	Private Sub txtIRDays_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtIRDays_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtIRDays.KeyPress
 		' Purpose : This function strips alpabets from the input
 		'           and allows only numbers to be entered for Taking IR days
 		
@@ -540,7 +540,7 @@ OnError:
 		
 	End Sub
 	
-	Private Sub txtTETime_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtTETime_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTETime.KeyPress
 		'UPGRADE_WARNING: Event txtTETime.KeyPress may fire when form is initialized. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 
@@ -564,7 +564,7 @@ OnError:
 		
 	End Sub
 	
-	Private Sub txtTax2Amt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtTax2Amt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTax2Amt.KeyPress
 		' Purpose : This function strips alpabets from the input
 		'           and allows only numbers to be entered for Taking second Tax percentage.
 		
@@ -576,7 +576,7 @@ OnError:
 		
 	End Sub
 	
-	Private Sub txtTax1Amt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtTax1Amt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTax1Amt.KeyPress
 		' Purpose : This function strips alpabets from the input
 		'           and allows only numbers to be entered for Taking first Tax percentage.
 		
@@ -588,7 +588,7 @@ OnError:
 		
 	End Sub
 	
-	Private Sub txtTax3Amt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub txtTax3Amt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtTax3Amt.KeyPress
 		' Purpose : This function strips alpabets from the input
 		'           and allows only numbers to be entered for Taking third Tax percentage.
 		

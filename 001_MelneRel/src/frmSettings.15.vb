@@ -68,7 +68,7 @@ ERROR_fp_AssignToolTips:
 
     End Sub
 
-    Private Sub MnuSet_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+    Private Sub MnuSet_ToolClick(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles MnuSet.ToolClick
         ' Menu keys lack the "k" prefix used by TB but route to the same handlers.
         Select Case e.Tool.Key
 
@@ -84,7 +84,7 @@ ERROR_fp_AssignToolTips:
         End Select
     End Sub
 
-    Private Sub MnuSet_BeforeToolDropdown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolDropdownEventArgs)
+    Private Sub MnuSet_BeforeToolDropdown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolDropdownEventArgs) Handles MnuSet.BeforeToolDropdown
         ' The menu mirrors the toolbar's enabled state each time it drops down. Disabling a
         ' toolbar tool therefore also blocks its menu item.
         MnuSet.Tools("Restore").SharedProps.Enabled = TB.Tools("kRestore").SharedProps.Enabled
@@ -95,7 +95,7 @@ ERROR_fp_AssignToolTips:
     ''' <summary>
     ''' Writes the auto-approve flag for time entries, then offers to approve existing ones.
     ''' </summary>
-    Private Sub cmdAATE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdAATE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAATE.Click
         Dim sSQL As String
         Dim OleDbCommand1 As OleDb.OleDbCommand
         Dim nFlag As Short
@@ -136,7 +136,7 @@ ERROR_fp_AssignToolTips:
     ''' <summary>
     ''' Same sequence as the time-entry handler, applied to expense log entries.
     ''' </summary>
-    Private Sub cmdAAEL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdAAEL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAAEL.Click
         Dim sSQL As String
         Dim OleDbCommand1 As OleDb.OleDbCommand
         Dim nFlag As Short
@@ -167,7 +167,7 @@ ERROR_fp_AssignToolTips:
         OleDbCommand1 = Nothing
     End Sub
 
-    Private Sub cmdSkipTEEval_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdSkipTEEval_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSkipTEEval.Click
         Dim sSQL As String
         Dim OleDbCommand1 As OleDb.OleDbCommand
         Dim nFlag As Short
@@ -220,7 +220,7 @@ ERROR_fp_AssignToolTips:
     ''' Cancelling keeps focus in the box until the text passes.
     ''' </summary>
     Private Sub txtLastInvNum_Validating(ByVal sender As Object, _
-                                         ByVal e As System.ComponentModel.CancelEventArgs)
+                                         ByVal e As System.ComponentModel.CancelEventArgs) Handles txtLastInvNum.Validating
 
         Dim sTemp As String
 
@@ -271,7 +271,7 @@ ERROR_fp_AssignToolTips:
 
     End Sub
 
-    Private Sub txtMinInvAmt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtMinInvAmt_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtMinInvAmt.KeyPress
 
 
         ' A KeyAscii of 0 after the call means the key was rejected, so it is swallowed.
@@ -282,7 +282,7 @@ ERROR_fp_AssignToolTips:
         End If
     End Sub
 
-    Private Sub txtMinInvAmt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtMinInvAmt_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMinInvAmt.Validating
 
         Try
             ' Shows two decimals, e.g. "1234.5" becomes "1,234.50". Non-numeric text throws and is
@@ -294,7 +294,7 @@ ERROR_fp_AssignToolTips:
 
     End Sub
 
-    Private Sub txtAgingPr_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtAgingPr_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtAgingPr.KeyPress
 
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         gp_DoNumKeyPress(txtAgingPr, KeyAscii)
@@ -304,7 +304,7 @@ ERROR_fp_AssignToolTips:
 
     End Sub
 
-    Private Sub txtAgingPr_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtAgingPr_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtAgingPr.Validating
 
 
         Try
@@ -318,7 +318,7 @@ ERROR_fp_AssignToolTips:
     End Sub
 
     Private Sub gridForms1_InitializeLayout(ByVal sender As Object, _
-                                                 ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+                                                 ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridForms1.InitializeLayout
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
         With e.Layout.Override
             .AllowAddNew = Infragistics.Win.UltraWinGrid.AllowAddNew.No
@@ -337,7 +337,7 @@ ERROR_fp_AssignToolTips:
 
     End Sub
 
-    Private Sub gridForms1_AfterRowActivate(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub gridForms1_AfterRowActivate(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles gridForms1.AfterRowActivate
 
         ' Errors from fp_SetGrids_C are ignored so that changing rows never raises.
         On Error Resume Next
@@ -346,7 +346,7 @@ ERROR_fp_AssignToolTips:
     End Sub
 
     Private Sub gridSample1_InitializeLayout(ByVal sender As Object, _
-                                             ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+                                             ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridSample1.InitializeLayout
         gp_SetColorScheme(sender, True, False, True, True, 10, 0)
         With e.Layout.Override
             .AllowAddNew = Infragistics.Win.UltraWinGrid.AllowAddNew.No
@@ -362,21 +362,21 @@ ERROR_fp_AssignToolTips:
 
     End Sub
 
-    Private Sub gridSample1_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridSample1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridSample1.Enter
 
         ' Requires gridForms1 to have an active row whenever the sample grid gets focus.
         fs_FormGotFocus = gridForms1.ActiveRow.Cells(0).Value
 
     End Sub
 
-    Private Sub gridSample1_AfterRowActivate(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+    Private Sub gridSample1_AfterRowActivate(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles gridSample1.AfterRowActivate
 
         On Error Resume Next
         fp_SetGrids_C()
 
     End Sub
 
-    Private Sub cmdFont1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdFont1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFont1.Click
 
 
         On Error GoTo ERROR_frmPreferences_cmdFont_Click
@@ -412,7 +412,7 @@ ERROR_frmPreferences_cmdFont_Click:
 
     End Sub
 
-    Private Sub cmdBG1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdBG1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdBG1.Click
 
         Dim lColor As Object
 
@@ -436,7 +436,7 @@ ERROR_frmPreferences_cmdBG_Click:
 
     End Sub
 
-    Private Sub cmdFG1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdFG1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFG1.Click
 
         Dim lColor As Object
 
@@ -466,7 +466,7 @@ ERROR_frmPreferences_cmdFG_Click:
         mdlLorrivo.gp_ResetStatusbar()
     End Sub
 
-    Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+    Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles TB.ToolClick
         Select Case e.Tool.Key
 
             Case "kHelp"
@@ -484,7 +484,7 @@ ERROR_frmPreferences_cmdFG_Click:
         End Select
     End Sub
 
-    Private Sub txtLastProjectID_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtLastProjectID_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLastProjectID.Enter
 
         f_strCurrentProjID = txtLastProjectID.Text.Trim()
 
@@ -494,7 +494,7 @@ ERROR_frmPreferences_cmdFG_Click:
     ''' Any non-numeric text, blank included, becomes "0". The handler works through eventSender, so
     ''' any box can share it.
     ''' </summary>
-    Private Sub txtMST_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtMST_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMST.Leave
 
         If Not IsNumeric(Trim(eventSender.Text)) Then
             eventSender.Text = "0"
@@ -502,13 +502,13 @@ ERROR_frmPreferences_cmdFG_Click:
 
     End Sub
 
-    Private Sub txtLastInvNum_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtLastInvNum_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLastInvNum.TextChanged
         ' -1 marks that the invoice-number text was edited.
         fi_InvNumChanged = -1
     End Sub
 
 
-    Private Sub btnLogLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnLogLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLogLocation.Click
         Dim sFileName As String
         On Error GoTo ERROR_frmSettings_btnLogLocation_Click
         sFileName = Microsoft.VisualBasic.Space(512)
@@ -556,7 +556,7 @@ ERROR_frmSettings_btnLogLocation_Click:
     End Sub
 
 
-    Private Sub cmdDSRetainer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDSRetainer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDSRetainer.Click
         fp_OpenFile(txtDSRetainer, 0)
     End Sub
 
@@ -565,34 +565,34 @@ ERROR_frmSettings_btnLogLocation_Click:
     ''' <summary>
     ''' Each help menu item opens a fixed topic number through gp_ShowHelp.
     ''' </summary>
-    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         gp_ShowHelp(17, Me)
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         gp_ShowHelp(90, Me)
     End Sub
 
-    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         gp_ShowHelp(75, Me)
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         gp_ShowHelp(94, Me)
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         gp_ShowHelp(284, Me)
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         gp_ShowHelp(143, Me)
     End Sub
 
-    Private Sub lnkHelp_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub lnkHelp_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lnkHelp.MouseDown
         ' Opens the help menu at an offset of (3, 15) from the link's corner.
         cmHelp.Show(lnkHelp, New Point(3, 15))
 

@@ -51,7 +51,7 @@ Partial Public Class frmSettings
     ''' billable, min hours, bill rate), so changing that query shifts these captions. Column 4, the
     ''' bill rate, is hidden.
     ''' </summary>
-    Private Sub cmbDefaultACVAC_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbDefaultACVAC_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbDefaultACVAC.InitializeLayout
 
         Dim ult As Infragistics.Win.UltraWinGrid.UltraGridLayout
         Dim ultBnd As Infragistics.Win.UltraWinGrid.UltraGridBand
@@ -82,14 +82,14 @@ Partial Public Class frmSettings
 
     End Sub
 
-    Private Sub cmbDefaultACVAC_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbDefaultACVAC_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbDefaultACVAC.KeyDown
         gp_ddkeyup(e, sender, True)
     End Sub
 
     ''' <summary>
     ''' Rewrites the entry as currency using the DecimalPlaces setting.
     ''' </summary>
-    Private Sub txtMSTCeiling_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub txtMSTCeiling_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMSTCeiling.Validating
         sender.Text = FormatCurrency(sender.Text, DecimalPlaces)
     End Sub
 
@@ -136,7 +136,7 @@ Partial Public Class frmSettings
     ''' itself, and any other picker with the same text counts as a duplicate. Text is compared, so
     ''' two empty pickers also count as the same code. Cancel keeps focus in the picker.
     ''' </summary>
-    Private Sub cmbDefaultACVAC_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmbDefaultACVAC_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbDefaultACVAC.Validating
         Dim boolDupValue As Boolean = False
         If sender.name <> "cmbDefaultACVAC" And cmbDefaultACVAC.Text = sender.text Then boolDupValue = True
         If sender.name <> "cmbDefaultACSICK" And cmbDefaultACSICK.Text = sender.text Then boolDupValue = True
@@ -163,7 +163,7 @@ Partial Public Class frmSettings
     ''' <summary>
     ''' Same rule as the card option, in the other direction.
     ''' </summary>
-    Private Sub chkShowPayPalOnInvoices_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkShowPayPalOnInvoices_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkShowPayPalOnInvoices.CheckedChanged
         If chkShowPayPalOnInvoices.Checked = True Then
             chkShowCCOnInvoices.Checked = False
         End If
@@ -174,7 +174,7 @@ Partial Public Class frmSettings
 
     End Sub
 
-    Private Sub UltraTabPageControl6_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub UltraTabPageControl6_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles UltraTabPageControl6.Paint
 
     End Sub
 
@@ -183,7 +183,7 @@ Partial Public Class frmSettings
     ''' example "-5" or "abc" becomes "15", while " 30 " is kept as typed because Trim only applies
     ''' to the parse.
     ''' </summary>
-    Private Sub txtSSTimeIncr_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtSSTimeIncr_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSSTimeIncr.Leave
 
         Try
             If Integer.Parse(txtSSTimeIncr.Text.Trim) <= 0 Then txtSSTimeIncr.Text = "15"
@@ -194,7 +194,7 @@ Partial Public Class frmSettings
         End Try
     End Sub
 
-    Private Sub txtSSTimeIncr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtSSTimeIncr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSSTimeIncr.TextChanged
 
     End Sub
 

@@ -550,7 +550,7 @@ Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Sets up the read-only list of grid names that the user picks a screen from.
     ''' </summary>
-    Private Sub gridForms_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub gridForms_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridForms.InitializeLayout
 
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
 
@@ -572,7 +572,7 @@ Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Sets up the sample grid, which only previews colours and fonts and does not accept edits.
     ''' </summary>
-    Private Sub gridSample_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub gridSample_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridSample.InitializeLayout
 
         gp_SetColorScheme(sender, True, False, True, True, 10, 0)
 

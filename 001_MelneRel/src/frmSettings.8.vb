@@ -4,7 +4,7 @@ Imports Infragistics.Win.UltraWinGrid
 Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 
-    Private Sub cmdFont_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdFont_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFont.Click
 
         On Error GoTo Err_Renamed
         Dim myDialog As FontDialog
@@ -48,7 +48,7 @@ Err_Renamed:
         Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub cmdBG_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdBG_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdBG.Click
         On Error GoTo Err_Renamed
         Dim Color As Object
 
@@ -74,7 +74,7 @@ Err_Renamed:
         Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
-    Private Sub cmdFG_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdFG_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdFG.Click
         On Error GoTo Err_Renamed
         Dim Color As Object
 

@@ -86,7 +86,7 @@ L0:
     End Sub
 
 
-    Private Sub C1Spell1_TypingError(ByVal sender As Object, ByVal e As C1.Win.C1Spell.TypingErrorEventArgs)
+    Private Sub C1Spell1_TypingError(ByVal sender As Object, ByVal e As C1.Win.C1Spell.TypingErrorEventArgs) Handles C1Spell1.TypingError
         C1Spell1.TypingErrorAction = TypingErrorActionEnum.ShowDialog
     End Sub
 

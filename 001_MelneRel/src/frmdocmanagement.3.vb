@@ -575,7 +575,7 @@ ErrHandler:
     End Sub
 #End Region
 
-    Private Sub frmDocManagement_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmDocManagement_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         TB.Tools("kGo").SharedProps.ToolTipText = "Find " & gs_Client_CusLabels(0)
         blnMailChecked = False
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor

@@ -13,6 +13,65 @@ Partial Public Class frmprojectCtrl
     Private Shared _NoRecords As Boolean
 #End Region
 
+    Private Shared m_vb6FormDefInstance As frmprojectCtrl
+
+    ''' <summary>
+    ''' The screen's one instance: built on first use and again after it was closed. The menu
+    ''' disposes it unseen when NoProjects is set; closing the screen sets it back to Nothing.
+    ''' </summary>
+    Public Shared Property DefInstance() As frmprojectCtrl
+        Get
+            If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
+                m_vb6FormDefInstance = New frmprojectCtrl()
+            End If
+            Return m_vb6FormDefInstance
+        End Get
+        Set(ByVal Value As frmprojectCtrl)
+            m_vb6FormDefInstance = Value
+        End Set
+    End Property
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        InitializeForm()
+    End Sub
+
+    ''' <summary>
+    ''' Fills what the screen needs before the menu looks at NoProjects and sets the role: the
+    ''' security, the project and employee lists, the second tab's grid, the view-by and filter
+    ''' combos, and the users' colours. frmprojectCtrl_Load then picks the first project.
+    ''' </summary>
+    Private Sub InitializeForm()
+        Cursor.Current = Cursors.WaitCursor
+        _NoRecords = False
+        blnIsLoading = True
+        s_UserID = gs_UserID
+        f_dtLastRefreshed = Now
+        If dsPCtrl Is Nothing Then dsPCtrl = New DataSet
+        Try
+            gp_cnGlobal(True)
+            fp_SetSecurity()
+            subFillProjectCombo()
+            If cmbProjectID.Rows.Count <= 1 Then
+                MessageBox.Show("BillQuick has detected that there are no existing " & gs_Project_CusLabels(0) & "s in your data file." & vbLf & _
+                                "Please add at least one " & gs_Project_CusLabels(0) & " prior to using " & gs_Project_CusLabels(0) & " Control.", _
+                                "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                _NoRecords = True
+                Exit Sub
+            End If
+            fp_initVarforTb2()
+            fp_fillCombos()
+            subSetColorPreferences()
+        Catch ex As CustomException
+            _NoRecords = True
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        Finally
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
     ''' <summary>
     ''' True when the screen has nothing to show: the user may not open it, or no project exists
     ''' (row 0 of the project list is the add-new row).

@@ -257,11 +257,11 @@ Partial Public Class frmprojectCtrl
     End Sub
 #End Region
 #Region " Event Procedures "
-    Private Sub chkFromTo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkFromTo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFromTo.CheckedChanged
         fp_RefreshGrids(funGetViewBy)
     End Sub
 
-    Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
         ' The view-by value picks the handler. Employee view saves through fp_AddItemsEmpCtrl and
         ' Project view through fp_AddItemsProjCtrl.
         Select Case cmbViewBy.ActiveRow.Cells("Val").Value

@@ -289,7 +289,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-	Private Sub gridAssigned_AfterCellActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub gridAssigned_AfterCellActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridAssigned.AfterCellActivate
 		Try
 			' The width comes from row 0 of the available grid; when that grid is empty the lookup
 			' throws and the width is left unchanged.
@@ -299,13 +299,13 @@ Partial Public Class frmprojectCtrl
 		End Try
 	End Sub
 
-	Private Sub gridAssigned_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs)
+	Private Sub gridAssigned_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs) Handles gridAssigned.BeforeRowsDeleted
 		' The form deletes rows itself after moving them, so the grid's confirm prompt is turned
 		' off.
 		e.DisplayPromptMsg = False
 	End Sub
 
-	Private Sub gridUnAssigned_AfterCellActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub gridUnAssigned_AfterCellActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridUnAssigned.AfterCellActivate
 		Try
 			' Same rule as in the assigned grid handler: an empty available grid leaves the width
 			' unchanged.
@@ -315,13 +315,13 @@ Partial Public Class frmprojectCtrl
 		End Try
 	End Sub
 
-	Private Sub gridUnAssigned_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs)
+	Private Sub gridUnAssigned_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs) Handles gridUnAssigned.BeforeRowsDeleted
 		' Same as for the assigned grid: deletions here come from code after a move, so no prompt
 		' is shown.
 		e.DisplayPromptMsg = False
 	End Sub
 
-    Private Sub cmdAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddAll.Click
         ' The Val cell of the active View By row picks the project or employee path; an unmatched
         ' value does nothing.
         Select Case cmbViewBy.ActiveRow.Cells("Val").Value

@@ -15,9 +15,8 @@ Partial Public Class frmprojectCtrl
     Friend WithEvents cmdInsPCtrl As System.Data.OleDb.OleDbCommand
     Friend WithEvents cmdDelPCtrl As System.Data.OleDb.OleDbCommand
     Friend WithEvents TB As Infragistics.Win.UltraWinToolbars.UltraToolbarsManager
-    Public Shared Property DefInstance As frmprojectCtrl
 
-    Private Sub cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemove.Click
         Select Case cmbViewBy.ActiveRow.Cells("Val").Value
             ' GetHashCode on an enum returns its underlying integer, which is what the "Val" cell
             ' holds.
@@ -113,7 +112,7 @@ Partial Public Class frmprojectCtrl
             Cursor.Current = Cursors.Default
         End Try
     End Sub
-    Private Sub cmdRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemoveAll.Click
         Select Case cmbViewBy.ActiveRow.Cells("Val").Value
             Case ViewBY.Employee.GetHashCode
                 fp_RemoveAllItemsEmpCtrl(funGetViewBy())
@@ -121,7 +120,7 @@ Partial Public Class frmprojectCtrl
                 fp_RemoveAllItemsProjCtrl(funGetViewBy())
         End Select
     End Sub
-    Private Sub gridUnAssigned_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub gridUnAssigned_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridUnAssigned.InitializeLayout
         ' ##12115- set CellClickAction to allow only one row to be selected at a time
         e.Layout.Bands(0).Columns(0).Header.Appearance.TextHAlign = Infragistics.Win.HAlign.Center
         With e.Layout.Override
@@ -134,7 +133,7 @@ Partial Public Class frmprojectCtrl
         End With
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
     End Sub
-    Private Sub gridAssigned_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub gridAssigned_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles gridAssigned.InitializeLayout
         With e.Layout.Override
             ' Assigned rows can be edited in place; the unassigned grid is read-only and selects
             ' whole rows.
@@ -147,7 +146,7 @@ Partial Public Class frmprojectCtrl
         End With
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
     End Sub
-    Private Sub gridAssigned_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridAssigned_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridAssigned.DoubleClick
         'TFS #1458: Label Changes for the DataGrid 
         If gridAssigned.Selected.Rows.Count < 1 Then
             Exit Sub
@@ -162,7 +161,7 @@ Partial Public Class frmprojectCtrl
         End Try
     End Sub
 
-    Private Sub gridUnAssigned_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridUnAssigned_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridUnAssigned.DoubleClick
         'TFS #1458: Label Changes for the DataGrid 
         If gridUnAssigned.Selected.Rows.Count < 1 Then
             Exit Sub
@@ -176,7 +175,7 @@ Partial Public Class frmprojectCtrl
             Cursor.Current = Cursors.Default
         End Try
     End Sub
-    Private Sub frmprojectCtrl_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmprojectCtrl_Closed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Cursor.Current = Cursors.WaitCursor
         ' Lets the wait cursor appear before the registry writes below.
         Application.DoEvents()
@@ -249,7 +248,7 @@ Partial Public Class frmprojectCtrl
         End Try
 
     End Sub
-    Private Sub cmbProjectID_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbProjectID_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbProjectID.InitializeLayout
         With e.Layout
             .ScrollBounds = Infragistics.Win.UltraWinGrid.ScrollBounds.ScrollToLastItem
 

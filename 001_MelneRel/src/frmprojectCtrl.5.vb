@@ -181,7 +181,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub cmbProjectID_AfterCloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbProjectID_AfterCloseUp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbProjectID.AfterCloseUp
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -244,7 +244,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub gridUnAssigned_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub gridUnAssigned_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridUnAssigned.KeyDown
         Try
 
             Call gp_GridNavigation(sender, e)
@@ -269,7 +269,7 @@ Partial Public Class frmprojectCtrl
         End Try
     End Sub
 
-    Private Sub gridAssigned_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub gridAssigned_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridAssigned.KeyDown
         Try
 
             Call gp_GridNavigation(sender, e)
@@ -291,7 +291,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub frmprojectCtrl_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmprojectCtrl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -386,7 +386,7 @@ Partial Public Class frmprojectCtrl
         fb_IsLoading = False
     End Sub
 
-    Private Sub cmbTo_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbTo_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTo.AfterCloseUp
         If Me.cmbTo.Text = "" Then 'user just pressed the esc key
             Exit Sub
         End If
@@ -407,7 +407,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub cmbFrom_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbFrom_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFrom.AfterCloseUp
         If Me.cmbFrom.Text = "" Then 'user just pressed the esc key
             Exit Sub
         End If
@@ -425,7 +425,7 @@ Partial Public Class frmprojectCtrl
         Call fp_RefreshGrids(funGetViewBy())
 
     End Sub
-    Private Sub cmbGroup_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbGroup_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbGroup.AfterCloseUp
         If Me.cmbGroup.Text = "" Then 'user just pressed the esc key
             Exit Sub
         End If
@@ -438,18 +438,18 @@ Partial Public Class frmprojectCtrl
         Call fp_RefreshGrids(funGetViewBy())
 
     End Sub
-    Private Sub cmbProjectID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cmbProjectID_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbProjectID.KeyDown
         gp_ddkeyup(e, sender, True)
 
     End Sub
-    Private Sub cmbTo_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbTo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbTo.Leave
         ' The first cell is activated only when the grid has rows.
         If Me.gridUnAssigned.Rows.Count > 0 Then
             Me.gridUnAssigned.Rows(0).Cells(0).Activate()
         End If
 
     End Sub
-    Private Sub cmdRemoveAll_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdRemoveAll_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdRemoveAll.Leave
         If Me.gridAssigned.Rows.Count > 0 Then
             Me.gridAssigned.Rows(0).Cells(0).Activate()
         End If
@@ -506,7 +506,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub frmprojectCtrl_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmprojectCtrl_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         ' Resizing is skipped while the form is minimized, because its Width is then too small to
         ' lay out the panels.
@@ -530,7 +530,7 @@ Partial Public Class frmprojectCtrl
         Application.DoEvents()
 
     End Sub
-    Private Sub cmbGroup_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbGroup_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbGroup.InitializeLayout
         Call gp_SetColorScheme(sender, False, False, True, True, 10, 0)
 
         With e.Layout
@@ -541,7 +541,7 @@ Partial Public Class frmprojectCtrl
     End Sub
 
     'The screen level toolbar is handled here.
-    Private Sub tbrPCtrl_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+    Private Sub tbrPCtrl_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles tbrPCtrl.ToolClick
 
         Select Case e.Tool.Key
 

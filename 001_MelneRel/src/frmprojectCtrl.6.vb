@@ -34,7 +34,7 @@ Partial Public Class frmprojectCtrl
     Private bIsActivity As Boolean
     Private bIsExpense As Boolean
 
-    Private Sub tbrPCtrl_BeforeToolDropdown(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolDropdownEventArgs)
+    Private Sub tbrPCtrl_BeforeToolDropdown(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolDropdownEventArgs) Handles tbrPCtrl.BeforeToolDropdown
 
         ' Assign and Remove need at least one selected row in their source grid. Assign All and
         ' Remove All need only that the grid has rows.
@@ -105,22 +105,22 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub chkShowVendors_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkShowVendors_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkShowVendors.CheckedChanged
         fp_RefreshGrids(funGetViewBy)
     End Sub
 
-    Private Sub cmbFrom_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbFrom_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbFrom.InitializeLayout
         ' ScrollToLastItem lets the last list item be scrolled to the top of the dropdown.
         e.Layout.ScrollBounds = Infragistics.Win.UltraWinGrid.ScrollBounds.ScrollToLastItem
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
     End Sub
 
-    Private Sub cmbTo_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbTo_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbTo.InitializeLayout
         e.Layout.ScrollBounds = Infragistics.Win.UltraWinGrid.ScrollBounds.ScrollToLastItem
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
     End Sub
 
-    Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
+    Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles TB.ToolClick
 
         ' Open dropdowns are closed first so no combo stays dropped over a dialog, print job or
         ' the grids the tool acts on.
@@ -193,7 +193,7 @@ Partial Public Class frmprojectCtrl
         bIsExpense = False
 
     End Sub
-    Private Sub cmbProjectID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmbProjectID_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbProjectID.Validating
         ' Setting blnExitProjectIDValEvent lets code change the combo without clearing or
         ' reloading the grids.
         If blnExitProjectIDValEvent = True Then Exit Sub
@@ -241,7 +241,7 @@ Partial Public Class frmprojectCtrl
     End Sub
 
 
-    Private Sub radEmployee_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub radEmployee_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles radEmployee.CheckedChanged
         ' The filter panel is rebuilt before the grids are refreshed. The range and group filters
         ' are then reset so old bounds from another view are not reused.
         fp_PopulateFilterPanel(funGetViewBy)
@@ -374,7 +374,7 @@ Partial Public Class frmprojectCtrl
         Return sRetVal
     End Function
 
-    Private Sub frmprojectCtrl_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmprojectCtrl_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         If blnIsLoading Then
             blnIsLoading = False
         Else
@@ -391,11 +391,11 @@ Partial Public Class frmprojectCtrl
     End Sub
 
 
-    Private Sub cmbProjectID_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbProjectID_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbProjectID.Enter
         CType(sender, Infragistics.Win.UltraWinGrid.UltraCombo).Textbox.SelectAll()
     End Sub
 
-    Private Sub cmbFrom_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmbFrom_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbFrom.Validating
 
         ' Surrounding spaces are trimmed and the text is cleaned as the combo loses focus, before
         ' any later use of the range bounds.
@@ -403,11 +403,11 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub llblHowDoI_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub llblHowDoI_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles llblHowDoI.MouseDown
         cmnuHowDoI.Show(llblHowDoI, New Point(3, 15))
     End Sub
 
-    Private Sub mnuHowDoI1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuHowDoI1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHowDoI1.Click
         Dim iHelpFile As Int16 = 0
 
         ' The help topic is chosen by the menu text, so these strings must stay identical to those
@@ -427,7 +427,7 @@ Partial Public Class frmprojectCtrl
         End Try
     End Sub
 
-    Private Sub gridUnAssigned_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub gridUnAssigned_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridUnAssigned.Click
         ' Validation is re-run while the project combo still holds focus, so the grids match the
         ' typed ID before the user works with them. This assumes ActiveControl is not Nothing.
         If Me.ActiveControl.Name = "cmbProjectID" Then

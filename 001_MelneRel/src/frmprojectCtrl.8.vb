@@ -19,17 +19,17 @@ Partial Public Class frmprojectCtrl
     Friend WithEvents cmbEmployeeIDTb2ForGrid As Infragistics.Win.UltraWinGrid.UltraCombo
     Friend WithEvents lblViewBy As System.Windows.Forms.Label
 #End Region
-    Private Sub cmbActivityIDTb2_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs)
+    Private Sub cmbActivityIDTb2_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cmbActivityIDTb2.RowSelected
         ' The flag is set only on selection and is never cleared in this handler.
         bIsActivity = True 'ActivityID In combo should be selected since row selected
     End Sub
-    Private Sub cmbExpenseIDTb2_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs)
+    Private Sub cmbExpenseIDTb2_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cmbExpenseIDTb2.RowSelected
         bIsExpense = True 'ExpID in combo should be selected since row selected
     End Sub
-    Private Sub grdEmployeeProjectData_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdEmployeeProjectData_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdEmployeeProjectData.AfterRowActivate
         fp_RefreshCombosTb2ForGrid()
     End Sub
-    Private Sub grdEmployeeProjectData_AfterRowsDeleted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdEmployeeProjectData_AfterRowsDeleted(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdEmployeeProjectData.AfterRowsDeleted
         If dsPCtrl.HasChanges(DataRowState.Deleted) = True Then
             ' Only rows in the Deleted state go to the adapter here, so added or edited rows are
             ' not sent by this call. The confirmation shows only when the DataSet actually held
@@ -38,10 +38,10 @@ Partial Public Class frmprojectCtrl
             gp_ShowConfirmMessage("Data Deleted Successfully!", True)
         End If
     End Sub
-    Private Sub grdEmployeeProjectData_AfterRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowEventArgs)
+    Private Sub grdEmployeeProjectData_AfterRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowEventArgs) Handles grdEmployeeProjectData.AfterRowUpdate
         fp_SaveTb2()
     End Sub
-    Private Sub grdEmployeeProjectData_BeforeCellDeactivate(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub grdEmployeeProjectData_BeforeCellDeactivate(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles grdEmployeeProjectData.BeforeCellDeactivate
         ' When the active column key is empty, both item flags are set before the cell loses
         ' focus.
         If grdEmployeeProjectData.ActiveCell.Column.Key = "" Then
@@ -49,7 +49,7 @@ Partial Public Class frmprojectCtrl
             bIsActivity = True
         End If
     End Sub
-    Private Sub grdEmployeeProjectData_BeforeCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeCellUpdateEventArgs)
+    Private Sub grdEmployeeProjectData_BeforeCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeCellUpdateEventArgs) Handles grdEmployeeProjectData.BeforeCellUpdate
         Try
             Select Case (e.Cell.Column.Key.ToUpper())
                 Case "EMPLOYEEID"
@@ -92,7 +92,7 @@ Partial Public Class frmprojectCtrl
             grdEmployeeProjectData.DisplayLayout.Bands(0).Columns("EmployeeID").DefaultCellValue = cmbEmployeeID.Value
         End If
     End Sub
-    Private Sub grdEmployeeProjectData_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs)
+    Private Sub grdEmployeeProjectData_BeforeRowsDeleted(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowsDeletedEventArgs) Handles grdEmployeeProjectData.BeforeRowsDeleted
         'IT is up to us to delete or do not delete a row/cell value in a DataBound
         'Grid
         If grdEmployeeProjectData.ActiveRow Is Nothing Then
@@ -118,7 +118,7 @@ Partial Public Class frmprojectCtrl
         End If
 
     End Sub
-    Private Sub grdEmployeeProjectData_BeforeRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableRowEventArgs)
+    Private Sub grdEmployeeProjectData_BeforeRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableRowEventArgs) Handles grdEmployeeProjectData.BeforeRowUpdate
         'For the following
         'scenario: If we add a row in the Activity column and we don't enter
         'activity, OLEDBCommand builder
@@ -130,7 +130,7 @@ Partial Public Class frmprojectCtrl
         'and inserting it in the Saves statement
         grdEmployeeProjectData.ActiveRow.Cells.Item("LineID").Value = Guid.NewGuid
     End Sub
-    Private Sub grdEmployeeProjectData_Error(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.ErrorEventArgs)
+    Private Sub grdEmployeeProjectData_Error(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.ErrorEventArgs) Handles grdEmployeeProjectData.Error
         'This generic error event handler both checks for data type errors
         'and server errors like -Duplicate Key error, -value not
         'found in the related table 
@@ -168,7 +168,7 @@ Partial Public Class frmprojectCtrl
         End If
     End Sub
     Private Sub grdEmployeeProjectData_InitializeLayout(ByVal sender As System.Object, _
-        ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+        ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles grdEmployeeProjectData.InitializeLayout
         ' Central Location for formatting the Band Zero
         ' Since it may be used in any of the child bands
         With e.Layout
@@ -229,7 +229,7 @@ Partial Public Class frmprojectCtrl
         'End V6.7: Increase Grid Performance.
 
     End Sub
-    Private Sub cmbProjectIDTb2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmbProjectIDTb2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbProjectIDTb2.Validating
 
         If cmbProjectIDTb2.SelectedRow Is Nothing Or cmbProjectIDTb2.Text = "_Add New ...".ToUpper Then
             MessageBox.Show("Invalid Value", "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -238,7 +238,7 @@ Partial Public Class frmprojectCtrl
     End Sub
 
 
-    Private Sub cmbProjectID_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs)
+    Private Sub cmbProjectID_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cmbProjectID.RowSelected
         Try
             ' This keeps cmbProjectIDTb2 in step with the project chosen in the view combo before
             ' the grid is filtered to it.
@@ -294,7 +294,7 @@ Partial Public Class frmprojectCtrl
         ' the grid filter.
         grdEmployeeProjectData.DisplayLayout.Bands(0).ColumnFilters(strColName).FilterConditions.Add(FilterComparisionOperator.Equals, strFilterValue1)
     End Sub
-    Private Sub cmbIDTb2ForGrid_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs)
+    Private Sub cmbIDTb2ForGrid_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cmbIDTb2ForGrid.RowSelected
 
         'V6.7: If Item selected in grid is Service then set Isexpense=0
         'going by the assumption that combo values may not be in sync with what is
@@ -438,7 +438,7 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub cmbViewBy_InitializeLayout(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbViewBy_InitializeLayout(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbViewBy.InitializeLayout
 
         ' using the stylelib and override.Remember that all the props in the style lib
         ' must be set ie ALWAYS and ALWAYS Override must be set when the style lib is set
@@ -460,7 +460,7 @@ Partial Public Class frmprojectCtrl
         gp_SetColorScheme(sender, False, False, True, True, 10, 0)
 
     End Sub
-    Private Sub cmbEmployeeID_InitializeLayout(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbEmployeeID_InitializeLayout(ByVal sender As System.Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbEmployeeID.InitializeLayout
         'SC 9579
         'SC 13326
         'SC 9759, V7.0.

@@ -51,7 +51,7 @@ Partial Public Class frmprojectCtrl
 
 #Region "     Editor/Grid Based Events Region "
 
-    Private Sub cmbEmployeeID_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs)
+    Private Sub cmbEmployeeID_RowSelected(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowSelectedEventArgs) Handles cmbEmployeeID.RowSelected
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Try
 
@@ -147,7 +147,7 @@ Partial Public Class frmprojectCtrl
         TBProjCtrl.Location = New Point(osender.Location.X, osender.Location.Y + nSaveHeightDiff)
     End Sub
 
-    Private Sub cmbClassification_BeforeDropDown(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub cmbClassification_BeforeDropDown(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbClassification.BeforeDropDown
         Try
             'Changes done to make the combo to use about 20 charaters in the grid
             'instead of entire size originally set in the Combo width in UI (i.e.90)
@@ -157,14 +157,14 @@ Partial Public Class frmprojectCtrl
 
     End Sub
 
-    Private Sub cmbClassification_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs)
+    Private Sub cmbClassification_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles cmbClassification.InitializeLayout
         ' The classification list shows values only, with no header row.
         e.Layout.Bands(0).ColHeadersVisible = False
         Call gp_SetColorScheme(sender, False, False, True, True, 10, 0)
     End Sub
 
 
-    Private Sub gridAssigned_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub gridAssigned_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles gridAssigned.KeyPress
         Try
             ' Only Col5 accepts typing. With no active cell the exception is swallowed, and
             ' the key is not blocked.
@@ -175,7 +175,7 @@ Partial Public Class frmprojectCtrl
         End Try
     End Sub
 
-    Private Sub gridUnAssigned_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub gridUnAssigned_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles gridUnAssigned.KeyPress
         Try
             ' Only Col6 accepts typing here.
             If gridUnAssigned.ActiveCell.Column.Key <> "Col6" Then
@@ -187,13 +187,13 @@ Partial Public Class frmprojectCtrl
     End Sub
 
 
-    Private Sub frmprojectCtrl_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmprojectCtrl_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeBegin
         ' Width at the start of a resize, kept for comparison after it ends.
         SizeBeforeChange = Me.Width
 
     End Sub
 
-    Private Sub frmprojectCtrl_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmprojectCtrl_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
         Try
 
 
@@ -203,7 +203,7 @@ Partial Public Class frmprojectCtrl
     End Sub
 
 
-    Private Sub gridAssigned_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs)
+    Private Sub gridAssigned_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridAssigned.AfterCellUpdate
         Dim strSQL As String
 
         Try
@@ -223,7 +223,7 @@ Partial Public Class frmprojectCtrl
         End Try
     End Sub
 
-    Private Sub cmbViewBy_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbViewBy_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbViewBy.ValueChanged
         ' The "Val" cell of the chosen row decides which controls are shown.
         fp_setVisibleInvisble(cmbViewBy.ActiveRow.Cells("Val").Value)
         radActivity.Checked = True  'The radio button to be always selected and enabled to filter the data
@@ -231,7 +231,7 @@ Partial Public Class frmprojectCtrl
     End Sub
 
 
-    Private Sub grdEmployeeProjectData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub grdEmployeeProjectData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdEmployeeProjectData.KeyDown
         gp_GridNavigation(grdEmployeeProjectData, e)
     End Sub
 
