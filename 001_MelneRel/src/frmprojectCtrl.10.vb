@@ -60,7 +60,12 @@ Partial Public Class frmprojectCtrl
                 _NoRecords = True
                 Exit Sub
             End If
-            fp_initVarforTb2()
+            ' The second tab's grid is loaded on its own, so a failure there leaves the first tab usable.
+            Try
+                fp_initVarforTb2()
+            Catch ex As Exception
+                gp_ExceptionHandler(ex, False, True)
+            End Try
             fp_fillCombos()
             subSetColorPreferences()
         Catch ex As CustomException
