@@ -38,14 +38,14 @@ Public Class StartTests
         Assert.InRange(rc, 5002, 5008)
 
         Dim lb_Shown As Boolean = False
-        Using Answer(Sub(f)
-                         If TypeOf f Is frmOptionDlg Then
-                             lb_Shown = True
-                             CType(f, frmOptionDlg).cmdCancel.PerformClick()
-                         End If
-                     End Sub)
+        Using lo_Splash As New frmSplash, lo_User As Timer = Answer(Sub(f)
+                                                                        If TypeOf f Is frmOptionDlg Then
+                                                                            lb_Shown = True
+                                                                            CType(f, frmOptionDlg).cmdCancel.PerformClick()
+                                                                        End If
+                                                                    End Sub)
             ' Cancel in the option dialog quits the program.
-            Assert.Equal(1, gf_IfNotValidDB(New frmSplash))
+            Assert.Equal(1, gf_IfNotValidDB(lo_Splash))
         End Using
         Assert.True(lb_Shown)
     End Sub
