@@ -95,7 +95,7 @@ Partial Class msgForm
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.cmdCancel
-        Me.ClientSize = New System.Drawing.Size(394, 160)
+        Me.ClientSize = New System.Drawing.Size(394, 172)
         Me.ControlBox = False
         Me.Controls.Add(Me.Text1)
         Me.Controls.Add(Me.pbconv)
