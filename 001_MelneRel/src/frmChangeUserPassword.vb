@@ -101,7 +101,7 @@ Public Class frmChangeUserPassword
 
             ' Both sides are trimmed and uppercased, matching how the new password is saved, so
             ' case and surrounding spaces never matter.
-            If strOldPassword.Trim.ToUpper <> Me.txtOldPassword.Text.Trim.ToUpper Then
+            If DoDecrypt(strOldPassword).Trim.ToUpper <> Me.txtOldPassword.Text.Trim.ToUpper Then
                 MessageBox.Show("You did not enter the correct current password.", "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Me.txtOldPassword.Text = ""
                 Me.txtOldPassword.Focus()
