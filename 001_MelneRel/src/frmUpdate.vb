@@ -18,7 +18,8 @@ Partial Public Class frmUpdate
     ''' </summary>
     Public Shared Function gf_StandInURL(ByVal pURL As String) As String
         If pURL Is Nothing OrElse Not pURL.StartsWith(cs_UpdateServer, StringComparison.OrdinalIgnoreCase) Then Return pURL
-        Dim lsFolder As String = CStr(GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "UpdateFolder", System.IO.Path.Combine(AppPath & "", "Updates")))
+        Dim lsFolder As String = CStr(GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "UpdateFolder", "")).Trim
+        If lsFolder = "" Then lsFolder = System.IO.Path.Combine(AppPath & "", "Updates")
         lsFolder = lsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
         Dim lsFile As String = pURL.Substring(pURL.LastIndexOf("/") + 1)
         Return New Uri(System.IO.Path.GetFullPath(System.IO.Path.Combine(lsFolder, lsFile))).AbsoluteUri

@@ -73,6 +73,7 @@ Public Class frmUserManagment
     Friend Function fp_Save() As Integer
         Dim liCount As Integer
         gridUsers.EndEdit()
+        Me.BindingContext(dtUsers).EndCurrentEdit()
         Using cn As New OleDbConnection(connectionString)
             cn.Open()
             For Each dr As DataRow In dtUsers.Rows
