@@ -14,6 +14,8 @@ Public Class clsAutoComplete
     Private ReadOnly mo_Entries As New List(Of String)
     Private WithEvents mo_List As New ListBox With {.Visible = False, .Height = 90, .Width = 260, .IntegralHeight = True}
     Private mo_Box As TextBoxBase
+    ''' <summary>The list is dropped down (its Visible also depends on the form's).</summary>
+    Private mb_Offering As Boolean
 
     Public Sub New(ByVal connectString As String, ByVal userID As String)
         ms_ConnectString = connectString
@@ -38,7 +40,7 @@ Public Class clsAutoComplete
 
     ''' <summary>Follows a key pressed in a memo box (called from its KeyDown, before the key is typed).</summary>
     Public Sub cf_traceKey(ByVal txt As TextBoxBase, ByVal e As KeyEventArgs)
-        If mo_List.Visible AndAlso mo_Box Is txt Then
+        If mb_Offering AndAlso mo_Box Is txt Then
             Select Case e.KeyCode
                 Case Keys.Down, Keys.Up
                     Dim i As Integer = mo_List.SelectedIndex + If(e.KeyCode = Keys.Down, 1, -1)
@@ -52,7 +54,7 @@ Public Class clsAutoComplete
                     e.SuppressKeyPress = True
                     Exit Sub
                 Case Keys.Escape
-                    mo_List.Visible = False
+                    Close()
                     e.Handled = True
                     Exit Sub
             End Select
@@ -67,7 +69,7 @@ Public Class clsAutoComplete
         ElseIf e.KeyCode = Keys.Back AndAlso ls_Word.Length > 0 Then
             ls_Word = ls_Word.Substring(0, ls_Word.Length - 1)
         ElseIf e.KeyCode <> Keys.ShiftKey Then
-            mo_List.Visible = False
+            Close()
             Exit Sub
         End If
         Offer(txt, ls_Word)
@@ -90,7 +92,7 @@ Public Class clsAutoComplete
             Next
         End If
         If mo_List.Items.Count = 0 Then
-            mo_List.Visible = False
+            Close()
             Exit Sub
         End If
         mo_Box = txt
@@ -103,11 +105,17 @@ Public Class clsAutoComplete
         End If
         mo_List.SelectedIndex = 0
         mo_List.Visible = True
+        mb_Offering = True
     End Sub
 
     ''' <summary>Puts the chosen entry in place of the word before the caret.</summary>
-    Private Sub Accept()
+    Private Sub Close()
         mo_List.Visible = False
+        mb_Offering = False
+    End Sub
+
+    Private Sub Accept()
+        Close()
         If mo_List.SelectedItem Is Nothing OrElse mo_Box Is Nothing Then Exit Sub
         Dim ls_Word As String = WordBeforeCaret(mo_Box)
         mo_Box.Select(mo_Box.SelectionStart - ls_Word.Length, ls_Word.Length)

@@ -11,7 +11,7 @@ Public Class frmAutoComplete
     Private ReadOnly ms_ConnectString As String
     Private ReadOnly ms_UserID As String
     Friend WithEvents lstEntries As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
-    Friend WithEvents txtEntry As New TextBox With {.Dock = DockStyle.Fill}
+    Friend WithEvents txtEntry As New TextBox With {.Name = "txtEntry", .Dock = DockStyle.Fill}
     Friend WithEvents cmdAdd As New Button With {.Text = "&Add"}
     Friend WithEvents cmdDelete As New Button With {.Text = "&Delete"}
     Friend WithEvents cmdClose As New Button With {.Text = "&Close"}

@@ -9,8 +9,8 @@ Public Class frmCCProcess
     Friend txtInvoice As New TextBox With {.Width = 220}
     Friend txtAmount As New TextBox With {.Width = 120}
     Friend txtName As New TextBox With {.Width = 220}
-    Friend txtCardNumber As New TextBox With {.Width = 220, .MaxLength = 19}
-    Friend txtExpires As New TextBox With {.Width = 70, .MaxLength = 5}
+    Friend txtCardNumber As New TextBox With {.Name = "txtCardNumber", .Width = 220, .MaxLength = 19}
+    Friend txtExpires As New TextBox With {.Name = "txtExpires", .Width = 70, .MaxLength = 5}
     Friend txtCode As New TextBox With {.Width = 50, .MaxLength = 4, .UseSystemPasswordChar = True}
     Friend txtMemo As New TextBox With {.Width = 220}
     Friend WithEvents cmdProcess As New Button With {.Text = "&Process"}

@@ -69,6 +69,7 @@ Public Class frmBilllQuickInvoicesToLedesExportMainWiz
     Public Sub StartWizard()
         Text = If(ExportTo = ExportFormat.XML, "Export Invoices to LEDES XML 2000", "Export Invoices to LEDES 1998B")
         Using cn As New OleDbConnection(gs_ConnectString)
+            cn.Open()
             Dim da As New OleDbDataAdapter("SELECT TransactionTable.TransactionInvNum AS InvoiceNumber, TransactionTable.InvoiceDate, TransactionTable.ClientID, TransactionTable.ProjectID, TransactionTable.TransactionInvBillAmt AS Amount, TransactionTable.TransactionID " &
                                            "FROM TransactionTable WHERE TransactionTable.TransactionInvNum IS NOT NULL AND TransactionTable.TransactionInvNum <> '' AND (TransactionTable.isDraft = 0 OR TransactionTable.isDraft IS NULL) ORDER BY TransactionTable.InvoiceDate, TransactionTable.TransactionInvNum", cn)
             da.Fill(mo_Invoices)
