@@ -1,6 +1,6 @@
 -- Rows a new data file holds (run after Schema.sql by gf_CreateAccessDatabase).
--- Miscellaneous: the file version the program accepts (fp_checkValidDB) and the last invoice number.
-INSERT INTO [Miscellaneous] ([VersionNum], [LastInvNum]) VALUES ('9.00', '1000');
+-- Miscellaneous: the file version the program accepts (fp_checkValidDB) and the last invoice number (its number part in braces, as the billing review reads it).
+INSERT INTO [Miscellaneous] ([VersionNum], [LastInvNum]) VALUES ('9.00', '{1000}');
 
 -- The company row, filled in by the company wizard and the Company screen.
 INSERT INTO [Company] ([CoName], [CoAddress], [CoAddress2], [CoCity], [CoState], [CoZip], [CoEmail], [CoPhone], [CoFax], [MainServiceTax], [MainExpenseTax])
