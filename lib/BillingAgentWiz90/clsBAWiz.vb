@@ -49,6 +49,10 @@ Public Class clsBAWiz
     ''' <summary>The number after the last one: its trailing digits counted up, their width kept (INV-009 → INV-010).</summary>
     Friend Shared Function NextNumber(ByVal last As String) As String
         last = If(last, "").Trim
+        ' As the program keeps it, the number part of the last invoice number stands in braces
+        ' ("INV-{009}" gives "INV-{010}"); the invoice itself is numbered without them.
+        Dim li_Open As Integer = last.IndexOf("{"), li_Close As Integer = last.IndexOf("}")
+        If li_Open >= 0 AndAlso li_Close > li_Open Then Return last.Substring(0, li_Open) & "{" & NextNumber(last.Substring(li_Open + 1, li_Close - li_Open - 1)) & "}" & last.Substring(li_Close + 1)
         Dim i As Integer = last.Length
         While i > 0 AndAlso Char.IsDigit(last(i - 1))
             i -= 1
@@ -69,11 +73,9 @@ Public Class clsBAWiz
                 For Each r As DataRow In due.Rows
                     If Not CBool(r("Bill")) Then Continue For
                     Dim ls_Number As String = NextNumber(ls_Last)
-                    If draft Then
-                        ls_Number = "<" & ls_Number & ">"
-                    Else
-                        ls_Last = ls_Number
-                    End If
+                    If Not draft Then ls_Last = ls_Number
+                    ls_Number = ls_Number.Replace("{", "").Replace("}", "")
+                    If draft Then ls_Number = "<" & ls_Number & ">"
                     Dim lo_ID As Guid = Guid.NewGuid
                     Dim cmd As New OleDbCommand("INSERT INTO TransactionTable (TransactionID, TransactionDate, ProjectID, ClientID, InvoiceDate, TransactionInvNum, ServiceAmt, ExpAmt, TransactionInvBillAmt, " &
                                                 "TransactionInvDateFrom, TransactionInvDateTo, isDraft, TransactionManInv, TransactionJointInv, calcHoursWorked, TermID, EmployeeID, TransactionInvSendBillFlag, " &

@@ -31,7 +31,7 @@ Public Class LibraryTests
         Assert.Equal("1001|ACME|225", Scalar("SELECT TransactionInvNum || '|' || ClientID || '|' || CAST(TransactionInvBillAmt AS INTEGER) FROM TransactionTable WHERE ProjectID = 'ACME:1'"))
         Assert.Equal("P,N,N", Scalar("SELECT group_concat(TEBillStatus) FROM (SELECT TEBillStatus FROM TimeEntry ORDER BY TEID)"))
         Assert.Equal(1L, Scalar("SELECT COUNT(*) FROM ExpenseLog WHERE ELBilled = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
-        Assert.Equal("1001", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("{1001}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
     End Sub
 
     Private Function Export(ByVal format As BQInvoicesToLedesExportWiz90.frmBilllQuickInvoicesToLedesExportMainWiz.ExportFormat) As String
