@@ -18,6 +18,7 @@ Public Class ScreensPart1Tests
         Directory.CreateDirectory(_dir)
         Dim file As String = Path.Combine(_dir, "Co.mdb")
         Assert.Equal(0, gf_CreateAccessDatabase("BQ90", file, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        gs_DBDir = file
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & file & ";Jet OLEDB:Database Password=admin;"
         gs_DataProvider = "JET"
@@ -29,8 +30,9 @@ Public Class ScreensPart1Tests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' The main window stays: closing it is the program's exit.
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            f.Dispose()
+            If Not TypeOf f Is frmMain Then f.Dispose()
         Next
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
@@ -87,6 +89,25 @@ Public Class ScreensPart1Tests
     Private Shared Function Listed(ByVal pCombo As Object, ByVal pColumn As String, ByVal pID As String) As Boolean
         Return CType(pCombo.DataSource, DataTable).Select(pColumn & " = '" & pID & "'").Length = 1
     End Function
+
+    <Theory>
+    <InlineData("mnuViewEmployee", "frmEmp")>
+    <InlineData("mnuVendors", "frmVendor")>
+    <InlineData("mnuProjectsReview", "frmProject")>
+    <InlineData("mnuViewActivity", "frmActivity")>
+    <InlineData("mnuViewExpense", "frmExpense")>
+    <InlineData("mnuImportAC", "frmACImport")>
+    Public Sub MainMenuOpensTheScreen(ByVal toolKey As String, ByVal formName As String)
+        gvi_NumOfPaidUsers = 5
+        Dim m As frmMain = frmMain.DefInstance
+        Answering("OK", Sub() m.Show())
+        ' After the login the program lets tool clicks through (mdlMain).
+        m.fb_IgnoreToolClick = False
+        ' The menu's own instance of the tool: the main window routes a click by the menu that holds it.
+        Dim tool As ToolBase = m.MainMenu.Tools.OfType(Of PopupMenuTool)().SelectMany(Function(pm) pm.Tools.Cast(Of ToolBase)()).First(Function(t) t.Key = toolKey)
+        Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(tool, Nothing)))
+        Assert.True(m.IsLoaded(formName), String.Join("|", _shown))
+    End Sub
 
     <Fact>
     Public Sub NewEmployeeIsListedByTheTimeCardAndJoinsTheAllGroup()
