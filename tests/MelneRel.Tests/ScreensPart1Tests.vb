@@ -149,6 +149,21 @@ Public Class ScreensPart1Tests
     End Sub
 
     <Fact>
+    Public Sub EmployeeScreenListsTheEmployeesTheFilterScreenChose()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('E2', 'Jones', 'Active', 0)")
+        ' As the filter screen saves them for the employee screen.
+        gf_SaveRegSetting("BQ90", "frmFilter\frmEmp", "EmployeeEmployeeCheckBox", True)
+        gf_SaveRegSetting("BQ90\frmFilter\frmEmp", "Filters", "EmployeeUltraGrid", "E2")
+        Dim e As frmEmp = frmEmp.DefInstance
+        e.Show()
+        Assert.Equal(2, e.gridEmp.Rows.Count)
+        e.fp_SetFilters(True)
+        Assert.Equal(1, e.gridEmp.Rows.Count)
+        Assert.Equal("E2", e.gridEmp.Rows(0).Cells("EmployeeID").Text)
+        gf_SaveRegSetting("BQ90", "frmFilter\frmEmp", "EmployeeEmployeeCheckBox", False)
+    End Sub
+
+    <Fact>
     Public Sub NewProjectNeedsAClientAndIsListedByTheTimeCard()
         Dim p As frmProject = frmProject.DefInstance
         p.Show()
