@@ -196,6 +196,28 @@ Public Class ScreensPart1Tests
     End Sub
 
     <Fact>
+    Public Sub SelectedActivityCodesAreChangedTogether()
+        Exec("INSERT INTO Activity (ActivityID, ActivityCode, ActivityDescription, ActivityBillable, IsInActive) VALUES ('A1', 'A1', 'Old', -1, 0)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityCode, ActivityDescription, ActivityBillable, IsInActive) VALUES ('A2', 'A2', 'Old', -1, 0)")
+        Dim a As frmActivity = frmActivity.DefInstance
+        a.Show()
+        a.gridActivity.Rows(0).Selected = True
+        a.gridActivity.Rows(1).Selected = True
+        ' The change dialog is modal: it is filled in and applied while it is up.
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   Dim d As frmChangeAE = Application.OpenForms.OfType(Of frmChangeAE)().FirstOrDefault()
+                                   If d Is Nothing OrElse d.txtDesc.Text <> "" Then Exit Sub
+                                   d.txtDesc.Text = "New"
+                                   ToolButton(d, "kApply").PerformClick()
+                               End Sub
+            t.Start()
+            ToolButton(a, "kChange").PerformClick()
+        End Using
+        Assert.Equal(2, Count("SELECT COUNT(*) FROM Activity WHERE ActivityDescription = 'New'"))
+    End Sub
+
+    <Fact>
     Public Sub GroupKeepsTheTickedMembers()
         gs_GroupingType = "EMPLOYEE"
         Dim g As frmGrouping = frmGrouping.DefInstance
