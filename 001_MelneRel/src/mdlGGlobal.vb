@@ -142,7 +142,7 @@ Module mdlGGlobal
     ''' </summary>
     Public Enum OptionValues
         fCombo_Change_No = 0
-        fCombo_Change_Yes = 1
+        fCombo_Change_Yes = -1
     End Enum
 
     ''' <summary>

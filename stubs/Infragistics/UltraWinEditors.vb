@@ -322,6 +322,16 @@ Namespace Infragistics.Win.UltraWinMaskedEdit
             End Set
         End Property
 
+        ''' <summary>The text as DataMode gives it; a form binds its data column to it.</summary>
+        Public Property Value As Object
+            Get
+                Return Text
+            End Get
+            Set(value As Object)
+                Text = If(value Is Nothing OrElse IsDBNull(value), "", CStr(value))
+            End Set
+        End Property
+
         Public Property DataMode As MaskMode
             Get
                 Return _dataMode
