@@ -78,7 +78,7 @@ Partial Public Class frmprojectCtrl
 
         End Try
     End Sub
-    Private Sub grdEmployeeProjectData_BeforeRowInsert(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowInsertEventArgs)
+    Private Sub grdEmployeeProjectData_BeforeRowInsert(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowInsertEventArgs) Handles grdEmployeeProjectData.BeforeRowInsert
         Dim iViewBy As Object
         ' cmbViewBy must have an active row. fp_fillCombos always activates one after binding.
         iViewBy = cmbViewBy.ActiveRow.Cells.Item("Val").Value

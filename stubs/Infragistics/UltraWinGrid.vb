@@ -1,9 +1,9 @@
 ' Stand-in for Infragistics Windows Forms grids (Infragistics.Win.UltraWinGrid), part 2: the controls.
 ' UltraGrid is a DataGridView that shows band 0 of its data source with the layout's settings and raises the
 ' grid events at their moments; UltraCombo is a ComboBox over the same row model (ValueMember/DisplayMember,
-' Value/Text/SelectedRow agree); UltraDropDown is a hidden value list for grid columns. Print preview draws the
-' rows plainly; the Excel exporter writes the visible rows as SpreadsheetML (or CSV for a .csv name).
-' Written from the product's call sites only.
+' Value/Text/SelectedRow agree; it can serve as a column's value list too); UltraDropDown is a hidden value list
+' for grid columns. Print preview draws the rows plainly; the Excel exporter writes the visible rows as
+' SpreadsheetML (or CSV for a .csv name). Written from the product's call sites only.
 Imports System.ComponentModel
 Imports System.Drawing.Printing
 
@@ -289,6 +289,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Event BeforeRowUpdate As EventHandler(Of CancelableRowEventArgs)
         Public Event AfterRowUpdate As EventHandler(Of RowEventArgs)
         Public Event AfterRowInsert As EventHandler(Of RowEventArgs)
+        Public Event BeforeRowInsert As EventHandler(Of BeforeRowInsertEventArgs)
         Public Event BeforeSelectChange As EventHandler(Of BeforeSelectChangeEventArgs)
         Public Event AfterSelectChange As EventHandler(Of AfterSelectChangeEventArgs)
         Public Event DoubleClickRow As EventHandler(Of DoubleClickRowEventArgs)
@@ -365,7 +366,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 _data.Bind(source, _member)
                 MyBase.DataSource = Nothing
                 Columns.Clear()
-                If Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                If source IsNot Nothing AndAlso Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
                 MyBase.DataSource = _data.List
                 ApplyLayout()
             Finally
@@ -732,6 +733,14 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        ''' <summary>A cell that went with its rows or columns (the data was cleared or rebound) has nothing to leave.</summary>
+        Protected Overrides Sub OnCellLeave(e As DataGridViewCellEventArgs)
+            Try
+                MyBase.OnCellLeave(e)
+            Catch ex As ArgumentOutOfRangeException
+            End Try
+        End Sub
+
         Protected Overrides Sub OnCellParsing(e As DataGridViewCellParsingEventArgs)
             MyBase.OnCellParsing(e)
             Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
@@ -802,10 +811,11 @@ Namespace Infragistics.Win.UltraWinGrid
             If box Is Nothing OrElse col Is Nothing Then Return
             Dim vl As ValueList = TryCast(col.ValueList, ValueList)
             Dim dd As UltraDropDown = TryCast(col.ValueList, UltraDropDown)
-            If vl IsNot Nothing OrElse dd IsNot Nothing Then
+            Dim uc As UltraCombo = TryCast(col.ValueList, UltraCombo)
+            If vl IsNot Nothing OrElse dd IsNot Nothing OrElse uc IsNot Nothing Then
                 ' The list's texts are offered as the user types.
                 Dim src As New AutoCompleteStringCollection()
-                src.AddRange(If(vl IsNot Nothing, vl.ValueListItems.Select(Function(i) i.DisplayText).ToArray(), dd.DisplayTexts()))
+                src.AddRange(If(vl IsNot Nothing, vl.ValueListItems.Select(Function(i) i.DisplayText).ToArray(), If(dd IsNot Nothing, dd.DisplayTexts(), uc.DisplayTexts())))
                 box.AutoCompleteCustomSource = src
                 box.AutoCompleteSource = AutoCompleteSource.CustomSource
                 box.AutoCompleteMode = AutoCompleteMode.SuggestAppend
@@ -930,6 +940,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 If Fire(GridEventIds.AfterSortChange) Then RaiseEvent AfterSortChange(Me, New BandEventArgs(band))
             End If
         End Sub
+
+        ''' <summary>Asked by the model before it adds a row: False when a handler cancels the insert.</summary>
+        Friend Function OnBeforeRowInsert() As Boolean
+            Dim x As New BeforeRowInsertEventArgs()
+            If EventManager.AllEventsEnabled Then RaiseEvent BeforeRowInsert(Me, x)
+            Return Not x.Cancel
+        End Function
 
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
             MyBase.OnUserAddedRow(e)
@@ -1121,7 +1138,7 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>A combo box listing the rows of its data source by DisplayMember; Value is the ValueMember of the selected row.</summary>
     Public Class UltraCombo
         Inherits UltraDropDownBase
-        Implements IGridHost
+        Implements IGridHost, IValueList
 
         Private ReadOnly _layout As New UltraGridLayout()
         Private ReadOnly _data As GridData
@@ -1399,6 +1416,42 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
+        ' ---- as a grid column's value list (column.ValueList = combo): maps values to display texts
+
+        Public Property SelectedItemIndex As Integer Implements IValueList.SelectedItemIndex
+            Get
+                Return If(SelectedRow Is Nothing, -1, SelectedRow.Index)
+            End Get
+            Set(value As Integer)
+                SelectedRow = If(value >= 0 AndAlso value < _data.Rows.Count, _data.Rows(value), Nothing)
+            End Set
+        End Property
+
+        Public Function GetText(dataValue As Object) As String Implements IValueList.GetText
+            Dim row As UltraGridRow = RowOfValue(dataValue), dc As UltraGridColumn = MemberColumn(DisplayMemberResolved)
+            If row Is Nothing OrElse dc Is Nothing Then Return Nothing
+            Return Convert.ToString(row.Cells(dc).Value)
+        End Function
+
+        Public Function GetValue(text As String, ByRef found As Boolean) As Object Implements IValueList.GetValue
+            Dim vc As UltraGridColumn = MemberColumn(ValueMemberResolved), dc As UltraGridColumn = MemberColumn(DisplayMemberResolved)
+            found = False
+            If vc Is Nothing OrElse dc Is Nothing Then Return Nothing
+            For Each r As UltraGridRow In _data.Rows.Current()
+                If String.Equals(Convert.ToString(r.Cells(dc).Value), text, StringComparison.CurrentCultureIgnoreCase) Then
+                    found = True
+                    Return r.Cells(vc).Value
+                End If
+            Next
+            Return Nothing
+        End Function
+
+        Friend Function DisplayTexts() As String()
+            Dim dc As UltraGridColumn = MemberColumn(DisplayMemberResolved)
+            If dc Is Nothing Then Return New String() {}
+            Return _data.Rows.Current().Select(Function(r) Convert.ToString(r.Cells(dc).Value)).ToArray()
+        End Function
+
         Public Function GetRow(which As ChildRow) As UltraGridRow
             Dim shown As List(Of UltraGridRow) = _data.Rows.VisibleRows()
             If shown.Count = 0 Then Return Nothing
@@ -1512,6 +1565,9 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Shadows Property ValueMember As String = ""
         Public Shadows Property DisplayMember As String = ""
         Public ReadOnly Property ActiveRowScrollRegion As New RowScrollRegion(Nothing)
+        Public Property UseFlatMode As DefaultableBoolean
+        Public Property UseOsThemes As DefaultableBoolean
+        Public Property DrawFilter As IUIElementDrawFilter
 
         Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
         Public Event RowSelected As EventHandler(Of RowSelectedEventArgs)
@@ -1545,7 +1601,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 _source = value
                 _selected = Nothing
                 _data.Bind(value, "")
-                RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
+                If value IsNot Nothing Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
                 _data.Rows.Current()
             End Set
         End Property

@@ -2124,6 +2124,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Function AddTo(rows As RowsCollection, band As UltraGridBand) As UltraGridRow
             Dim bl As IBindingList = TryCast(rows.List, IBindingList)
             If bl Is Nothing Then Return Nothing
+            Dim grid As UltraGrid = TryCast(Layout.Host, UltraGrid)
+            If grid IsNot Nothing AndAlso Not grid.OnBeforeRowInsert() Then Return Nothing
             Dim item As Object = bl.AddNew()
             Dim drv As DataRowView = TryCast(item, DataRowView)
             For Each c As UltraGridColumn In band.Columns

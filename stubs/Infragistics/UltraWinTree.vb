@@ -1,6 +1,7 @@
 ' Stand-in for Infragistics Windows Forms trees (Infragistics.Win.UltraWinTree): a TreeView whose nodes are
 ' TreeNodes with a key, a check state, visibility and node appearances; the selection, expand, collapse and
-' check events are raised with the node. Written from the product's call sites only.
+' check events are raised with the node; hidden nodes stay out of the view but are found by key. Written from
+' the product's call sites only.
 Imports System.ComponentModel
 
 Namespace Infragistics.Win.UltraWinTree
@@ -130,7 +131,7 @@ Namespace Infragistics.Win.UltraWinTree
 
         Public Sub Add(node As UltraTreeNode)
             node.Home = _nodes
-            If node.Visible Then _nodes.Add(node)
+            If node.Visible Then _nodes.Add(node) Else UltraTreeNode.Hidden(_nodes).Add(node)
             node.Attached()
         End Sub
 
@@ -142,10 +143,12 @@ Namespace Infragistics.Win.UltraWinTree
 
         Public Sub Clear()
             _nodes.Clear()
+            UltraTreeNode.Hidden(_nodes).Clear()
         End Sub
 
         Public Sub Remove(node As UltraTreeNode)
             _nodes.Remove(node)
+            UltraTreeNode.Hidden(_nodes).Remove(node)
         End Sub
 
         Public Function GetEnumerator() As NodeEnumerator
@@ -162,6 +165,7 @@ Namespace Infragistics.Win.UltraWinTree
         Inherits TreeNode
 
         Friend Home As TreeNodeCollection
+        Private Shared ReadOnly _hidden As New Runtime.CompilerServices.ConditionalWeakTable(Of TreeNodeCollection, List(Of UltraTreeNode))
         Private _visible As Boolean = True
         Private _enabled As Boolean = True
         Private _checkUsed As Boolean
@@ -264,12 +268,29 @@ Namespace Infragistics.Win.UltraWinTree
                 _visible = value
                 If Home Is Nothing Then Return
                 If value Then
+                    Hidden(Home).Remove(Me)
                     Home.Add(Me)
                 Else
                     Home.Remove(Me)
+                    Hidden(Home).Add(Me)
                 End If
             End Set
         End Property
+
+        ''' <summary>The hidden nodes of a node list: out of the TreeView, still found by key.</summary>
+        Friend Shared Function Hidden(nodes As TreeNodeCollection) As List(Of UltraTreeNode)
+            Return _hidden.GetOrCreateValue(nodes)
+        End Function
+
+        ''' <summary>The node of this key among the nodes and their children, shown or hidden.</summary>
+        Friend Shared Function FindKey(nodes As TreeNodeCollection, key As String) As UltraTreeNode
+            For Each n As TreeNode In nodes.Cast(Of TreeNode)().Concat(Hidden(nodes))
+                If String.Equals(n.Name, key, StringComparison.OrdinalIgnoreCase) AndAlso TypeOf n Is UltraTreeNode Then Return DirectCast(n, UltraTreeNode)
+                Dim c As UltraTreeNode = FindKey(n.Nodes, key)
+                If c IsNot Nothing Then Return c
+            Next
+            Return Nothing
+        End Function
 
         Public Shadows Sub CollapseAll()
             Collapse(False)
@@ -387,8 +408,7 @@ Namespace Infragistics.Win.UltraWinTree
         End Property
 
         Public Function GetNodeByKey(key As String) As UltraTreeNode
-            Dim found As TreeNode() = MyBase.Nodes.Find(key, True)
-            Return If(found.Length = 0, Nothing, TryCast(found(0), UltraTreeNode))
+            Return UltraTreeNode.FindKey(MyBase.Nodes, key)
         End Function
 
         Public Function PerformAction(action As UltraTreeAction, shift As Boolean, control As Boolean) As Boolean
