@@ -86,4 +86,25 @@ Public Class ExistingScreensTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SecurityScreenNamesTheRightsWithTheCustomLabels()
+        Using lo_Timer As New Timer With {.Interval = 150}
+            AddHandler lo_Timer.Tick, Sub()
+                                          For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                              If o.Modal Then o.Close()
+                                          Next
+                                      End Sub
+            lo_Timer.Start()
+            Dim ls_Label As String = gs_Estimate_Cuslabels(0)
+            gs_Estimate_Cuslabels(0) = "Quote"
+            Dim f As frmSecurity = frmSecurity.DefInstance
+            f.Show()
+            Application.DoEvents()
+            gs_Estimate_Cuslabels(0) = ls_Label
+            ' The last right the screen names, under the tree's hidden "Main" node.
+            Assert.Equal("Allow Update Approved Quotes", f.trvSecurity.GetNodeByKey("Allow Update Approved Estimates").Text)
+            f.Close()
+        End Using
+    End Sub
+
 End Class
