@@ -50,6 +50,8 @@ CREATE TABLE [Activity] (
   [Tax1_Rate] DOUBLE,
   [Tax2_Rate] DOUBLE,
   [Tax3_Rate] DOUBLE,
+  [IncomeAccountID] TEXT(50) COLLATE NOCASE,
+  [ExpenseAccountID] TEXT(50) COLLATE NOCASE,
   PRIMARY KEY ([ActivityID])
 );
 
@@ -436,6 +438,8 @@ CREATE TABLE [Expense] (
   [Tax1_Rate] DOUBLE,
   [Tax2_Rate] DOUBLE,
   [Tax3_Rate] DOUBLE,
+  [IncomeAccountID] TEXT(50) COLLATE NOCASE,
+  [ExpenseAccountID] TEXT(50) COLLATE NOCASE,
   PRIMARY KEY ([ExpID])
 );
 
