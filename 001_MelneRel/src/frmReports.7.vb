@@ -43,9 +43,11 @@ Partial Public Class frmReports
             Array.Sort(ls_Files, StringComparer.OrdinalIgnoreCase)
             If lb_Descending Then Array.Reverse(ls_Files)
             Dim ls_Group As String = If(ls_Folder = ls_Root, IO.Path.GetFileName(ls_Root), ls_Folder.Substring(ls_Root.Length + 1))
-            lo_Groups.Rows.Add(ls_Group, ls_Folder)
+            ' Folder is the part under the report folder, which fp_Print2 puts after gs_ReportDir.
+            Dim ls_Sub As String = If(ls_Folder = ls_Root, "", ls_Group)
+            lo_Groups.Rows.Add(ls_Group, ls_Sub)
             For Each ls_File As String In ls_Files
-                lo_Reports.Rows.Add(IO.Path.GetFileName(ls_File), ls_Folder)
+                lo_Reports.Rows.Add(IO.Path.GetFileName(ls_File), ls_Sub)
             Next
         Next
         lo_Ds.Relations.Add("GroupReports", lo_Groups.Columns("Folder"), lo_Reports.Columns("Folder"))
@@ -76,6 +78,7 @@ Partial Public Class frmReports
                 Dim ls_Name As String = lo_Row.Cells(0).Text
                 Dim ls_Path As String = (lo_Row.Cells(1).Text & "\" & ls_Name).Replace("/", "\")
                 If String.Compare(ls_Name, ls_Find, True) = 0 OrElse ls_Path.ToLower.EndsWith("\" & ls_Find.ToLower) Then
+                    gridFileList.Selected.Rows.Clear()
                     lo_Group.Expanded = True
                     gridFileList.ActiveRow = lo_Row
                     lo_Row.Selected = True
@@ -85,6 +88,7 @@ Partial Public Class frmReports
             Next
         Next
         If lo_First IsNot Nothing Then
+            gridFileList.Selected.Rows.Clear()
             lo_First.ParentRow.Expanded = True
             gridFileList.ActiveRow = lo_First
             lo_First.Selected = True

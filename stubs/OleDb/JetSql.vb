@@ -2,7 +2,8 @@
 ' sends into SQLite's, the storage forms of dates, GUIDs and Yes/No values, the types columns read back as, Jet's
 ' error messages, and the Jet functions that SQLite lacks (registered as SQLite functions).
 ' Translated: #date# literals, {guid {...}} literals, True/False, "text" literals, & concatenation (Null as ''), / (always a
-' floating division in Jet), IIf, Format, DateValue, Year, Month, Day, CStr, Now, Date, Round, DSum, UCase, LCase,
+' floating division in Jet), IIf, Format, DateValue, Year, Month, Day, CStr, Now, Date, Now() - x and Date() - x (days
+' between two dates, or the date x days before), Round, DSum, UCase, LCase,
 ' Len, Mid, Left, Right, Nz, IsNull, TOP n, DISTINCTROW, IN ((SELECT ...)), DELETE * FROM, DELETE T.* FROM ... JOIN,
 ' UPDATE ... JOIN ... SET, qualified SET targets; ? parameters keep their order whatever the rewriting does.
 ' Parenthesised joins, [names], RIGHT JOIN and UNION are SQLite's own.
@@ -674,6 +675,31 @@ Namespace Global.System.Data.OleDb
                 End If
                 k += 1
             End While
+            ' Now() - x, Date() - x: dates are stored as text, which SQLite would subtract as numbers.
+            k = 0
+            While dialect = "JET" AndAlso k + 4 < st.Count
+                If (st(k).Is_("JETNOW") OrElse st(k).Is_("JETDATE")) AndAlso st(k + 1).Is_("(") AndAlso st(k + 2).Is_(")") AndAlso st(k + 3).Is_("-") Then
+                    ' The operand: a call, a parenthesised expression, or a (qualified) name or value.
+                    Dim e As Integer = k + 4
+                    If st(e).Is_("(") Then
+                        e = FindClose(st, e)
+                    ElseIf e + 1 < st.Count AndAlso st(e).Kind = TokKind.Word AndAlso st(e + 1).Is_("(") Then
+                        e = FindClose(st, e + 1)
+                    Else
+                        While e + 2 < st.Count AndAlso st(e + 1).Is_(".")
+                            e += 2
+                        End While
+                    End If
+                    Dim days As New List(Of Tok) From {New Tok(TokKind.Word, "JETDAYS", st(k).Space), New Tok(TokKind.Op, "(", False)}
+                    days.AddRange(st.GetRange(k, 3))
+                    days.Add(New Tok(TokKind.Op, ",", False))
+                    days.AddRange(st.GetRange(k + 4, e - k - 3))
+                    days.Add(New Tok(TokKind.Op, ")", False))
+                    st.RemoveRange(k, e - k + 1)
+                    st.InsertRange(k, days)
+                End If
+                k += 1
+            End While
             If st(0).Is_("DELETE") Then Return Delete(st)
             If st(0).Is_("UPDATE") Then Return Update(st)
             Return st
@@ -874,7 +900,7 @@ Namespace Global.System.Data.OleDb
             If _registered Then Return
             SyncLock Cache
                 If _registered Then Return
-                For Each t As Type In {GetType(JetFormat), GetType(JetDateValue), GetType(JetYear), GetType(JetMonth), GetType(JetDay), GetType(JetCStr), GetType(JetNow), GetType(JetDate), GetType(JetRound), GetType(JetDSum), GetType(JetLeft), GetType(JetRight), GetType(JetNz), GetType(JetIsNull)}
+                For Each t As Type In {GetType(JetFormat), GetType(JetDateValue), GetType(JetYear), GetType(JetMonth), GetType(JetDay), GetType(JetCStr), GetType(JetNow), GetType(JetDate), GetType(JetDays), GetType(JetRound), GetType(JetDSum), GetType(JetLeft), GetType(JetRight), GetType(JetNz), GetType(JetIsNull)}
                     SqliteFunction.RegisterFunction(t)
                 Next
                 _registered = True
@@ -979,6 +1005,20 @@ Namespace Global.System.Data.OleDb
         Inherits SqliteFunction
         Public Overrides Function Invoke(ByVal args As Object()) As Object
             Return JetSql.DateText(DateTime.Now)
+        End Function
+    End Class
+
+    ''' <summary>Jet's date - x: the days (with their fraction) between two dates, or the date x days before.</summary>
+    <SqliteFunction(Name:="JETDAYS", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Friend NotInheritable Class JetDays
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(ByVal args As Object()) As Object
+            Dim d, e As DateTime
+            Dim x As Double
+            If Not JetSql.ArgDate(args(0), d) Then Return DBNull.Value
+            If (TypeOf args(1) Is String OrElse TypeOf args(1) Is DateTime) AndAlso JetSql.ArgDate(args(1), e) Then Return (d - e).TotalDays
+            If JetSql.ArgNumber(args(1), x) Then Return JetSql.DateText(d.AddDays(-x))
+            Return DBNull.Value
         End Function
     End Class
 

@@ -1,0 +1,167 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>
+''' The report jobs as the menus and screens start them, to the report stand-in (a printed report is a text file in the
+''' temporary folder, a preview the viewer window), spell check and the first-notice letter.
+''' </summary>
+Public Class ReportTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gp_GetReportDir()
+        gs_Client_CusLabels(0) = "Client"
+        ' The report windows are children of the main window, as when the program runs.
+        Answering("OK", Sub() frmMain.DefInstance.Show())
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer, a print dialog with OK.</summary>
+    Private Sub Answering(ByVal pAnswer As String, ByVal pAction As Action)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       If fi IsNot Nothing Then _shown.Add(CStr(fi.GetValue(f)))
+                                       If fi Is Nothing AndAlso Not (f.Modal AndAlso f.Text = "Print") Then Continue For
+                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = If(fi Is Nothing, "OK", pAnswer))
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+        End Using
+    End Sub
+
+    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
+    End Function
+
+    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String)
+        Dim m As frmMain = frmMain.DefInstance
+        Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)))
+    End Sub
+
+    Private Sub Run(ByVal pForm As Object, ByVal pMethod As String, ParamArray pArgs() As Object)
+        Answering("OK", Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, pArgs))
+    End Sub
+
+    ''' <summary>What the report viewer windows show: the report's title, then the settings the stand-in lists.</summary>
+    Private Shared Function Viewed() As String
+        Return String.Join(vbLf, Application.OpenForms.OfType(Of frmRptView)().Select(Function(v) v.Text & vbLf & CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe()))
+    End Function
+
+    <Fact>
+    Public Sub ReportFilterPrintsTheClientListForTheChosenClient()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Menu("mnuClient", "mnuClient1")
+        Dim rf As frmRptFilter = frmRptFilter.DefInstance
+        rf.Opt1From.Checked = True
+        rf.cmb1a.Value = "C1"
+        rf.cmb1b.Value = "C1"
+        Dim printed As String = Path.Combine(Path.GetTempPath(), "Client List.print.txt")
+        File.Delete(printed)
+        Run(rf, "btnPrint_Click")
+        Dim text As String = File.ReadAllText(printed)
+        Assert.Contains("Client\Client List.rpt", text)
+        Assert.Contains("Record selection: ({Client.ClientID} IN 'C1' TO 'C1')", text)
+    End Sub
+
+    <Fact>
+    Public Sub ReportManagerPreviewsTheReportFound()
+        Menu("mnuReports", "mnuReportsStandard")
+        Dim f As frmReports = Application.OpenForms.OfType(Of frmReports)().Single()
+        CType(f.TB.Tools("kSearch"), TextBoxTool).Text = "Aging Report"
+        Run(f, "f_subFindRow")
+        Run(f, "cmdPreview_Click")
+        Assert.StartsWith("Aging Report.rpt" & vbLf & "Report: " & gs_ReportDir & "Aging\Aging Report.rpt", Viewed())
+    End Sub
+
+    <Fact>
+    Public Sub MemorizedReportPreviewsWithItsCriteria()
+        Exec("INSERT INTO Query (QueryID, QueryName, QueryReport, QueryAppend, Q3On, Q3And, Q3Field, Q3From, Q3To) VALUES (?, 'Acme only', 'Client\Client List.rpt', 0, -1, -1, 'Client ID', 'C1', 'C1')", Guid.NewGuid())
+        frmMain.DefInstance.fp_AddMemorizedReports()
+        Menu("mnuMemorizedReports", CType(frmMain.DefInstance.MainMenu.Tools("mnuMemorizedReports"), PopupMenuTool).Tools(0).Key)
+        Assert.Contains("Record selection: ({Client.ClientID} >= 'C1' AND {Client.ClientID} <= 'C1')", Viewed())
+    End Sub
+
+    <Fact>
+    Public Sub ClientScreenPrintsTheChosenReport()
+        Menu("mnuView", "mnuViewClient")
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each s As frmSelectReport In Application.OpenForms.OfType(Of frmSelectReport)().ToList()
+                                       s.gridReportList.ActiveRow = s.gridReportList.Rows(1)
+                                       GetType(frmSelectReport).GetMethod("cmdPreview_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s, Nothing)
+                                   Next
+                               End Sub
+            t.Start()
+            Run(frmClient.DefInstance, "cmdPrint_Click")
+        End Using
+        Assert.StartsWith("Client List.rpt" & vbLf & "Report: " & gs_ReportDir & "Client\Client List.rpt", Viewed())
+    End Sub
+
+    <Fact>
+    Public Sub SpellCheckCountsTheMisspeltWordOfTheMemo()
+        Menu("mnuView", "mnuViewClient")
+        Dim f As frmClient = frmClient.DefInstance
+        f.txtCliMemo.Text = "Send the invoise tomorrow"
+        Run(f, "TBSpell_ToolClick", f.TBSpell, New ToolClickEventArgs(f.TBSpell.Tools("kSpell"), Nothing))
+        Assert.Contains("Done spell checking. 1 typing errors.", _shown)
+    End Sub
+
+    <Fact>
+    Public Sub FirstNoticeLetterIsWrittenForEachClientWithABalance()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C2', 'Beta', 'Active')")
+        Exec("INSERT INTO TransactionTable (TransactionID, ClientID, TransactionInvNum, TransactionInvBillAmt, TransactionPayAmtApplied, InvoiceDate) VALUES (?, 'C1', '1001', 500, 100, ?)", Guid.NewGuid(), Today.AddDays(-30))
+        Menu("mnuCompany", "company11")
+        Dim merged As String = Path.Combine(Path.GetTempPath(), "FirstNotice (merged).doc")
+        File.Delete(merged)
+        Run(frmRptFilter.DefInstance, "btnPreview_Click")
+        Dim text As String = File.ReadAllText(merged)
+        Assert.Contains("Account C1: first notice", text)
+        Assert.DoesNotContain("C2", text)
+        ' Jet's Now() - date: the days since the first invoice.
+        Assert.Contains("a balance of 400 is due", text)
+        Assert.Matches("\(30[.,]\d+ days\)", text)
+    End Sub
+
+End Class
