@@ -42,17 +42,8 @@ Partial Public Class frmEmp
 
     ''' <summary>Employee security flags: 0 read, 1 modify, 2 delete, 3 add new.</summary>
     Private Function ff_SetEmpSecurity() As Boolean
-        fbAllowRead = True
-        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
-        If gi_EmployeeSec(0) = 0 Or gi_MainSec(9) = 0 Then
-            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            fbAllowRead = False
-            Return False
-        End If
-        fbAllowUpdate = (gi_EmployeeSec(1) <> 0)
-        fbAllowDelete = (gi_EmployeeSec(2) = 1)
-        fbAllowAddNew = (gi_EmployeeSec(3) <> 0)
-        Return True
+        fbAllowRead = mdlScreenTools.gf_ScreenRights(gi_EmployeeSec, 9, fbAllowUpdate, fbAllowDelete, fbAllowAddNew)
+        Return fbAllowRead
     End Function
 
     Private Sub subInitializeForm()
@@ -68,17 +59,7 @@ Partial Public Class frmEmp
     Sub fp_PopulateGrid()
         Try
             Cursor.Current = Cursors.WaitCursor
-            gp_cnGlobal(True)
-            OleDbSelectCommand1.Connection = cnGlobal
-            OleDbSelectCommand1.CommandText = "SELECT * FROM Employee WHERE (IsSub = 0 OR IsSub IS NULL)" & fs_FilterString & " ORDER BY EmployeeID"
-            OleDbSelectCommand1.Parameters.Clear()
-            For Each lsValue As String In fs_FilterValues
-                OleDbSelectCommand1.Parameters.AddWithValue("@ID", lsValue)
-            Next
-            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(OleDbDataAdapter1)
-            fo_CmdBuilder.RefreshSchema()
-            If dsEmp.Tables("Employees") IsNot Nothing Then dsEmp.Tables("Employees").Clear()
-            OleDbDataAdapter1.Fill(dsEmp, "Employees")
+            mdlScreenTools.gp_FillTable(OleDbDataAdapter1, fo_CmdBuilder, "SELECT * FROM Employee WHERE (IsSub = 0 OR IsSub IS NULL)" & fs_FilterString & " ORDER BY EmployeeID", fs_FilterValues, dsEmp, "Employees")
             If gridEmp.DataSource Is Nothing Then gridEmp.DataSource = dsEmp.Tables("Employees").DefaultView
             fp_BindControls()
             fi_AddNew = False
@@ -109,10 +90,7 @@ Partial Public Class frmEmp
     ''' <summary>Record tools and the ID box follow the rows, the add-new state and the permissions.</summary>
     Private Sub subEnableDisable()
         Dim lbHasRows As Boolean = EmpCrcyMgr IsNot Nothing AndAlso EmpCrcyMgr.Count > 0
-        TB.Tools("kNew").SharedProps.Enabled = fbAllowAddNew And Not fi_AddNew
-        TB.Tools("kSave").SharedProps.Enabled = fbAllowUpdate And (lbHasRows Or fi_AddNew)
-        TB.Tools("kCancel").SharedProps.Enabled = fi_AddNew
-        TB.Tools("kDelete").SharedProps.Enabled = fbAllowDelete And lbHasRows And Not fi_AddNew
+        mdlScreenTools.gp_EnableRecordTools(TB, lbHasRows, fi_AddNew, fbAllowAddNew, fbAllowUpdate, fbAllowDelete)
         ssTabEmployee.Enabled = lbHasRows Or fi_AddNew
         gridEmp.Enabled = Not fi_AddNew
         txtEmpID.ReadOnly = Not fi_AddNew
@@ -123,15 +101,10 @@ Partial Public Class frmEmp
     Public Function fp_FindRow() As Boolean
         Dim lsID As String = CType(TB.Tools("kSearch"), TextBoxTool).Text.Trim
         If lsID = "" Or EmpCrcyMgr Is Nothing Then Return False
-        For i As Integer = 0 To gridEmp.Rows.Count - 1
-            If String.Compare(gridEmp.Rows(i).Cells("EmployeeID").Text, lsID, True) = 0 Then
-                gridEmp.Rows(i).Activated = True
-                gridEmp.Rows(i).Selected = True
-                fp_ShowRow(gridEmp.Rows(i))
-                Return True
-            End If
-        Next
-        Return False
+        Dim lGridRow As Infragistics.Win.UltraWinGrid.UltraGridRow = mdlScreenTools.gf_ActivateRow(gridEmp, lsID, "EmployeeID")
+        If lGridRow Is Nothing Then Return False
+        fp_ShowRow(lGridRow)
+        Return True
     End Function
 
     ''' <summary>
@@ -204,15 +177,7 @@ Partial Public Class frmEmp
         If Not fbAllowUpdate Then Exit Sub
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
-            CType(EmpCrcyMgr.Current, DataRowView)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
-            EmpCrcyMgr.EndCurrentEdit()
-            If dsEmp.HasChanges Then
-                OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
-                ' A new record joins the groups that include all.
-                If fi_AddNew Then gp_UpdateGroupTables(txtEmpID.Text, "Employee")
-                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Employee~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & txtEmpID.Text)
-                gp_ShowConfirmMessage("Data Updated Successfully!", True)
-            End If
+            mdlScreenTools.gp_SaveCurrent(EmpCrcyMgr, dsEmp, "Employees", OleDbDataAdapter1, "EmployeeID", "Employee", fi_AddNew)
             fi_AddNew = False
             subEnableDisable()
         Catch ex As Exception
@@ -222,31 +187,14 @@ Partial Public Class frmEmp
 
     ''' <summary>Offers to save edits of the current employee before another one is shown.</summary>
     Private Sub fp_CheckForChanges()
-        If EmpCrcyMgr Is Nothing OrElse EmpCrcyMgr.Count = 0 Then Exit Sub
-        EmpCrcyMgr.EndCurrentEdit()
-        If Not dsEmp.HasChanges(DataRowState.Modified) Then Exit Sub
-        If fbAllowUpdate AndAlso MessageBox.Show("Save Changes to previous record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
-            OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
-        Else
-            dsEmp.Tables("Employees").RejectChanges()
-        End If
+        mdlScreenTools.gp_OfferSave(EmpCrcyMgr, dsEmp, "Employees", OleDbDataAdapter1, fbAllowUpdate)
     End Sub
 
     ''' <summary>Deletes the current employee after asking; one who has time or expenses stays.</summary>
     Private Sub cmdDelete_Click()
         If EmpCrcyMgr Is Nothing OrElse EmpCrcyMgr.Count = 0 Or fi_AddNew Then Exit Sub
-        Dim lsID As String = CStr(CType(EmpCrcyMgr.Current, DataRowView)("EmployeeID"))
-        If MessageBox.Show("Are you sure you want to delete this " & gs_Employee_CusLabels(0) & " record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            If mdlScreenTools.gf_IDExists("TimeEntry", "EmployeeID", lsID) Or mdlScreenTools.gf_IDExists("ExpenseLog", "EmployeeID", lsID) Then
-                MessageBox.Show(gs_BQAPPName & " has detected time or expense entries of this " & gs_Employee_CusLabels(0) & "." & Chr(10) & "You must delete them prior to deleting the " & gs_Employee_CusLabels(0) & ".", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Exit Sub
-            End If
-            EmpCrcyMgr.RemoveAt(EmpCrcyMgr.Position)
-            OleDbDataAdapter1.Update(dsEmp.Tables("Employees"))
-            mdlScreenTools.gf_ExecuteWithID("DELETE FROM EmployeeGroupDetail WHERE EmployeeID = ?", lsID)
-            WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Employee~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
-            subEnableDisable()
+            If mdlScreenTools.gf_DeleteCurrent(EmpCrcyMgr, dsEmp, "Employees", OleDbDataAdapter1, "EmployeeID", gs_Employee_CusLabels(0), "DELETE FROM EmployeeGroupDetail WHERE EmployeeID = ?", "Employee") Then subEnableDisable()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -271,17 +219,11 @@ Partial Public Class frmEmp
 
     ''' <summary>Shows the grid row's record in the boxes, after offering to save the one shown.</summary>
     Private Sub fp_ShowRow(ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow)
-        Dim lRow As DataRow = dsEmp.Tables("Employees").DefaultView(pRow.ListIndex).Row
-        Dim dv As DataView = CType(EmpCrcyMgr.List, DataView)
-        For i As Integer = 0 To dv.Count - 1
-            If dv(i).Row Is lRow Then
-                If EmpCrcyMgr.Position <> i Then
-                    fp_CheckForChanges()
-                    EmpCrcyMgr.Position = i
-                End If
-                Exit For
-            End If
-        Next
+        Dim liPos As Integer = mdlScreenTools.gf_ListPosition(EmpCrcyMgr, dsEmp.Tables("Employees").DefaultView(pRow.ListIndex).Row)
+        If liPos >= 0 AndAlso EmpCrcyMgr.Position <> liPos Then
+            fp_CheckForChanges()
+            EmpCrcyMgr.Position = liPos
+        End If
     End Sub
 
     Private Sub gridEmp_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridEmp.AfterRowActivate

@@ -42,17 +42,8 @@ Partial Public Class frmProject
 
     ''' <summary>Project security flags: 0 read, 1 modify, 2 delete, 3 add new.</summary>
     Private Function ff_SetProjSecurity() As Boolean
-        fbAllowRead = True
-        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
-        If gi_ProjectSec(0) = 0 Or gi_MainSec(16) = 0 Then
-            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            fbAllowRead = False
-            Return False
-        End If
-        fbAllowUpdate = (gi_ProjectSec(1) <> 0)
-        fbAllowDelete = (gi_ProjectSec(2) = 1)
-        fbAllowAddNew = (gi_ProjectSec(3) <> 0)
-        Return True
+        fbAllowRead = mdlScreenTools.gf_ScreenRights(gi_ProjectSec, 16, fbAllowUpdate, fbAllowDelete, fbAllowAddNew)
+        Return fbAllowRead
     End Function
 
     Private Sub subInitializeForm()
@@ -92,17 +83,7 @@ Partial Public Class frmProject
     Public Sub fp_PopulateGrid()
         Try
             Cursor.Current = Cursors.WaitCursor
-            gp_cnGlobal(True)
-            OleDbSelectCommand1.Connection = cnGlobal
-            OleDbSelectCommand1.CommandText = "SELECT * FROM Project WHERE (1 = 1)" & fs_FilterString & " ORDER BY ProjectID"
-            OleDbSelectCommand1.Parameters.Clear()
-            For Each lsValue As String In fs_FilterValues
-                OleDbSelectCommand1.Parameters.AddWithValue("@ID", lsValue)
-            Next
-            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(OleDbDataAdapter1)
-            fo_CmdBuilder.RefreshSchema()
-            If dsProject.Tables("Projects") IsNot Nothing Then dsProject.Tables("Projects").Clear()
-            OleDbDataAdapter1.Fill(dsProject, "Projects")
+            mdlScreenTools.gp_FillTable(OleDbDataAdapter1, fo_CmdBuilder, "SELECT * FROM Project WHERE (1 = 1)" & fs_FilterString & " ORDER BY ProjectID", fs_FilterValues, dsProject, "Projects")
             If gridProject.DataSource Is Nothing Then gridProject.DataSource = dsProject.Tables("Projects").DefaultView
             fp_BindControls()
             fi_AddNew = False
@@ -132,10 +113,7 @@ Partial Public Class frmProject
     ''' <summary>Record tools and the ID boxes follow the rows, the add-new state and the permissions.</summary>
     Private Sub subEnableDisable()
         Dim lbHasRows As Boolean = ProjCrcyMgr IsNot Nothing AndAlso ProjCrcyMgr.Count > 0
-        TB.Tools("kNew").SharedProps.Enabled = fbAllowAddNew And Not fi_AddNew
-        TB.Tools("kSave").SharedProps.Enabled = fbAllowUpdate And (lbHasRows Or fi_AddNew)
-        TB.Tools("kCancel").SharedProps.Enabled = fi_AddNew
-        TB.Tools("kDelete").SharedProps.Enabled = fbAllowDelete And lbHasRows And Not fi_AddNew
+        mdlScreenTools.gp_EnableRecordTools(TB, lbHasRows, fi_AddNew, fbAllowAddNew, fbAllowUpdate, fbAllowDelete)
         pnlDetail.Enabled = lbHasRows Or fi_AddNew
         gridProject.Enabled = Not fi_AddNew
         txtCode.ReadOnly = Not fi_AddNew
@@ -148,15 +126,10 @@ Partial Public Class frmProject
     Public Function fp_FindRow() As Boolean
         Dim lsID As String = CType(TB.Tools("kSearch"), TextBoxTool).Text.Trim
         If lsID = "" Or ProjCrcyMgr Is Nothing Then Return False
-        For i As Integer = 0 To gridProject.Rows.Count - 1
-            If String.Compare(gridProject.Rows(i).Cells("ProjectID").Text, lsID, True) = 0 Then
-                gridProject.Rows(i).Activated = True
-                gridProject.Rows(i).Selected = True
-                fp_ShowRow(gridProject.Rows(i))
-                Return True
-            End If
-        Next
-        Return False
+        Dim lGridRow As Infragistics.Win.UltraWinGrid.UltraGridRow = mdlScreenTools.gf_ActivateRow(gridProject, lsID, "ProjectID")
+        If lGridRow Is Nothing Then Return False
+        fp_ShowRow(lGridRow)
+        Return True
     End Function
 
     ''' <summary>
@@ -245,18 +218,9 @@ Partial Public Class frmProject
         If Not fbAllowUpdate Then Exit Sub
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
-            Dim drv As DataRowView = CType(ProjCrcyMgr.Current, DataRowView)
             ' Project IDs take the form code:phase.
-            If fi_AddNew Then drv("ProjectID") = txtCode.Text & ":" & txtPhase.Text
-            drv("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
-            ProjCrcyMgr.EndCurrentEdit()
-            If dsProject.HasChanges Then
-                OleDbDataAdapter1.Update(dsProject.Tables("Projects"))
-                ' A new record joins the groups that include all.
-                If fi_AddNew Then gp_UpdateGroupTables(CStr(drv("ProjectID")), "Project")
-                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Project~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & CStr(drv("ProjectID")))
-                gp_ShowConfirmMessage("Data Updated Successfully!", True)
-            End If
+            If fi_AddNew Then CType(ProjCrcyMgr.Current, DataRowView)("ProjectID") = txtCode.Text & ":" & txtPhase.Text
+            mdlScreenTools.gp_SaveCurrent(ProjCrcyMgr, dsProject, "Projects", OleDbDataAdapter1, "ProjectID", "Project", fi_AddNew)
             fi_AddNew = False
             subEnableDisable()
         Catch ex As Exception
@@ -266,31 +230,14 @@ Partial Public Class frmProject
 
     ''' <summary>Offers to save edits of the current project before another one is shown.</summary>
     Private Sub fp_CheckForChanges()
-        If ProjCrcyMgr Is Nothing OrElse ProjCrcyMgr.Count = 0 Then Exit Sub
-        ProjCrcyMgr.EndCurrentEdit()
-        If Not dsProject.HasChanges(DataRowState.Modified) Then Exit Sub
-        If fbAllowUpdate AndAlso MessageBox.Show("Save Changes to previous record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
-            OleDbDataAdapter1.Update(dsProject.Tables("Projects"))
-        Else
-            dsProject.Tables("Projects").RejectChanges()
-        End If
+        mdlScreenTools.gp_OfferSave(ProjCrcyMgr, dsProject, "Projects", OleDbDataAdapter1, fbAllowUpdate)
     End Sub
 
     ''' <summary>Deletes the current project after asking; one that has time or expenses stays.</summary>
     Private Sub cmdDelete_Click()
         If ProjCrcyMgr Is Nothing OrElse ProjCrcyMgr.Count = 0 Or fi_AddNew Then Exit Sub
-        Dim lsID As String = CStr(CType(ProjCrcyMgr.Current, DataRowView)("ProjectID"))
-        If MessageBox.Show("Are you sure you want to delete this " & gs_Project_CusLabels(0) & " record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            If mdlScreenTools.gf_IDExists("TimeEntry", "ProjectID", lsID) Or mdlScreenTools.gf_IDExists("ExpenseLog", "ProjectID", lsID) Then
-                MessageBox.Show(gs_BQAPPName & " has detected time or expense entries of this " & gs_Project_CusLabels(0) & "." & Chr(10) & "You must delete them prior to deleting the " & gs_Project_CusLabels(0) & ".", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Exit Sub
-            End If
-            ProjCrcyMgr.RemoveAt(ProjCrcyMgr.Position)
-            OleDbDataAdapter1.Update(dsProject.Tables("Projects"))
-            mdlScreenTools.gf_ExecuteWithID("DELETE FROM ProjectGroupDetail WHERE ProjectID = ?", lsID)
-            WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Project~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
-            subEnableDisable()
+            If mdlScreenTools.gf_DeleteCurrent(ProjCrcyMgr, dsProject, "Projects", OleDbDataAdapter1, "ProjectID", gs_Project_CusLabels(0), "DELETE FROM ProjectGroupDetail WHERE ProjectID = ?", "Project") Then subEnableDisable()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -320,17 +267,11 @@ Partial Public Class frmProject
 
     ''' <summary>Shows the grid row's record in the boxes, after offering to save the one shown.</summary>
     Private Sub fp_ShowRow(ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow)
-        Dim lRow As DataRow = dsProject.Tables("Projects").DefaultView(pRow.ListIndex).Row
-        Dim dv As DataView = CType(ProjCrcyMgr.List, DataView)
-        For i As Integer = 0 To dv.Count - 1
-            If dv(i).Row Is lRow Then
-                If ProjCrcyMgr.Position <> i Then
-                    fp_CheckForChanges()
-                    ProjCrcyMgr.Position = i
-                End If
-                Exit For
-            End If
-        Next
+        Dim liPos As Integer = mdlScreenTools.gf_ListPosition(ProjCrcyMgr, dsProject.Tables("Projects").DefaultView(pRow.ListIndex).Row)
+        If liPos >= 0 AndAlso ProjCrcyMgr.Position <> liPos Then
+            fp_CheckForChanges()
+            ProjCrcyMgr.Position = liPos
+        End If
     End Sub
 
     Private Sub gridProject_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridProject.AfterRowActivate

@@ -44,17 +44,8 @@ Partial Public Class frmVendor
 
     ''' <summary>Vendor security flags: 0 read, 1 modify, 2 delete, 3 add new.</summary>
     Private Function ff_SetVendorSecurity() As Boolean
-        fbAllowRead = True
-        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
-        If gi_VendorSec(0) = 0 Or gi_MainSec(29) = 0 Then
-            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            fbAllowRead = False
-            Return False
-        End If
-        fbAllowUpdate = (gi_VendorSec(1) <> 0)
-        fbAllowDelete = (gi_VendorSec(2) = 1)
-        fbAllowAddNew = (gi_VendorSec(3) <> 0)
-        Return True
+        fbAllowRead = mdlScreenTools.gf_ScreenRights(gi_VendorSec, 29, fbAllowUpdate, fbAllowDelete, fbAllowAddNew)
+        Return fbAllowRead
     End Function
 
     Private Sub subInitializeForm()
@@ -70,17 +61,7 @@ Partial Public Class frmVendor
     Sub fp_PopulateGrid()
         Try
             Cursor.Current = Cursors.WaitCursor
-            gp_cnGlobal(True)
-            OleDbSelectCommand1.Connection = cnGlobal
-            OleDbSelectCommand1.CommandText = "SELECT * FROM Employee WHERE (IsSub = -1)" & fs_FilterString & " ORDER BY EmployeeID"
-            OleDbSelectCommand1.Parameters.Clear()
-            For Each lsValue As String In fs_FilterValues
-                OleDbSelectCommand1.Parameters.AddWithValue("@ID", lsValue)
-            Next
-            If fo_CmdBuilder Is Nothing Then fo_CmdBuilder = New OleDbCommandBuilder(OleDbDataAdapter1)
-            fo_CmdBuilder.RefreshSchema()
-            If dsVendor.Tables("Vendors") IsNot Nothing Then dsVendor.Tables("Vendors").Clear()
-            OleDbDataAdapter1.Fill(dsVendor, "Vendors")
+            mdlScreenTools.gp_FillTable(OleDbDataAdapter1, fo_CmdBuilder, "SELECT * FROM Employee WHERE (IsSub = -1)" & fs_FilterString & " ORDER BY EmployeeID", fs_FilterValues, dsVendor, "Vendors")
             If gridVendor.DataSource Is Nothing Then gridVendor.DataSource = dsVendor.Tables("Vendors").DefaultView
             fp_BindControls()
             fi_AddNew = False
@@ -110,10 +91,7 @@ Partial Public Class frmVendor
     ''' <summary>Record tools and the ID box follow the rows, the add-new state and the permissions.</summary>
     Private Sub subEnableDisable()
         Dim lbHasRows As Boolean = VendorCrcyMgr IsNot Nothing AndAlso VendorCrcyMgr.Count > 0
-        TB.Tools("kNew").SharedProps.Enabled = fbAllowAddNew And Not fi_AddNew
-        TB.Tools("kSave").SharedProps.Enabled = fbAllowUpdate And (lbHasRows Or fi_AddNew)
-        TB.Tools("kCancel").SharedProps.Enabled = fi_AddNew
-        TB.Tools("kDelete").SharedProps.Enabled = fbAllowDelete And lbHasRows And Not fi_AddNew
+        mdlScreenTools.gp_EnableRecordTools(TB, lbHasRows, fi_AddNew, fbAllowAddNew, fbAllowUpdate, fbAllowDelete)
         tabVendor.Enabled = lbHasRows Or fi_AddNew
         gridVendor.Enabled = Not fi_AddNew
         txtVendorID.ReadOnly = Not fi_AddNew
@@ -124,15 +102,10 @@ Partial Public Class frmVendor
     Public Function fp_FindRow() As Boolean
         Dim lsID As String = CType(TB.Tools("kSearch"), TextBoxTool).Text.Trim
         If lsID = "" Or VendorCrcyMgr Is Nothing Then Return False
-        For i As Integer = 0 To gridVendor.Rows.Count - 1
-            If String.Compare(gridVendor.Rows(i).Cells("EmployeeID").Text, lsID, True) = 0 Then
-                gridVendor.Rows(i).Activated = True
-                gridVendor.Rows(i).Selected = True
-                fp_ShowRow(gridVendor.Rows(i))
-                Return True
-            End If
-        Next
-        Return False
+        Dim lGridRow As Infragistics.Win.UltraWinGrid.UltraGridRow = mdlScreenTools.gf_ActivateRow(gridVendor, lsID, "EmployeeID")
+        If lGridRow Is Nothing Then Return False
+        fp_ShowRow(lGridRow)
+        Return True
     End Function
 
     ''' <summary>
@@ -204,15 +177,7 @@ Partial Public Class frmVendor
         If Not fbAllowUpdate Then Exit Sub
         If Not ff_CheckCriticalFields() Then Exit Sub
         Try
-            CType(VendorCrcyMgr.Current, DataRowView)("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
-            VendorCrcyMgr.EndCurrentEdit()
-            If dsVendor.HasChanges Then
-                OleDbDataAdapter1.Update(dsVendor.Tables("Vendors"))
-                ' A new record joins the groups that include all.
-                If fi_AddNew Then gp_UpdateGroupTables(txtVendorID.Text, "Vendor")
-                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Vendor~" & Chr(246) & IIf(fi_AddNew, "~New~", "~Modify~") & Chr(246) & "~" & txtVendorID.Text)
-                gp_ShowConfirmMessage("Data Updated Successfully!", True)
-            End If
+            mdlScreenTools.gp_SaveCurrent(VendorCrcyMgr, dsVendor, "Vendors", OleDbDataAdapter1, "EmployeeID", "Vendor", fi_AddNew)
             fi_AddNew = False
             subEnableDisable()
         Catch ex As Exception
@@ -222,31 +187,14 @@ Partial Public Class frmVendor
 
     ''' <summary>Offers to save edits of the current vendor before another one is shown.</summary>
     Private Sub fp_CheckForChanges()
-        If VendorCrcyMgr Is Nothing OrElse VendorCrcyMgr.Count = 0 Then Exit Sub
-        VendorCrcyMgr.EndCurrentEdit()
-        If Not dsVendor.HasChanges(DataRowState.Modified) Then Exit Sub
-        If fbAllowUpdate AndAlso MessageBox.Show("Save Changes to previous record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
-            OleDbDataAdapter1.Update(dsVendor.Tables("Vendors"))
-        Else
-            dsVendor.Tables("Vendors").RejectChanges()
-        End If
+        mdlScreenTools.gp_OfferSave(VendorCrcyMgr, dsVendor, "Vendors", OleDbDataAdapter1, fbAllowUpdate)
     End Sub
 
     ''' <summary>Deletes the current vendor after asking; one who has time or expenses stays.</summary>
     Private Sub cmdDelete_Click()
         If VendorCrcyMgr Is Nothing OrElse VendorCrcyMgr.Count = 0 Or fi_AddNew Then Exit Sub
-        Dim lsID As String = CStr(CType(VendorCrcyMgr.Current, DataRowView)("EmployeeID"))
-        If MessageBox.Show("Are you sure you want to delete this " & gs_Vendor_CusLabels(0) & " record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            If mdlScreenTools.gf_IDExists("TimeEntry", "EmployeeID", lsID) Or mdlScreenTools.gf_IDExists("ExpenseLog", "EmployeeID", lsID) Then
-                MessageBox.Show(gs_BQAPPName & " has detected time or expense entries of this " & gs_Vendor_CusLabels(0) & "." & Chr(10) & "You must delete them prior to deleting the " & gs_Vendor_CusLabels(0) & ".", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                Exit Sub
-            End If
-            VendorCrcyMgr.RemoveAt(VendorCrcyMgr.Position)
-            OleDbDataAdapter1.Update(dsVendor.Tables("Vendors"))
-            mdlScreenTools.gf_ExecuteWithID("DELETE FROM EmployeeGroupDetail WHERE EmployeeID = ?", lsID)
-            WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Vendor~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
-            subEnableDisable()
+            If mdlScreenTools.gf_DeleteCurrent(VendorCrcyMgr, dsVendor, "Vendors", OleDbDataAdapter1, "EmployeeID", gs_Vendor_CusLabels(0), "DELETE FROM EmployeeGroupDetail WHERE EmployeeID = ?", "Vendor") Then subEnableDisable()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -271,17 +219,11 @@ Partial Public Class frmVendor
 
     ''' <summary>Shows the grid row's record in the boxes, after offering to save the one shown.</summary>
     Private Sub fp_ShowRow(ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow)
-        Dim lRow As DataRow = dsVendor.Tables("Vendors").DefaultView(pRow.ListIndex).Row
-        Dim dv As DataView = CType(VendorCrcyMgr.List, DataView)
-        For i As Integer = 0 To dv.Count - 1
-            If dv(i).Row Is lRow Then
-                If VendorCrcyMgr.Position <> i Then
-                    fp_CheckForChanges()
-                    VendorCrcyMgr.Position = i
-                End If
-                Exit For
-            End If
-        Next
+        Dim liPos As Integer = mdlScreenTools.gf_ListPosition(VendorCrcyMgr, dsVendor.Tables("Vendors").DefaultView(pRow.ListIndex).Row)
+        If liPos >= 0 AndAlso VendorCrcyMgr.Position <> liPos Then
+            fp_CheckForChanges()
+            VendorCrcyMgr.Position = liPos
+        End If
     End Sub
 
     Private Sub gridVendor_AfterRowActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridVendor.AfterRowActivate

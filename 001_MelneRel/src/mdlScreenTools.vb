@@ -109,4 +109,119 @@ Friend Module mdlScreenTools
         pControl.DataBindings.Add(pProperty, pSource, pColumn, True, DataSourceUpdateMode.OnPropertyChanged, "")
     End Sub
 
+    ''' <summary>
+    ''' A screen's rights from its security list (0 read, 1 modify, 2 delete, 3 add new) and its
+    ''' entry pMainRight of the main rights; False, after a message, when the user may not read.
+    ''' </summary>
+    Friend Function gf_ScreenRights(ByVal pSec() As String, ByVal pMainRight As Integer, ByRef pAllowUpdate As Boolean, ByRef pAllowDelete As Boolean, ByRef pAllowAddNew As Boolean) As Boolean
+        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
+        If pSec(0) = 0 Or gi_MainSec(pMainRight) = 0 Then
+            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Return False
+        End If
+        pAllowUpdate = (pSec(1) <> 0)
+        pAllowDelete = (pSec(2) = 1)
+        pAllowAddNew = (pSec(3) <> 0)
+        Return True
+    End Function
+
+    ''' <summary>Activates and selects the first grid row whose cell in one of pColumns is pID (in any case); Nothing when none is.</summary>
+    Friend Function gf_ActivateRow(ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal pID As String, ByVal ParamArray pColumns() As String) As Infragistics.Win.UltraWinGrid.UltraGridRow
+        For i As Integer = 0 To pGrid.Rows.Count - 1
+            For Each lsColumn As String In pColumns
+                If String.Compare(pGrid.Rows(i).Cells(lsColumn).Text, pID, True) = 0 Then
+                    pGrid.Rows(i).Activated = True
+                    pGrid.Rows(i).Selected = True
+                    Return pGrid.Rows(i)
+                End If
+            Next
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Reads pSQL (its ? marks filled from pValues in turn) through the adapter into the table pTable
+    ''' of pData, emptied first; the command builder is made once and learns the new command.
+    ''' </summary>
+    Friend Sub gp_FillTable(ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByRef pBuilder As System.Data.OleDb.OleDbCommandBuilder, ByVal pSQL As String, ByVal pValues As List(Of String), ByVal pData As DataSet, ByVal pTable As String)
+        gp_cnGlobal(True)
+        pAdapter.SelectCommand.Connection = cnGlobal
+        pAdapter.SelectCommand.CommandText = pSQL
+        pAdapter.SelectCommand.Parameters.Clear()
+        For Each lsValue As String In pValues
+            pAdapter.SelectCommand.Parameters.AddWithValue("@ID", lsValue)
+        Next
+        If pBuilder Is Nothing Then pBuilder = New System.Data.OleDb.OleDbCommandBuilder(pAdapter)
+        pBuilder.RefreshSchema()
+        If pData.Tables(pTable) IsNot Nothing Then pData.Tables(pTable).Clear()
+        pAdapter.Fill(pData, pTable)
+    End Sub
+
+    ''' <summary>The record tools of a one-record screen follow the rows, the add-new state and the permissions.</summary>
+    Friend Sub gp_EnableRecordTools(ByVal pTB As UltraToolbarsManager, ByVal pHasRows As Boolean, ByVal pAddNew As Boolean, ByVal pAllowAddNew As Boolean, ByVal pAllowUpdate As Boolean, ByVal pAllowDelete As Boolean)
+        pTB.Tools("kNew").SharedProps.Enabled = pAllowAddNew And Not pAddNew
+        pTB.Tools("kSave").SharedProps.Enabled = pAllowUpdate And (pHasRows Or pAddNew)
+        pTB.Tools("kCancel").SharedProps.Enabled = pAddNew
+        pTB.Tools("kDelete").SharedProps.Enabled = pAllowDelete And pHasRows And Not pAddNew
+    End Sub
+
+    ''' <summary>The position in the manager's list of the data row pRow; -1 when it is not there.</summary>
+    Friend Function gf_ListPosition(ByVal pManager As CurrencyManager, ByVal pRow As DataRow) As Integer
+        Dim dv As DataView = CType(pManager.List, DataView)
+        For i As Integer = 0 To dv.Count - 1
+            If dv(i).Row Is pRow Then Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' Ends the edit of a one-record screen's current record; when a record changed, saves the
+    ''' table after asking (where the user may update) or drops its changes.
+    ''' </summary>
+    Friend Sub gp_OfferSave(ByVal pManager As CurrencyManager, ByVal pData As DataSet, ByVal pTable As String, ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByVal pAllowUpdate As Boolean)
+        If pManager Is Nothing OrElse pManager.Count = 0 Then Exit Sub
+        pManager.EndCurrentEdit()
+        If Not pData.HasChanges(DataRowState.Modified) Then Exit Sub
+        If pAllowUpdate AndAlso MessageBox.Show("Save Changes to previous record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+            pAdapter.Update(pData.Tables(pTable))
+        Else
+            pData.Tables(pTable).RejectChanges()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Saves a one-record screen's current record: stamps it, ends its edit and, when anything
+    ''' changed, writes the table; a new record (its ID in pIDColumn) joins the groups of kind pKind
+    ''' that include all. The save is logged as pKind and confirmed.
+    ''' </summary>
+    Friend Sub gp_SaveCurrent(ByVal pManager As CurrencyManager, ByVal pData As DataSet, ByVal pTable As String, ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByVal pIDColumn As String, ByVal pKind As String, ByVal pAddNew As Boolean)
+        Dim drv As DataRowView = CType(pManager.Current, DataRowView)
+        drv("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
+        pManager.EndCurrentEdit()
+        If pData.HasChanges Then
+            pAdapter.Update(pData.Tables(pTable))
+            If pAddNew Then gp_UpdateGroupTables(CStr(drv(pIDColumn)), pKind)
+            WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & pKind & "~" & Chr(246) & IIf(pAddNew, "~New~", "~Modify~") & Chr(246) & "~" & CStr(drv(pIDColumn)))
+            gp_ShowConfirmMessage("Data Updated Successfully!", True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Deletes a one-record screen's current record (its ID in pIDColumn) after asking, unless time
+    ''' or expense entries use it; drops its group rows (pGroupSQL) and logs it as pKind. True when gone.
+    ''' </summary>
+    Friend Function gf_DeleteCurrent(ByVal pManager As CurrencyManager, ByVal pData As DataSet, ByVal pTable As String, ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByVal pIDColumn As String, ByVal pLabel As String, ByVal pGroupSQL As String, ByVal pKind As String) As Boolean
+        Dim lsID As String = CStr(CType(pManager.Current, DataRowView)(pIDColumn))
+        If MessageBox.Show("Are you sure you want to delete this " & pLabel & " record?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Return False
+        If gf_IDExists("TimeEntry", pIDColumn, lsID) Or gf_IDExists("ExpenseLog", pIDColumn, lsID) Then
+            MessageBox.Show(gs_BQAPPName & " has detected time or expense entries of this " & pLabel & "." & Chr(10) & "You must delete them prior to deleting the " & pLabel & ".", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        pManager.RemoveAt(pManager.Position)
+        pAdapter.Update(pData.Tables(pTable))
+        gf_ExecuteWithID(pGroupSQL, lsID)
+        WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & pKind & "~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
+        Return True
+    End Function
+
 End Module
