@@ -39,17 +39,8 @@ Partial Public Class frmActivity
 
     ''' <summary>Activity code security flags: 0 read, 1 modify, 2 delete, 3 add new.</summary>
     Private Function ff_SetSecurity() As Boolean
-        fbAllowRead = True
-        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
-        If gi_ActivitySec(0) = 0 Or gi_MainSec(1) = 0 Then
-            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            fbAllowRead = False
-            Return False
-        End If
-        fbAllowUpdate = (gi_ActivitySec(1) <> 0)
-        fbAllowDelete = (gi_ActivitySec(2) = 1)
-        fbAllowAddNew = (gi_ActivitySec(3) <> 0)
-        Return True
+        fbAllowRead = mdlScreenTools.gf_ScreenRights(gi_ActivitySec, 1, fbAllowUpdate, fbAllowDelete, fbAllowAddNew)
+        Return fbAllowRead
     End Function
 
     Private Sub subInitializeForm()
@@ -91,15 +82,9 @@ Partial Public Class frmActivity
         End With
     End Sub
 
-    ''' <summary>The data row behind a grid row.</summary>
-    Private Function fp_RowView(ByVal pRow As UltraGridRow) As DataRowView
-        If pRow Is Nothing OrElse pRow.ListIndex < 0 Then Return Nothing
-        Return dsActivity.Tables("Activity").DefaultView(pRow.ListIndex)
-    End Function
-
     ''' <summary>Code and sub-code make the ID, so they change only on new rows (IDs change in frmChange).</summary>
     Private Sub gridActivity_BeforeCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeCellUpdateEventArgs) Handles gridActivity.BeforeCellUpdate
-        Dim drv As DataRowView = fp_RowView(e.Cell.Row)
+        Dim drv As DataRowView = mdlScreenTools.gf_RowView(dsActivity.Tables("Activity"), e.Cell.Row)
         If drv Is Nothing Then Exit Sub
         If (e.Cell.Column.Key = "ActivityCode" Or e.Cell.Column.Key = "ActivitySub") AndAlso Not drv.IsNew AndAlso drv.Row.RowState <> DataRowState.Added Then e.Cancel = True
         If Not fbAllowUpdate AndAlso Not drv.IsNew AndAlso drv.Row.RowState <> DataRowState.Added Then e.Cancel = True
@@ -112,40 +97,7 @@ Partial Public Class frmActivity
     Private Sub cmdUpdate_Click()
         Try
             gridActivity.UpdateData()
-            Dim ltbl As DataTable = dsActivity.Tables("Activity")
-            Dim lsNewIDs As New List(Of String)
-            For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added)
-                Dim lsCode As String = (lRow("ActivityCode") & "").Trim
-                Dim lsSub As String = (lRow("ActivitySub") & "").Trim
-                If lsCode = "" Then
-                    MessageBox.Show(gs_ActivityCode_CusLabels(0) & " Code is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Exit Sub
-                End If
-                If lsCode = "_Add New ..." Then
-                    MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Exit Sub
-                End If
-                If ltbl.Select("ActivityID = '" & (lsCode & ":" & lsSub).Replace("'", "''") & "'").Length > 0 Or mdlScreenTools.gf_IDExists("Activity", "ActivityID", lsCode & ":" & lsSub) Then
-                    MessageBox.Show("The ID " & lsCode & ":" & lsSub & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Exit Sub
-                End If
-                lRow("ActivityCode") = lsCode
-                If lsSub = "" Then lRow("ActivitySub") = DBNull.Value Else lRow("ActivitySub") = lsSub
-                lRow("ActivityID") = lsCode & ":" & lsSub
-                lsNewIDs.Add(lsCode & ":" & lsSub)
-            Next
-            For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
-                lRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
-                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Activity~" & Chr(246) & IIf(lRow.RowState = DataRowState.Added, "~New~", "~Modify~") & Chr(246) & "~" & lRow("ActivityID"))
-            Next
-            If dsActivity.HasChanges Then
-                OleDbDataAdapter1.Update(ltbl)
-                ' New codes join the groups that include all.
-                For Each lsID As String In lsNewIDs
-                    gp_UpdateGroupTables(lsID, "Activity")
-                Next
-                gp_ShowConfirmMessage("Data Updated Successfully!", True)
-            End If
+            mdlScreenTools.gp_SaveCodes(dsActivity, "Activity", OleDbDataAdapter1, "ActivityCode", "ActivitySub", "ActivityID", gs_ActivityCode_CusLabels(0))
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -153,27 +105,8 @@ Partial Public Class frmActivity
 
     ''' <summary>Deletes the selected codes after asking; codes used by time entries stay.</summary>
     Private Sub cmdDelete_Click()
-        If gridActivity.Selected.Rows.Count = 0 And gridActivity.ActiveRow IsNot Nothing Then gridActivity.ActiveRow.Selected = True
-        If gridActivity.Selected.Rows.Count = 0 Then Exit Sub
-        If MessageBox.Show("Are you sure you want to delete the selected " & gs_ActivityCode_CusLabels(0) & " record(s)?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            Dim lRows As New List(Of DataRowView)
-            For Each lGridRow As UltraGridRow In gridActivity.Selected.Rows
-                lRows.Add(fp_RowView(lGridRow))
-            Next
-            For Each drv As DataRowView In lRows
-                Dim lsID As String = drv("ActivityID") & ""
-                If lsID <> "" AndAlso mdlScreenTools.gf_IDExists("TimeEntry", "ActivityID", lsID) Then
-                    MessageBox.Show(lsID & " is used by time entries and cannot be deleted.", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Continue For
-                End If
-                drv.Delete()
-                If lsID <> "" Then
-                    mdlScreenTools.gf_ExecuteWithID("DELETE FROM ActivityGroupDetail WHERE ActivityID = ?", lsID)
-                    WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Activity~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
-                End If
-            Next
-            OleDbDataAdapter1.Update(dsActivity.Tables("Activity").Select("", "", DataViewRowState.Deleted))
+            mdlScreenTools.gp_DeleteCodes(gridActivity, dsActivity, "Activity", OleDbDataAdapter1, "ActivityID", gs_ActivityCode_CusLabels(0), "TimeEntry", "time entries")
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -207,13 +140,7 @@ Partial Public Class frmActivity
     Private Sub fp_FindRow()
         Dim lsID As String = CType(TB.Tools("kSearch"), TextBoxTool).Text.Trim
         If lsID = "" Then Exit Sub
-        For i As Integer = 0 To gridActivity.Rows.Count - 1
-            If String.Compare(gridActivity.Rows(i).Cells("ActivityID").Text, lsID, True) = 0 Or String.Compare(gridActivity.Rows(i).Cells("ActivityCode").Text, lsID, True) = 0 Then
-                gridActivity.Rows(i).Activated = True
-                gridActivity.Rows(i).Selected = True
-                Exit Sub
-            End If
-        Next
+        mdlScreenTools.gf_ActivateRow(gridActivity, lsID, "ActivityID", "ActivityCode")
     End Sub
 
     Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles TB.ToolClick

@@ -39,17 +39,8 @@ Partial Public Class frmExpense
 
     ''' <summary>Expense code security flags: 0 read, 1 modify, 2 delete, 3 add new.</summary>
     Private Function ff_SetSecurity() As Boolean
-        fbAllowRead = True
-        If Not gb_SecurityOn OrElse gs_UserID.ToUpper = "SUPERVISOR" Then Return True
-        If gi_ExpenseCodeSec(0) = 0 Or gi_MainSec(21) = 0 Then
-            MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            fbAllowRead = False
-            Return False
-        End If
-        fbAllowUpdate = (gi_ExpenseCodeSec(1) <> 0)
-        fbAllowDelete = (gi_ExpenseCodeSec(2) = 1)
-        fbAllowAddNew = (gi_ExpenseCodeSec(3) <> 0)
-        Return True
+        fbAllowRead = mdlScreenTools.gf_ScreenRights(gi_ExpenseCodeSec, 21, fbAllowUpdate, fbAllowDelete, fbAllowAddNew)
+        Return fbAllowRead
     End Function
 
     Private Sub subInitializeForm()
@@ -91,15 +82,9 @@ Partial Public Class frmExpense
         End With
     End Sub
 
-    ''' <summary>The data row behind a grid row.</summary>
-    Private Function fp_RowView(ByVal pRow As UltraGridRow) As DataRowView
-        If pRow Is Nothing OrElse pRow.ListIndex < 0 Then Return Nothing
-        Return dsExpense.Tables("Expense").DefaultView(pRow.ListIndex)
-    End Function
-
     ''' <summary>Code and sub-code make the ID, so they change only on new rows (IDs change in frmChange).</summary>
     Private Sub gridExpense_BeforeCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeCellUpdateEventArgs) Handles gridExpense.BeforeCellUpdate
-        Dim drv As DataRowView = fp_RowView(e.Cell.Row)
+        Dim drv As DataRowView = mdlScreenTools.gf_RowView(dsExpense.Tables("Expense"), e.Cell.Row)
         If drv Is Nothing Then Exit Sub
         If (e.Cell.Column.Key = "ExpCode" Or e.Cell.Column.Key = "ExpSub") AndAlso Not drv.IsNew AndAlso drv.Row.RowState <> DataRowState.Added Then e.Cancel = True
         If Not fbAllowUpdate AndAlso Not drv.IsNew AndAlso drv.Row.RowState <> DataRowState.Added Then e.Cancel = True
@@ -112,40 +97,7 @@ Partial Public Class frmExpense
     Private Sub cmdUpdate_Click()
         Try
             gridExpense.UpdateData()
-            Dim ltbl As DataTable = dsExpense.Tables("Expense")
-            Dim lsNewIDs As New List(Of String)
-            For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added)
-                Dim lsCode As String = (lRow("ExpCode") & "").Trim
-                Dim lsSub As String = (lRow("ExpSub") & "").Trim
-                If lsCode = "" Then
-                    MessageBox.Show(gs_ExpenseCode_CusLabels(0) & " Code is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Exit Sub
-                End If
-                If lsCode = "_Add New ..." Then
-                    MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Exit Sub
-                End If
-                If ltbl.Select("ExpID = '" & (lsCode & ":" & lsSub).Replace("'", "''") & "'").Length > 0 Or mdlScreenTools.gf_IDExists("Expense", "ExpID", lsCode & ":" & lsSub) Then
-                    MessageBox.Show("The ID " & lsCode & ":" & lsSub & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    Exit Sub
-                End If
-                lRow("ExpCode") = lsCode
-                If lsSub = "" Then lRow("ExpSub") = DBNull.Value Else lRow("ExpSub") = lsSub
-                lRow("ExpID") = lsCode & ":" & lsSub
-                lsNewIDs.Add(lsCode & ":" & lsSub)
-            Next
-            For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
-                lRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
-                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Expense~" & Chr(246) & IIf(lRow.RowState = DataRowState.Added, "~New~", "~Modify~") & Chr(246) & "~" & lRow("ExpID"))
-            Next
-            If dsExpense.HasChanges Then
-                OleDbDataAdapter1.Update(ltbl)
-                ' New codes join the groups that include all.
-                For Each lsID As String In lsNewIDs
-                    gp_UpdateGroupTables(lsID, "Expense")
-                Next
-                gp_ShowConfirmMessage("Data Updated Successfully!", True)
-            End If
+            mdlScreenTools.gp_SaveCodes(dsExpense, "Expense", OleDbDataAdapter1, "ExpCode", "ExpSub", "ExpID", gs_ExpenseCode_CusLabels(0))
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -153,27 +105,8 @@ Partial Public Class frmExpense
 
     ''' <summary>Deletes the selected codes after asking; codes used by expense log entries stay.</summary>
     Private Sub cmdDelete_Click()
-        If gridExpense.Selected.Rows.Count = 0 And gridExpense.ActiveRow IsNot Nothing Then gridExpense.ActiveRow.Selected = True
-        If gridExpense.Selected.Rows.Count = 0 Then Exit Sub
-        If MessageBox.Show("Are you sure you want to delete the selected " & gs_ExpenseCode_CusLabels(0) & " record(s)?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
         Try
-            Dim lRows As New List(Of DataRowView)
-            For Each lGridRow As UltraGridRow In gridExpense.Selected.Rows
-                lRows.Add(fp_RowView(lGridRow))
-            Next
-            For Each drv As DataRowView In lRows
-                Dim lsID As String = drv("ExpID") & ""
-                If lsID <> "" AndAlso mdlScreenTools.gf_IDExists("ExpenseLog", "ExpID", lsID) Then
-                    MessageBox.Show(lsID & " is used by expense log entries and cannot be deleted.", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Continue For
-                End If
-                drv.Delete()
-                If lsID <> "" Then
-                    mdlScreenTools.gf_ExecuteWithID("DELETE FROM ExpenseGroupDetail WHERE ExpID = ?", lsID)
-                    WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Expense~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
-                End If
-            Next
-            OleDbDataAdapter1.Update(dsExpense.Tables("Expense").Select("", "", DataViewRowState.Deleted))
+            mdlScreenTools.gp_DeleteCodes(gridExpense, dsExpense, "Expense", OleDbDataAdapter1, "ExpID", gs_ExpenseCode_CusLabels(0), "ExpenseLog", "expense log entries")
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
         End Try
@@ -207,13 +140,7 @@ Partial Public Class frmExpense
     Private Sub fp_FindRow()
         Dim lsID As String = CType(TB.Tools("kSearch"), TextBoxTool).Text.Trim
         If lsID = "" Then Exit Sub
-        For i As Integer = 0 To gridExpense.Rows.Count - 1
-            If String.Compare(gridExpense.Rows(i).Cells("ExpID").Text, lsID, True) = 0 Or String.Compare(gridExpense.Rows(i).Cells("ExpCode").Text, lsID, True) = 0 Then
-                gridExpense.Rows(i).Activated = True
-                gridExpense.Rows(i).Selected = True
-                Exit Sub
-            End If
-        Next
+        mdlScreenTools.gf_ActivateRow(gridExpense, lsID, "ExpID", "ExpCode")
     End Sub
 
     Private Sub TB_ToolClick(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs) Handles TB.ToolClick

@@ -224,4 +224,79 @@ Friend Module mdlScreenTools
         Return True
     End Function
 
+    ''' <summary>
+    ''' Saves a code screen's grid (table pTable, of the data file's table of that name): every new
+    ''' code needs a code (the ID in pIDColumn is code:sub and must be new), then all changes go to
+    ''' the data file; new codes join the groups that include all. Changes are logged as pTable.
+    ''' </summary>
+    Friend Sub gp_SaveCodes(ByVal pData As DataSet, ByVal pTable As String, ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByVal pCodeColumn As String, ByVal pSubColumn As String, ByVal pIDColumn As String, ByVal pLabel As String)
+        Dim ltbl As DataTable = pData.Tables(pTable)
+        Dim lsNewIDs As New List(Of String)
+        For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added)
+            Dim lsCode As String = (lRow(pCodeColumn) & "").Trim
+            Dim lsSub As String = (lRow(pSubColumn) & "").Trim
+            If lsCode = "" Then
+                MessageBox.Show(pLabel & " Code is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+            If lsCode = "_Add New ..." Then
+                MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Exit Sub
+            End If
+            If ltbl.Select(pIDColumn & " = '" & (lsCode & ":" & lsSub).Replace("'", "''") & "'").Length > 0 Or gf_IDExists(pTable, pIDColumn, lsCode & ":" & lsSub) Then
+                MessageBox.Show("The ID " & lsCode & ":" & lsSub & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+            lRow(pCodeColumn) = lsCode
+            If lsSub = "" Then lRow(pSubColumn) = DBNull.Value Else lRow(pSubColumn) = lsSub
+            lRow(pIDColumn) = lsCode & ":" & lsSub
+            lsNewIDs.Add(lsCode & ":" & lsSub)
+        Next
+        For Each lRow As DataRow In ltbl.Select("", "", DataViewRowState.Added Or DataViewRowState.ModifiedCurrent)
+            lRow("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
+            WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & pTable & "~" & Chr(246) & IIf(lRow.RowState = DataRowState.Added, "~New~", "~Modify~") & Chr(246) & "~" & lRow(pIDColumn))
+        Next
+        If pData.HasChanges Then
+            pAdapter.Update(ltbl)
+            For Each lsID As String In lsNewIDs
+                gp_UpdateGroupTables(lsID, pTable)
+            Next
+            gp_ShowConfirmMessage("Data Updated Successfully!", True)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Deletes a code screen's selected codes (the active one when none is selected) after asking;
+    ''' a code that pUsedIn's rows use (pUsedBy tells by what) stays. Each deleted code leaves its
+    ''' groups and is logged as pTable.
+    ''' </summary>
+    Friend Sub gp_DeleteCodes(ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal pData As DataSet, ByVal pTable As String, ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByVal pIDColumn As String, ByVal pLabel As String, ByVal pUsedIn As String, ByVal pUsedBy As String)
+        If pGrid.Selected.Rows.Count = 0 And pGrid.ActiveRow IsNot Nothing Then pGrid.ActiveRow.Selected = True
+        If pGrid.Selected.Rows.Count = 0 Then Exit Sub
+        If MessageBox.Show("Are you sure you want to delete the selected " & pLabel & " record(s)?", gs_BQAPPName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then Exit Sub
+        Dim lRows As New List(Of DataRowView)
+        For Each lGridRow As Infragistics.Win.UltraWinGrid.UltraGridRow In pGrid.Selected.Rows
+            lRows.Add(gf_RowView(pData.Tables(pTable), lGridRow))
+        Next
+        For Each drv As DataRowView In lRows
+            Dim lsID As String = drv(pIDColumn) & ""
+            If lsID <> "" AndAlso gf_IDExists(pUsedIn, pIDColumn, lsID) Then
+                MessageBox.Show(lsID & " is used by " & pUsedBy & " and cannot be deleted.", "Delete Unsuccessful", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Continue For
+            End If
+            drv.Delete()
+            If lsID <> "" Then
+                gf_ExecuteWithID("DELETE FROM " & pTable & "GroupDetail WHERE " & pIDColumn & " = ?", lsID)
+                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & pTable & "~" & Chr(246) & "~Delete~" & Chr(246) & "~" & lsID)
+            End If
+        Next
+        pAdapter.Update(pData.Tables(pTable).Select("", "", DataViewRowState.Deleted))
+    End Sub
+
+    ''' <summary>The data row behind a grid row that shows pTable's default view.</summary>
+    Friend Function gf_RowView(ByVal pTable As DataTable, ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow) As DataRowView
+        If pRow Is Nothing OrElse pRow.ListIndex < 0 Then Return Nothing
+        Return pTable.DefaultView(pRow.ListIndex)
+    End Function
+
 End Module
