@@ -106,18 +106,7 @@ Partial Public Class frmExpLog
     ''' <summary>The first and last day of the time frame (the day, week or month of dateFrom); False for "All".</summary>
     Private Function ff_DateRange(ByRef pFrom As Date, ByRef pTo As Date) As Boolean
         pFrom = dateFrom.Value.Date
-        Select Case cmbTimeFrame1.Text
-            Case "All" : Return False
-            Case "Day" : pTo = pFrom
-            Case "Week"
-                pFrom = pFrom.AddDays(-Weekday(pFrom) + 1)
-                pTo = pFrom.AddDays(6)
-            Case "Month"
-                pFrom = New Date(pFrom.Year, pFrom.Month, 1)
-                pTo = pFrom.AddMonths(1).AddDays(-1)
-            Case Else : pTo = dateTo.Value.Date
-        End Select
-        Return True
+        Return mdlScreenTools.gf_DateRange(cmbTimeFrame1.Text, dateTo.Value.Date, pFrom, pTo)
     End Function
 
     ''' <summary>Reads the expense entries of the employee or project in the time frame through the filters.</summary>
@@ -179,13 +168,7 @@ Partial Public Class frmExpLog
 
     ''' <summary>The data rows of the grid's selected rows, or of its active row.</summary>
     Private Function ff_SelectedRows() As List(Of DataRow)
-        Dim loRows As New List(Of DataRow)
-        Dim dv As DataView = f_dsExpenseLog.Tables("DataEL").DefaultView
-        For Each loRow As Infragistics.Win.UltraWinGrid.UltraGridRow In gridEl.Selected.Rows
-            If loRow.ListIndex >= 0 Then loRows.Add(dv(loRow.ListIndex).Row)
-        Next
-        If loRows.Count = 0 AndAlso gridEl.ActiveRow IsNot Nothing AndAlso gridEl.ActiveRow.ListIndex >= 0 Then loRows.Add(dv(gridEl.ActiveRow.ListIndex).Row)
-        Return loRows
+        Return mdlScreenTools.gf_SelectedRows(gridEl, f_dsExpenseLog.Tables("DataEL").DefaultView)
     End Function
 
     ''' <summary>A new entry for the shown employee and project on the first day of the time frame.</summary>

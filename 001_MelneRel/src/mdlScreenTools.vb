@@ -299,4 +299,33 @@ Friend Module mdlScreenTools
         Return pTable.DefaultView(pRow.ListIndex)
     End Function
 
+    ''' <summary>
+    ''' The first and last day of a time frame: the day, week or month of pFrom, or pFrom to pToDay
+    ''' for any other frame; False for "All".
+    ''' </summary>
+    Friend Function gf_DateRange(ByVal pFrame As String, ByVal pToDay As Date, ByRef pFrom As Date, ByRef pTo As Date) As Boolean
+        Select Case pFrame
+            Case "All" : Return False
+            Case "Day" : pTo = pFrom
+            Case "Week"
+                pFrom = pFrom.AddDays(-Weekday(pFrom) + 1)
+                pTo = pFrom.AddDays(6)
+            Case "Month"
+                pFrom = New Date(pFrom.Year, pFrom.Month, 1)
+                pTo = pFrom.AddMonths(1).AddDays(-1)
+            Case Else : pTo = pToDay
+        End Select
+        Return True
+    End Function
+
+    ''' <summary>The data rows (in pView) of the grid's selected rows, or of its active row.</summary>
+    Friend Function gf_SelectedRows(ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal pView As DataView) As List(Of DataRow)
+        Dim loRows As New List(Of DataRow)
+        For Each loRow As Infragistics.Win.UltraWinGrid.UltraGridRow In pGrid.Selected.Rows
+            If loRow.ListIndex >= 0 Then loRows.Add(pView(loRow.ListIndex).Row)
+        Next
+        If loRows.Count = 0 AndAlso pGrid.ActiveRow IsNot Nothing AndAlso pGrid.ActiveRow.ListIndex >= 0 Then loRows.Add(pView(pGrid.ActiveRow.ListIndex).Row)
+        Return loRows
+    End Function
+
 End Module
