@@ -279,8 +279,6 @@ Module mdlGDecl
     Public Declare Function EnableMenuItem Lib "user32" (ByVal hwnd As Integer, ByVal uIDEnableItem As Integer, ByVal enable As Integer) As Integer
     Public Declare Sub mouse_event Lib "user32" (ByVal dwFlags As Integer, ByVal dx As Integer, ByVal dy As Integer, ByVal cButtons As Integer, ByVal dwExtraInfo As Integer)
     Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
-    Public Declare Function gf_CreateSQLDatabase Lib "BQNewDB90.dll " (ByVal Version As String, ByVal ServerName As String, ByVal UserName As String, ByVal Password As String, ByVal DataFile As String, ByVal ErrMessage As String, ByVal strDefPath As String, ByVal strUseWinAuth As String) As Integer
-    Public Declare Function gf_upsizeSqlDatabase Lib "BQNewDB90.dll " (ByVal Version As String, ByVal ServerName As String, ByVal UserName As String, ByVal Password As String, ByVal DataFile As String, ByVal Provider As String, ByVal ErrMessage As String, ByVal strUseWinAuth As String) As Integer
     ''' <summary>Copies a file as kernel32's CopyFileA did (which exists only on Windows): nonzero on success.</summary>
     Public Function CopyFile(ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal bFailIfExists As Integer) As Long
         Try

@@ -7,6 +7,9 @@
 ' Len, Mid, Left, Right, Nz, IsNull, TOP n, DISTINCTROW, IN ((SELECT ...)), DELETE * FROM, DELETE T.* FROM ... JOIN,
 ' UPDATE ... JOIN ... SET, qualified SET targets; ? parameters keep their order whatever the rewriting does.
 ' Parenthesised joins, [names], RIGHT JOIN and UNION are SQLite's own.
+' T-SQL (SQLOLEDB, MySQLProv): N'...', GETDATE, ISNULL, NEWID, @@version, SET DATEFORMAT, CONVERT(type, x), + next to a
+' text literal (joins text), 'yyyy-MM-ddTHH:mm:ss' literals (as stored dates), CREATE VIEW v AS (...), and the stand-in
+' server's logins (see OleDbConnection.vb): CREATE LOGIN, sp_password; CREATE USER and sp_addrolemember do nothing.
 Imports System.Collections.Generic
 Imports System.Globalization
 Imports System.Text
@@ -363,7 +366,8 @@ Namespace Global.System.Data.OleDb
             {"LTRIM", "ltrim"}, {"RTRIM", "rtrim"}, {"INSTR", "instr"}}
         Private Shared ReadOnly SqlFunctions As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
             {"GETDATE", "JETNOW"}, {"ISNULL", "ifnull"}, {"LEN", "length"}, {"YEAR", "JETYEAR"}, {"MONTH", "JETMONTH"},
-            {"DAY", "JETDAY"}, {"ROUND", "JETROUND"}, {"UCASE", "upper"}, {"LCASE", "lower"}, {"NOW", "JETNOW"}}
+            {"DAY", "JETDAY"}, {"ROUND", "JETROUND"}, {"UCASE", "upper"}, {"LCASE", "lower"}, {"NOW", "JETNOW"}, {"NEWID", "JETNEWID"}}
+        Private Shared ReadOnly IsoDateTime As New Regex("^\d{4}-\d{2}-\d{2}T\d{2}:\d{2}:\d{2}$")
 
         Private Shared Function Tokenize(ByVal sql As String, ByVal dialect As String) As List(Of Tok)
             Dim toks As New List(Of Tok)
@@ -396,6 +400,7 @@ Namespace Global.System.Data.OleDb
                         i += 1
                     End While
                     i += 1
+                    If Not jet AndAlso IsoDateTime.IsMatch(sb.ToString()) Then sb.Replace("T", " ")
                     toks.Add(New Tok(TokKind.Str, Quote(sb.ToString()), space))
                 ElseIf c = "["c OrElse c = "`"c OrElse c = """"c Then
                     Dim close As Char = If(c = "["c, "]"c, c)
@@ -487,6 +492,9 @@ Namespace Global.System.Data.OleDb
                     ElseIf Not jet AndAlso t.Is_("@@VERSION") Then
                         t = New Tok(TokKind.Str, "'Microsoft SQL Server 2005 - 9.00 (stand-in over SQLite)'", t.Space)
                     End If
+                ElseIf Not jet AndAlso t.Is_("+") AndAlso ((prevTok IsNot Nothing AndAlso prevTok.Kind = TokKind.Str) OrElse (nextTok IsNot Nothing AndAlso nextTok.Kind = TokKind.Str)) Then
+                    ' T-SQL's + next to a text literal joins text.
+                    t = New Tok(TokKind.Op, "||", t.Space)
                 ElseIf t.Kind = TokKind.Op AndAlso jet Then
                     If t.Text = "&" Then
                         t = New Tok(TokKind.Op, "||", t.Space)
@@ -635,6 +643,7 @@ Namespace Global.System.Data.OleDb
 
         Private Shared Function Statement(ByVal st As List(Of Tok), ByVal dialect As String) As List(Of Tok)
             If st.Count = 0 Then Return st
+            If dialect = "SQL" OrElse dialect = "MYSQL" Then st = TSql(st)
             ' x IN ((SELECT ...)): SQLite would take only the first row of the inner (scalar) subquery.
             Dim k As Integer = 0
             While k < st.Count - 3
@@ -703,6 +712,63 @@ Namespace Global.System.Data.OleDb
             If st(0).Is_("DELETE") Then Return Delete(st)
             If st(0).Is_("UPDATE") Then Return Update(st)
             Return st
+        End Function
+
+        ''' <summary>The T-SQL statements and forms that SQLite lacks (see the header).</summary>
+        Private Shared Function TSql(ByVal st As List(Of Tok)) As List(Of Tok)
+            Dim noOp As List(Of Tok) = Tokenize("SELECT 0 WHERE 0", "SQL")
+            If st.Count > 1 AndAlso st(0).Is_("CREATE") AndAlso st(1).Is_("USER") Then Return noOp
+            If st.Count > 1 AndAlso st(0).Is_("EXEC") AndAlso st(1).Is_("sp_addrolemember") Then Return noOp
+            If st.Count > 5 AndAlso st(0).Is_("CREATE") AndAlso st(1).Is_("LOGIN") AndAlso st(3).Is_("WITH") AndAlso st(4).Is_("PASSWORD") Then
+                Dim r As List(Of Tok) = Tokenize("INSERT INTO master.syslogins (name, password) VALUES (" & Quote(st(2).Bare) & ", ?)", "SQL")
+                r(r.Count - 2) = st(6)
+                Return r
+            End If
+            If st.Count = 5 AndAlso st(0).Is_("EXEC") AndAlso st(1).Is_("sp_password") Then
+                ' sp_password @old, @new: the connection's own login.
+                Dim r As List(Of Tok) = Tokenize("UPDATE master.syslogins SET password = ? WHERE name = (SELECT name FROM temp.suser) COLLATE NOCASE AND password = ?", "SQL")
+                r(7) = st(4)
+                r(r.Count - 1) = st(2)
+                Return r
+            End If
+            ' CREATE VIEW v AS (SELECT ...): SQLite takes the SELECT without its parentheses.
+            If st.Count > 5 AndAlso st(0).Is_("CREATE") AndAlso st(1).Is_("VIEW") AndAlso st(3).Is_("AS") AndAlso st(4).Is_("(") AndAlso FindClose(st, 4) = st.Count - 1 Then
+                st.RemoveAt(st.Count - 1)
+                st.RemoveAt(4)
+            End If
+            ' CONVERT(type, x) -> CAST(x AS type)
+            Dim k As Integer = 0
+            While k < st.Count - 1
+                If st(k).Is_("CONVERT") AndAlso st(k + 1).Is_("(") Then
+                    Dim c As Integer = FindClose(st, k + 1)
+                    Dim comma As Integer = FindComma(st, k + 2)
+                    If comma > 0 AndAlso comma < c Then
+                        Dim typeToks As List(Of Tok) = st.GetRange(k + 2, comma - k - 2)
+                        Dim comma2 As Integer = FindComma(st, comma + 1)
+                        Dim e As Integer = If(comma2 > 0 AndAlso comma2 < c, comma2, c)
+                        Dim expr As List(Of Tok) = st.GetRange(comma + 1, e - comma - 1)
+                        st.RemoveRange(k + 2, c - k - 2)
+                        st(k) = New Tok(TokKind.Word, "CAST", st(k).Space)
+                        st.InsertRange(k + 2, expr)
+                        st.Insert(k + 2 + expr.Count, New Tok(TokKind.Word, "AS"))
+                        st.InsertRange(k + 3 + expr.Count, typeToks)
+                    End If
+                End If
+                k += 1
+            End While
+            Return st
+        End Function
+
+        ''' <summary>Index of the first comma at the depth of start (searching from start), or -1.</summary>
+        Private Shared Function FindComma(ByVal toks As List(Of Tok), ByVal start As Integer) As Integer
+            Dim depth As Integer = 0
+            For k As Integer = start To toks.Count - 1
+                If toks(k).Is_("(") Then depth += 1
+                If toks(k).Is_(")") Then depth -= 1
+                If depth < 0 Then Return -1
+                If depth = 0 AndAlso toks(k).Is_(",") Then Return k
+            Next
+            Return -1
         End Function
 
         ''' <summary>DELETE * FROM T, DELETE T.* FROM T, DELETE T.* FROM A JOIN T ... (Jet) in SQLite's form.</summary>
@@ -900,7 +966,7 @@ Namespace Global.System.Data.OleDb
             If _registered Then Return
             SyncLock Cache
                 If _registered Then Return
-                For Each t As Type In {GetType(JetFormat), GetType(JetDateValue), GetType(JetYear), GetType(JetMonth), GetType(JetDay), GetType(JetCStr), GetType(JetNow), GetType(JetDate), GetType(JetDays), GetType(JetRound), GetType(JetDSum), GetType(JetLeft), GetType(JetRight), GetType(JetNz), GetType(JetIsNull)}
+                For Each t As Type In {GetType(JetFormat), GetType(JetDateValue), GetType(JetYear), GetType(JetMonth), GetType(JetDay), GetType(JetCStr), GetType(JetNow), GetType(JetDate), GetType(JetDays), GetType(JetRound), GetType(JetDSum), GetType(JetLeft), GetType(JetRight), GetType(JetNz), GetType(JetIsNull), GetType(JetNewId)}
                     SqliteFunction.RegisterFunction(t)
                 Next
                 _registered = True
@@ -1085,6 +1151,15 @@ Namespace Global.System.Data.OleDb
             If Not Convert.IsDBNull(args(0)) Then Return args(0)
             If args.Length > 1 Then Return args(1)
             Return ""
+        End Function
+    End Class
+
+    ''' <summary>T-SQL's NEWID(): a new GUID in the storage form.</summary>
+    <SqliteFunction(Name:="JETNEWID", Arguments:=0, FuncType:=FunctionType.Scalar)>
+    Friend NotInheritable Class JetNewId
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(ByVal args As Object()) As Object
+            Return JetSql.GuidText(Guid.NewGuid())
         End Function
     End Class
 

@@ -162,7 +162,15 @@ Namespace Global.System.Data.OleDb
             If _connection Is Nothing Then Throw New InvalidOperationException(method & ": Connection property has not been initialized.")
             If _connection.State <> ConnectionState.Open Then Throw New InvalidOperationException(method & " requires an open and available Connection. The connection's current state is closed.")
             If _text.Trim() = "" Then Throw New InvalidOperationException(method & ": CommandText property has not been initialized")
-            Dim t As JetSql.Translation = JetSql.Translate(_text, _connection.Kind)
+            Dim text As String = _text
+            ' A stored procedure is called with its parameters in order, as OLE DB's {call ...} does.
+            If _type = CommandType.StoredProcedure Then
+                text = "EXEC " & _text
+                For i As Integer = 0 To _parameters.Count - 1
+                    text &= If(i = 0, " ?", ", ?")
+                Next
+            End If
+            Dim t As JetSql.Translation = JetSql.Translate(text, _connection.Kind)
             Dim cmd As SqliteCommand = _connection.Inner.CreateCommand()
             cmd.CommandText = t.Sql
             cmd.CommandTimeout = If(_timeout <= 0, 0, _timeout)

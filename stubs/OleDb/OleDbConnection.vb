@@ -11,6 +11,11 @@
 '                            Data Source) opens <root>/<server>/<db>.sqlite, where <root> is the environment variable
 '                            OLEDB_SERVER_DIR (default ~/.local/share/OleDbServers) and <server> the Data Source (Server),
 '                            its \ and / written as _ ((local) when empty); no catalog opens an empty in-memory database.
+'                            A server is its folder: a missing one fails with the message of a server that doesn't
+'                            answer. Its logins are the table syslogins (name, password) of the server's master.sqlite:
+'                            User ID and Password must be one of them (Integrated Security: none asked), else "Login
+'                            failed for user '<name>'.". master is attached to each connection as master (CREATE LOGIN
+'                            and sp_password write there; temp.suser holds the connection's login).
 '
 ' Storage forms (the schema script and every writer of these files use the same):
 '   DATETIME   text 'yyyy-MM-dd HH:mm:ss' (Jet #date# literals and Date parameters are written so; compares as text)
@@ -37,6 +42,7 @@ Namespace Global.System.Data.OleDb
         Private _dataSource As String = ""
         Private _database As String = ""
         Private _kind As String = "JET"
+        Private _login As String = ""
 
         Public Sub New()
         End Sub
@@ -70,6 +76,7 @@ Namespace Global.System.Data.OleDb
                     If _database = "" Then _database = GetKey(keys, "Database")
                     If _database = "" Then _database = _dataSource
                     If GetKey(keys, "Server") <> "" Then _dataSource = GetKey(keys, "Server")
+                    If GetKey(keys, "Location") <> "" Then _dataSource = GetKey(keys, "Location")
                 End If
             End Set
         End Property
@@ -125,6 +132,8 @@ Namespace Global.System.Data.OleDb
         Public Overrides Sub Open()
             If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection was not closed. The connection's current state is open.")
             If _connectionString.Trim() = "" Then Throw New InvalidOperationException("The ConnectionString property has not been initialized.")
+            Dim master As String = Nothing
+            If _kind = "SQL" OrElse _kind = "MYSQL" Then master = ServerLogin()
             Dim file As String = FilePath()
             JetSql.RegisterFunctions()
             ' Journal Mode=Default: the file keeps its journal mode (Mono.Data.Sqlite would set "delete" on each open).
@@ -148,6 +157,13 @@ Namespace Global.System.Data.OleDb
                             End Try
                             cmd.CommandTimeout = 30
                         End If
+                    End If
+                    If master IsNot Nothing Then
+                        cmd.CommandText = "ATTACH DATABASE ? AS master; CREATE TEMP TABLE suser AS SELECT ? AS name;"
+                        cmd.Parameters.Add(New SqliteParameter() With {.Value = master})
+                        cmd.Parameters.Add(New SqliteParameter() With {.Value = _login})
+                        cmd.ExecuteNonQuery()
+                        cmd.Parameters.Clear()
                     End If
                     ' A file that is no SQLite database fails here, as Jet fails on a file it doesn't know.
                     cmd.CommandText = "SELECT count(*) FROM sqlite_master WHERE type = 'table' AND name = 'MSysPassword';"
@@ -190,6 +206,34 @@ Namespace Global.System.Data.OleDb
                     If Not IO.File.Exists(p) Then Throw New InvalidOperationException("Could not find file '" & _dataSource & "'.")
                     Return p
             End Select
+        End Function
+
+        ''' <summary>The stand-in server's check of the connection's login (see the header); returns its master file or Nothing.</summary>
+        Private Function ServerLogin() As String
+            Dim folder As String = ResolvePath(ServerFolder())
+            If Not Directory.Exists(folder) Then Throw New InvalidOperationException("[DBNETLIB][ConnectionOpen (Connect()).]SQL Server does not exist or access denied.")
+            Dim master As String = Path.Combine(folder, "master.sqlite")
+            If Not IO.File.Exists(master) Then master = Nothing
+            Dim keys As Dictionary(Of String, String) = ParseConnectionString(_connectionString)
+            Dim sspi As String = GetKey(keys, "Integrated Security").ToUpperInvariant()
+            If sspi = "SSPI" OrElse sspi = "TRUE" OrElse sspi = "YES" Then
+                _login = Environment.UserName
+                Return master
+            End If
+            _login = GetKey(keys, "User ID")
+            Dim pwd As Object = Nothing
+            If master IsNot Nothing Then
+                Using m As New SqliteConnection("Data Source=" & master & ";Version=3;Read Only=True;Journal Mode=Default;")
+                    m.Open()
+                    Using cmd As SqliteCommand = m.CreateCommand()
+                        cmd.CommandText = "SELECT password FROM syslogins WHERE name = ? COLLATE NOCASE;"
+                        cmd.Parameters.Add(New SqliteParameter() With {.Value = _login})
+                        pwd = cmd.ExecuteScalar()
+                    End Using
+                End Using
+            End If
+            If pwd Is Nothing OrElse Not String.Equals(Convert.ToString(pwd), GetKey(keys, "Password"), StringComparison.Ordinal) Then Throw New InvalidOperationException("Login failed for user '" & _login & "'.")
+            Return master
         End Function
 
         ''' <summary>The folder whose *.sqlite files stand in for the databases of the server the connection names.</summary>
