@@ -119,21 +119,7 @@ Partial Public Class frmActivity
             Exit Sub
         End If
         cmdUpdate_Click()
-        Dim lsIDs As New List(Of String)
-        For Each lGridRow As UltraGridRow In gridActivity.Selected.Rows
-            lsIDs.Add("'" & (lGridRow.Cells("ActivityID").Value & "").Replace("'", "''") & "'")
-        Next
-        Using loChange As New frmChangeAE
-            loChange.callingForm = "Activity"
-            loChange.dataSource = dsActivity
-            loChange.dataAdapter = OleDbDataAdapter1
-            loChange.tableSource = "Activity"
-            loChange.selectedID = "ActivityID IN (" & String.Join(",", lsIDs.ToArray) & ")"
-            loChange.dialogLeft = Me.Left + 40
-            loChange.dialogTop = Me.Top + 40
-            loChange.ShowDialog(Me)
-        End Using
-        gridActivity.Refresh()
+        mdlScreenTools.gp_ChangeCodes(Me, gridActivity, dsActivity, "Activity", OleDbDataAdapter1, "ActivityID")
     End Sub
 
     ''' <summary>Moves to the code whose ID (or code) is in the search box.</summary>

@@ -119,21 +119,7 @@ Partial Public Class frmExpense
             Exit Sub
         End If
         cmdUpdate_Click()
-        Dim lsIDs As New List(Of String)
-        For Each lGridRow As UltraGridRow In gridExpense.Selected.Rows
-            lsIDs.Add("'" & (lGridRow.Cells("ExpID").Value & "").Replace("'", "''") & "'")
-        Next
-        Using loChange As New frmChangeAE
-            loChange.callingForm = "Expense"
-            loChange.dataSource = dsExpense
-            loChange.dataAdapter = OleDbDataAdapter1
-            loChange.tableSource = "Expense"
-            loChange.selectedID = "ExpID IN (" & String.Join(",", lsIDs.ToArray) & ")"
-            loChange.dialogLeft = Me.Left + 40
-            loChange.dialogTop = Me.Top + 40
-            loChange.ShowDialog(Me)
-        End Using
-        gridExpense.Refresh()
+        mdlScreenTools.gp_ChangeCodes(Me, gridExpense, dsExpense, "Expense", OleDbDataAdapter1, "ExpID")
     End Sub
 
     ''' <summary>Moves to the code whose ID (or code) is in the search box.</summary>

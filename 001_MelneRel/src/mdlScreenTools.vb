@@ -293,6 +293,28 @@ Friend Module mdlScreenTools
         pAdapter.Update(pData.Tables(pTable).Select("", "", DataViewRowState.Deleted))
     End Sub
 
+    ''' <summary>
+    ''' Changes a code screen's selected codes (IDs in pIDColumn) together in frmChangeAE, over the
+    ''' table pTable of pData, and shows the grid again.
+    ''' </summary>
+    Friend Sub gp_ChangeCodes(ByVal pOwner As Form, ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal pData As DataSet, ByVal pTable As String, ByVal pAdapter As System.Data.OleDb.OleDbDataAdapter, ByVal pIDColumn As String)
+        Dim lsIDs As New List(Of String)
+        For Each lGridRow As Infragistics.Win.UltraWinGrid.UltraGridRow In pGrid.Selected.Rows
+            lsIDs.Add("'" & (lGridRow.Cells(pIDColumn).Value & "").Replace("'", "''") & "'")
+        Next
+        Using loChange As New frmChangeAE
+            loChange.callingForm = pTable
+            loChange.dataSource = pData
+            loChange.dataAdapter = pAdapter
+            loChange.tableSource = pTable
+            loChange.selectedID = pIDColumn & " IN (" & String.Join(",", lsIDs.ToArray) & ")"
+            loChange.dialogLeft = pOwner.Left + 40
+            loChange.dialogTop = pOwner.Top + 40
+            loChange.ShowDialog(pOwner)
+        End Using
+        pGrid.Refresh()
+    End Sub
+
     ''' <summary>The data row behind a grid row that shows pTable's default view.</summary>
     Friend Function gf_RowView(ByVal pTable As DataTable, ByVal pRow As Infragistics.Win.UltraWinGrid.UltraGridRow) As DataRowView
         If pRow Is Nothing OrElse pRow.ListIndex < 0 Then Return Nothing
