@@ -744,6 +744,7 @@ Namespace Global.System.Data.OleDb
                     Dim comma As Integer = FindComma(st, k + 2)
                     If comma > 0 AndAlso comma < c Then
                         Dim typeToks As List(Of Tok) = st.GetRange(k + 2, comma - k - 2)
+                        typeToks(0) = New Tok(typeToks(0).Kind, typeToks(0).Text)
                         Dim comma2 As Integer = FindComma(st, comma + 1)
                         Dim e As Integer = If(comma2 > 0 AndAlso comma2 < c, comma2, c)
                         Dim expr As List(Of Tok) = st.GetRange(comma + 1, e - comma - 1)
