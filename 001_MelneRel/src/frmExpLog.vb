@@ -158,12 +158,7 @@ Partial Public Class frmExpLog
 
     Private Sub fp_EnableTools()
         Dim lbRows As Boolean = f_dsExpenseLog.Tables("DataEL") IsNot Nothing AndAlso f_dsExpenseLog.Tables("DataEL").Rows.Count > 0
-        TB.Tools("kNew").SharedProps.Enabled = fbAllowAddNew
-        TB.Tools("kSave").SharedProps.Enabled = fbAllowUpdate Or fbAllowAddNew
-        TB.Tools("kDelete").SharedProps.Enabled = fbAllowDelete And lbRows
-        TB.Tools("kChange").SharedProps.Enabled = fbAllowUpdate And lbRows
-        TB.Tools("kCopy").SharedProps.Enabled = lbRows
-        TB.Tools("kPaste").SharedProps.Enabled = fbAllowAddNew And fo_Copied.Count > 0
+        mdlScreenTools.gp_EnableEntryTools(TB, lbRows, fo_Copied.Count > 0, fbAllowAddNew, fbAllowUpdate, fbAllowDelete)
     End Sub
 
     ''' <summary>The data rows of the grid's selected rows, or of its active row.</summary>

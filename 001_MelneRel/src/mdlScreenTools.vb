@@ -340,6 +340,16 @@ Friend Module mdlScreenTools
         Return True
     End Function
 
+    ''' <summary>The tools of an entry grid screen follow the rows, the copied entries and the permissions.</summary>
+    Friend Sub gp_EnableEntryTools(ByVal pTB As UltraToolbarsManager, ByVal pHasRows As Boolean, ByVal pHasCopied As Boolean, ByVal pAllowAddNew As Boolean, ByVal pAllowUpdate As Boolean, ByVal pAllowDelete As Boolean)
+        pTB.Tools("kNew").SharedProps.Enabled = pAllowAddNew
+        pTB.Tools("kSave").SharedProps.Enabled = pAllowUpdate Or pAllowAddNew
+        pTB.Tools("kDelete").SharedProps.Enabled = pAllowDelete And pHasRows
+        pTB.Tools("kChange").SharedProps.Enabled = pAllowUpdate And pHasRows
+        pTB.Tools("kCopy").SharedProps.Enabled = pHasRows
+        pTB.Tools("kPaste").SharedProps.Enabled = pAllowAddNew And pHasCopied
+    End Sub
+
     ''' <summary>The data rows (in pView) of the grid's selected rows, or of its active row.</summary>
     Friend Function gf_SelectedRows(ByVal pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, ByVal pView As DataView) As List(Of DataRow)
         Dim loRows As New List(Of DataRow)
