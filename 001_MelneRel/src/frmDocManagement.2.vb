@@ -337,11 +337,11 @@ ErrorHandler:
 
             ' A missing image file throws, and the outer Catch then skips every remaining step,
             ' including security and folder defaults.
-            cmdClientIDShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdCityShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdCGShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdStateShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdZipShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+            cmdClientIDShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdCityShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdCGShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdStateShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdZipShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
 
             frmMain.DefInstance.sbFrmMain.Items(0).Text = "Checking Permissions.."
 

@@ -356,11 +356,11 @@ ErrorHandler:
 
         ' These images are read from AppPath\Misc on every click. Image.FromFile throws if a file
         ' is absent.
-        cmdClientIDShow.Image = Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdCGShow.Image = Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdZipShow.Image = Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdStateShow.Image = Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdCityShow.Image = Image.FromFile(AppPath & "\Misc\top.gif")
+        cmdClientIDShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdCGShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdZipShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdStateShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdCityShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
         cmdClientIDShow.ForeColor = SystemColors.ControlText
         cmdCGShow.ForeColor = SystemColors.ControlText
         cmdZipShow.ForeColor = SystemColors.ControlText
@@ -385,7 +385,7 @@ ErrorHandler:
                 gridClientID.Visible = True
                 cmdClientIDShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridClientID.BringToFront()
-                cmdClientIDShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdClientIDShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 ' The box must be enabled before Focus is called, because a disabled control
                 ' cannot take focus.
                 txtClientIDSel.Enabled = True
@@ -395,7 +395,7 @@ ErrorHandler:
                 gridCG.Visible = True
                 cmdCGShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridCG.BringToFront()
-                cmdCGShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdCGShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtCGSel.Enabled = True
                 cmdCGShow.ForeColor = Color.Blue
                 txtCGSel.Focus()
@@ -403,7 +403,7 @@ ErrorHandler:
                 gridState.Visible = True
                 cmdStateShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridState.BringToFront()
-                cmdStateShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdStateShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtStateSel.Enabled = True
                 cmdStateShow.ForeColor = Color.Blue
                 txtStateSel.Focus()
@@ -411,7 +411,7 @@ ErrorHandler:
                 gridCity.Visible = True
                 cmdCityShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridCity.BringToFront()
-                cmdCityShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdCityShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtCitySel.Enabled = True
                 cmdCityShow.ForeColor = Color.Blue
                 txtCitySel.Focus()
@@ -419,7 +419,7 @@ ErrorHandler:
                 gridZip.Visible = True
                 cmdZipShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridZip.BringToFront()
-                cmdZipShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdZipShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtZipShow.Enabled = True
                 cmdZipShow.ForeColor = Color.Blue
                 txtZipShow.Focus()

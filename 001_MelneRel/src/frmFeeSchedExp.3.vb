@@ -145,10 +145,10 @@ Partial Public Class frmFeeSchedExp
 			cmdExpEmpIDShow.Text = gs_Employee_CusLabels(0) & "s..."
 			' If the image file is missing, FromFile throws. The outer handler then skips the
 			' sorting, column visibility and fp_AutoRefreshData steps below.
-			cmdExpenseIDShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-			cmdExpEmpIDShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-			cmdExpGrpIDShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-			cmdExpEmpGrpIDShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+			cmdExpenseIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+			cmdExpEmpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+			cmdExpGrpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+			cmdExpEmpGrpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
 
 			' This clears the main form's first status pane, left over from any earlier screen.
 			frmMain.DefInstance.sbFrmMain.Items(0).Text = ""

@@ -137,10 +137,10 @@ Partial Public Class frmFeeSchedExp
         gridExpGrpID.Visible = False
         gridExpEmpGrpID.Visible = False
 
-        cmdExpenseIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\top.gif")
-        cmdExpEmpIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\top.gif")
-        cmdExpGrpIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\top.gif")
-        cmdExpEmpGrpIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\top.gif")
+        cmdExpenseIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdExpEmpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdExpGrpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdExpEmpGrpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
 
         cmdExpenseIDShow.ForeColor = System.Drawing.SystemColors.ControlText
         cmdExpEmpIDShow.ForeColor = System.Drawing.SystemColors.ControlText
@@ -163,7 +163,7 @@ Partial Public Class frmFeeSchedExp
                 gridExpenseID.Visible = True
                 cmdExpenseIDShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridExpenseID.BringToFront()
-                cmdExpenseIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\bottom.gif")
+                cmdExpenseIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtExpenseIDSel.Enabled = True
                 cmdExpenseIDShow.ForeColor = System.Drawing.Color.Blue
                 txtExpenseIDSel.Focus()
@@ -173,7 +173,7 @@ Partial Public Class frmFeeSchedExp
                 gridExpEmpID.Visible = True
                 cmdExpEmpIDShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridExpEmpID.BringToFront()
-                cmdExpEmpIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\bottom.gif")
+                cmdExpEmpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtEmpID.Enabled = True
                 cmdExpEmpIDShow.ForeColor = System.Drawing.Color.Blue
                 txtEmpID.Focus()
@@ -184,7 +184,7 @@ Partial Public Class frmFeeSchedExp
                 gridExpGrpID.Visible = True
                 cmdExpGrpIDShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridExpGrpID.BringToFront()
-                cmdExpGrpIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\bottom.gif")
+                cmdExpGrpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtExpGrpID.Enabled = True
                 cmdExpGrpIDShow.ForeColor = System.Drawing.Color.Blue
                 txtExpGrpID.Focus()
@@ -194,7 +194,7 @@ Partial Public Class frmFeeSchedExp
                 gridExpEmpGrpID.Visible = True
                 cmdExpEmpGrpIDShow.FlatStyle = Windows.Forms.FlatStyle.Flat
                 gridExpEmpGrpID.BringToFront()
-                cmdExpEmpGrpIDShow.Image = System.Drawing.Image.FromFile(AppPath + "\Misc\bottom.gif")
+                cmdExpEmpGrpIDShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtEmpGrpID.Enabled = True
                 cmdExpEmpGrpIDShow.ForeColor = System.Drawing.Color.Blue
                 txtEmpGrpID.Focus()

@@ -276,10 +276,10 @@ Partial Public Class frmFeeShed
 
             ' FromFile throws if the image is missing. Like any failure in this Try, that stops
             ' the rest of the setup, while the form still opens.
-            cmdShowAct.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdShowEmp.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdShowActGrp.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
-            cmdShowEmpGrp.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+            cmdShowAct.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdShowEmp.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdShowActGrp.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+            cmdShowEmpGrp.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
 
             If gridFS.Rows.Count > 0 Then
                 gridFS.ActiveRowScrollRegion.ScrollRowIntoView(gridFS.Rows(0))

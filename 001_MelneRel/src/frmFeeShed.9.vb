@@ -59,10 +59,10 @@ Partial Public Class frmFeeShed
         GridActGrpFilter.Visible = False
         GridEmpGrpFilter.Visible = False
 
-        cmdShowAct.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdShowEmp.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdShowActGrp.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdShowEmpGrp.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
+        cmdShowAct.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdShowEmp.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdShowActGrp.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdShowEmpGrp.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
 
         cmdShowAct.ForeColor = SystemColors.ControlText
         cmdShowEmp.ForeColor = SystemColors.ControlText
@@ -82,7 +82,7 @@ Partial Public Class frmFeeShed
                 GridActFilter.Visible = True
                 cmdShowAct.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 GridActFilter.BringToFront()
-                cmdShowAct.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdShowAct.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 lblActCount.Enabled = True
                 cmdShowAct.ForeColor = Color.Blue
                 lblActCount.Focus()
@@ -90,7 +90,7 @@ Partial Public Class frmFeeShed
                 GridEmpFilter.Visible = True
                 cmdShowEmp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 GridEmpFilter.BringToFront()
-                cmdShowEmp.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdShowEmp.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 lblEmpCount.Enabled = True
                 cmdShowEmp.ForeColor = Color.Blue
                 lblEmpCount.Focus()
@@ -98,7 +98,7 @@ Partial Public Class frmFeeShed
                 GridActGrpFilter.Visible = True
                 cmdShowActGrp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 GridActGrpFilter.BringToFront()
-                cmdShowActGrp.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdShowActGrp.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 lblActGrpCount.Enabled = True
                 cmdShowActGrp.ForeColor = Color.Blue
                 lblActGrpCount.Focus()
@@ -106,7 +106,7 @@ Partial Public Class frmFeeShed
                 GridEmpGrpFilter.Visible = True
                 cmdShowEmpGrp.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 GridEmpGrpFilter.BringToFront()
-                cmdShowEmpGrp.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdShowEmpGrp.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 lblEmpGrpCount.Enabled = True
                 cmdShowEmpGrp.ForeColor = Color.Blue
                 lblEmpGrpCount.Focus()

@@ -25,11 +25,11 @@ Partial Public Class frmNavBM
 
         ' Image.FromFile throws if the file is missing, so every theme needs all five BM_pnl
         ' images with its suffix. For example, theme "Green" loads BM_pnl1_Green.jpg.
-        pnlBM.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl1" & s_Suffix & ".jpg")
-        pnlTools.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl2" & s_Suffix & ".jpg")
-        pnlChart.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl3" & s_Suffix & ".jpg")
-        pnlLinks.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl4" & s_Suffix & ".jpg")
-        pnlReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl5" & s_Suffix & ".jpg")
+        pnlBM.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl1" & s_Suffix & ".jpg"))
+        pnlTools.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl2" & s_Suffix & ".jpg"))
+        pnlChart.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl3" & s_Suffix & ".jpg"))
+        pnlLinks.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl4" & s_Suffix & ".jpg"))
+        pnlReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl5" & s_Suffix & ".jpg"))
 
         ' Repaints at once so the new panel backgrounds show without waiting for the next paint.
         Refresh()
@@ -164,28 +164,28 @@ Partial Public Class frmNavBM
         ImgChange.Tag = 0
         ImgCustomize.Tag = 0
 
-        imgClient.BackgroundImage = Image.FromFile(fs_LoadPath & "\client_75x75.png")
-        ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\Estimate_75x75.png")
-        ImgClientGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\Groups_75x75.png")
-        ImgProject.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_75x75.png")
-        ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75.png")
-        ImgProjectGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\projectGroups_75x75.png")
-        ImgSFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\service_fee_sch_75x75.png")
-        ImgEFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\expense_fee_sch_75x75.png")
-        ImgProjectControl.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_control_75x75.png")
-        ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75.png")
-        ImgDM.BackgroundImage = Image.FromFile(fs_LoadPath & "\DocumentManagement_75x75.png")
-        ImgFind.BackgroundImage = Image.FromFile(fs_LoadPath & "\Find_75x75.png")
-        ImgChange.BackgroundImage = Image.FromFile(fs_LoadPath & "\Change_75x75.png")
-        ImgCustomize.BackgroundImage = Image.FromFile(fs_LoadPath & "\custom_label_75x75.png")
-        pnlBM.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl1" & s_Suffix & ".jpg")
-        pnlBM1a.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl1a.jpg")
-        pnlBM1b.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl1b.jpg")
-        pnlBM1c.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl1c.jpg")
-        pnlTools.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl2" & s_Suffix & ".jpg")
-        pnlChart.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl3" & s_Suffix & ".jpg")
-        pnlLinks.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl4" & s_Suffix & ".jpg")
-        pnlReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\BM_pnl5" & s_Suffix & ".jpg")
+        imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
+        ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75.png"))
+        ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75.png"))
+        ImgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
+        ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
+        ImgProjectGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "projectGroups_75x75.png"))
+        ImgSFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "service_fee_sch_75x75.png"))
+        ImgEFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_fee_sch_75x75.png"))
+        ImgProjectControl.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_control_75x75.png"))
+        ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75.png"))
+        ImgDM.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "DocumentManagement_75x75.png"))
+        ImgFind.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Find_75x75.png"))
+        ImgChange.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Change_75x75.png"))
+        ImgCustomize.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "custom_label_75x75.png"))
+        pnlBM.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl1" & s_Suffix & ".jpg"))
+        pnlBM1a.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl1a.jpg"))
+        pnlBM1b.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl1b.jpg"))
+        pnlBM1c.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl1c.jpg"))
+        pnlTools.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl2" & s_Suffix & ".jpg"))
+        pnlChart.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl3" & s_Suffix & ".jpg"))
+        pnlLinks.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl4" & s_Suffix & ".jpg"))
+        pnlReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "BM_pnl5" & s_Suffix & ".jpg"))
 
         ' Pending messages are handled here while fb_FormLoading is still True, so combo text
         ' changes queued during load are ignored before the flag is reset.
@@ -236,25 +236,25 @@ Partial Public Class frmNavBM
             ' Only enabled icons get their normal image back, so disabled icons keep whatever
             ' image they already show.
             If imgClient.Enabled = True Then _
-            imgClient.BackgroundImage = Image.FromFile(fs_LoadPath & "\client_75x75.png")
+            imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
             If ImgEstimate.Enabled = True Then _
-            ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\Estimate_75x75.png")
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75.png"))
             If ImgClientGroup.Enabled = True Then _
-            ImgClientGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\Groups_75x75.png")
+            ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75.png"))
             If ImgProject.Enabled = True Then _
-            ImgProject.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_75x75.png")
+            ImgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
             If ImgBudget.Enabled = True Then _
-            ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75.png")
+            ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
             If ImgProjectGroup.Enabled = True Then _
-            ImgProjectGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\projectGroups_75x75.png")
+            ImgProjectGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "projectGroups_75x75.png"))
             If ImgSFS.Enabled = True Then _
-            ImgSFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\service_fee_sch_75x75.png")
+            ImgSFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "service_fee_sch_75x75.png"))
             If ImgEFS.Enabled = True Then _
-            ImgEFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\expense_fee_sch_75x75.png")
+            ImgEFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_fee_sch_75x75.png"))
             If ImgProjectControl.Enabled = True Then _
-            ImgProjectControl.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_control_75x75.png")
+            ImgProjectControl.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_control_75x75.png"))
             If ImgReports.Enabled = True Then _
-            ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75.png")
+            ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75.png"))
 
             ' Tags are set back to 0 so the next hover over each icon applies the glow again.
             imgClient.Tag = 0
@@ -310,11 +310,11 @@ Partial Public Class frmNavBM
     Handles pnlBM1a.MouseMove
         If fb_GlowOn = True Then
             If imgClient.Enabled = True Then _
-            imgClient.BackgroundImage = Image.FromFile(fs_LoadPath & "\client_75x75.png")
+            imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
             If ImgEstimate.Enabled = True Then _
-            ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\Estimate_75x75.png")
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75.png"))
             If ImgClientGroup.Enabled = True Then _
-            ImgClientGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\Groups_75x75.png")
+            ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75.png"))
 
             imgClient.Tag = 0
             ImgEstimate.Tag = 0
@@ -337,11 +337,11 @@ Partial Public Class frmNavBM
         If fb_GlowOn = True Then
 
             If ImgProject.Enabled = True Then _
-            ImgProject.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_75x75.png")
+            ImgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
             If ImgBudget.Enabled = True Then _
-            ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75.png")
+            ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
             If ImgProjectGroup.Enabled = True Then _
-            ImgProjectGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\projectGroups_75x75.png")
+            ImgProjectGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "projectGroups_75x75.png"))
 
             ImgProject.Tag = 0
             ImgBudget.Tag = 0
@@ -365,13 +365,13 @@ Partial Public Class frmNavBM
         If fb_GlowOn = True Then
 
             If ImgSFS.Enabled = True Then _
-            ImgSFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\service_fee_sch_75x75.png")
+            ImgSFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "service_fee_sch_75x75.png"))
             If ImgEFS.Enabled = True Then _
-            ImgEFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\expense_fee_sch_75x75.png")
+            ImgEFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_fee_sch_75x75.png"))
             If ImgProjectControl.Enabled = True Then _
-            ImgProjectControl.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_control_75x75.png")
+            ImgProjectControl.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_control_75x75.png"))
             If ImgReports.Enabled = True Then _
-            ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75.png")
+            ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75.png"))
 
             ImgSFS.Tag = 0
             ImgEFS.Tag = 0
@@ -396,13 +396,13 @@ Partial Public Class frmNavBM
         If fb_GlowOn = True Then
 
             If ImgDM.Enabled = True Then _
-            ImgDM.BackgroundImage = Image.FromFile(fs_LoadPath & "\DocumentManagement_75x75.png")
+            ImgDM.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "DocumentManagement_75x75.png"))
             If ImgFind.Enabled = True Then _
-            ImgFind.BackgroundImage = Image.FromFile(fs_LoadPath & "\Find_75x75.png")
+            ImgFind.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Find_75x75.png"))
             If ImgChange.Enabled = True Then _
-            ImgChange.BackgroundImage = Image.FromFile(fs_LoadPath & "\Change_75x75.png")
+            ImgChange.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Change_75x75.png"))
             If ImgCustomize.Enabled = True Then _
-            ImgCustomize.BackgroundImage = Image.FromFile(fs_LoadPath & "\custom_label_75x75.png")
+            ImgCustomize.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "custom_label_75x75.png"))
             ImgDM.Tag = 0
             ImgFind.Tag = 0
             ImgChange.Tag = 0
@@ -426,7 +426,7 @@ Partial Public Class frmNavBM
         If sender.tag = 0 Then
             ' Glow images use the normal file name plus "_Glow", so each icon needs both files in
             ' fs_LoadPath.
-            imgClient.BackgroundImage = Image.FromFile(fs_LoadPath & "\client_75x75_Glow.png")
+            imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75_Glow.png"))
             lblClient.ForeColor = Color.OliveDrab
             ' The glow is painted straight away instead of after the current mouse message
             ' finishes.
@@ -442,7 +442,7 @@ Partial Public Class frmNavBM
                                       ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgEstimate.MouseMove
         If sender.tag = 0 Then
-            ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\Estimate_75x75_Glow.png")
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75_Glow.png"))
             lblEstimate.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -454,7 +454,7 @@ Partial Public Class frmNavBM
                                ByVal e As System.Windows.Forms.MouseEventArgs) _
 Handles ImgClientGroup.MouseMove
         If sender.tag = 0 Then
-            ImgClientGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\Groups_75x75_Glow.png")
+            ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75_Glow.png"))
             lblClientGroup.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -466,7 +466,7 @@ Handles ImgClientGroup.MouseMove
                                 ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgProject.MouseMove
         If sender.tag = 0 Then
-            ImgProject.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_75x75_Glow.png")
+            ImgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75_Glow.png"))
             lblProject.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -478,7 +478,7 @@ Handles ImgClientGroup.MouseMove
                                     ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgBudget.MouseMove
         If sender.tag = 0 Then
-            ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75_Glow.png")
+            ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75_Glow.png"))
             lblBudget.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -490,7 +490,7 @@ Handles ImgClientGroup.MouseMove
                             ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgProjectGroup.MouseMove
         If sender.tag = 0 Then
-            ImgProjectGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\projectGroups_75x75_Glow.png")
+            ImgProjectGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "projectGroups_75x75_Glow.png"))
             lblProjectGroup.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -502,7 +502,7 @@ Handles ImgClientGroup.MouseMove
                                  ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgSFS.MouseMove
         If sender.tag = 0 Then
-            ImgSFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\service_fee_sch_75x75_Glow.png")
+            ImgSFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "service_fee_sch_75x75_Glow.png"))
             lblSFS.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -514,7 +514,7 @@ Handles ImgClientGroup.MouseMove
                                  ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgEFS.MouseMove
         If sender.tag = 0 Then
-            ImgEFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\expense_fee_sch_75x75_Glow.png")
+            ImgEFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_fee_sch_75x75_Glow.png"))
             lblEFS.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -526,7 +526,7 @@ Handles ImgClientGroup.MouseMove
                                             ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgProjectControl.MouseMove
         If sender.tag = 0 Then
-            ImgProjectControl.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_control_75x75_Glow.png")
+            ImgProjectControl.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_control_75x75_Glow.png"))
             lblEmployeeControl.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -538,7 +538,7 @@ Handles ImgClientGroup.MouseMove
                                      ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgReports.MouseMove
         If sender.tag = 0 Then
-            ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75_Glow.png")
+            ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75_Glow.png"))
             lblReports.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -550,7 +550,7 @@ Handles ImgClientGroup.MouseMove
                                 ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgDM.MouseMove
         If sender.tag = 0 Then
-            ImgDM.BackgroundImage = Image.FromFile(fs_LoadPath & "\DocumentManagement_75x75_Glow.png")
+            ImgDM.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "DocumentManagement_75x75_Glow.png"))
             lblDM.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True
@@ -562,7 +562,7 @@ Handles ImgClientGroup.MouseMove
                                   ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgFind.MouseMove
         If sender.tag = 0 Then
-            ImgFind.BackgroundImage = Image.FromFile(fs_LoadPath & "\Find_75x75_Glow.png")
+            ImgFind.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Find_75x75_Glow.png"))
             lblFind.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True

@@ -12,7 +12,7 @@ Partial Public Class frmNavBM
 		' setting it to 1 stops the file being reloaded on every MouseMove event. The glow is
 		' applied again only after something resets Tag to 0.
 		If sender.tag = 0 Then
-			ImgChange.BackgroundImage = Image.FromFile(fs_LoadPath & "\Change_75x75_Glow.png")
+			ImgChange.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Change_75x75_Glow.png"))
 			lblChange.ForeColor = Color.OliveDrab
 			Application.DoEvents()
 			fb_GlowOn = True
@@ -25,7 +25,7 @@ Partial Public Class frmNavBM
 	''' </summary>
 	Private Sub ImgCustomize_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ImgCustomize.MouseMove
 		If sender.tag = 0 Then
-			ImgCustomize.BackgroundImage = Image.FromFile(fs_LoadPath & "\custom_label_75x75_Glow.png")
+			ImgCustomize.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "custom_label_75x75_Glow.png"))
 			lblCustomize.ForeColor = Color.OliveDrab
 			Application.DoEvents()
 			fb_GlowOn = True
@@ -285,14 +285,14 @@ Partial Public Class frmNavBM
 					' Each control's Enabled state mirrors its flag, and a disabled icon also gets
 					' its grey image.
 					ImgBudget.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblBudget.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgBudget.Enabled Then ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75_Grey.png")
+					If Not ImgBudget.Enabled Then ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75_Grey.png"))
 
 				Case 6
 					imgClient.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblClient.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not imgClient.Enabled Then imgClient.BackgroundImage = Image.FromFile(fs_LoadPath & "\client_75x75_Grey.png")
+					If Not imgClient.Enabled Then imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75_Grey.png"))
 
 					ImgClientGroup.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblClientGroup.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgClientGroup.Enabled Then ImgClientGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\Groups_75x75_Grey.png")
+					If Not ImgClientGroup.Enabled Then ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75_Grey.png"))
 
 				Case 7
 
@@ -304,11 +304,11 @@ Partial Public Class frmNavBM
 
 				Case 11
 					ImgSFS.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblSFS.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgSFS.Enabled Then ImgSFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\service_fee_sch_75x75_Grey.png")
+					If Not ImgSFS.Enabled Then ImgSFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "service_fee_sch_75x75_Grey.png"))
 
 				Case 12
 					ImgEFS.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblEFS.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgEFS.Enabled Then ImgEFS.BackgroundImage = Image.FromFile(fs_LoadPath & "\expense_fee_sch_75x75_Grey.png")
+					If Not ImgEFS.Enabled Then ImgEFS.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_fee_sch_75x75_Grey.png"))
 
 				Case 13
 
@@ -319,16 +319,16 @@ Partial Public Class frmNavBM
 
 				Case 16
 					ImgProject.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblProject.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgProject.Enabled Then ImgProject.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_75x75_Grey.png")
+					If Not ImgProject.Enabled Then ImgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75_Grey.png"))
 					ImgProjectGroup.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblProjectGroup.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgProjectGroup.Enabled Then ImgProjectGroup.BackgroundImage = Image.FromFile(fs_LoadPath & "\projectGroups_75x75_Grey.png")
+					If Not ImgProjectGroup.Enabled Then ImgProjectGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "projectGroups_75x75_Grey.png"))
 					ImgProjectControl.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblEmployeeControl.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgProjectControl.Enabled Then ImgProjectControl.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_control_75x75_Grey.png")
+					If Not ImgProjectControl.Enabled Then ImgProjectControl.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_control_75x75_Grey.png"))
 
 				Case 17 ' reports
 					ImgReports.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblReports.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
 					If Not ImgReports.Enabled Then
-						ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75_Grey.png")
+						ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75_Grey.png"))
 						pnlReports.Enabled = False
 					Else
 						pnlReports.Enabled = True
@@ -351,7 +351,7 @@ Partial Public Class frmNavBM
 					' This runs after Case 17, so flag 19 decides the final Reports icon state.
 					' pnlReports keeps the state Case 17 gave it.
 					ImgReports.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblReports.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgReports.Enabled Then ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75_Grey.png")
+					If Not ImgReports.Enabled Then ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75_Grey.png"))
 
 				Case 20
 					lnk3.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
@@ -362,7 +362,7 @@ Partial Public Class frmNavBM
 					'MAKE SURE UTILITIES -> CHANGE PASSWORD IS ENABLED
 					If gi_UtilitiesSec.GetValue(4) <> 1 Or gi_MainSec.GetValue(22) <> 1 Then
 						ImgChange.Enabled = False : lblChange.Enabled = False
-						If Not ImgChange.Enabled Then ImgChange.BackgroundImage = Image.FromFile(fs_LoadPath & "\Change_75x75_Grey.png")
+						If Not ImgChange.Enabled Then ImgChange.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Change_75x75_Grey.png"))
 					End If
 
 				Case 23
@@ -376,7 +376,7 @@ Partial Public Class frmNavBM
 
 				Case 27
 					ImgFind.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblFind.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgFind.Enabled Then ImgFind.BackgroundImage = Image.FromFile(fs_LoadPath & "\Find_75x75_Grey.png")
+					If Not ImgFind.Enabled Then ImgFind.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Find_75x75_Grey.png"))
 
 				Case 28
 
@@ -385,7 +385,7 @@ Partial Public Class frmNavBM
 				Case 30
 					lnk5.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
 					ImgCustomize.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblCustomize.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgCustomize.Enabled Then ImgCustomize.BackgroundImage = Image.FromFile(fs_LoadPath & "\custom_label_75x75_Grey.png")
+					If Not ImgCustomize.Enabled Then ImgCustomize.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "custom_label_75x75_Grey.png"))
 
 				Case 31
 
@@ -393,11 +393,11 @@ Partial Public Class frmNavBM
 
 				Case 33 ' Estimates
 					ImgEstimate.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblEstimate.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgEstimate.Enabled Then ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\Estimate_75x75_Grey.png")
+					If Not ImgEstimate.Enabled Then ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75_Grey.png"))
 
 				Case 34 ' Document Management
 					ImgDM.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblDM.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgDM.Enabled Then ImgDM.BackgroundImage = Image.FromFile(fs_LoadPath & "\DocumentManagement_75x75_Grey.png")
+					If Not ImgDM.Enabled Then ImgDM.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "DocumentManagement_75x75_Grey.png"))
 
 				Case 35
 

@@ -18,7 +18,7 @@ Public Class frmNavBilling
     Dim _StartXY As Point
     Dim _MouseDown As Boolean
     Dim fb_FormLoading As Boolean
-    Dim fs_LoadPath As String = AppPath & "\Misc\Navigator"
+    Dim fs_LoadPath As String = IO.Path.Combine(AppPath, "Misc", "Navigator")
 
     ''' <summary>
     ''' Recreates the form when the previous one was disposed. frmNavBilling_Closed always disposes
@@ -61,10 +61,10 @@ Public Class frmNavBilling
         Else
             ls_Temp = "_" & gs_CurrentTheme
         End If
-        pnlBilling.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_1" & ls_Temp & ".jpg")
-        pnlReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_2" & ls_Temp & ".jpg")
-        pnlChart.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_3" & ls_Temp & ".jpg")
-        pnlLinks.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_4" & ls_Temp & ".jpg")
+        pnlBilling.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_1" & ls_Temp & ".jpg"))
+        pnlReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_2" & ls_Temp & ".jpg"))
+        pnlChart.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_3" & ls_Temp & ".jpg"))
+        pnlLinks.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_4" & ls_Temp & ".jpg"))
         Me.Refresh()
     End Sub
 
@@ -176,33 +176,33 @@ Public Class frmNavBilling
         Me.cmbReportName.Text = "Monthly Cash Flow"
         Me.cmbReportName.Value = "Monthly Cash Flow"
 
-        ImgTimeExp.BackgroundImage = Image.FromFile(fs_LoadPath & "\time_expense_75x75.png")
-        ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75.png")
-        ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75.png")
-        ImgProcessInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\billing_review_75x75.png")
-        ImgManualInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\manual_invoice_75x75.png")
-        ImgReviewInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75.png")
-        ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75.png")
+        ImgTimeExp.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "time_expense_75x75.png"))
+        ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75.png"))
+        ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
+        ImgProcessInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "billing_review_75x75.png"))
+        ImgManualInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "manual_invoice_75x75.png"))
+        ImgReviewInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75.png"))
+        ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75.png"))
 
-        ImgPayment.BackgroundImage = Image.FromFile(fs_LoadPath & "\payment_75x75.png")
-        ImgRetainer.BackgroundImage = Image.FromFile(fs_LoadPath & "\Retainer_75x75.png")
-        ImgInvWiz.BackgroundImage = Image.FromFile(fs_LoadPath & "\Invoice_wizard_75x75.png")
-        ImgMessages.BackgroundImage = Image.FromFile(fs_LoadPath & "\Messages_75x75.png")
+        ImgPayment.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75.png"))
+        ImgRetainer.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Retainer_75x75.png"))
+        ImgInvWiz.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Invoice_wizard_75x75.png"))
+        ImgMessages.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Messages_75x75.png"))
 
         ' Panels 1 to 4 are themed: for gs_CurrentTheme "Dark" the file is Billing_pnl_1_Dark.jpg,
         ' while Blue uses the bare name. Panels 1a, 1b and 1c and all the icons use one set of
         ' files for every theme. Image.FromFile throws when a file is missing, so every file named
         ' here must exist under fs_LoadPath.
-        pnlBilling.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_1" & ls_Temp & ".jpg")
-        pnlBilling1a.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_1a.jpg")
-        pnlBilling1b.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_1b.jpg")
+        pnlBilling.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_1" & ls_Temp & ".jpg"))
+        pnlBilling1a.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_1a.jpg"))
+        pnlBilling1b.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_1b.jpg"))
 
-        pnlBilling1c.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_1c.jpg")
-        pnlReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_2" & ls_Temp & ".jpg")
+        pnlBilling1c.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_1c.jpg"))
+        pnlReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_2" & ls_Temp & ".jpg"))
 
-        pnlChart.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_3" & ls_Temp & ".jpg")
+        pnlChart.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_3" & ls_Temp & ".jpg"))
 
-        pnlLinks.BackgroundImage = Image.FromFile(fs_LoadPath & "\Billing_pnl_4" & ls_Temp & ".jpg")
+        pnlLinks.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Billing_pnl_4" & ls_Temp & ".jpg"))
         ' DoEvents runs while fb_FormLoading is still True. The form can paint its backgrounds and
         ' the waiting text, and any queued combo event cannot build the chart yet.
         Application.DoEvents()
@@ -248,37 +248,37 @@ Public Class frmNavBilling
     Private Sub pnlBilling_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBilling.MouseMove
         If fb_GlowOn = True Then
             If ImgTimeExp.Enabled = True Then
-                ImgTimeExp.BackgroundImage = Image.FromFile(fs_LoadPath & "\time_expense_75x75.png")
+                ImgTimeExp.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "time_expense_75x75.png"))
             End If
             If ImgEstimate.Enabled = True Then
-                ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75.png")
+                ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75.png"))
             End If
             If ImgBudget.Enabled = True Then
-                ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75.png")
+                ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
             End If
             If ImgProcessInv.Enabled = True Then
-                ImgProcessInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\billing_review_75x75.png")
+                ImgProcessInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "billing_review_75x75.png"))
             End If
             If ImgManualInv.Enabled = True Then
-                ImgManualInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\manual_invoice_75x75.png")
+                ImgManualInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "manual_invoice_75x75.png"))
             End If
             If ImgReviewInv.Enabled = True Then
-                ImgReviewInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75.png")
+                ImgReviewInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75.png"))
             End If
             If ImgReports.Enabled = True Then
-                ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75.png")
+                ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75.png"))
             End If
             If ImgPayment.Enabled = True Then
-                ImgPayment.BackgroundImage = Image.FromFile(fs_LoadPath & "\payment_75x75.png")
+                ImgPayment.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75.png"))
             End If
             If ImgRetainer.Enabled = True Then
-                ImgRetainer.BackgroundImage = Image.FromFile(fs_LoadPath & "\Retainer_75x75.png")
+                ImgRetainer.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Retainer_75x75.png"))
             End If
             If ImgInvWiz.Enabled = True Then
-                ImgInvWiz.BackgroundImage = Image.FromFile(fs_LoadPath & "\Invoice_wizard_75x75.png")
+                ImgInvWiz.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Invoice_wizard_75x75.png"))
             End If
             If ImgMessages.Enabled = True Then
-                ImgMessages.BackgroundImage = Image.FromFile(fs_LoadPath & "\Messages_75x75.png")
+                ImgMessages.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Messages_75x75.png"))
             End If
 
             If ImgTimeExp.Enabled = True Then
@@ -351,7 +351,7 @@ Public Class frmNavBilling
         ' glow image load once per hover instead of on every mouse move.
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgTimeExp.BackgroundImage = Image.FromFile(fs_LoadPath & "\time_expense_75x75_Glow.png")
+            ImgTimeExp.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "time_expense_75x75_Glow.png"))
             lblTimeExp.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -363,7 +363,7 @@ Public Class frmNavBilling
     Private Sub ImgEstimate_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgEstimate.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75_Glow.png")
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75_Glow.png"))
             lblEstimate.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -372,7 +372,7 @@ Public Class frmNavBilling
     Private Sub ImgBudget_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgBudget.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75_Glow.png")
+            ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75_Glow.png"))
             lblBudget.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -381,7 +381,7 @@ Public Class frmNavBilling
     Private Sub ImgProcessInv_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgProcessInv.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgProcessInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\billing_review_75x75_Glow.png")
+            ImgProcessInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "billing_review_75x75_Glow.png"))
             lblProcessInv.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -390,7 +390,7 @@ Public Class frmNavBilling
     Private Sub ImgManualInv_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgManualInv.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgManualInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\manual_invoice_75x75_Glow.png")
+            ImgManualInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "manual_invoice_75x75_Glow.png"))
             lblManualInv.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -399,7 +399,7 @@ Public Class frmNavBilling
     Private Sub ImgReviewInv_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgReviewInv.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgReviewInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75_Glow.png")
+            ImgReviewInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75_Glow.png"))
             lblReviewInv.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -408,7 +408,7 @@ Public Class frmNavBilling
     Private Sub ImgReports_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgReports.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75_Glow.png")
+            ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75_Glow.png"))
             lblReports.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -417,7 +417,7 @@ Public Class frmNavBilling
     Private Sub ImgPayment_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgPayment.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgPayment.BackgroundImage = Image.FromFile(fs_LoadPath & "\payment_75x75_Glow.png")
+            ImgPayment.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75_Glow.png"))
             lblPayment.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -426,7 +426,7 @@ Public Class frmNavBilling
     Private Sub ImgRetainer_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgRetainer.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgRetainer.BackgroundImage = Image.FromFile(fs_LoadPath & "\Retainer_75x75_Glow.png")
+            ImgRetainer.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Retainer_75x75_Glow.png"))
             lblRetainer.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -435,7 +435,7 @@ Public Class frmNavBilling
     Private Sub ImgInvWiz_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgInvWiz.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgInvWiz.BackgroundImage = Image.FromFile(fs_LoadPath & "\Invoice_wizard_75x75_Glow.png")
+            ImgInvWiz.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Invoice_wizard_75x75_Glow.png"))
             lblCredit.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -444,7 +444,7 @@ Public Class frmNavBilling
     Private Sub ImgMessages_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles ImgMessages.MouseMove
         If sender.Tag = 0 Then
             sender.Tag = "1"
-            ImgMessages.BackgroundImage = Image.FromFile(fs_LoadPath & "\Messages_75x75_Glow.png")
+            ImgMessages.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Messages_75x75_Glow.png"))
             lblMessages.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -849,20 +849,20 @@ ShowActivityGroup_Err:
                     ' Disabled icons get a grey image, and the hover reset skips disabled icons,
                     ' so the grey image stays.
                     If ImgProcessInv.Enabled = False Then
-                        ImgProcessInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\billing_review_75x75_Grey.png")
+                        ImgProcessInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "billing_review_75x75_Grey.png"))
                     End If
                     If ImgManualInv.Enabled = False Then
-                        ImgManualInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\manual_invoice_75x75_Grey.png")
+                        ImgManualInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "manual_invoice_75x75_Grey.png"))
                     End If
                      If ImgInvWiz.Enabled = False Then
-                        ImgInvWiz.BackgroundImage = Image.FromFile(fs_LoadPath & "\Invoice_wizard_75x75_Grey.png")
+                        ImgInvWiz.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Invoice_wizard_75x75_Grey.png"))
                     End If
 
                 Case 5 'Budget
                     ImgBudget.Enabled = gi_MainSec(i)
                     lblBudget.Enabled = gi_MainSec(i)
                     If ImgBudget.Enabled = False Then
-                        ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75_Grey.png")
+                        ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75_Grey.png"))
                     End If
 
                 Case 6
@@ -872,7 +872,7 @@ ShowActivityGroup_Err:
                     ImgTimeExp.Enabled = gi_MainSec(i)
                     lblTimeExp.Enabled = gi_MainSec(i)
                     If ImgTimeExp.Enabled = False Then
-                        ImgTimeExp.BackgroundImage = Image.FromFile(fs_LoadPath & "\time_expense_75x75_Grey.png")
+                        ImgTimeExp.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "time_expense_75x75_Grey.png"))
                     End If
 
                 Case 9
@@ -891,13 +891,13 @@ ShowActivityGroup_Err:
                     ImgReviewInv.Enabled = gi_MainSec(i)
                     lblReviewInv.Enabled = gi_MainSec(i)
                     If ImgReviewInv.Enabled = False Then
-                        ImgReviewInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75_Grey.png")
+                        ImgReviewInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75_Grey.png"))
                     End If
                 Case 14 'Payment
                     ImgPayment.Enabled = gi_MainSec(i)
                     lblPayment.Enabled = gi_MainSec(i)
                     If ImgPayment.Enabled = False Then
-                        ImgPayment.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75_Grey.png")
+                        ImgPayment.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75_Grey.png"))
                     End If
                 Case 15
 
@@ -909,7 +909,7 @@ ShowActivityGroup_Err:
                     ImgReports.Enabled = gi_MainSec(i)
                     lblReports.Enabled = gi_MainSec(i)
                     If ImgReports.Enabled = False Then
-                        ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75_Grey.png")
+                        ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75_Grey.png"))
                         ' With no report rights the whole report panel is disabled, not each link
                         ' on its own.
                         pnlReports.Enabled = False
@@ -954,7 +954,7 @@ ShowActivityGroup_Err:
                     ImgEstimate.Enabled = gi_MainSec(i)
                     lblEstimate.Enabled = gi_MainSec(i)
                     If ImgEstimate.Enabled = False Then
-                        ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75_Grey.png")
+                        ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75_Grey.png"))
                     End If
                 Case 34
 
@@ -966,7 +966,7 @@ ShowActivityGroup_Err:
                     ImgMessages.Enabled = gi_MainSec(i)
                     lblMessages.Enabled = gi_MainSec(i)
                     If ImgMessages.Enabled = False Then
-                        ImgMessages.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75_Grey.png")
+                        ImgMessages.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75_Grey.png"))
                     End If
                 Case 38
 
@@ -974,7 +974,7 @@ ShowActivityGroup_Err:
                     ImgRetainer.Enabled = gi_MainSec(i)
                     lblRetainer.Enabled = gi_MainSec(i)
                     If ImgRetainer.Enabled = False Then
-                        ImgRetainer.BackgroundImage = Image.FromFile(fs_LoadPath & "\Retainer_75x75_Grey.png")
+                        ImgRetainer.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Retainer_75x75_Grey.png"))
                     End If
 
                 Case 40
@@ -985,7 +985,7 @@ ShowActivityGroup_Err:
                     ImgInvWiz.Enabled = gi_MainSec(i)
                     lblCredit.Enabled = gi_MainSec(i)
                     If ImgInvWiz.Enabled = False Then
-                        ImgInvWiz.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75_Grey.png")
+                        ImgInvWiz.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75_Grey.png"))
                     End If
             End Select
         Next
@@ -1062,13 +1062,13 @@ ShowActivityGroup_Err:
     Private Sub pnlBilling1a_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBilling1a.MouseMove
         If fb_GlowOn = True Then
             If ImgTimeExp.Enabled = True Then
-                ImgTimeExp.BackgroundImage = Image.FromFile(fs_LoadPath & "\time_expense_75x75.png")
+                ImgTimeExp.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "time_expense_75x75.png"))
             End If
             If ImgEstimate.Enabled = True Then
-                ImgEstimate.BackgroundImage = Image.FromFile(fs_LoadPath & "\estimate_75x75.png")
+                ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75.png"))
             End If
             If ImgBudget.Enabled = True Then
-                ImgBudget.BackgroundImage = Image.FromFile(fs_LoadPath & "\budget_75x75.png")
+                ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
             End If
             
             If ImgTimeExp.Enabled = True Then
@@ -1094,16 +1094,16 @@ ShowActivityGroup_Err:
         If fb_GlowOn = True Then
            
             If ImgProcessInv.Enabled = True Then
-                ImgProcessInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\billing_review_75x75.png")
+                ImgProcessInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "billing_review_75x75.png"))
             End If
             If ImgManualInv.Enabled = True Then
-                ImgManualInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\manual_invoice_75x75.png")
+                ImgManualInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "manual_invoice_75x75.png"))
             End If
             If ImgReviewInv.Enabled = True Then
-                ImgReviewInv.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75.png")
+                ImgReviewInv.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75.png"))
             End If
             If ImgReports.Enabled = True Then
-                ImgReports.BackgroundImage = Image.FromFile(fs_LoadPath & "\Reports_75x75.png")
+                ImgReports.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Reports_75x75.png"))
             End If
             
             
@@ -1134,16 +1134,16 @@ ShowActivityGroup_Err:
     Private Sub pnlBilling1c_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBilling1c.MouseMove
         If fb_GlowOn = True Then
             If ImgPayment.Enabled = True Then
-                ImgPayment.BackgroundImage = Image.FromFile(fs_LoadPath & "\payment_75x75.png")
+                ImgPayment.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75.png"))
             End If
             If ImgRetainer.Enabled = True Then
-                ImgRetainer.BackgroundImage = Image.FromFile(fs_LoadPath & "\Retainer_75x75.png")
+                ImgRetainer.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Retainer_75x75.png"))
             End If
             If ImgInvWiz.Enabled = True Then
-                ImgInvWiz.BackgroundImage = Image.FromFile(fs_LoadPath & "\Invoice_wizard_75x75.png")
+                ImgInvWiz.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Invoice_wizard_75x75.png"))
             End If
             If ImgMessages.Enabled = True Then
-                ImgMessages.BackgroundImage = Image.FromFile(fs_LoadPath & "\Messages_75x75.png")
+                ImgMessages.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Messages_75x75.png"))
             End If
             If ImgPayment.Enabled = True Then
                 ImgPayment.Tag = 0

@@ -31,12 +31,12 @@ Partial Public Class frmNavCompany
 
         End If
 
-        pnlCompany.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_1" & ls_Theme & ".jpg")
-        pnlUtilities.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_2" & ls_Theme & ".jpg")
-        pnlChart.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_3" & ls_Theme & ".jpg")
-        pnlWorkflow.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_4" & ls_Theme & ".jpg")
-        pnlReports.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_5" & ls_Theme & ".jpg")
-        pnlSpotlight.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_6" & ls_Theme & ".jpg")
+        pnlCompany.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_1" & ls_Theme & ".jpg"))
+        pnlUtilities.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_2" & ls_Theme & ".jpg"))
+        pnlChart.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_3" & ls_Theme & ".jpg"))
+        pnlWorkflow.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_4" & ls_Theme & ".jpg"))
+        pnlReports.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_5" & ls_Theme & ".jpg"))
+        pnlSpotlight.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_6" & ls_Theme & ".jpg"))
         Me.Refresh()
 
     End Sub
@@ -125,38 +125,38 @@ Partial Public Class frmNavCompany
         cmbReportName.Text = "Monthly Aging"
         cmbReportName.Value = "Monthly Aging"
 
-        ImgEmployee.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\employees_75x75.png")
-        ImgAC.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\activity_codes_75x75.png")
-        ImgBackup.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\backup_75x75.png")
-        imgClient.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\client_75x75.png")
-        ImgEC.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\expense_codes_75x75.png")
-        ImgIR.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\invoice_review_75x75.png")
-        ImgSecurity.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Permissions_75x75.png")
-        ImgPayment.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\payment_75x75.png")
-        IMgProject.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\project_75x75.png")
-        IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\restore_75x75.png")
-        ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\tutorial_75x75.png")
-        ImgVendor.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Vendor_75x75.png")
-        ImgCompany.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_75x75.png")
+        ImgEmployee.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "employees_75x75.png"))
+        ImgAC.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "activity_codes_75x75.png"))
+        ImgBackup.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "backup_75x75.png"))
+        imgClient.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
+        ImgEC.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_codes_75x75.png"))
+        ImgIR.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75.png"))
+        ImgSecurity.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Permissions_75x75.png"))
+        ImgPayment.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75.png"))
+        IMgProject.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
+        IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "restore_75x75.png"))
+        ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "tutorial_75x75.png"))
+        ImgVendor.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Vendor_75x75.png"))
+        ImgCompany.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_75x75.png"))
 
-        pnlCompany.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_1" & ls_Theme & ".jpg")
-        pnlCompany1a.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_1a.jpg")
-        pnlCompany1b.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_1b.jpg")
-        pnlUtilities.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_2" & ls_Theme & ".jpg")
-        pnlChart.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_3" & ls_Theme & ".jpg")
-        pnlWorkflow.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_4" & ls_Theme & ".jpg")
-        pnlReports.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_5" & ls_Theme & ".jpg")
-        pnlSpotlight.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_Pnl_6" & ls_Theme & ".jpg")
+        pnlCompany.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_1" & ls_Theme & ".jpg"))
+        pnlCompany1a.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_1a.jpg"))
+        pnlCompany1b.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_1b.jpg"))
+        pnlUtilities.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_2" & ls_Theme & ".jpg"))
+        pnlChart.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_3" & ls_Theme & ".jpg"))
+        pnlWorkflow.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_4" & ls_Theme & ".jpg"))
+        pnlReports.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_5" & ls_Theme & ".jpg"))
+        pnlSpotlight.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_Pnl_6" & ls_Theme & ".jpg"))
 
         ' "-" means the bottom row is expanded. "+" hides Reports and Spotlight and sets the
         ' height to 528 instead of 632. Either branch overrides the height restored and clamped
         ' above.
         If GetRegistrySettings.gf_GetRegSetting("BQ90", Name, "pnlFoldBottomTag", "-") = "-" Then
 
-            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\up.png")
+            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "up.png"))
             Me.Height = 632
         Else
-            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\down.png")
+            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "down.png"))
             pnlReports.Visible = False
             pnlSpotlight.Visible = False
             ' Keeps the panel's Tag in step with the saved fold state.
@@ -169,10 +169,10 @@ Partial Public Class frmNavCompany
         If GetRegistrySettings.gf_GetRegSetting("BQ90", Name, "pnlFoldSideTag", "-") = "-" Then
 
 
-            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\left.png")
+            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "left.png"))
             Me.Width = 900
         Else
-            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\right.png")
+            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "right.png"))
             pnlSpotlight.Visible = False
             pnlUtilities.Visible = False
             pnlWorkflow.Visible = False
@@ -427,7 +427,7 @@ Partial Public Class frmNavCompany
         ' other tile handlers follow the same pattern.
         If ImgEmployee.Tag = 0 Then
             ImgEmployee.Tag = "1"
-            ImgEmployee.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\employees_75x75_Glow.png")
+            ImgEmployee.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "employees_75x75_Glow.png"))
             lblEmployee.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -437,7 +437,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgAC_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgAC.MouseMove
         If ImgAC.Tag = 0 Then
             ImgAC.Tag = "1"
-            ImgAC.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\activity_codes_75x75_Glow.png")
+            ImgAC.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "activity_codes_75x75_Glow.png"))
             lblAC.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -447,7 +447,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgBackup_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgBackup.MouseMove
         If ImgBackup.Tag = 0 Then
             ImgBackup.Tag = "1"
-            ImgBackup.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\backup_75x75_Glow.png")
+            ImgBackup.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "backup_75x75_Glow.png"))
             lblBackup.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -457,7 +457,7 @@ Partial Public Class frmNavCompany
     Private Sub imgClient_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles imgClient.MouseMove
         If imgClient.Tag = 0 Then
             imgClient.Tag = "1"
-            imgClient.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\client_75x75_Glow.png")
+            imgClient.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75_Glow.png"))
             lblClient.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -467,7 +467,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgEC_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgEC.MouseMove
         If ImgEC.Tag = 0 Then
             ImgEC.Tag = "1"
-            ImgEC.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\expense_codes_75x75_Glow.png")
+            ImgEC.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_codes_75x75_Glow.png"))
             lblEC.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -477,7 +477,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgIR_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgIR.MouseMove
         If ImgIR.Tag = 0 Then
             ImgIR.Tag = "1"
-            ImgIR.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\invoice_review_75x75_Glow.png")
+            ImgIR.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75_Glow.png"))
             lblIR.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -487,7 +487,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgSecurity_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgSecurity.MouseMove
         If ImgSecurity.Tag = 0 Then
             ImgSecurity.Tag = "1"
-            ImgSecurity.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Permissions_75x75_Glow.png")
+            ImgSecurity.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Permissions_75x75_Glow.png"))
             lblSecurity.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -497,7 +497,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgPayment_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgPayment.MouseMove
         If ImgPayment.Tag = 0 Then
             ImgPayment.Tag = "1"
-            ImgPayment.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\payment_75x75_Glow.png")
+            ImgPayment.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75_Glow.png"))
             lblPayment.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -507,7 +507,7 @@ Partial Public Class frmNavCompany
     Private Sub IMgProject_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles IMgProject.MouseMove
         If IMgProject.Tag = 0 Then
             IMgProject.Tag = "1"
-            IMgProject.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\project_75x75_Glow.png")
+            IMgProject.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75_Glow.png"))
             lblProject.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -517,7 +517,7 @@ Partial Public Class frmNavCompany
     Private Sub IMgRestore_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles IMgRestore.MouseMove
         If IMgRestore.Tag = 0 Then
             IMgRestore.Tag = "1"
-            IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\restore_75x75_Glow.png")
+            IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "restore_75x75_Glow.png"))
             lblRestore.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -527,7 +527,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgTutorial_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgTutorial.MouseMove
         If ImgTutorial.Tag = 0 Then
             ImgTutorial.Tag = "1"
-            ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Tutorial_75x75_Glow.png")
+            ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Tutorial_75x75_Glow.png"))
             lblTutorial.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -537,7 +537,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgVendor_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgVendor.MouseMove
         If ImgVendor.Tag = 0 Then
             ImgVendor.Tag = "1"
-            ImgVendor.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Vendor_75x75_Glow.png")
+            ImgVendor.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Vendor_75x75_Glow.png"))
             lblVendor.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If
@@ -547,7 +547,7 @@ Partial Public Class frmNavCompany
     Private Sub ImgCompany_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles ImgCompany.MouseMove
         If ImgCompany.Tag = 0 Then
             ImgCompany.Tag = "1"
-            ImgCompany.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Company_75x75_Glow.png")
+            ImgCompany.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_75x75_Glow.png"))
             lblCompany.ForeColor = Color.OliveDrab
             Application.DoEvents()
         End If

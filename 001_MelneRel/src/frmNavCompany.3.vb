@@ -12,24 +12,24 @@ Partial Public Class frmNavCompany
             ' Tag 1 marks a highlighted icon. Disabled icons are left as they are, and Tag goes
             ' back to 0 once the normal image is restored.
             If IMgRestore.Enabled = True And IMgRestore.Tag = 1 Then
-                IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\restore_75x75.png")
+                IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "restore_75x75.png"))
                 lblRestore.ForeColor = Color.DimGray
                 IMgRestore.Tag = 0
             End If
 
             If ImgTutorial.Enabled = True And ImgTutorial.Tag = 1 Then
-                ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Tutorial_75x75.png")
+                ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Tutorial_75x75.png"))
                 lblTutorial.ForeColor = Color.DimGray
                 ImgTutorial.Tag = 0
             End If
             If ImgSecurity.Enabled = True And ImgSecurity.Tag = 1 Then
-                ImgSecurity.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\Permissions_75x75.png")
+                ImgSecurity.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Permissions_75x75.png"))
                 lblSecurity.ForeColor = Color.DimGray
                 ImgSecurity.Tag = 0
             End If
 
             If ImgBackup.Enabled = True And ImgBackup.Tag = 1 Then
-                ImgBackup.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\backup_75x75.png")
+                ImgBackup.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "backup_75x75.png"))
                 lblBackup.ForeColor = Color.DimGray
                 ImgBackup.Tag = 0
             End If

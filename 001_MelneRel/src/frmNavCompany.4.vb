@@ -251,55 +251,55 @@ Partial Public Class frmNavCompany
         If fb_GlowOn = True Then
 
             If ImgEmployee.Enabled = True And ImgEmployee.Tag = 1 Then
-                Me.ImgEmployee.BackgroundImage = Image.FromFile(fs_LoadPath & "\employees_75x75.png")
+                Me.ImgEmployee.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "employees_75x75.png"))
                 Me.ImgEmployee.Tag = 0
                 lblEmployee.ForeColor = Color.DimGray
             End If
 
             If ImgAC.Enabled = True And ImgAC.Tag = 1 Then
-                Me.ImgAC.BackgroundImage = Image.FromFile(fs_LoadPath & "\activity_codes_75x75.png")
+                Me.ImgAC.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "activity_codes_75x75.png"))
                 Me.ImgAC.Tag = 0
                 lblAC.ForeColor = Color.DimGray
             End If
 
             If imgClient.Enabled = True And imgClient.Tag = 1 Then
-                Me.imgClient.BackgroundImage = Image.FromFile(fs_LoadPath & "\client_75x75.png")
+                Me.imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
                 Me.imgClient.Tag = 0
                 lblClient.ForeColor = Color.DimGray
             End If
 
             If ImgEC.Enabled = True And ImgEC.Tag = 1 Then
-                Me.ImgEC.BackgroundImage = Image.FromFile(fs_LoadPath & "\expense_codes_75x75.png")
+                Me.ImgEC.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "expense_codes_75x75.png"))
                 Me.ImgEC.Tag = 0
                 lblEC.ForeColor = Color.DimGray
             End If
 
             If ImgIR.Enabled = True And ImgIR.Tag = 1 Then
-                Me.ImgIR.BackgroundImage = Image.FromFile(fs_LoadPath & "\invoice_review_75x75.png")
+                Me.ImgIR.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "invoice_review_75x75.png"))
                 Me.ImgIR.Tag = 0
                 lblIR.ForeColor = Color.DimGray
             End If
 
             If ImgPayment.Enabled = True And ImgPayment.Tag = 1 Then
-                Me.ImgPayment.BackgroundImage = Image.FromFile(fs_LoadPath & "\payment_75x75.png")
+                Me.ImgPayment.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75.png"))
                 Me.ImgPayment.Tag = 0
                 lblPayment.ForeColor = Color.DimGray
             End If
 
             If IMgProject.Enabled = True And IMgProject.Tag = 1 Then
-                Me.IMgProject.BackgroundImage = Image.FromFile(fs_LoadPath & "\project_75x75.png")
+                Me.IMgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
                 Me.IMgProject.Tag = 0
                 lblProject.ForeColor = Color.DimGray
             End If
 
             If ImgVendor.Enabled = True And ImgVendor.Tag = 1 Then
-                Me.ImgVendor.BackgroundImage = Image.FromFile(fs_LoadPath & "\Vendor_75x75.png")
+                Me.ImgVendor.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Vendor_75x75.png"))
                 Me.ImgVendor.Tag = 0
                 lblVendor.ForeColor = Color.DimGray
             End If
 
             If ImgCompany.Enabled = True And ImgCompany.Tag = 1 Then
-                Me.ImgCompany.BackgroundImage = Image.FromFile(fs_LoadPath & "\Company_75x75.png")
+                Me.ImgCompany.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_75x75.png"))
                 Me.ImgCompany.Tag = 0
                 lblCompany.ForeColor = Color.DimGray
             End If

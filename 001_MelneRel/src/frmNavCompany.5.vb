@@ -41,7 +41,7 @@ Partial Public Class frmNavCompany
 
     Private Sub fp_SetIcon(ByVal img As Panel, ByVal lbl As Label, ByVal ls_Flag As String, ByVal ls_Image As String)
         img.Enabled = CBool(ls_Flag) : lbl.Enabled = img.Enabled
-        If Not img.Enabled Then img.BackgroundImage = Image.FromFile(fs_LoadPath & "\" & ls_Image & "_Grey.png")
+        If Not img.Enabled Then img.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, ls_Image & "_Grey.png"))
     End Sub
 
     ''' <summary>
@@ -102,13 +102,13 @@ Partial Public Class frmNavCompany
             pnlReports.Visible = True
             pnlSpotlight.Visible = (CStr(pnlFoldSide.Tag & "") <> "+")
             Me.Height = 632
-            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\up.png")
+            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "up.png"))
         Else
             pnlFoldBottom.Tag = "+"
             pnlReports.Visible = False
             pnlSpotlight.Visible = False
             Me.Height = 528
-            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\down.png")
+            pnlFoldBottom.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "down.png"))
         End If
         GetRegistrySettings.gf_SaveRegSetting("BQ90", Name, "pnlFoldBottomTag", CStr(pnlFoldBottom.Tag))
     End Sub
@@ -122,14 +122,14 @@ Partial Public Class frmNavCompany
             pnlWorkflow.Visible = True
             pnlSpotlight.Visible = (CStr(pnlFoldBottom.Tag & "") <> "+")
             Me.Width = 900
-            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\left.png")
+            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "left.png"))
         Else
             pnlFoldSide.Tag = "+"
             pnlSpotlight.Visible = False
             pnlUtilities.Visible = False
             pnlWorkflow.Visible = False
             Me.Width = 700
-            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(fs_LoadPath & "\right.png")
+            pnlFoldSide.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "right.png"))
         End If
         GetRegistrySettings.gf_SaveRegSetting("BQ90", Name, "pnlFoldSideTag", CStr(pnlFoldSide.Tag))
     End Sub

@@ -134,7 +134,7 @@ Private Sub cmdGenericShow_Click(ByVal sender As System.Object, ByVal e As Syste
     ' The panel is first reset to its closed state. Only a sender tagged "CLIENT" opens it again.
     gridClientID.Visible = False
     ' These images are loaded from the Misc folder under AppPath, so they must exist there.
-    cmdClientIDShow.Image = Image.FromFile(AppPath & "\Misc\top.gif")
+    cmdClientIDShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
     cmdClientIDShow.ForeColor = SystemColors.ControlText
     cmdClientIDShow.FlatStyle = System.Windows.Forms.FlatStyle.Standard
 
@@ -145,7 +145,7 @@ Private Sub cmdGenericShow_Click(ByVal sender As System.Object, ByVal e As Syste
             gridClientID.Visible = True
             cmdClientIDShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
             gridClientID.BringToFront()
-            cmdClientIDShow.Image = Image.FromFile(AppPath & "\Misc\bottom.gif")
+            cmdClientIDShow.Image = Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
             txtClientIDSel.Enabled = True
             cmdClientIDShow.ForeColor = Color.Blue
             txtClientIDSel.Focus()

@@ -34,12 +34,12 @@ Partial Public Class frmTimer
 
         'show project, worker group images
         '-------------------------------------
-        cmdProjectShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-        cmdPGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-        cmdEmployeeShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-        cmdEGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-        cmdActivityShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
-        cmdAGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+        cmdProjectShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+        cmdPGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+        cmdEmployeeShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+        cmdEGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+        cmdActivityShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
+        cmdAGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
 
         'Fix for When the Window changes to ICON.
         Me.WindowState = FormWindowState.Normal

@@ -218,12 +218,12 @@ L0:
 
         gridProject.Visible = False
         gridPG.Visible = False
-        cmdProjectShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdPGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdEmployeeShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdEGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdActivityShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
-        cmdAGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
+        cmdProjectShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdPGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdEmployeeShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdEGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdActivityShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
+        cmdAGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "top.gif"))
 
         cmdProjectShow.ForeColor = System.Drawing.SystemColors.ControlText
         cmdPGShow.ForeColor = System.Drawing.SystemColors.ControlText
@@ -255,7 +255,7 @@ L0:
                 gridProject.Visible = True
                 cmdProjectShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 gridProject.BringToFront()
-                cmdProjectShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdProjectShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtProjectSel.Enabled = True
                 cmdProjectShow.ForeColor = System.Drawing.Color.Blue
                 txtProjectSel.Focus()
@@ -263,7 +263,7 @@ L0:
                 gridPG.Visible = True
                 cmdPGShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 gridPG.BringToFront()
-                cmdPGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdPGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtPGSel.Enabled = True
                 cmdPGShow.ForeColor = System.Drawing.Color.Blue
                 txtPGSel.Focus()
@@ -271,7 +271,7 @@ L0:
                 gridEmployee.Visible = True
                 cmdEmployeeShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 gridEmployee.BringToFront()
-                cmdEmployeeShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdEmployeeShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtEmployeeSel.Enabled = True
                 cmdEmployeeShow.ForeColor = System.Drawing.Color.Blue
                 txtEmployeeSel.Focus()
@@ -280,7 +280,7 @@ L0:
                 gridEG.Visible = True
                 cmdEGShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 gridEG.BringToFront()
-                cmdEGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdEGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtEGsel.Enabled = True
                 cmdEGShow.ForeColor = System.Drawing.Color.Blue
                 txtEGsel.Focus()
@@ -288,7 +288,7 @@ L0:
                 gridActivity.Visible = True
                 cmdActivityShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 gridActivity.BringToFront()
-                cmdActivityShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdActivityShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtActivitySel.Enabled = True
                 cmdActivityShow.ForeColor = System.Drawing.Color.Blue
                 txtActivitySel.Focus()
@@ -297,7 +297,7 @@ L0:
                 gridAG.Visible = True
                 cmdAGShow.FlatStyle = System.Windows.Forms.FlatStyle.Flat
                 gridAG.BringToFront()
-                cmdAGShow.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                cmdAGShow.Image = System.Drawing.Image.FromFile(IO.Path.Combine(AppPath, "Misc", "bottom.gif"))
                 txtAGSel.Enabled = True
                 cmdAGShow.ForeColor = System.Drawing.Color.Blue
                 txtAGSel.Focus()
