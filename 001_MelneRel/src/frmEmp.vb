@@ -153,23 +153,7 @@ Partial Public Class frmEmp
 
     ''' <summary>The ID may not be empty, reserved or already used by another employee or vendor.</summary>
     Private Function ff_CheckCriticalFields() As Boolean
-        txtEmpID.Text = txtEmpID.Text.Trim()
-        If txtEmpID.Text = "" Then
-            MessageBox.Show(gs_Employee_CusLabels(0) & " ID is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            ssTabEmployee.SelectedTab = ssTabEmployee.Tabs("General")
-            txtEmpID.Focus()
-            Return False
-        ElseIf txtEmpID.Text = "_Add New ..." Then
-            MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtEmpID.Text = ""
-            txtEmpID.Focus()
-            Return False
-        ElseIf fi_AddNew AndAlso mdlScreenTools.gf_IDExists("Employee", "EmployeeID", txtEmpID.Text) Then
-            MessageBox.Show("The ID " & txtEmpID.Text & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            txtEmpID.Focus()
-            Return False
-        End If
-        Return True
+        Return mdlScreenTools.gf_CheckEmployeeID(txtEmpID, ssTabEmployee, gs_Employee_CusLabels(0), fi_AddNew)
     End Function
 
     Private Sub cmdUpdate_Click()

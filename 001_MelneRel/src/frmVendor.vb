@@ -153,23 +153,7 @@ Partial Public Class frmVendor
 
     ''' <summary>The ID may not be empty, reserved or already used by another employee or vendor.</summary>
     Private Function ff_CheckCriticalFields() As Boolean
-        txtVendorID.Text = txtVendorID.Text.Trim()
-        If txtVendorID.Text = "" Then
-            MessageBox.Show(gs_Vendor_CusLabels(0) & " ID is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            tabVendor.SelectedTab = tabVendor.Tabs("General")
-            txtVendorID.Focus()
-            Return False
-        ElseIf txtVendorID.Text = "_Add New ..." Then
-            MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            txtVendorID.Text = ""
-            txtVendorID.Focus()
-            Return False
-        ElseIf fi_AddNew AndAlso mdlScreenTools.gf_IDExists("Employee", "EmployeeID", txtVendorID.Text) Then
-            MessageBox.Show("The ID " & txtVendorID.Text & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            txtVendorID.Focus()
-            Return False
-        End If
-        Return True
+        Return mdlScreenTools.gf_CheckEmployeeID(txtVendorID, tabVendor, gs_Vendor_CusLabels(0), fi_AddNew)
     End Function
 
     Private Sub cmdUpdate_Click()

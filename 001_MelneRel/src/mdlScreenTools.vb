@@ -225,6 +225,31 @@ Friend Module mdlScreenTools
     End Function
 
     ''' <summary>
+    ''' True when the ID box of the employee or vendor screen holds an ID the record may take: not
+    ''' empty (else the General page is shown), not reserved and, for a new record, not used by any
+    ''' employee or vendor. Else it tells why and puts the focus on the box.
+    ''' </summary>
+    Friend Function gf_CheckEmployeeID(ByVal pBox As TextBox, ByVal pTabs As Infragistics.Win.UltraWinTabControl.UltraTabControl, ByVal pLabel As String, ByVal pAddNew As Boolean) As Boolean
+        pBox.Text = pBox.Text.Trim()
+        If pBox.Text = "" Then
+            MessageBox.Show(pLabel & " ID is a required field and cannot be left blank.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            pTabs.SelectedTab = pTabs.Tabs("General")
+            pBox.Focus()
+            Return False
+        ElseIf pBox.Text = "_Add New ..." Then
+            MessageBox.Show("'Add New ...' is a reserved word for " & gs_BQAPPName, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            pBox.Text = ""
+            pBox.Focus()
+            Return False
+        ElseIf pAddNew AndAlso gf_IDExists("Employee", "EmployeeID", pBox.Text) Then
+            MessageBox.Show("The ID " & pBox.Text & " already exists. Please enter a different ID.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            pBox.Focus()
+            Return False
+        End If
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Saves a code screen's grid (table pTable, of the data file's table of that name): every new
     ''' code needs a code (the ID in pIDColumn is code:sub and must be new), then all changes go to
     ''' the data file; new codes join the groups that include all. Changes are logged as pTable.
