@@ -92,6 +92,6 @@ Partial Public Class frmNavBM
     ''' gives "C:\App\Misc\Navigator". A trailing backslash on AppPath would produce a doubled
     ''' separator.
     ''' </summary>
-    Dim fs_LoadPath As String = IO.Path.Combine(mdlGDecl.AppPath, "Misc", "Navigator")
+    Dim fs_LoadPath As String = mdlGDecl.AppPath & "/Misc/Navigator"
 
 End Class

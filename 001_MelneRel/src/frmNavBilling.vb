@@ -18,7 +18,7 @@ Public Class frmNavBilling
     Dim _StartXY As Point
     Dim _MouseDown As Boolean
     Dim fb_FormLoading As Boolean
-    Dim fs_LoadPath As String = IO.Path.Combine(AppPath, "Misc", "Navigator")
+    Dim fs_LoadPath As String = AppPath & "/Misc/Navigator"
 
     ''' <summary>
     ''' Recreates the form when the previous one was disposed. frmNavBilling_Closed always disposes

@@ -52,7 +52,7 @@ Partial Public Class frmNavCompany
     ''' This value is built once, when the instance is created, before InitializeComponent runs. A
     ''' later change to AppPath does not reach an existing form.
     ''' </summary>
-    Private fs_LoadPath As String = IO.Path.Combine(AppPath, "Misc", "Navigator")
+    Private fs_LoadPath As String = AppPath & "/Misc/Navigator"
 
     Public Shared Property DefInstance() As frmNavCompany
         Get

@@ -36,6 +36,7 @@ Public Class TimerTests
             f.Dispose()
         Next
         Forms = _forms
+        gi_TimerControlObject = Nothing
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
     End Sub
@@ -121,6 +122,25 @@ Public Class TimerTests
         ' The labels are set after the panels' pictures are read from the Misc folder.
         Assert.NotNull(nav.pnlBM.BackgroundImage)
         Assert.Equal("Customer", nav.lblClient.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TimerPanelStartsAndStopsTheTimer()
+        Dim tm As frmTimer = Nothing
+        Shown(Sub()
+                  frmMain.DefInstance.Show()
+                  tm = New frmTimer With {.MdiParent = frmMain.DefInstance}
+                  tm.Show()
+              End Sub)
+        Dim panel As frmTimerControl = gi_TimerControlObject
+        panel.gridTimer.ActiveRow = panel.gridTimer.Rows(0)
+        Dim press As Action(Of String) = Sub(key) panel.TB.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(panel.TB, {New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(panel.TB.Tools(key), Nothing)})
+        press("kStart")
+        Assert.True(tm.Timer1.Enabled)
+        Assert.Equal("ON", panel.gridTimer.ActiveRow.Cells("Status").Value)
+        press("kStop")
+        Assert.False(tm.Timer1.Enabled)
+        Assert.Equal("OFF", panel.gridTimer.ActiveRow.Cells("Status").Value)
     End Sub
 
 End Class
