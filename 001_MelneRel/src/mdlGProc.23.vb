@@ -17,7 +17,8 @@ Partial Module mdlGProc
         Try
             If ls_Name = "" OrElse Not IO.Directory.Exists(ReportDir) Then Return ""
             ls_Found = IO.Directory.GetFiles(ReportDir, ls_Name, IO.SearchOption.AllDirectories)
-            If ls_Found.Length > 0 Then Return ls_Found(0)
+            ' In the program's own form (backslashes), which the report title and the recent list cut at the last "\".
+            If ls_Found.Length > 0 Then Return ls_Found(0).Replace(IO.Path.DirectorySeparatorChar, "\"c)
         Catch ex As Exception
         End Try
         Return ""

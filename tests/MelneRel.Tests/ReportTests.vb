@@ -139,6 +139,20 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub DrillDownOnAnInvoiceNumberPreviewsTheInvoice()
+        Exec("INSERT INTO TransactionTable (TransactionID, ClientID, ProjectID, TransactionInvNum, TransactionInvBillAmt, InvoiceDate) VALUES (?, 'C1', 'P1:', '1001', 500, ?)", Guid.NewGuid(), Today)
+        frmSettings.gp_GetDefInvNames()
+        Dim v As New frmRptView With {.Text = "invoice register.rpt"}
+        ' The viewer stand-in draws no groups: the double click on the invoice number group is given as the viewer gives it.
+        Dim e As New CrystalDecisions.Windows.Forms.PageMouseEventArgs()
+        e.ObjectInfo.GroupNamePath = "TransactionTable.TransactionInvNum[1001]"
+        e.ObjectInfo.DataContext = "1001"
+        Run(v, "CrystalReportViewer1_DoubleClickPage", Nothing, e)
+        Assert.StartsWith("Hourly Invoice(acc sum).rpc" & vbLf, Viewed())
+        Assert.Contains("Record selection: {TransactionTable.TransactionInvNum}= '1001' and IsNull({TransactionTable.PayID})", Viewed())
+    End Sub
+
+    <Fact>
     Public Sub SpellCheckCountsTheMisspeltWordOfTheMemo()
         Menu("mnuView", "mnuViewClient")
         Dim f As frmClient = frmClient.DefInstance
