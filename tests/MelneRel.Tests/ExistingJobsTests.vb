@@ -102,4 +102,31 @@ Public Class ExistingJobsTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Client")))
     End Sub
 
+    <Theory>
+    <InlineData("mnuProjectsBudget", 0)>
+    <InlineData("mnuProjectsEstimate", -1)>
+    Public Sub BudgetOrEstimateOpensOnANewFileAndWithItsLines(ByVal pKey As String, ByVal pIsEstimate As Integer)
+        ' A new file has none: the screen offers to make one (the tip, then the new-ID panel, cancelled here).
+        Dim ll_Shown As List(Of String) = Menu("mnuProjects", pKey, "Cancel")
+        Assert.Equal(2, ll_Shown.Count)
+        Assert.StartsWith("Prior to adding new", ll_Shown(0))
+        Answering("No", Sub() frmMain.DefInstance.ActiveMdiChild.Close())
+        Scalar("INSERT INTO Activity (ActivityID, ActivityBillable) VALUES ('A1', -1)")
+        Scalar("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('E1', 'Smith', 'Active', 0)")
+        Scalar("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', ?)", pIsEstimate)
+        Scalar("INSERT INTO BudgetActivity (BAID, BudgetID, EmployeeID, ActivityID, BAHours, BARate) VALUES (?, 'B1', 'E1', 'A1', 2, 50)", Guid.NewGuid())
+        Assert.Empty(Menu("mnuProjects", pKey))
+        Dim g As Control = frmMain.DefInstance.ActiveMdiChild.Controls.Find("gridBudgetActivity", True).Single()
+        Assert.Equal("A1", CType(g, Infragistics.Win.UltraWinGrid.UltraGrid).Rows(0).Cells("ActivityID").Text)
+    End Sub
+
+    <Fact>
+    Public Sub CompanyShowsTheFiscalYearTheSetupWizardWrote()
+        Scalar("UPDATE Company SET CoFYBeginDate = ?, CoFYEndDate = ?", New Date(2026, 4, 1), New Date(2027, 3, 31))
+        Assert.Empty(Menu("mnuView", "mnuSettingsCompany"))
+        Dim f As frmCompany = CType(frmMain.DefInstance.ActiveMdiChild, frmCompany)
+        Assert.Equal(New Date(Today.Year, 4, 1), f.txtCoFYBeginDate.Value.Date)
+        Assert.Equal("31 March", f.txtCoFYEndDate.Text)
+    End Sub
+
 End Class
