@@ -282,9 +282,9 @@ Partial Public Class frmBillRev
 		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
 		Me.TB.Tools("kClose").SharedProps.Enabled = False
-		' &HF060 is the system-menu Close command, and flag 1 grays it out. It and kClose are
-		' re-enabled with flag 0 on each normal exit.
-		EnableMenuItem(GetSystemMenu(Me.Handle.ToInt32, False), &HF060, 1)
+		' The window's close box goes while bills are processed (user32's system menu exists only on
+		' Windows). It and kClose come back on each normal exit.
+		Me.ControlBox = False
 
 		Call fp_ProcessBills()
 
@@ -292,7 +292,7 @@ Partial Public Class frmBillRev
 			System.Windows.Forms.Cursor.Current = Cursors.Default
 			MessageBox.Show("None of the 'B' Columns are checked for processing", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			Me.TB.Tools("kClose").SharedProps.Enabled = True
-			EnableMenuItem(GetSystemMenu(Me.Handle.ToInt32, False), &HF060, 0)
+			Me.ControlBox = True
 			Exit Sub
 		End If
 
@@ -337,7 +337,7 @@ Partial Public Class frmBillRev
 		Call fp_GenerateBills()
 
 		Me.TB.Tools("kClose").SharedProps.Enabled = True
-		EnableMenuItem(GetSystemMenu(Me.Handle.ToInt32, False), &HF060, 0)
+		Me.ControlBox = True
 
 		System.Windows.Forms.Cursor.Current = Cursors.Default
 
@@ -424,7 +424,7 @@ ErrorHandler:
 		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
 		Me.TB.Tools("kClose").SharedProps.Enabled = False
-		EnableMenuItem(GetSystemMenu(Me.Handle.ToInt32, False), &HF060, 1)
+		Me.ControlBox = False
 
 		Call fp_ProcessBills()
 
@@ -432,7 +432,7 @@ ErrorHandler:
 			System.Windows.Forms.Cursor.Current = Cursors.Default
 			MessageBox.Show("None of the 'B' Columns are checked for processing", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
 			Me.TB.Tools("kClose").SharedProps.Enabled = True
-			EnableMenuItem(GetSystemMenu(Me.Handle.ToInt32, False), &HF060, 0)
+			Me.ControlBox = True
 			Exit Sub
 		End If
 
@@ -455,7 +455,7 @@ ErrorHandler:
 		Call fp_GenerateBills()
 
 		Me.TB.Tools("kClose").SharedProps.Enabled = True
-		EnableMenuItem(GetSystemMenu(Me.Handle.ToInt32, False), &HF060, 0)
+		Me.ControlBox = True
 
 		System.Windows.Forms.Cursor.Current = Cursors.Default
 		Exit Sub
