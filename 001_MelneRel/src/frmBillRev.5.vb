@@ -258,7 +258,7 @@ p_AutoIncrementDone:
                 row("ClientID") = fs_ClientID(i)
 
                 If Trim(fs_CliConID(i)) <> "" Then
-                    row("CliConID").Value = (fs_CliConID(i))
+                    row("CliConID") = (fs_CliConID(i))
                 End If
 
                 row("PercentComplete") = CSng(fs_PercentComplete(i))
