@@ -255,6 +255,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _member As String = ""
         Private _applying As Integer
         Private _activeRow As UltraGridRow
+        Private _noActiveRow As Boolean
         Private _lastRow As UltraGridRow
         Private _initRowDepth As Integer
         Private _refreshQueued As Boolean
@@ -360,6 +361,7 @@ Namespace Infragistics.Win.UltraWinGrid
             _source = source
             _member = If(member, "")
             _activeRow = Nothing
+            _noActiveRow = False
             _lastRow = Nothing
             _applying += 1
             Try
@@ -612,6 +614,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private Sub Activate(row As UltraGridRow, cell As UltraGridCell) Implements IGridHost.Activate
             Dim gr As DataGridViewRow = ViewRow(row)
+            _noActiveRow = False
             If gr Is Nothing Then
                 _activeRow = row
                 _data.ActiveRow = row
@@ -622,7 +625,12 @@ Namespace Infragistics.Win.UltraWinGrid
             If gc Is Nothing OrElse Not gc.Visible Then gc = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault()
             If gc Is Nothing OrElse Not gr.Visible Then Return
             Try
+                ' Making a row active in code leaves the rows that are selected as they were.
+                Dim kept As List(Of DataGridViewRow) = If(MultiSelect, SelectedRows.Cast(Of DataGridViewRow)().ToList(), New List(Of DataGridViewRow))
                 CurrentCell = gr.Cells(gc.Index)
+                For Each k As DataGridViewRow In kept.Where(Function(x) Not x.Selected)
+                    k.Selected = True
+                Next
             Catch ex As InvalidOperationException
             End Try
             _data.ActiveRow = ActiveRow
@@ -641,12 +649,13 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property ActiveRow As UltraGridRow
             Get
                 If _activeRow IsNot Nothing Then Return _activeRow
-                If CurrentCell Is Nothing Then Return Nothing
+                If CurrentCell Is Nothing Then Return BoundRow()
                 Return ModelRow(CurrentCell.RowIndex)
             End Get
             Set(value As UltraGridRow)
                 If value Is Nothing Then
                     _activeRow = Nothing
+                    _noActiveRow = True
                     CurrentCell = Nothing
                     _data.ActiveRow = Nothing
                 Else
@@ -654,6 +663,14 @@ Namespace Infragistics.Win.UltraWinGrid
                 End If
             End Set
         End Property
+
+        ''' <summary>With no current cell the grid stands on the row its binding is at (it keeps in step with the currency manager), unless code cleared the active row.</summary>
+        Private Function BoundRow() As UltraGridRow
+            If _noActiveRow OrElse MyBase.DataSource Is Nothing OrElse _data.Rows Is Nothing OrElse BindingContext Is Nothing Then Return Nothing
+            Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
+            If cm Is Nothing OrElse cm.Position < 0 OrElse cm.Position >= cm.Count Then Return Nothing
+            Return _data.Rows.RowOf(cm.Current)
+        End Function
 
         Public Property ActiveCell As UltraGridCell
             Get

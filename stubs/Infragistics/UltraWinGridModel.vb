@@ -1918,8 +1918,12 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
         End Sub
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return Rows().GetEnumerator()
+        Public Function GetEnumerator() As RowEnumerator
+            Return New RowEnumerator(Rows())
+        End Function
+
+        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return GetEnumerator()
         End Function
     End Class
 
