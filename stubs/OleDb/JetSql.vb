@@ -29,6 +29,7 @@ Namespace Global.System.Data.OleDb
         Private Shared ReadOnly UsCulture As CultureInfo = CultureInfo.GetCultureInfo("en-US")
         Private Shared ReadOnly DateTextPattern As New Regex("^\d{4}-\d{2}-\d{2} \d{2}:\d{2}:\d{2}$")
         Private Shared ReadOnly GuidTextPattern As New Regex("^\{[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}\}$")
+        Private Shared ReadOnly UnbracedGuidText As New Regex("^[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}$")
 
         Friend Shared Function DateText(ByVal d As DateTime) As String
             Return d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
@@ -401,6 +402,8 @@ Namespace Global.System.Data.OleDb
                     End While
                     i += 1
                     If Not jet AndAlso IsoDateTime.IsMatch(sb.ToString()) Then sb.Replace("T", " ")
+                    ' A GUID written as text without its braces is that GUID: it takes the storage form.
+                    If UnbracedGuidText.IsMatch(sb.ToString()) Then sb = New StringBuilder(GuidText(New Guid(sb.ToString())))
                     toks.Add(New Tok(TokKind.Str, Quote(sb.ToString()), space))
                 ElseIf c = "["c OrElse c = "`"c OrElse c = """"c Then
                     Dim close As Char = If(c = "["c, "]"c, c)
