@@ -1,0 +1,268 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinGrid
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>
+''' The billing review as the main window's Billing menu opens it: due bills built from last month's unbilled time and
+''' expenses, turned into invoices by Process (and Print &amp; Process, to the report stand-in), with its pop-ups, on a new
+''' data file with one client, project (P1, hourly), employee, activity, time entry (2 h at 100) and expense entry (50).
+''' </summary>
+Public Class BillingReviewTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+    ' A day of last month, the period the screen bills by default.
+    Private ReadOnly _day As Date = Today.AddDays(1 - Today.Day).AddMonths(-1).AddDays(9)
+    Private _f As frmBillRev
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        ' What the start does after the data file opens.
+        gp_GetReportDir()
+        frmSettings.gp_GetDefInvNames()
+        gp_GetLastInvNum(-1)
+        gs_Client_CusLabels(0) = "Client"
+        gs_Project_CusLabels(0) = "Project"
+        gs_Employee_CusLabels(0) = "Employee"
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('E1', 'Smith', 'Active', 0)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityBillable) VALUES ('A1', -1)")
+        Exec("INSERT INTO Expense (ExpID, ExpBillable) VALUES ('X1', -1)")
+        Exec("INSERT INTO Project (ProjectID, ClientID, CliConID, EmployeeID, ProjectName, ProjectConType, ProjectStatus, Joint_Invoice) VALUES ('P1', 'C1', 'K1', 'E1', 'Office', 'Hourly', 'Active', 0)")
+        Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, TEHours, TEBillRate, TEBill, TEPosted, TETax1, TETax2, TETax3, TEXtraWork, WUD) VALUES (?, 'E1', 'P1', 'A1', ?, 2, 100, -1, -1, 0, 0, 0, 0, 1)", Guid.NewGuid(), _day)
+        Exec("INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ExpID, ELDate, ELUnits, ELCost, ELMarkup, ELChgAmt, ELBillable, ELPosted, ELTax1, ELTax2, ELTax3) VALUES (?, 'E1', 'P1', 'X1', ?, 1, 50, 0, 50, -1, -1, 0, 0, 0)", Guid.NewGuid(), _day)
+        Answering("OK", Sub() frmMain.DefInstance.Show())
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String) As String
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            Return Convert.ToString(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer, any other modal window but a pKeep closed.</summary>
+    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pKeep As Type = Nothing) As List(Of String)
+        _shown.Clear()
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not f.Modal OrElse f.GetType() Is pKeep Then Continue For
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+            Application.DoEvents()
+        End Using
+        Return _shown.ToList()
+    End Function
+
+    ''' <summary>Clicks the tool pKey of pBar as the user does.</summary>
+    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pKeep As Type = Nothing) As List(Of String)
+        Dim m As MethodInfo = pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        Return Answering(pAnswer, Sub() m.Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)}), pKeep)
+    End Function
+
+    ''' <summary>Clicks the review's tool pKey; once the dialog T it opens is ready, pWork does the user's part in it.</summary>
+    Private Sub InDialog(Of T As Form)(ByVal pKey As String, ByVal pReady As Func(Of T, Boolean), ByVal pWork As Action(Of T))
+        Using tm As New Timer With {.Interval = 20}
+            AddHandler tm.Tick, Sub()
+                                    Dim d As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(pReady)
+                                    If d Is Nothing Then Return
+                                    tm.Stop()
+                                    pWork(d)
+                                End Sub
+            tm.Start()
+            Click(_f.TB, pKey, pKeep:=GetType(T))
+        End Using
+    End Sub
+
+    ''' <summary>Opens the billing review from the menu and refreshes it for the projects pFrom to pTo.</summary>
+    Private Function Refresh(ByVal pFrom As String, ByVal pTo As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
+        Dim m As frmMain = frmMain.DefInstance
+        Assert.Empty(Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuBilling"), PopupMenuTool).Tools("mnuBillingReview"), Nothing))))
+        _f = frmBillRev.DefInstance
+        _f.cmbViewBy.Text = "Project"
+        _f.cmbProject.Text = pFrom
+        _f.cmbProject2.Text = pTo
+        Return Click(_f.TB, "kRefresh", pAnswer)
+    End Function
+
+    Private Function Due(ByVal pRow As Integer) As Decimal
+        Return CDec(_f.gridBR.Rows(pRow).Cells("AmtNextDue").Value)
+    End Function
+
+    <Fact>
+    Public Sub RefreshShowsTheBillAndProcessMakesTheInvoice()
+        Assert.Empty(Refresh("P1", "P1"))
+        Assert.Equal(1, _f.gridBR.Rows.Count)
+        Assert.Equal(250D, Due(0))
+        Assert.Empty(Click(_f.TB, "kBillSel"))
+        Assert.Equal("1001", _f.gridBR.Rows(0).Cells("Inv").Text)
+        Assert.Empty(Click(_f.TB, "kProcess"))
+        Assert.Equal("1001", Scalar("SELECT TransactionInvNum FROM TransactionTable"))
+        Assert.Equal(250D, CDec(Scalar("SELECT TransactionInvBillAmt FROM TransactionTable")))
+        Assert.Equal(200D, CDec(Scalar("SELECT ServiceAmt FROM TransactionTable")))
+        Assert.Equal("K1", Scalar("SELECT CliConID FROM TransactionTable"))
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM TimeEntry WHERE TEBillStatus = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
+        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ExpenseLog WHERE ELBilled = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
+        Assert.Equal("{1001}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        ' Billed entries are due no more.
+        Assert.Equal(0, _f.gridBR.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PrintAndProcessPrintsTheInvoiceOnTheHourlyForm()
+        Refresh("P1", "P1")
+        Click(_f.TB, "kBillSel")
+        Dim printed As String = Path.Combine(Path.GetTempPath(), "Hourly Invoice(acc sum).print.txt")
+        File.Delete(printed)
+        ' The print dialog is answered with OK.
+        Assert.Equal({"Print"}, Click(_f.TB, "kPrintPre"))
+        Assert.Contains("Record selection: {TransactionTable.TransactionInvNum} = '1001'", File.ReadAllText(printed))
+        Assert.Equal("B", Scalar("SELECT TransactionInvSendBillFlag FROM TransactionTable"))
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewsTheReviewReportOfTheSelectedProject()
+        Refresh("P1", "P1")
+        InDialog(Of frmSelectReport)("kPrint", Function(s) s.gridReportList.Rows.Count > 1,
+                                     Sub(s)
+                                         s.gridReportList.ActiveRow = s.gridReportList.Rows(1)
+                                         GetType(frmSelectReport).GetMethod("cmdPreview_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s, Nothing)
+                                     End Sub)
+        Dim v As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single()
+        Assert.Equal("bill review.rpl", v.Text)
+        Assert.StartsWith("Record selection: (({Project.ProjectID}='P1'))", CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe().Split(ChrW(10))(1))
+    End Sub
+
+    <Fact>
+    Public Sub JointProjectsOfAClientShareOneDraftInvoice()
+        Exec("INSERT INTO Project (ProjectID, ClientID, EmployeeID, ProjectName, ProjectConType, ProjectStatus, Joint_Invoice, ProjectBillSchedRecurrAmt, ProjectBillSchedFreq) VALUES ('P2', 'C1', 'E1', 'Upkeep', 'Recurring', 'Active', -1, 500, 'Monthly')")
+        Exec("UPDATE Project SET Joint_Invoice = -1")
+        Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, TEHours, TEBillRate, TEBill, TEPosted, WUD) VALUES (?, 'E1', 'P1', 'A1', ?, 1, 100, -1, 0, 1)", Guid.NewGuid(), _day)
+        ' The time not yet approved is named, and Yes previews the report of it.
+        Dim shown As List(Of String) = Refresh("P1", "P2", "Yes")
+        Assert.Contains("found 1 Un-Approved Time Record(s)", Assert.Single(shown))
+        Assert.Equal("Employee UnApproved Time and Expense.rpt", Application.OpenForms.OfType(Of frmRptView)().Single().Text)
+        Assert.Equal({250D, 500D}, {Due(0), Due(1)})
+        Assert.Equal({"1", "1"}, {_f.gridBR.Rows(0).Cells("G").Text, _f.gridBR.Rows(1).Cells("G").Text})
+        Click(_f.TB, "kSelect")
+        Click(_f.TB, "kBillSel")
+        Assert.Equal({"1001", "1001"}, {_f.gridBR.Rows(0).Cells("Inv").Text, _f.gridBR.Rows(1).Cells("Inv").Text})
+        Assert.Empty(Click(_f.TB, "kDraft"))
+        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM TransactionTable WHERE TransactionInvNum = '<1001>' AND isDraft = -1 AND TransactionJointInv = -1"))
+        Assert.Equal(750D, CDec(Scalar("SELECT SUM(TransactionInvBillAmt) FROM TransactionTable")))
+        ' A draft moves the last invoice number on no further.
+        Assert.Equal("{1000}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+    End Sub
+
+    <Fact>
+    Public Sub TimeExcludedInTheDetailLeavesTheBill()
+        Refresh("P1", "P1")
+        Click(_f.TB, "kTime")
+        Dim d As frmMITD = frmMITD.DefInstance
+        Assert.Empty(Answering("OK", Sub() d.gridTD.Rows(0).Cells("Exclude").Value = True))
+        Answering("OK", Sub() d.Close())
+        Assert.Equal(50D, Due(0))
+        Click(_f.TB, "kBillSel")
+        Click(_f.TB, "kProcess")
+        Assert.Equal(50D, CDec(Scalar("SELECT TransactionInvBillAmt FROM TransactionTable")))
+        Assert.Equal("P", Scalar("SELECT ELBilled FROM ExpenseLog"))
+        ' The time stays unbilled: the review shows it due again.
+        Assert.Equal("", Scalar("SELECT TransactionID FROM TimeEntry"))
+        Assert.Equal(200D, Due(0))
+    End Sub
+
+    <Fact>
+    Public Sub WriteDownAndChangedRowsShapeTheInvoice()
+        Refresh("P1", "P1")
+        InDialog(Of frmEditWUD)("kWUD", Function(w) CStr(w.Tag) = "Write Up",
+                                Sub(w)
+                                    w.optPercent.Checked = True
+                                    w.txtWUDPercentage.Text = "-10"
+                                    GetType(frmEditWUD).GetMethod("cmdSelAll_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, Nothing)
+                                    w.btnUpdate.PerformClick()
+                                    w.Close()
+                                End Sub)
+        Assert.Equal(230D, Due(0))
+        InDialog(Of frmBRChange)("kChange", Function(c) True,
+                                 Sub(c)
+                                     c.chkInvNum.Checked = True
+                                     c.txtInvNum.Text = "{2000}"
+                                     c.chkMemo.Checked = True
+                                     c.txtMemo.Text = "Thank you"
+                                     c.cmdOK.PerformClick()
+                                 End Sub)
+        Assert.Equal("2000", _f.gridBR.Rows(0).Cells("Inv").Text)
+        Assert.Empty(Click(_f.TB, "kProcess"))
+        Assert.Equal("2000", Scalar("SELECT TransactionInvNum FROM TransactionTable"))
+        Assert.Equal(230D, CDec(Scalar("SELECT TransactionInvBillAmt FROM TransactionTable")))
+        Assert.Equal("Thank you", Scalar("SELECT TransactionMemo FROM TransactionTable"))
+        Assert.Equal(0.9, CDbl(Scalar("SELECT WUD FROM TimeEntry")), 6)
+        Assert.Equal("{2000}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+    End Sub
+
+    <Fact>
+    Public Sub ScheduledBillIsInvoicedOnce()
+        Exec("INSERT INTO Project (ProjectID, ClientID, EmployeeID, ProjectName, ProjectConType, ProjectStatus, Joint_Invoice) VALUES ('P4', 'C1', 'E1', 'Design', 'Fixed', 'Active', 0)")
+        Exec("INSERT INTO BillingScheduleDetail (BSDCounter, ProjectID, BSDBillNum, BSDAmount, BSDDate, BSDInclExp, BSDInclExtra, calc_BSDNetBill) VALUES (?, 'P4', 1, 1000, ?, -1, -1, 1000)", Guid.NewGuid(), Today.AddDays(-3))
+        Refresh("P4", "P4")
+        Assert.Equal(1000D, Due(0))
+        Click(_f.TB, "kBillSel")
+        Click(_f.TB, "kProcess")
+        Assert.Equal("1001", Scalar("SELECT TransactionInvNum FROM TransactionTable"))
+        Assert.Equal("1", Scalar("SELECT TransactionInvPPNum FROM TransactionTable"))
+        Assert.Equal("P", Scalar("SELECT BSDStatus FROM BillingScheduleDetail WHERE TransactionID = (SELECT TransactionID FROM TransactionTable)"))
+        Click(_f.TB, "kRefresh")
+        Assert.Equal(0, _f.gridBR.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ProcessWithNoBillMarkedMakesNoInvoice()
+        Refresh("P1", "P1")
+        Assert.Equal({"None of the 'B' Columns are checked for processing"}, Click(_f.TB, "kProcess"))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM TransactionTable"))
+        Assert.Equal("{1000}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+    End Sub
+
+End Class
