@@ -258,6 +258,21 @@ Public Class BillingReviewTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceReviewListsTheInvoiceAndVoidsItBackToTheReview()
+        Refresh("P1", "P1")
+        Click(_f.TB, "kBillSel")
+        Click(_f.TB, "kProcess")
+        Assert.Empty(Answering("OK", Sub() GetType(frmBillRev).GetMethod("lblInvRev_LinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_f, {Nothing, Nothing})))
+        Dim r As frmInvRev = frmInvRev.DefInstance
+        Assert.Equal("1001", Assert.Single(r.dtInv.Rows.Cast(Of DataRow)())("Invoice"))
+        Answering("OK", Sub() r.fp_Void(False))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM TransactionTable"))
+        Assert.Equal("N N", Scalar("SELECT TEBillStatus & ' ' & (SELECT ELBilled FROM ExpenseLog) FROM TimeEntry WHERE TransactionID IS NULL"))
+        Click(_f.TB, "kRefresh")
+        Assert.Equal(250D, Due(0))
+    End Sub
+
+    <Fact>
     Public Sub ProcessWithNoBillMarkedMakesNoInvoice()
         Refresh("P1", "P1")
         Assert.Equal({"None of the 'B' Columns are checked for processing"}, Click(_f.TB, "kProcess"))
