@@ -7,6 +7,7 @@ Partial Public Class frmDocManagement
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        fp_FormLoad()
     End Sub
 
 End Class

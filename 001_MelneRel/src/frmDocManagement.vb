@@ -44,7 +44,7 @@ Partial Public Class frmDocManagement
     Dim MailTableFiltered As DataTable
     Dim MailTableO As DataTable
     Dim MailTableFilteredO As DataTable
-    Dim dsClient As DataSet
+    Dim dsClient As New DataSet
 
     ''' <summary>
     ''' Like the other Boolean fields here, this starts as False. Short fields start at 0 and String

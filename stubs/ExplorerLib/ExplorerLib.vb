@@ -11,9 +11,22 @@ Public Class CShItem
     Private ReadOnly m_Path As String
 
     Public Sub New(ByVal path As String)
+        path = Resolve(IO.Path.GetFullPath(path))
         If Not (Directory.Exists(path) OrElse File.Exists(path)) Then Throw New Exception("CShItem -- Invalid Path specified")
-        m_Path = IO.Path.GetFullPath(path)
+        m_Path = path
     End Sub
+
+    ''' <summary>The shell's names ignore case, as Windows' do: each part of the path is matched to the entry of that name in any case.</summary>
+    Private Shared Function Resolve(ByVal path As String) As String
+        Dim parent As String = IO.Path.GetDirectoryName(path)
+        If Directory.Exists(path) OrElse File.Exists(path) OrElse parent Is Nothing Then Return path
+        parent = Resolve(parent)
+        If Not Directory.Exists(parent) Then Return path
+        For Each entry As String In Directory.GetFileSystemEntries(parent)
+            If String.Equals(IO.Path.GetFileName(entry), IO.Path.GetFileName(path), StringComparison.OrdinalIgnoreCase) Then Return entry
+        Next
+        Return path
+    End Function
 
     Public ReadOnly Property Path As String
         Get

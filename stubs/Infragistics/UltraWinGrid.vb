@@ -876,9 +876,19 @@ Namespace Infragistics.Win.UltraWinGrid
             If x.Cancel Then e.Cancel = True
         End Sub
 
+        ''' <summary>Making the window rebinds the rows and clears their selection: no selection change is raised for that.</summary>
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            _data.Resetting = True
+            Try
+                MyBase.OnHandleCreated(e)
+            Finally
+                _data.Resetting = False
+            End Try
+        End Sub
+
         Protected Overrides Sub OnSelectionChanged(e As EventArgs)
             MyBase.OnSelectionChanged(e)
-            If _applying = 0 AndAlso Fire(GridEventIds.AfterSelectChange) Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
+            If _applying = 0 AndAlso Not _data.Resetting AndAlso Fire(GridEventIds.AfterSelectChange) Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
         End Sub
 
         Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)

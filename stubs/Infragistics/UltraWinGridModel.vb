@@ -1952,6 +1952,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Public ActiveRow As UltraGridRow
         Public Source As Object
         Public List As IList
+        ''' <summary>True while the rows are re-sorted or rebound: selection changes then are not the user's.</summary>
+        Public Resetting As Boolean
         Private ReadOnly _childRows As New List(Of RowsCollection)
 
         Public Sub New(layout As UltraGridLayout)
@@ -2105,7 +2107,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 If c.IsBound AndAlso c.SortIndicator = SortIndicator.Descending Then parts.Add("[" & c.Key & "] DESC")
             Next
             Dim s As String = String.Join(", ", parts)
-            If dv.Sort <> s Then dv.Sort = s
+            ' A sort moves rows, not the selection: the grid raises no selection change meanwhile.
+            Resetting = True
+            Try
+                If dv.Sort <> s Then dv.Sort = s
+            Finally
+                Resetting = False
+            End Try
         End Sub
 
         Public Function AddNewRow(band As UltraGridBand) As UltraGridRow
