@@ -430,8 +430,7 @@ ErrorHandler:
     End Sub
 #End Region
     ''' <summary>
-    ''' Loads client groups for gridCG. dsClient must already exist, or the call goes to the error
-    ''' handler.
+    ''' Loads client groups for gridCG into the form's dsClient.
     ''' </summary>
     Public Sub fp_populateCliGroupCombo()
         On Error GoTo ErrorHandler

@@ -1,0 +1,99 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>Document management as the main window's Projects menu opens it, on a data file with one client.</summary>
+Public Class DocManagementTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gs_Client_CusLabels(0) = "Client"
+        Answering(Sub() frmMain.DefInstance.Show())
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    ''' <summary>Runs pAction; each message box (or other modal window, by its title) it opens is kept and closed.</summary>
+    Private Sub Answering(ByVal pAction As Action)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       If fi Is Nothing AndAlso Not f.Modal Then Continue For
+                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+        End Using
+    End Sub
+
+    Private Sub Run(ByVal pForm As frmDocManagement, ByVal pMethod As String, ParamArray pArgs() As Object)
+        Answering(Sub() GetType(frmDocManagement).GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pForm, pArgs))
+    End Sub
+
+    Private Shared Function Listed(ByVal d As frmDocManagement) As String()
+        Return d.ExplorerView.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub DocManagementCreatesTheClientsFoldersShowsTheirFilesAndOpensTheMailView()
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand("INSERT INTO Client (ClientID, ClientCompany, ClientEmail, Status) VALUES ('C1', 'Acme', 'acme@example.com', 'Active')", cn)
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        ' The client folder setting, as the screen's folder box saves it: one folder per line.
+        ff_WriteSettings("frmDocManagement", "ClientAutoFolder", _dir & "\Client Files\{CLIENTCOMPANY}\Correspondence," & vbCrLf & _dir & "\Client Files\{CLIENTCOMPANY}\Contracts")
+        Dim m As frmMain = frmMain.DefInstance
+        Answering(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuProjects"), PopupMenuTool).Tools("mnuDocManagement"), Nothing)))
+        Assert.Empty(_shown)
+        Dim d As frmDocManagement = Application.OpenForms.OfType(Of frmDocManagement)().Single()
+        Assert.Equal("C1", d.gridDoc.ActiveRow.Cells("ClientID").Text)
+
+        Run(d, "TB_ToolClick", d.TB, New ToolClickEventArgs(d.TB.Tools("kCreate"), Nothing))
+        Assert.Equal({"Folder(s) created successfully!"}, _shown)
+        Dim ls_Client As String = Path.Combine(_dir, "Client Files", "Acme")
+        Assert.Equal({"Contracts", "Correspondence"}, Listed(d))
+
+        ' A file put in a folder is listed when the folder is opened from the Documents tab.
+        File.WriteAllText(Path.Combine(ls_Client, "Correspondence", "Letter.txt"), "Dear Acme")
+        d.TabControl1.SelectedTab = d.TabControl1.Tabs(1)
+        d.ExplorerView.Items(1).Selected = True
+        Run(d, "ExplorerView_DoubleClick", d.ExplorerView, EventArgs.Empty)
+        Assert.Equal(Path.Combine(ls_Client, "Correspondence"), d.Explorer1.RootItem.Path)
+        Assert.Equal({"Letter.txt"}, Listed(d))
+
+        ' Outlook's folders hold no mail.
+        _shown.Clear()
+        Run(d, "TB_ToolClick", d.TB, New ToolClickEventArgs(d.TB.Tools("kViewEmail"), Nothing))
+        Assert.Equal({"There are no e-mails messages avaliable for the selected Client"}, _shown)
+        Assert.Equal(0, d.MailGrid.Rows.Count)
+    End Sub
+
+End Class
