@@ -94,6 +94,11 @@ Public Class DocManagementTests
         Run(d, "TB_ToolClick", d.TB, New ToolClickEventArgs(d.TB.Tools("kViewEmail"), Nothing))
         Assert.Equal({"There are no e-mails messages avaliable for the selected Client"}, _shown)
         Assert.Equal(0, d.MailGrid.Rows.Count)
+
+        ' Closing keeps the screen's settings without an error.
+        _shown.Clear()
+        Answering(Sub() d.Close())
+        Assert.Empty(_shown)
     End Sub
 
 End Class
