@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
-''' <summary>Document management as the main window's Projects menu opens it, on a data file with one client.</summary>
+''' <summary>Document management as the main window's Projects menu opens it, on a data file with a client and its project.</summary>
 Public Class DocManagementTests
     Implements IDisposable
 
@@ -38,7 +38,7 @@ Public Class DocManagementTests
         Directory.Delete(_dir, True)
     End Sub
 
-    ''' <summary>Runs pAction; each message box (or other modal window, by its title) it opens is kept and closed.</summary>
+    ''' <summary>Runs pAction; each message box (or other modal window, by its title) it opens is kept and answered Yes or closed.</summary>
     Private Sub Answering(ByVal pAction As Action)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
@@ -46,13 +46,18 @@ Public Class DocManagementTests
                                        Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                        If fi Is Nothing AndAlso Not f.Modal Then Continue For
                                        _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       f.Close()
+                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Yes")
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
                                    Next
                                End Sub
             t.Start()
             pAction()
         End Using
     End Sub
+
+    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
+    End Function
 
     Private Sub Run(ByVal pForm As frmDocManagement, ByVal pMethod As String, ParamArray pArgs() As Object)
         Answering(Sub() GetType(frmDocManagement).GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pForm, pArgs))
@@ -64,22 +69,30 @@ Public Class DocManagementTests
 
     <Fact>
     Public Sub DocManagementCreatesTheClientsFoldersShowsTheirFilesAndOpensTheMailView()
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand("INSERT INTO Client (ClientID, ClientCompany, ClientEmail, Status) VALUES ('C1', 'Acme', 'acme@example.com', 'Active')", cn)
+        Using cn As New OleDbConnection(gs_ConnectString)
             cn.Open()
-            cmd.ExecuteNonQuery()
+            For Each ls_Sql As String In {"INSERT INTO Client (ClientID, ClientCompany, ClientEmail, Status) VALUES ('C1', 'Acme', 'acme@example.com', 'Active')",
+                                          "INSERT INTO Project (ProjectID, ProjectName, ClientID, EmployeeID) VALUES ('P1:Design', 'Design', 'C1', 'E1')"}
+                Using cmd As New OleDbCommand(ls_Sql, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
         End Using
-        ' The client folder setting, as the screen's folder box saves it: one folder per line.
+        ' The folder settings, as the screen's folder boxes save them: one folder per line.
         ff_WriteSettings("frmDocManagement", "ClientAutoFolder", _dir & "\Client Files\{CLIENTCOMPANY}\Correspondence," & vbCrLf & _dir & "\Client Files\{CLIENTCOMPANY}\Contracts")
+        ff_WriteSettings("frmDocManagement", "ProjectAutoFolder", _dir & "\Client Files\{CLIENTCOMPANY}\{PROJECTCODE} {PROJECTNAME}\Drawings")
         Dim m As frmMain = frmMain.DefInstance
         Answering(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuProjects"), PopupMenuTool).Tools("mnuDocManagement"), Nothing)))
         Assert.Empty(_shown)
         Dim d As frmDocManagement = Application.OpenForms.OfType(Of frmDocManagement)().Single()
         Assert.Equal("C1", d.gridDoc.ActiveRow.Cells("ClientID").Text)
 
+        ' Yes: the client's project gets its folders too (its code is the ID's part before the colon).
         Run(d, "TB_ToolClick", d.TB, New ToolClickEventArgs(d.TB.Tools("kCreate"), Nothing))
-        Assert.Equal({"Folder(s) created successfully!"}, _shown)
+        Assert.Equal("Folder(s) created successfully!", _shown.Last)
         Dim ls_Client As String = Path.Combine(_dir, "Client Files", "Acme")
-        Assert.Equal({"Contracts", "Correspondence"}, Listed(d))
+        Assert.Equal({"Contracts", "Correspondence", "P1 Design"}, Listed(d))
+        Assert.True(Directory.Exists(Path.Combine(ls_Client, "P1 Design", "Drawings")))
 
         ' A file put in a folder is listed when the folder is opened from the Documents tab.
         File.WriteAllText(Path.Combine(ls_Client, "Correspondence", "Letter.txt"), "Dear Acme")
