@@ -16,7 +16,8 @@ Partial Module mdlGProc
 
         Try
             If ls_Name = "" OrElse Not IO.Directory.Exists(ReportDir) Then Return ""
-            ls_Found = IO.Directory.GetFiles(ReportDir, ls_Name, IO.SearchOption.AllDirectories)
+            ' Windows matches file names in any case (the default invoice names are written in lower case).
+            ls_Found = IO.Directory.GetFiles(ReportDir, "*", IO.SearchOption.AllDirectories).Where(Function(x) String.Equals(IO.Path.GetFileName(x), ls_Name, StringComparison.OrdinalIgnoreCase)).ToArray()
             ' In the program's own form (backslashes), which the report title and the recent list cut at the last "\".
             If ls_Found.Length > 0 Then Return ls_Found(0).Replace(IO.Path.DirectorySeparatorChar, "\"c)
         Catch ex As Exception

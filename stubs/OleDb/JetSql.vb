@@ -368,6 +368,7 @@ Namespace Global.System.Data.OleDb
             {"GETDATE", "JETNOW"}, {"ISNULL", "ifnull"}, {"LEN", "length"}, {"YEAR", "JETYEAR"}, {"MONTH", "JETMONTH"},
             {"DAY", "JETDAY"}, {"ROUND", "JETROUND"}, {"UCASE", "upper"}, {"LCASE", "lower"}, {"NOW", "JETNOW"}, {"NEWID", "JETNEWID"}}
         Private Shared ReadOnly IsoDateTime As New Regex("^\d{4}-\d{2}-\d{2}T\d{2}:\d{2}:\d{2}$")
+        Private Shared ReadOnly GuidAsText As New Regex("^(\{[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}\}|[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12})$")
 
         Private Shared Function Tokenize(ByVal sql As String, ByVal dialect As String) As List(Of Tok)
             Dim toks As New List(Of Tok)
@@ -401,6 +402,8 @@ Namespace Global.System.Data.OleDb
                     End While
                     i += 1
                     If Not jet AndAlso IsoDateTime.IsMatch(sb.ToString()) Then sb.Replace("T", " ")
+                    ' A GUID written as text, with or without braces, is the GUID to Jet: it takes the one storage form.
+                    If GuidAsText.IsMatch(sb.ToString()) Then sb = New StringBuilder(GuidText(New Guid(sb.ToString())))
                     toks.Add(New Tok(TokKind.Str, Quote(sb.ToString()), space))
                 ElseIf c = "["c OrElse c = "`"c OrElse c = """"c Then
                     Dim close As Char = If(c = "["c, "]"c, c)

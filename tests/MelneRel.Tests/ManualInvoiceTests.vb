@@ -1,0 +1,229 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>The manual invoice job (Billing, Manual Invoice) on a new data file, as the main window's menu starts it.</summary>
+Public Class ManualInvoiceTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        ' What the program reads from the data file when it opens one.
+        gp_GetReportDir()
+        frmSettings.gp_GetDefInvNames()
+        gp_GetLastInvNum(-1)
+        gp_FloodCustomLabels("ALL")
+        Answering("OK", Sub() frmMain.DefInstance.Show())
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer (a print dialog with OK).</summary>
+    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action) As List(Of String)
+        _shown.Clear()
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not f.Modal Then Continue For
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = If(fi Is Nothing, "OK", pAnswer))
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+            Application.DoEvents()
+        End Using
+        Return _shown.ToList()
+    End Function
+
+    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
+    End Function
+
+    ''' <summary>Clicks the tool pKey of the manual invoice's toolbar.</summary>
+    Private Function Click(ByVal f As frmManInv, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
+        Dim m As MethodInfo = GetType(frmManInv).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return Answering(pAnswer, Sub() m.Invoke(f, {f.TB, New ToolClickEventArgs(f.TB.Tools(pKey), Nothing)}))
+    End Function
+
+    Private Function Menu(ByVal pKey As String) As List(Of String)
+        Dim m As frmMain = frmMain.DefInstance
+        Return Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuBilling"), PopupMenuTool).Tools(pKey), Nothing)))
+    End Function
+
+    ''' <summary>Opens the manual invoice from the Billing menu and picks the project pID from its list (the list closes up on it).</summary>
+    Private Function NewInvoice(ByVal pID As String) As frmManInv
+        Scalar("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Scalar("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('P1', 'C1', 'Build', 'Active')")
+        Menu("mnuBillingManInv")
+        Dim f As frmManInv = Application.OpenForms.OfType(Of frmManInv)().Single()
+        If pID IsNot Nothing Then CloseUp(f.cmbProj, pID)
+        Return f
+    End Function
+
+    ''' <summary>Sets the combo pCombo to pValue (unless Nothing) and closes its list up, as a pick from the list does.</summary>
+    Private Function CloseUp(ByVal pCombo As Infragistics.Win.UltraWinGrid.UltraCombo, ByVal pValue As Object) As List(Of String)
+        If pValue IsNot Nothing Then pCombo.Value = pValue
+        Return Answering("Yes", Sub() Run(pCombo, "OnDropDownClosed", EventArgs.Empty))
+    End Function
+
+    ''' <summary>Types a line into the row pRow of the grid, cell by cell, and leaves the grid.</summary>
+    Private Shared Sub Line(ByVal f As frmManInv, ByVal pRow As Integer, ByVal pText As String, ByVal pAmount As Decimal, ByVal pTax As Double, Optional ByVal pExpense As Boolean = False)
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = f.gridManInv.Rows(pRow)
+        f.gridManInv.ActiveRow = r
+        r.Cells("Description").Value = pText
+        r.Cells("Amount").Value = pAmount
+        r.Cells("Taxpercent").Value = pTax
+        If pExpense Then r.Cells("ExpFlag").Value = True
+        Run(f, "gridManInv_Leave", Nothing, Nothing)
+    End Sub
+
+    ''' <summary>Types pText into the amount box pBox (focus comes and goes, as the user does).</summary>
+    Private Shared Sub Amount(ByVal f As frmManInv, ByVal pBox As TextBox, ByVal pText As String)
+        Run(f, pBox.Name & "_Enter", Nothing, Nothing)
+        pBox.Text = pText
+        Run(f, pBox.Name & "_Leave", Nothing, Nothing)
+    End Sub
+
+    Private Shared Sub Run(ByVal pObject As Object, ByVal pMethod As String, ParamArray pArgs() As Object)
+        Dim t As Type = pObject.GetType()
+        While t.GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly) Is Nothing
+            t = t.BaseType
+        End While
+        t.GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).Invoke(pObject, pArgs)
+    End Sub
+
+    ''' <summary>The first row of sql, numbers as Decimal.</summary>
+    Private Shared Function Row(ByVal sql As String) As Object()
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            Using rd As OleDbDataReader = cmd.ExecuteReader()
+                Assert.True(rd.Read(), sql)
+                Dim values(rd.FieldCount - 1) As Object
+                rd.GetValues(values)
+                Return values.Select(Function(v) If(TypeOf v Is Double OrElse TypeOf v Is Decimal, CObj(CDec(v)), v)).ToArray()
+            End Using
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ManualInvoiceIsProcessedWithItsPaymentAndShownInTheInvoiceReview()
+        Scalar("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, TEDate, TEHours, TEBillRate, TEPosted, TEBillStatus) VALUES (?, 'E1', 'P1', ?, 2, 50, -1, 'N')", Guid.NewGuid(), Today)
+        Dim f As frmManInv = NewInvoice("P1")
+        Assert.Equal("1001", f.txtInv.Text)
+        Line(f, 0, "Design", 1000, 10)
+        Line(f, 1, "Travel", 200, 0, True)
+        Amount(f, f.mskDisc, "100")
+        Amount(f, f.mskPaidToday, "500")
+        Assert.Equal(FormatCurrency(700), f.lblBalDue.Text)
+        Assert.StartsWith("All un-billed Time and Expense Entries", Click(f, "kProcess", "Yes").Single())
+        ' 1000 + 10% tax + 200 - 100 discount; what was paid today is a payment and its transaction.
+        Assert.Equal({"1001", 1200D, 1000D, 100D, 200D, 100D, "C1"}, Row("SELECT TransactionInvNum, TransactionInvBillAmt, ServiceAmt, ServiceTaxAmt, ExpAmt, TransactionInvDiscount, ClientID FROM TransactionTable WHERE TransactionManInv = -1"))
+        Assert.Equal({500D, "C1"}, Row("SELECT PayAmt, ClientID FROM Payment"))
+        Assert.Equal({"1001", 500D}, Row("SELECT TransactionInvNum, TransactionPayAmtApplied FROM TransactionTable WHERE PayID IS NOT NULL"))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM ManInvDetail")))
+        Assert.Equal({"P", "1001"}, Row("SELECT TEBillStatus, TransactionInvNum FROM TimeEntry INNER JOIN TransactionTable ON TimeEntry.TransactionID = TransactionTable.TransactionID"))
+        Assert.Equal("{1001}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("1002", f.txtInv.Text)
+        Menu("mnuBillingInvoiceReview")
+        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = Application.OpenForms.OfType(Of frmInvRev)().Single().gridInv
+        Assert.Equal("1001", g.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single().Cells("Invoice").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ProcessingIsRefusedWithoutAProjectOrUnderANumberTypedTwice()
+        Dim f As frmManInv = NewInvoice(Nothing)
+        Assert.Equal({"You must enter a Project ID before processing/Printing an invoice."}, Click(f, "kProcess", "Yes"))
+        CloseUp(f.cmbProj, "P1")
+        Line(f, 0, "Fee", 300, 0)
+        Click(f, "kProcess", "Yes")
+        CloseUp(f.cmbProj, "P1")
+        f.txtInv.Text = "1001"
+        Line(f, 0, "Fee", 400, 0)
+        Assert.StartsWith("You have entered a duplicate invoice number.", Click(f, "kProcess", "Yes").Single())
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TransactionTable")))
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceOpenedFromTheListAndProcessedAgainReplacesTheOldOne()
+        Dim f As frmManInv = NewInvoice("P1")
+        Line(f, 0, "Fee", 300, 0)
+        Click(f, "kProcess", "Yes")
+        Run(f.txtInv, "OnDropDown", EventArgs.Empty)
+        f.txtInv.SelectedRow = f.txtInv.Rows(0)
+        CloseUp(f.txtInv, Nothing)
+        Assert.Equal({"P1", "1001", FormatCurrency(300)}, {f.cmbProj.Text, f.txtInv.Text, f.lblTotal.Text})
+        Line(f, 0, "Fee", 400, 0)
+        Assert.StartsWith("BillQuick has detected that an invoice with same number already exists", Click(f, "kProcess", "Yes")(0))
+        Assert.Equal({"1001", 400D}, Row("SELECT TransactionInvNum, TransactionInvBillAmt FROM TransactionTable"))
+        Assert.Equal("{1001}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+    End Sub
+
+    <Fact>
+    Public Sub AutoFillMakesTheLinesOfTheUnbilledTimeAndExpenseInTheDates()
+        Dim ls_TE As String = "INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDescription, TEDate, TEHours, TEBillRate, TEBill, WUD, TETax1, TETax2, TETax3, TEPosted, TEBillStatus) VALUES (?, 'E1', 'P1', 'A1', ?, ?, ?, 50, -1, 1, ?, 0, 0, -1, 'N')"
+        Scalar(ls_TE, Guid.NewGuid(), "Drawing", Today, 2, 10)
+        Scalar(ls_TE, Guid.NewGuid(), "Earlier", Today.AddDays(-60), 9, 0)
+        Scalar("INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ExpID, ELDescription, ELDate, ELCost, ELUnits, ELMarkup, ELChgAmt, ELBillable, WUD, ELTax1, ELTax2, ELTax3, ELPosted, ELBilled) VALUES (?, 'E1', 'P1', 'X1', 'Taxi', ?, 20, 2, 0, 40, -1, 1, 0, 0, 0, -1, 'N')", Guid.NewGuid(), Today)
+        Dim f As frmManInv = NewInvoice("P1")
+        f.DateFrom.Value = Today.AddDays(-30)
+        f.DateTo.Value = Today
+        f.grpOptions.Expanded = True
+        Answering("Yes", Sub() f.cmdAutoFill.PerformClick())
+        Assert.Equal({"Drawing", "Taxi"}, f.gridManInv.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Description").Text).Where(Function(x) x <> ""))
+        ' 2 h at 50 with 10% tax, and the expense of 40.
+        Assert.Equal({FormatCurrency(150), FormatCurrency(10)}, {f.lblTotal.Text, f.lblTaxTot.Text})
+        Click(f, "kProcess", "Yes")
+        Assert.Equal({150D, 10D, 40D}, Row("SELECT TransactionInvBillAmt, ServiceTaxAmt, ExpAmt FROM TransactionTable"))
+        Assert.Equal("N", Scalar("SELECT TEBillStatus FROM TimeEntry WHERE TEDescription = 'Earlier'"))
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewsTheProcessedInvoiceOnTheDefaultManualInvoice()
+        Dim f As frmManInv = NewInvoice("P1")
+        Line(f, 0, "Fee", 300, 0)
+        Click(f, "kPrint", "Yes")
+        Dim v As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single()
+        Dim ls_Shown As String = CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe()
+        Assert.Contains("Manual Invoices\Manual Invoice.rpc", ls_Shown)
+        Assert.Contains("Record selection: {TransactionTable.TransactionInvNum} = '1001'", ls_Shown)
+        Assert.Equal("B", Scalar("SELECT TransactionInvSendBillFlag FROM TransactionTable"))
+    End Sub
+
+End Class
