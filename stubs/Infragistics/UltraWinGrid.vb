@@ -761,6 +761,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 cell.Row.SetValue(cell.Column, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
             End If
             cell.Row.Pending = True
+            ' A value the user picked from a drop-down list: the list closes up on its row before the cell updates.
+            Dim dd As UltraDropDown = TryCast(cell.Column.ValueList, UltraDropDown)
+            If dd IsNot Nothing AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then dd.CloseUpOn(cell.Value)
             AfterCellUpdateDone(cell)
             If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
         End Sub
@@ -1661,6 +1664,20 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             Return Nothing
         End Function
+
+        ''' <summary>A grid cell that uses the list took the value v from it: the list closes up on the row of v.</summary>
+        Friend Sub CloseUpOn(v As Object)
+            Dim vc As UltraGridColumn = Member(ValueMember)
+            If vc Is Nothing OrElse v Is Nothing OrElse TypeOf v Is DBNull Then Return
+            For Each r As UltraGridRow In _data.Rows.Current()
+                If Object.Equals(r.Cells(vc).Value, v) OrElse Convert.ToString(r.Cells(vc).Value) = Convert.ToString(v) Then
+                    _selected = r
+                    Text = GetText(v)
+                    RaiseEvent AfterCloseUp(Me, New DropDownEventArgs())
+                    Return
+                End If
+            Next
+        End Sub
 
         Friend Function DisplayTexts() As String()
             Dim dc As UltraGridColumn = Member(If(DisplayMember <> "", DisplayMember, ValueMember))

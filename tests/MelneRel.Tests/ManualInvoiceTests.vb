@@ -114,6 +114,15 @@ Public Class ManualInvoiceTests
         Run(f, "gridManInv_Leave", Nothing, Nothing)
     End Sub
 
+    ''' <summary>Picks the item pItem (a service or expense) for the row pRow from the list of its Item cell, as the user does.</summary>
+    Private Shared Sub Pick(ByVal f As frmManInv, ByVal pRow As Integer, ByVal pItem As String)
+        Dim g As DataGridView = f.gridManInv
+        g.CurrentCell = g.Rows(pRow).Cells("ManInvItemID")
+        g.BeginEdit(True)
+        g.EditingControl.Text = pItem
+        g.EndEdit()
+    End Sub
+
     ''' <summary>Types pText into the amount box pBox (focus comes and goes, as the user does).</summary>
     Private Shared Sub Amount(ByVal f As frmManInv, ByVal pBox As TextBox, ByVal pText As String)
         Run(f, pBox.Name & "_Enter", Nothing, Nothing)
@@ -145,9 +154,12 @@ Public Class ManualInvoiceTests
     <Fact>
     Public Sub ManualInvoiceIsProcessedWithItsPaymentAndShownInTheInvoiceReview()
         Scalar("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, TEDate, TEHours, TEBillRate, TEPosted, TEBillStatus) VALUES (?, 'E1', 'P1', ?, 2, 50, -1, 'N')", Guid.NewGuid(), Today)
+        Scalar("INSERT INTO Activity (ActivityID, ActivityDescription, AC_BillRate, IsInActive) VALUES ('A1', 'Design', 1000, 0)")
         Dim f As frmManInv = NewInvoice("P1")
         Assert.Equal("1001", f.txtInv.Text)
-        Line(f, 0, "Design", 1000, 10)
+        ' The service picked from the list brings its description and rate.
+        Pick(f, 0, "A1")
+        f.gridManInv.Rows(0).Cells("Taxpercent").Value = 10
         Line(f, 1, "Travel", 200, 0, True)
         Amount(f, f.mskDisc, "100")
         Amount(f, f.mskPaidToday, "500")
@@ -158,6 +170,7 @@ Public Class ManualInvoiceTests
         Assert.Equal({500D, "C1"}, Row("SELECT PayAmt, ClientID FROM Payment"))
         Assert.Equal({"1001", 500D}, Row("SELECT TransactionInvNum, TransactionPayAmtApplied FROM TransactionTable WHERE PayID IS NOT NULL"))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM ManInvDetail")))
+        Assert.Equal({"A1", "Design ", 1000D}, Row("SELECT ManInvItemID, ManInvDetailDesc, ManInvDetailAmt FROM ManInvDetail WHERE ManInvLineNum = 0"))
         Assert.Equal({"P", "1001"}, Row("SELECT TEBillStatus, TransactionInvNum FROM TimeEntry INNER JOIN TransactionTable ON TimeEntry.TransactionID = TransactionTable.TransactionID"))
         Assert.Equal("{1001}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
         Assert.Equal("1002", f.txtInv.Text)
