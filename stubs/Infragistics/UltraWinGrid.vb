@@ -1369,6 +1369,17 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
+        ''' <summary>Text set by the code that is not the selected row's (e.g. cleared) leaves no row selected.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                If Not _filling AndAlso MyBase.DropDownStyle <> ComboBoxStyle.DropDownList AndAlso MyBase.SelectedIndex >= 0 AndAlso value <> MyBase.GetItemText(MyBase.SelectedItem) Then MyBase.SelectedIndex = -1
+                MyBase.Text = value
+            End Set
+        End Property
+
         ''' <summary>The value member of the selected row; with no row, the typed text (or Nothing).</summary>
         Public Property Value As Object
             Get

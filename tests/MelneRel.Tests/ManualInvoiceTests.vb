@@ -186,11 +186,14 @@ Public Class ManualInvoiceTests
         CloseUp(f.cmbProj, "P1")
         Line(f, 0, "Fee", 300, 0)
         Click(f, "kProcess", "Yes")
+        ' The next invoice of the same project: a number typed twice is refused, a blank one is picked.
         CloseUp(f.cmbProj, "P1")
         f.txtInv.Text = "1001"
         Line(f, 0, "Fee", 400, 0)
         Assert.StartsWith("You have entered a duplicate invoice number.", Click(f, "kProcess", "Yes").Single())
-        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TransactionTable")))
+        f.txtInv.Text = ""
+        Click(f, "kProcess", "Yes")
+        Assert.Equal({"1002", 400D, "P1"}, Row("SELECT TransactionInvNum, TransactionInvBillAmt, ProjectID FROM TransactionTable WHERE TransactionInvNum <> '1001'"))
     End Sub
 
     <Fact>
