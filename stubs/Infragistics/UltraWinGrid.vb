@@ -860,7 +860,16 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim previous As UltraGridRow = _lastRow
                 _lastRow = row
                 _data.ActiveRow = row
-                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then CommitRow(previous)
+                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then
+                    ' The row being left is still the active row while it is updated, before the next one is activated.
+                    Dim keep As UltraGridRow = _activeRow
+                    _activeRow = previous
+                    Try
+                        CommitRow(previous)
+                    Finally
+                        _activeRow = keep
+                    End Try
+                End If
                 If row IsNot Nothing Then
                     If Fire(GridEventIds.BeforeRowActivate) Then RaiseEvent BeforeRowActivate(Me, New RowEventArgs(row))
                     If Fire(GridEventIds.AfterRowActivate) Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)

@@ -29,6 +29,7 @@ Namespace Global.System.Data.OleDb
         Private Shared ReadOnly UsCulture As CultureInfo = CultureInfo.GetCultureInfo("en-US")
         Private Shared ReadOnly DateTextPattern As New Regex("^\d{4}-\d{2}-\d{2} \d{2}:\d{2}:\d{2}$")
         Private Shared ReadOnly GuidTextPattern As New Regex("^\{[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}\}$")
+        Private Shared ReadOnly GuidAsText As New Regex("^(\{[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}\}|[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12})$")
 
         Friend Shared Function DateText(ByVal d As DateTime) As String
             Return d.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture)
@@ -36,6 +37,11 @@ Namespace Global.System.Data.OleDb
 
         Friend Shared Function GuidText(ByVal g As Guid) As String
             Return "{" & g.ToString("D").ToLowerInvariant() & "}"
+        End Function
+
+        ''' <summary>Text as stored: a GUID written as text, with or without braces, is the GUID to Jet and takes its one storage form.</summary>
+        Friend Shared Function StoredText(ByVal s As String) As String
+            Return If(GuidAsText.IsMatch(s), GuidText(New Guid(s)), s)
         End Function
 
         ''' <summary>A date as Jet reads one: the storage form, a US date (as in #M/d/yyyy#), or the current culture's.</summary>
@@ -368,7 +374,6 @@ Namespace Global.System.Data.OleDb
             {"GETDATE", "JETNOW"}, {"ISNULL", "ifnull"}, {"LEN", "length"}, {"YEAR", "JETYEAR"}, {"MONTH", "JETMONTH"},
             {"DAY", "JETDAY"}, {"ROUND", "JETROUND"}, {"UCASE", "upper"}, {"LCASE", "lower"}, {"NOW", "JETNOW"}, {"NEWID", "JETNEWID"}}
         Private Shared ReadOnly IsoDateTime As New Regex("^\d{4}-\d{2}-\d{2}T\d{2}:\d{2}:\d{2}$")
-        Private Shared ReadOnly GuidAsText As New Regex("^(\{[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12}\}|[0-9a-fA-F]{8}-([0-9a-fA-F]{4}-){3}[0-9a-fA-F]{12})$")
 
         Private Shared Function Tokenize(ByVal sql As String, ByVal dialect As String) As List(Of Tok)
             Dim toks As New List(Of Tok)
@@ -402,9 +407,7 @@ Namespace Global.System.Data.OleDb
                     End While
                     i += 1
                     If Not jet AndAlso IsoDateTime.IsMatch(sb.ToString()) Then sb.Replace("T", " ")
-                    ' A GUID written as text, with or without braces, is the GUID to Jet: it takes the one storage form.
-                    If GuidAsText.IsMatch(sb.ToString()) Then sb = New StringBuilder(GuidText(New Guid(sb.ToString())))
-                    toks.Add(New Tok(TokKind.Str, Quote(sb.ToString()), space))
+                    toks.Add(New Tok(TokKind.Str, Quote(StoredText(sb.ToString())), space))
                 ElseIf c = "["c OrElse c = "`"c OrElse c = """"c Then
                     Dim close As Char = If(c = "["c, "]"c, c)
                     Dim e As Integer = sql.IndexOf(close, i + 1)

@@ -237,7 +237,7 @@ Namespace Global.System.Data.OleDb
                 Case OleDbType.Binary, OleDbType.VarBinary, OleDbType.LongVarBinary
                     Return v
                 Case Else
-                    If TypeOf v Is String Then Return v
+                    If TypeOf v Is String Then Return JetSql.StoredText(CStr(v))
                     If TypeOf v Is Guid Then Return JetSql.GuidText(DirectCast(v, Guid))
                     If TypeOf v Is Boolean Then Return If(CBool(v), -1, 0)
                     If TypeOf v Is DateTime Then Return JetSql.DateText(DirectCast(v, DateTime))

@@ -242,4 +242,29 @@ Public Class ManualInvoiceTests
         Assert.Equal("B", Scalar("SELECT TransactionInvSendBillFlag FROM TransactionTable"))
     End Sub
 
+    <Fact>
+    Public Sub TimeDetailsEditAnEntryAndKeepAnExcludedOneOutOfTheInvoice()
+        Dim ls_TE As String = "INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDescription, TEDate, TEHours, TEBillRate, TEBill, WUD, TETax1, TETax2, TETax3, TEPosted, TEBillStatus) VALUES (?, 'E1', 'P1', 'A1', ?, ?, ?, 50, -1, 1, 0, 0, 0, -1, 'N')"
+        Scalar(ls_TE, Guid.NewGuid(), "Drawing", Today, 2)
+        Scalar(ls_TE, Guid.NewGuid(), "Meeting", Today, 1)
+        Dim f As frmManInv = NewInvoice("P1")
+        Click(f, "kTD")
+        Dim td As frmMITD = Application.OpenForms.OfType(Of frmMITD)().Single()
+        td.gridTD.ActiveRow = td.gridTD.Rows(0)
+        Assert.Empty(Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kEdit"), Nothing))))
+        ' The user clicks into the edit grid, changes the hours and clicks OK.
+        td.gridChgTD.Focus()
+        td.gridChgTD.ActiveRow = td.gridChgTD.Rows(0)
+        td.gridChgTD.Rows(0).Cells("TEHours").Value = 3
+        Assert.Empty(Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kOK"), Nothing))))
+        Assert.Equal(FormatCurrency(150), td.gridTD.Rows(0).Cells("TEAmount").Text)
+        td.gridTD.ActiveRow = td.gridTD.Rows(1)
+        td.gridTD.Rows(1).Cells("Exclude").Value = True
+        Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kClose"), Nothing)))
+        Line(f, 0, "Fee", 150, 0)
+        Click(f, "kProcess", "Yes")
+        Assert.Equal({"P", 3D, "1001"}, Row("SELECT TEBillStatus, TEHours, TransactionInvNum FROM TimeEntry INNER JOIN TransactionTable ON TimeEntry.TransactionID = TransactionTable.TransactionID"))
+        Assert.Equal("N", Scalar("SELECT TEBillStatus FROM TimeEntry WHERE TEDescription = 'Meeting'"))
+    End Sub
+
 End Class
