@@ -52,7 +52,7 @@ Public Class ManualInvoiceTests
         End Using
     End Function
 
-    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer (a print dialog with OK).</summary>
+    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer (another modal window: its OK, else it is closed).</summary>
     Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action) As List(Of String)
         _shown.Clear()
         Using t As New Timer With {.Interval = 100}
