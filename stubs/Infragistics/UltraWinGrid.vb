@@ -778,6 +778,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 cell.Row.SetValue(cell.Column, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
             End If
             cell.Row.Pending = True
+            ' A value the user picked from a drop-down list: the list closes up on its row before the cell updates.
+            Dim dd As UltraDropDown = TryCast(cell.Column.ValueList, UltraDropDown)
+            If dd IsNot Nothing AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then dd.CloseUpOn(cell.Value)
             AfterCellUpdateDone(cell)
             If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
         End Sub
@@ -874,7 +877,16 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim previous As UltraGridRow = _lastRow
                 _lastRow = row
                 _data.ActiveRow = row
-                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then CommitRow(previous)
+                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then
+                    ' The row being left is still the active row while it is updated, before the next one is activated.
+                    Dim keep As UltraGridRow = _activeRow
+                    _activeRow = previous
+                    Try
+                        CommitRow(previous)
+                    Finally
+                        _activeRow = keep
+                    End Try
+                End If
                 If row IsNot Nothing Then
                     If Fire(GridEventIds.BeforeRowActivate) Then RaiseEvent BeforeRowActivate(Me, New RowEventArgs(row))
                     If Fire(GridEventIds.AfterRowActivate) Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
@@ -1393,6 +1405,17 @@ Namespace Infragistics.Win.UltraWinGrid
             End Set
         End Property
 
+        ''' <summary>Text set by the code that is not the selected row's (e.g. cleared) leaves no row selected.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                If Not _filling AndAlso MyBase.DropDownStyle <> ComboBoxStyle.DropDownList AndAlso MyBase.SelectedIndex >= 0 AndAlso value <> MyBase.GetItemText(MyBase.SelectedItem) Then MyBase.SelectedIndex = -1
+                MyBase.Text = value
+            End Set
+        End Property
+
         ''' <summary>The value member of the selected row; with no row, the typed text (or Nothing).</summary>
         Public Property Value As Object
             Get
@@ -1688,6 +1711,20 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             Return Nothing
         End Function
+
+        ''' <summary>A grid cell that uses the list took the value v from it: the list closes up on the row of v.</summary>
+        Friend Sub CloseUpOn(v As Object)
+            Dim vc As UltraGridColumn = Member(ValueMember)
+            If vc Is Nothing OrElse v Is Nothing OrElse TypeOf v Is DBNull Then Return
+            For Each r As UltraGridRow In _data.Rows.Current()
+                If Object.Equals(r.Cells(vc).Value, v) OrElse Convert.ToString(r.Cells(vc).Value) = Convert.ToString(v) Then
+                    _selected = r
+                    Text = GetText(v)
+                    RaiseEvent AfterCloseUp(Me, New DropDownEventArgs())
+                    Return
+                End If
+            Next
+        End Sub
 
         Friend Function DisplayTexts() As String()
             Dim dc As UltraGridColumn = Member(If(DisplayMember <> "", DisplayMember, ValueMember))
