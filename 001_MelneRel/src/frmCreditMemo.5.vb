@@ -5,6 +5,25 @@ Imports Infragistics.Win.UltraWinToolbars
 Partial Public Class frmCreditMemo
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' The shared credit memo screen, made again once closed. As for the terms screen, it is
+    ''' Nothing when security refused it (fbAllowRead).
+    ''' </summary>
+    Public Shared Property DefInstance() As frmCreditMemo
+        Get
+            If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
+                m_InitializingDefInstance = True
+                m_vb6FormDefInstance = New frmCreditMemo()
+                m_InitializingDefInstance = False
+            End If
+            If Not fbAllowRead Then m_vb6FormDefInstance = Nothing
+            Return m_vb6FormDefInstance
+        End Get
+        Set(ByVal Value As frmCreditMemo)
+            m_vb6FormDefInstance = Value
+        End Set
+    End Property
+
     ''' <summary>Deletes the chosen credit memo: its Payment row and the rows applying it to invoices.</summary>
     Private Sub fp_DeletePayment()
         If cmbCreditMemo.SelectedRow Is Nothing Then Exit Sub
@@ -165,7 +184,7 @@ Partial Public Class frmCreditMemo
         If Not chkAutoApply.Checked OrElse Not IsNumeric(mskAmount.Text) Then Exit Sub
         Dim ldbl_Left As Double = CDbl(mskAmount.Text)
         For Each lo_Row As UltraGridRow In gridP.Rows
-            Dim ldbl_Bal As Double = Val(CStr(lo_Row.Cells("Bal").Value & "").Replace(",", ""))
+            Dim ldbl_Bal As Double = CDbl(lo_Row.Cells("Bal").Value)
             Dim ldbl_Apply As Double = Math.Max(0, Math.Min(ldbl_Left, ldbl_Bal))
             lo_Row.Cells("AmtApplied").Value = Format(ldbl_Apply, "0.00")
             lo_Row.Cells("ApplyTo").Value = ldbl_Apply > 0

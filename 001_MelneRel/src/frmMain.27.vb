@@ -7,13 +7,17 @@ Partial Public Class frmMain
 #Region "Edit / View / Project / Wizards menus"
 
     ''' <summary>
-    ''' Handles the Edit menu. Find is the same search screen the File handler opens for kFind.
+    ''' Handles the Edit menu. Find is the same search screen the File handler opens for kFind;
+    ''' Change Password changes the password of the user logged in.
     ''' </summary>
     Public Sub mnuEdit(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.ToolClickEventArgs)
         If fb_IgnoreToolClick Then Exit Sub
         Select Case e.Tool.Key
             Case "mnuEditFind"
                 mnuFile(sender, e)
+            Case "kChangePassword"
+                Dim oFrmPwd As New frmChangeUserPassword
+                oFrmPwd.ShowDialog()
         End Select
     End Sub
 

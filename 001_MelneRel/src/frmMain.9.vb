@@ -289,6 +289,16 @@ Partial Public Class frmMain
                     frmPayment.DefInstance.BringToFront()
                 End If
                 MainMenu.Tools("kPayment").SharedProps.Enabled = True
+            Case "kCreditMemo"
+                If frmCreditMemo.DefInstance IsNot Nothing Then
+                    If Not gb_NonMdi Then
+                        frmCreditMemo.DefInstance.MdiParent = Me
+                    Else
+                        frmCreditMemo.DefInstance.ShowInTaskbar = True
+                    End If
+                    frmCreditMemo.DefInstance.Show()
+                    frmCreditMemo.DefInstance.BringToFront()
+                End If
 
             Case "mnuBillingInvoiceReview"
                 If gb_SecurityOn And (gi_InvRevSec(0) = 0 Or gi_MainSec(13) = 0) Then '0 = hide, 1 = show

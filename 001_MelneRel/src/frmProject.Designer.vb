@@ -86,7 +86,7 @@ Partial Class frmProject
         UltraToolbar1.DockedRow = 0
         UltraToolbar1.Text = "TB"
         Me.TB.Toolbars.AddRange(New Infragistics.Win.UltraWinToolbars.UltraToolbar() {UltraToolbar1})
-        mdlScreenTools.gp_AddTools(Me.TB, UltraToolbar1, "kSearch|Search", "kGo|&Find", "kNew|&New", "kSave|&Save", "kCancel|&Cancel", "kDelete|&Delete", "kFilters|Filters", "kSetFilter|Set &Filter", "kClose|&Close")
+        mdlScreenTools.gp_AddTools(Me.TB, UltraToolbar1, "kSearch|Search", "kGo|&Find", "kNew|&New", "kSave|&Save", "kCancel|&Cancel", "kDelete|&Delete", "kFilters|Filters", "kSetFilter|Set &Filter", "kBatchChange|Change", "kClose|&Close")
         '
         'gridProject
         '

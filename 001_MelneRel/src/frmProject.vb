@@ -252,6 +252,11 @@ Partial Public Class frmProject
             Case "kGo" : txtIDSearch_Validating()
             Case "kFilters" : fp_SetFilters(False)
             Case "kSetFilter" : mdlScreenTools.gp_ShowFilter(Me, TB)
+            Case "kBatchChange"
+                ' The selected projects or a project group changed together, as on the client screen.
+                If Not gb_NonMdi Then frmProjectChg.DefInstance.MdiParent = frmMain.DefInstance Else frmProjectChg.DefInstance.ShowInTaskbar = True
+                frmProjectChg.DefInstance.Show()
+                frmProjectChg.DefInstance.BringToFront()
             Case "kClose" : Me.Close()
         End Select
     End Sub
