@@ -97,6 +97,9 @@ Public Class UnstartedScreensTests
         Assert.Equal({"Would you like to print a credit memo?"}, Click(f.TB, "kSave", "No"))
         Assert.Equal(100.0, CDbl(Scalar("SELECT PayAmt FROM Payment WHERE ClientID = 'C1' AND PayMethod = '3'")))
         Assert.Equal(400.0, CDbl(Scalar("SELECT SUM(TransactionInvBillAmt) - SUM(TransactionPayAmtApplied) FROM TransactionTable WHERE TransactionInvNum = '1001'")))
+        ' Out of new mode the client's memo is listed with the invoice it paid.
+        Click(f.TB, "kCancel")
+        Assert.Equal("1001", f.grdAppliedTo.Rows(0).Cells("InvNum").Text)
     End Sub
 
     <Fact>
