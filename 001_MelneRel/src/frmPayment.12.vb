@@ -121,21 +121,22 @@ Partial Public Class frmPayment
         cmd.Dispose()
 
         If chkRetainer.Checked Then
-            fp_AddTransaction(lcPayID, ld_Date, ls_Client, cmbProj.Text.Trim, "0", CDec(mskPayAmt.Text), 0)
+            fp_AddTransaction(lcPayID, ld_Date, ls_Client, If(cmbProj.Text.Trim = "", "{CLIENT RETAINER}", cmbProj.Text.Trim), "0", CDec(mskPayAmt.Text), 0)
         Else
             For Each lo_Row As Infragistics.Win.UltraWinGrid.UltraGridRow In gridP.Rows
-                Dim ldec_Applied As Decimal = CDec(Val(CStr(lo_Row.Cells("AmtApplied").Value & "").Replace(fl_CurrencySymbol, "").Replace(fl_SeperatorSymbol, "")))
-                Dim ldec_LateFee As Decimal = CDec(Val(CStr(lo_Row.Cells("LateFeeRecd").Value & "").Replace(fl_CurrencySymbol, "").Replace(fl_SeperatorSymbol, "")))
-                If ldec_Applied = 0 AndAlso ldec_LateFee = 0 Then Continue For
                 Dim li_Row As Integer = CInt(lo_Row.Cells("Row").Value)
+                Dim ldec_Applied As Decimal = CDec(fs_AmtApplied(li_Row))
+                Dim ldec_LateFee As Decimal = CDec(fs_LateFeeRecd(li_Row))
+                If ldec_Applied = 0 AndAlso ldec_LateFee = 0 Then Continue For
                 fp_AddTransaction(lcPayID, ld_Date, ls_Client, fs_ProjectID(li_Row), fs_InvNum(li_Row), ldec_Applied, ldec_LateFee)
             Next
         End If
         WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Payment~" & Chr(246) & "~New~" & Chr(246) & "~" & mskPayAmt.Text & " For " & ls_Client)
+        fp_FillPaymentCombo()
     End Sub
 
     Private Sub fp_AddTransaction(ByVal pPayID As Guid, ByVal pDate As Date, ByVal pClientID As String, ByVal pProjectID As String, ByVal pInvNum As String, ByVal pApplied As Decimal, ByVal pLateFee As Decimal)
-        Dim cmd As New OleDbCommand("INSERT INTO TransactionTable (TransactionID, PayID, TransactionInvNum, TransactionDate, ClientID, ProjectID, TransactionPayAmtApplied, LateFeeAmt, LastUpdated) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)", cnGlobal)
+        Dim cmd As New OleDbCommand("INSERT INTO TransactionTable (TransactionID, PayID, TransactionInvNum, TransactionDate, ClientID, ProjectID, TransactionPayAmtApplied, TransactionPayLateFeeRecd, LastUpdated) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)", cnGlobal)
         cmd.Parameters.AddWithValue("TransactionID", Guid.NewGuid())
         cmd.Parameters.AddWithValue("PayID", pPayID)
         cmd.Parameters.AddWithValue("TransactionInvNum", pInvNum)
@@ -143,20 +144,49 @@ Partial Public Class frmPayment
         cmd.Parameters.AddWithValue("ClientID", pClientID)
         cmd.Parameters.AddWithValue("ProjectID", pProjectID)
         cmd.Parameters.AddWithValue("TransactionPayAmtApplied", pApplied)
-        cmd.Parameters.AddWithValue("LateFeeAmt", pLateFee)
+        cmd.Parameters.AddWithValue("TransactionPayLateFeeRecd", pLateFee)
         cmd.Parameters.AddWithValue("LastUpdated", Now)
         cmd.ExecuteNonQuery()
         cmd.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Deletes the payment chosen in cmbPay, as frmCreditMemo deletes its own. With the Delete tool captioned
+    ''' Void (the void-invoices setting) the payment is archived and voided instead. A retainer already
+    ''' applied to invoices is confirmed first in fp_deleteRetainerPayment.
+    ''' </summary>
     Private Sub cmdDelete_Click()
-        fp_DeletePayment()
+        If cmbPay.ActiveRow Is Nothing Then
+            MessageBox.Show("You must select a specific Payment before deleting.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        Dim lb_Void As Boolean = (TB.Tools("kDelete").SharedProps.Caption = "Void")
+        fb_deleteRetPay = True
+        fp_deleteRetainerPayment(lb_Void)
+        If Not fb_deleteRetPay Then Exit Sub
+        If MsgBox("Are you sure you want to " & If(lb_Void, "void", "delete") & " this payment?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Delete Payment") = MsgBoxResult.No Then Exit Sub
+        If lb_Void Then
+            If Not ff_CopyPayment() Then Exit Sub
+            fp_VoidPayment()
+        Else
+            fp_DeletePayment()
+        End If
+        WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Payment~" & Chr(246) & "~" & If(lb_Void, "Void", "Delete") & "~" & Chr(246) & "~" & cmbClient.Text.Trim)
+        gp_ShowConfirmMessage("Payment " & If(lb_Void, "Voided", "Deleted") & " Successfully ...", True)
+        cmdNew_Click()
+        fp_FillPaymentCombo()
     End Sub
 
     Private Sub mskPayAmt_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles mskPayAmt.Leave
         Dim ls_Amount As String = mskPayAmt.Text.Replace(Chr(0), "").Trim
         If ls_Amount = "" OrElse Not IsNumeric(ls_Amount) Then Exit Sub
         mskPayAmt.Text = Format(CDbl(ls_Amount), "0." & New String("0"c, DecimalPlaces))
+        ' What is left to apply: the amount less what the grid applies already (amounts and late fees).
+        Dim ldbl_Left As Double = CDbl(ls_Amount)
+        For li_Row As Integer = 0 To fi_TotRows - 1
+            ldbl_Left -= Math.Abs(CDbl(fs_AmtApplied(li_Row))) + CDbl(fs_LateFeeRecd(li_Row))
+        Next
+        lblRemainder.Text = FormatCurrency(ldbl_Left, DecimalPlaces)
         If chkAutoApply.Checked AndAlso fi_AddNew = -1 Then chkAutoApply_CheckedChanged(chkAutoApply, EventArgs.Empty)
     End Sub
 
@@ -168,18 +198,23 @@ Partial Public Class frmPayment
         gp_DoNumKeyPress(e)
     End Sub
 
-    ''' <summary>With Auto Apply checked, the payment is spread over the invoices shown, oldest first.</summary>
+    ''' <summary>
+    ''' With Auto Apply checked, the payment is spread over the invoices shown, oldest first. Each row is
+    ''' made active and its amount entered as the user does, so the grid's update keeps the balances and
+    ''' the remainder.
+    ''' </summary>
     Private Sub chkAutoApply_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAutoApply.CheckedChanged
         If Not chkAutoApply.Checked OrElse mskPayAmt.Text.Trim = "" OrElse Not IsNumeric(mskPayAmt.Text) Then Exit Sub
         Dim ldbl_Left As Double = CDbl(mskPayAmt.Text)
         For Each lo_Row As Infragistics.Win.UltraWinGrid.UltraGridRow In gridP.Rows
-            Dim ldbl_Bal As Double = CDbl(fs_Bal(CInt(lo_Row.Cells("Row").Value)))
+            Dim li_Row As Integer = CInt(lo_Row.Cells("Row").Value)
+            Dim ldbl_Bal As Double = CDbl(fs_Bal(li_Row)) + CDbl(fs_AmtApplied(li_Row))
             Dim ldbl_Apply As Double = If(ldbl_Left > ldbl_Bal, ldbl_Bal, ldbl_Left)
             If ldbl_Apply < 0 Then ldbl_Apply = 0
+            gridP.ActiveRow = lo_Row
             lo_Row.Cells("AmtApplied").Value = FormatCurrency(ldbl_Apply, DecimalPlaces)
             ldbl_Left -= ldbl_Apply
         Next
-        lblRemainder.Text = FormatNumber(ldbl_Left, DecimalPlaces)
     End Sub
 
     Private Sub cmbViewBy_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbViewBy.SelectedValueChanged

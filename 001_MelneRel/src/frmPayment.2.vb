@@ -70,6 +70,7 @@ Partial Public Class frmPayment
             cmbPay.DisplayMember = "PaymentID"
             cmbPay.ValueMember = "PayID"
             cmbClient.DataSource = f_dsCombos.Tables("Client")
+            cmbClient.ValueMember = "ClientID"
             ' Clearing the source first makes the combo rebind to the refilled Invoice view.
             cmbInv.DataSource = Nothing
             cmbInv.DataSource = f_dsCombos.Tables("Invoice").DefaultView
@@ -83,6 +84,8 @@ Partial Public Class frmPayment
             fp_FillUnboundCombos()
             fp_SetMaxLength()
             Call FillTable()
+            ' Bound at once, so the grid has its columns when the form loads even before a client is chosen.
+            gridP.DataSource = f_PaymenTable
             cmbClient.Text = CStr(gf_GetRegSetting("BQ90", Me.Name, "CMBCLIENT", ""))
             ' This overrides the label-based text set above with the saved choice. The default is
             ' the literal "Client".

@@ -36,8 +36,8 @@ Module mdlProcs
 
     ''' <summary>
     ''' The multiplier and data format of a currency (CurrencyMultiplier table). The format is the
-    ''' currency's symbol, decimal character and separator character, e.g. "$.,". An empty or
-    ''' unknown currency gives 1 and the program's own format.
+    ''' currency's symbol, separator character and decimal character joined by "|", e.g. "$|,|.", as
+    ''' the payment screen splits it. An empty or unknown currency gives 1 and the program's own format.
     ''' </summary>
     Public Sub gp_subGetCurMF(ByVal CurrencyID As String, ByRef CurrentMultiplier As Single, ByRef CurrencyDataFormat As String)
         Dim cmdCur As OleDbCommand
@@ -45,7 +45,7 @@ Module mdlProcs
         Dim lo_Format As Globalization.NumberFormatInfo = gf_CurrencyFormatInfo()
 
         CurrentMultiplier = 1
-        CurrencyDataFormat = lo_Format.CurrencySymbol & lo_Format.CurrencyDecimalSeparator & lo_Format.CurrencyGroupSeparator
+        CurrencyDataFormat = lo_Format.CurrencySymbol & "|" & lo_Format.CurrencyGroupSeparator & "|" & lo_Format.CurrencyDecimalSeparator
 
         If Trim(CurrencyID & "") = "" OrElse New Guid(CurrencyID) = Guid.Empty Then Exit Sub
 
@@ -55,7 +55,7 @@ Module mdlProcs
         rdrCur = cmdCur.ExecuteReader()
         If rdrCur.Read() Then
             If Not IsDBNull(rdrCur("CurrentMultiplier")) Then CurrentMultiplier = CSng(rdrCur("CurrentMultiplier"))
-            CurrencyDataFormat = rdrCur("CurrencySymbol") & "" & rdrCur("DecimalChar") & "" & rdrCur("SeparatorChar") & ""
+            CurrencyDataFormat = rdrCur("CurrencySymbol") & "|" & rdrCur("SeparatorChar") & "|" & rdrCur("DecimalChar") & ""
         End If
         rdrCur.Close()
         cmdCur.Dispose()

@@ -2,7 +2,8 @@
 ' sends into SQLite's, the storage forms of dates, GUIDs and Yes/No values, the types columns read back as, Jet's
 ' error messages, and the Jet functions that SQLite lacks (registered as SQLite functions).
 ' Translated: #date# literals, {guid {...}} literals, True/False, "text" literals, & concatenation (Null as ''), / (always a
-' floating division in Jet), IIf, Format, DateValue, Year, Month, Day, CStr, Now, Date, Now() - x and Date() - x (days
+' floating division in Jet), 'xxxxxxxx-xxxx-xxxx-xxxx-xxxxxxxxxxxx' text literals (as stored GUIDs, so that they
+' match a GUID column as the code's PayID filters expect), IIf, Format, DateValue, Year, Month, Day, CStr, Now, Date, Now() - x and Date() - x (days
 ' between two dates, or the date x days before), Round, DSum, UCase, LCase,
 ' Len, Mid, Left, Right, Nz, IsNull, TOP n, DISTINCTROW, IN ((SELECT ...)), DELETE * FROM, DELETE T.* FROM ... JOIN,
 ' UPDATE ... JOIN ... SET, qualified SET targets; ? parameters keep their order whatever the rewriting does.
@@ -401,6 +402,8 @@ Namespace Global.System.Data.OleDb
                     End While
                     i += 1
                     If Not jet AndAlso IsoDateTime.IsMatch(sb.ToString()) Then sb.Replace("T", " ")
+                    Dim lg As Guid
+                    If sb.Length = 36 AndAlso Guid.TryParseExact(sb.ToString(), "D", lg) Then sb = New StringBuilder(GuidText(lg))
                     toks.Add(New Tok(TokKind.Str, Quote(sb.ToString()), space))
                 ElseIf c = "["c OrElse c = "`"c OrElse c = """"c Then
                     Dim close As Char = If(c = "["c, "]"c, c)
