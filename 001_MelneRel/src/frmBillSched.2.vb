@@ -318,8 +318,9 @@ ErrorHandler:
         ' find out what the last ID change was
         fs_LastID = cmbBSID.Text.Trim.ToUpper
 
-        ' A blank entry row is added while InitializeRow is still disabled.
-        gridProgPay.DisplayLayout.Bands(0).AddNew()
+        ' A blank entry row is added while InitializeRow is still disabled (and, as fp_AddNew adds it,
+        ' without the cell logic).
+        Call fp_AddNew()
 
         ' InitializeRow is switched back on here and in the handler, so the grid is never left
         ' with it off.
@@ -400,6 +401,8 @@ ErrorHandler:
             daRenum.SelectCommand.Parameters.AddWithValue("@ProjectID", cmbBSID.Text.Trim)
             daRenum.Fill(dsRenum, "NumGen")
 
+            ' The bill-number cell's own update logic (which numbers a new bill) stays out of the renumbering.
+            gridProgPay.EventManager.SetEnabled(GridEventIds.AfterCellUpdate, False)
             For dTmp = 1 To dsRenum.Tables("NumGen").Rows.Count
                 If dTmp <> dsRenum.Tables("NumGen").Rows(dTmp - 1).Item("BSDBillNum") Then
                     gridProgPay.Rows(dTmp - 1).Cells("BSDBillNum").Value = dTmp
@@ -408,6 +411,8 @@ ErrorHandler:
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            gridProgPay.EventManager.SetEnabled(GridEventIds.AfterCellUpdate, True)
         End Try
     End Sub
 

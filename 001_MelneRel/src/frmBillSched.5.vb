@@ -145,13 +145,16 @@ Partial Public Class frmBillSched
         TB.Tools("kDelete").SharedProps.Enabled = fbAllowDelete AndAlso Not gridProgPay.ActiveRow.IsAddRow
     End Sub
 
-    ''' <summary>After a delete the remaining bills are saved, renumbered and totalled again.</summary>
+    ''' <summary>
+    ''' After a delete the deleted bills are removed from the data file, the remaining ones renumbered and saved,
+    ''' and the totals shown again. The blank entry row is not saved (as in gridProgPay_BeforeRowUpdate).
+    ''' </summary>
     Private Sub gridProgPay_AfterRowsDeleted(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridProgPay.AfterRowsDeleted
         Try
-            f_daBillSched.Update(f_dsBillSched.Tables("BillingSchedule"))
+            f_daBillSched.Update(f_dsBillSched.Tables("BillingSchedule").Select("", "", DataViewRowState.Deleted))
             fi_DeleteinProgress = 0
             fp_RenumberAfterDelete()
-            f_daBillSched.Update(f_dsBillSched.Tables("BillingSchedule"))
+            f_daBillSched.Update(f_dsBillSched.Tables("BillingSchedule").Select("", "", DataViewRowState.ModifiedCurrent))
             fp_BillingTotals()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)

@@ -809,6 +809,10 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim box As TextBox = TryCast(e.Control, TextBox)
             Dim col As UltraGridColumn = If(CurrentCell Is Nothing, Nothing, ModelColumn(Columns(CurrentCell.ColumnIndex)))
             If box Is Nothing OrElse col Is Nothing Then Return
+            ' A formatted number (currency, groups) is edited bare, as the grid edits it, so that the text reads back as
+            ' the number when the edit ends (Mono parses it with the type's converter, not through CellParsing).
+            Dim v As Object = ModelRow(CurrentCell.RowIndex).GetValue(col)
+            If Not String.IsNullOrEmpty(col.Format) AndAlso col.ValueList Is Nothing AndAlso (TypeOf v Is Decimal OrElse TypeOf v Is Double OrElse TypeOf v Is Single) Then box.Text = Convert.ToString(v)
             Dim vl As ValueList = TryCast(col.ValueList, ValueList)
             Dim dd As UltraDropDown = TryCast(col.ValueList, UltraDropDown)
             Dim uc As UltraCombo = TryCast(col.ValueList, UltraCombo)
@@ -947,6 +951,11 @@ Namespace Infragistics.Win.UltraWinGrid
             If EventManager.AllEventsEnabled Then RaiseEvent BeforeRowInsert(Me, x)
             Return Not x.Cancel
         End Function
+
+        ''' <summary>Told by the model after it added a row in code (band AddNew): raises AfterRowInsert.</summary>
+        Friend Sub OnAfterRowInsert(row As UltraGridRow)
+            If Fire(GridEventIds.AfterRowInsert) Then RaiseEvent AfterRowInsert(Me, New RowEventArgs(row))
+        End Sub
 
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
             MyBase.OnUserAddedRow(e)

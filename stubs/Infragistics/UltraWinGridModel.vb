@@ -2134,6 +2134,7 @@ Namespace Infragistics.Win.UltraWinGrid
             RowsChanged(rows)
             Dim row As UltraGridRow = rows.RowOf(item)
             If row IsNot Nothing AndAlso Layout.Host IsNot Nothing Then Layout.Host.Activate(row, Nothing)
+            If row IsNot Nothing AndAlso grid IsNot Nothing Then grid.OnAfterRowInsert(row)
             Return row
         End Function
 

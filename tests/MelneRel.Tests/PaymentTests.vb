@@ -1,0 +1,200 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinGrid
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>Payments and the billing schedule, run on a new data file from the main window's Billing menu.</summary>
+Public Class PaymentTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        gs_Client_CusLabels(0) = "Client"
+        gs_Project_CusLabels(0) = "Project"
+        ' A client with a project and an open invoice of 500 on it, as the billing screens write one.
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus, ProjectConAmt, ProjectConRetainer) VALUES ('P1', 'Tower', 'C1', 'Active', 10000, 0)")
+        Dim ll_Multiplier As Single, ls_Format As String = ""
+        gp_subGetCurMF("", ll_Multiplier, ls_Format)
+        Exec("INSERT INTO TransactionTable (TransactionID, TransactionDate, InvoiceDate, ClientID, ProjectID, TransactionInvNum, TransactionInvBillAmt, TransactionInvDiscount, InvRetainerAmtApplied, TransactionManInv, IsDraft, CurrentMultiplier, CurrencyDataFormat) VALUES (?, ?, ?, 'C1', 'P1', '1001', 500, 0, 0, -1, 0, ?, ?)", Guid.NewGuid(), Today, Today, ll_Multiplier, ls_Format)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Scalar(sql, values)
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs pAction; each message box it opens is kept and answered with the button pAnswer (else closed).</summary>
+    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action) As List(Of String)
+        _shown.Clear()
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not f.Modal Then Continue For
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+            Application.DoEvents()
+        End Using
+        Return _shown.ToList()
+    End Function
+
+    ''' <summary>Clicks the main window's Billing menu item pKey (the main window shown first, as after the login).</summary>
+    Private Function Menu(ByVal pKey As String) As List(Of String)
+        Dim m As frmMain = frmMain.DefInstance
+        If Not m.Visible Then Answering("OK", Sub() m.Show())
+        m.fb_IgnoreToolClick = False
+        Return Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuBilling"), PopupMenuTool).Tools(pKey), Nothing)))
+    End Function
+
+    ''' <summary>Clicks the tool pKey of the toolbars manager pBar as the user does.</summary>
+    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
+        Dim m As MethodInfo = pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        Return Answering(pAnswer, Sub() m.Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)}))
+    End Function
+
+    ''' <summary>Picks the row pValue from the drop-down of pCombo and closes it, as the user does.</summary>
+    Private Function Pick(ByVal pCombo As UltraCombo, ByVal pValue As Object) As List(Of String)
+        Return Answering("OK", Sub()
+                                   pCombo.Value = pValue
+                                   GetType(ComboBox).GetMethod("OnDropDownClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pCombo, {EventArgs.Empty})
+                               End Sub)
+    End Function
+
+    ''' <summary>Types pText into the cell pColumn of the grid row pRow, as the user does.</summary>
+    Private Function Type(ByVal pGrid As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal pText As String) As List(Of String)
+        Dim c As UltraGridCell = pGrid.Rows(pRow).Cells(pColumn)
+        Return Answering("OK", Sub()
+                                   pGrid.ActiveCell = c
+                                   c.Value = pText
+                               End Sub)
+    End Function
+
+    ''' <summary>Types pText into the box pBox and leaves it, as the user does.</summary>
+    Private Function Type(ByVal pBox As Control, ByVal pText As String) As List(Of String)
+        Return Answering("OK", Sub()
+                                   pBox.Text = pText
+                                   GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pBox, {EventArgs.Empty})
+                               End Sub)
+    End Function
+
+    <Fact>
+    Public Sub PaymentIsAppliedToTheOpenInvoiceAndDeletedAgain()
+        Assert.Empty(Menu("mnuBillingApply"))
+        Dim f As frmPayment = frmPayment.DefInstance
+        Assert.Empty(Pick(f.cmbClient, "C1"))
+        Assert.Equal(1, f.gridP.Rows.Count)
+        Assert.Equal("1001", f.gridP.Rows(0).Cells("Inv #").Text)
+        Assert.Empty(Type(f.mskPayAmt, "300"))
+        Assert.Empty(Type(f.gridP, 0, "AmtApplied", "300"))
+        Assert.Equal(FormatCurrency(0, 2), f.lblRemainder.Text)
+        Assert.Empty(Click(f.TB, "kSave"))
+        Dim lg_PayID As Guid = CType(Scalar("SELECT PayID FROM Payment WHERE ClientID = 'C1' AND PayAmt = 300 AND PayMethod = '1'"), Guid)
+        Assert.Equal(300D, CDec(Scalar("SELECT TransactionPayAmtApplied FROM TransactionTable WHERE PayID = ? AND TransactionInvNum = '1001' AND ProjectID = 'P1'", lg_PayID)))
+        ' The screen is ready for the next payment and shows what is left on the invoice.
+        Assert.Equal(FormatCurrency(200, 2), f.gridP.Rows(0).Cells("Bal").Text)
+        Assert.Empty(Pick(f.cmbPay, lg_PayID))
+        Assert.Equal("300", f.mskPayAmt.Text)
+        Assert.Equal({"Are you sure you want to delete this payment?"}, Click(f.TB, "kDelete", "Yes"))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Payment")))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TransactionTable")))
+        Assert.Equal(FormatCurrency(500, 2), f.gridP.Rows(0).Cells("Bal").Text)
+    End Sub
+
+    <Fact>
+    Public Sub OverpaymentBecomesTheClientsRetainer()
+        Menu("mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        Pick(f.cmbClient, "C1")
+        Type(f.mskPayAmt, "650")
+        Type(f.gridP, 0, "AmtApplied", "500")
+        Dim ll_Shown As List(Of String) = Click(f.TB, "kSave", "Yes")
+        Assert.Equal("There is a Remainder of 150" & vbLf & " Do you want to apply it as Client Retainer?", ll_Shown.Single().Replace(vbCr, ""))
+        Assert.Equal(150D, gf_GetClientRetainerPaid("C1"))
+        Assert.Equal(500D, CDec(Scalar("SELECT PayAmt FROM Payment WHERE PayRetainer = 0")))
+        Assert.Equal(FormatCurrency(150, 2), f.lblClientRetainer.Text)
+    End Sub
+
+    <Fact>
+    Public Sub VoidedPaymentIsArchivedAndTheInvoiceIsOpenAgain()
+        ' The settings' "void invoices" option turns Delete into Void.
+        Exec("INSERT INTO BQSTable (ParamName, ParamValue) VALUES ('FRMINVREV_VOIDINVOICES', 'True')")
+        Menu("mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        Assert.Equal("Void", f.TB.Tools("kDelete").SharedProps.Caption)
+        Pick(f.cmbClient, "C1")
+        Type(f.mskPayAmt, "300")
+        Type(f.gridP, 0, "AmtApplied", "300")
+        Click(f.TB, "kSave")
+        Dim lg_PayID As Guid = CType(Scalar("SELECT PayID FROM Payment"), Guid)
+        Pick(f.cmbPay, lg_PayID)
+        Assert.Equal({"Are you sure you want to void this payment?"}, Click(f.TB, "kDelete", "Yes"))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Payment")))
+        Assert.Equal(300D, CDec(Scalar("SELECT PayAmt FROM PaymentArchive WHERE PayID = ?", lg_PayID)))
+        Assert.Equal(300D, CDec(Scalar("SELECT TransactionPayAmtApplied FROM TransactionArchive WHERE PayID = ?", lg_PayID)))
+        Assert.Equal(FormatCurrency(500, 2), f.gridP.Rows(0).Cells("Bal").Text)
+    End Sub
+
+    <Fact>
+    Public Sub BillingScheduleLinesAreSavedAndRenumberedAfterADelete()
+        Assert.Empty(Menu("mnuBillingSchedule"))
+        Dim f As frmBillSched = frmBillSched.DefInstance
+        Assert.Equal("P1", f.cmbBSID.Text)
+        ' Each amount is typed in the blank line at the end and the line left: it is saved with the next bill number.
+        For Each ls_Amount As String In {"2500", "1000", "3000"}
+            Assert.Empty(Type(f.gridProgPay, f.gridProgPay.Rows.Count - 1, "BSDAmount", ls_Amount))
+            Assert.Empty(Answering("OK", Sub() f.gridProgPay.PerformAction(UltraGridAction.CommitRow)))
+        Next
+        Assert.Equal(25.0, CDbl(Scalar("SELECT BSDPercent FROM BillingScheduleDetail WHERE BSDBillNum = 1 AND BSDAmount = 2500 AND ProjectID = 'P1'")))
+        Assert.Equal(3, CInt(Scalar("SELECT MAX(BSDBillNum) FROM BillingScheduleDetail")))
+        Assert.Equal(FormatCurrency(6500, 2), f.lblAmt.Text)
+        ' Bill 1 is deleted: the others move up to 1 and 2.
+        f.gridProgPay.ActiveRow = f.gridProgPay.Rows(0)
+        f.gridProgPay.Rows(0).Selected = True
+        Assert.Single(Click(f.TB, "kDelete", "Yes"))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM BillingScheduleDetail")))
+        Assert.Equal(1000D, CDec(Scalar("SELECT BSDAmount FROM BillingScheduleDetail WHERE BSDBillNum = 1")))
+        Assert.Equal(3000D, CDec(Scalar("SELECT BSDAmount FROM BillingScheduleDetail WHERE BSDBillNum = 2")))
+        Assert.Equal(FormatCurrency(4000, 2), f.lblAmt.Text)
+        Answering("OK", Sub() f.Close())
+    End Sub
+
+End Class
