@@ -97,7 +97,8 @@ Partial Public Class frmPayment
 
     ''' <summary>
     ''' Saves the new payment: one Payment row, and a TransactionTable row for each invoice it is
-    ''' applied to, or one retainer row for the chosen project when Retainer is checked.
+    ''' applied to, or one retainer row for the chosen project (the client's when none is chosen) when
+    ''' Retainer is checked.
     ''' </summary>
     Private Sub fp_AddNew(ByVal pb_IsOverPayment As Boolean, ByVal pb_UseCreditCard As Boolean)
         Dim lcPayID As Guid = Guid.NewGuid()
@@ -136,7 +137,13 @@ Partial Public Class frmPayment
     End Sub
 
     Private Sub fp_AddTransaction(ByVal pPayID As Guid, ByVal pDate As Date, ByVal pClientID As String, ByVal pProjectID As String, ByVal pInvNum As String, ByVal pApplied As Decimal, ByVal pLateFee As Decimal)
-        Dim cmd As New OleDbCommand("INSERT INTO TransactionTable (TransactionID, PayID, TransactionInvNum, TransactionDate, ClientID, ProjectID, TransactionPayAmtApplied, TransactionPayLateFeeRecd, LastUpdated) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)", cnGlobal)
+        ' The currency of the project (of the client for a client retainer), as fp_chkOverPayment writes it.
+        Dim ll_Multiplier As Single, ls_Format As String = ""
+        Dim cmd As New OleDbCommand(If(pProjectID = "{CLIENT RETAINER}", "SELECT CurrencyID FROM Client WHERE ClientID = ?", "SELECT CurrencyID FROM Project WHERE ProjectID = ?"), cnGlobal)
+        cmd.Parameters.AddWithValue("ID", If(pProjectID = "{CLIENT RETAINER}", pClientID, pProjectID))
+        gp_subGetCurMF(cmd.ExecuteScalar() & "", ll_Multiplier, ls_Format)
+        cmd.Dispose()
+        cmd = New OleDbCommand("INSERT INTO TransactionTable (TransactionID, PayID, TransactionInvNum, TransactionDate, ClientID, ProjectID, TransactionPayAmtApplied, TransactionPayLateFeeRecd, CurrentMultiplier, CurrencyDataFormat, LastUpdated) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", cnGlobal)
         cmd.Parameters.AddWithValue("TransactionID", Guid.NewGuid())
         cmd.Parameters.AddWithValue("PayID", pPayID)
         cmd.Parameters.AddWithValue("TransactionInvNum", pInvNum)
@@ -145,6 +152,8 @@ Partial Public Class frmPayment
         cmd.Parameters.AddWithValue("ProjectID", pProjectID)
         cmd.Parameters.AddWithValue("TransactionPayAmtApplied", pApplied)
         cmd.Parameters.AddWithValue("TransactionPayLateFeeRecd", pLateFee)
+        cmd.Parameters.AddWithValue("CurrentMultiplier", ll_Multiplier)
+        cmd.Parameters.AddWithValue("CurrencyDataFormat", ls_Format)
         cmd.Parameters.AddWithValue("LastUpdated", Now)
         cmd.ExecuteNonQuery()
         cmd.Dispose()

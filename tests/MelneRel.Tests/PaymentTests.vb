@@ -186,15 +186,35 @@ Public Class PaymentTests
         Assert.Equal(25.0, CDbl(Scalar("SELECT BSDPercent FROM BillingScheduleDetail WHERE BSDBillNum = 1 AND BSDAmount = 2500 AND ProjectID = 'P1'")))
         Assert.Equal(3, CInt(Scalar("SELECT MAX(BSDBillNum) FROM BillingScheduleDetail")))
         Assert.Equal(FormatCurrency(6500, 2), f.lblAmt.Text)
+        ' A saved line is changed the same way.
+        Type(f.gridProgPay, 1, "BSDAmount", "1500")
+        Answering("OK", Sub() f.gridProgPay.PerformAction(UltraGridAction.CommitRow))
+        Assert.Equal(15.0, CDbl(Scalar("SELECT BSDPercent FROM BillingScheduleDetail WHERE BSDBillNum = 2 AND BSDAmount = 1500")))
+        Assert.Equal(3, CInt(Scalar("SELECT COUNT(*) FROM BillingScheduleDetail")))
         ' Bill 1 is deleted: the others move up to 1 and 2.
         f.gridProgPay.ActiveRow = f.gridProgPay.Rows(0)
         f.gridProgPay.Rows(0).Selected = True
         Assert.Single(Click(f.TB, "kDelete", "Yes"))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM BillingScheduleDetail")))
-        Assert.Equal(1000D, CDec(Scalar("SELECT BSDAmount FROM BillingScheduleDetail WHERE BSDBillNum = 1")))
+        Assert.Equal(1500D, CDec(Scalar("SELECT BSDAmount FROM BillingScheduleDetail WHERE BSDBillNum = 1")))
         Assert.Equal(3000D, CDec(Scalar("SELECT BSDAmount FROM BillingScheduleDetail WHERE BSDBillNum = 2")))
-        Assert.Equal(FormatCurrency(4000, 2), f.lblAmt.Text)
+        Assert.Equal(FormatCurrency(4500, 2), f.lblAmt.Text)
         Answering("OK", Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub RetainerPaymentIsKeptForTheProjectAndShownAgain()
+        Menu("mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        Pick(f.cmbClient, "C1")
+        Pick(f.cmbProj, "P1")
+        Type(f.mskPayAmt, "200")
+        f.chkRetainer.Checked = True
+        Assert.Empty(Click(f.TB, "kSave"))
+        Assert.Equal(200D, gf_GetProjectRetainerPaid("P1"))
+        Assert.Empty(Pick(f.cmbPay, CType(Scalar("SELECT PayID FROM Payment WHERE PayRetainer = -1"), Guid)))
+        Assert.Equal("200", f.mskPayAmt.Text)
+        Assert.Equal(CheckState.Checked, f.chkRetainer.CheckState)
     End Sub
 
 End Class
