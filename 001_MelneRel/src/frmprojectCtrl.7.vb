@@ -415,12 +415,12 @@ Partial Public Class frmprojectCtrl
                 Dim dtTemp As New DataTable
                 ' The changes are captured before Update, because Update accepts the rows and
                 ' leaves nothing to read afterwards. The log entry describes only the first
-                ' pending row.
+                ' pending row; with none pending (the row was saved as it was left) nothing is logged.
                 dtTemp = dsPCtrl.Tables("EmpProjData").GetChanges
                 daEmpProjData.Update(dsPCtrl.Tables("EmpProjData").Select(Nothing, Nothing, DataViewRowState.Added))
                 ' The fields are joined by the same three-part separator, and the last field is
                 ' EmployeeID:ID.
-                WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & gs_Project_CusLabels(0) & "  Control" & "~" & Chr(246) & "~" & "New: Set " & gs_Project_CusLabels(0) & " Control Hours " & dtTemp.Rows(0).Item("ProjectID") & "~" & Chr(246) & "~" & dtTemp.Rows(0).Item("EmployeeID") & ":" & dtTemp.Rows(0).Item("ID"))
+                If dtTemp IsNot Nothing Then WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & gs_Project_CusLabels(0) & "  Control" & "~" & Chr(246) & "~" & "New: Set " & gs_Project_CusLabels(0) & " Control Hours " & dtTemp.Rows(0).Item("ProjectID") & "~" & Chr(246) & "~" & dtTemp.Rows(0).Item("EmployeeID") & ":" & dtTemp.Rows(0).Item("ID"))
                 dsPCtrl.Tables("EmpProjData").AcceptChanges()
             End If
 

@@ -1,0 +1,143 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>
+''' Project control, fee schedule assignment, messages, reminders, chart of accounts and the log viewer, each opened as
+''' the main window opens it, on a data file with a client, an employee, an activity and a project.
+''' </summary>
+Public Class ProjectScreensTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
+        gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub) VALUES ('E1', 'Smith', 'Ann', 'Active', 0)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
+        Answering(Sub() frmMain.DefInstance.Show())
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String) As Object
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs pAction; each message box (or other modal window) it opens is kept and answered Yes, OK or closed.</summary>
+    Private Sub Answering(ByVal pAction As Action)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       If fi Is Nothing AndAlso Not f.Modal Then Continue For
+                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Yes" OrElse x.Text = "OK")
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+        End Using
+    End Sub
+
+
+    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
+    End Function
+
+    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String)
+        Dim m As frmMain = frmMain.DefInstance
+        Answering(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)))
+    End Sub
+
+    Private Sub Run(ByVal pForm As Object, ByVal pMethod As String, ParamArray pArgs() As Object)
+        Answering(Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, pArgs))
+    End Sub
+
+    Private Sub Click(ByVal pForm As Object, ByVal pToolbar As UltraToolbarsManager, ByVal pHandler As String, ByVal pKey As String)
+        Run(pForm, pHandler, pToolbar, New ToolClickEventArgs(pToolbar.Tools(pKey), Nothing))
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal pForm As Object, ByVal pName As String) As T
+        Return CType(pForm.GetType().GetField("_" & pName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pForm), T)
+    End Function
+
+    <Fact>
+    Public Sub ProjectControlAssignsAnEmployeeAndAnActivityWithControlHours()
+        Menu("mnuProjects", "mnuProjectControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        ' The employee, then the activity, chosen from the available items and assigned.
+        For Each rad As RadioButton In {f.radEmployee, f.radActivity}
+            rad.Checked = True
+            f.gridUnAssigned.Rows(0).Selected = True
+            Click(f, f.tbrPCtrl, "tbrPCtrl_ToolClick", "Assign")
+        Next
+        ' The control hours, on the second tab's grid.
+        f.TBProjCtrl.SelectedTab = f.TBProjCtrl.Tabs(1)
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdEmployeeProjectData").DisplayLayout.Bands(0).AddNew()
+        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdEmployeeProjectData")
+        For Each c As String() In {({"EmployeeID", "E1"}), ({"ID", "A1"}), ({"Units", "12.5"})}
+            ' Typed into the cell, as the user does.
+            r.Cells(c(0)).Activate()
+            g.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+            g.EditingControl.Text = c(1)
+            Answering(Sub() g.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode))
+        Next
+        ' Leaving the row saves it (AfterRowUpdate runs the screen's Save), then Save.
+        Answering(Sub() g.UpdateData())
+        Click(f, f.TB, "TB_ToolClick", "kSave")
+        ' Save with nothing left pending: no error.
+        Assert.Empty(_shown)
+        Answering(Sub() f.Close())
+
+        Menu("mnuProjects", "mnuProjectControl")
+        f = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        f.radActivity.Checked = True
+        Assert.Equal({"A1"}, f.gridAssigned.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells(1).Text))
+        f.radEmployee.Checked = True
+        Assert.Equal({"E1"}, f.gridAssigned.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells(1).Text))
+        Dim saved As Infragistics.Win.UltraWinGrid.UltraGridRow = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdEmployeeProjectData").Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single()
+        Assert.Equal({"P1:", "E1", "A1", "12.5"}, {saved.Cells("ProjectID").Text, saved.Cells("EmployeeID").Text, saved.Cells("ID").Text, saved.Cells("Units").Text})
+    End Sub
+
+End Class
