@@ -140,4 +140,22 @@ Public Class ProjectScreensTests
         Assert.Equal({"P1:", "E1", "A1", "12.5"}, {saved.Cells("ProjectID").Text, saved.Cells("EmployeeID").Text, saved.Cells("ID").Text, saved.Cells("Units").Text})
     End Sub
 
+    <Fact>
+    Public Sub FeeScheduleIsAssignedToTheChosenProject()
+        Exec("INSERT INTO FeeSchedule (FSID, FSName, Status) VALUES ('FS1', 'Standard', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P2:', 'Tunnel', 'C1', 'Active')")
+        Menu("mnuView", "mnuViewFee")
+        Dim fs As frmFeeShed = frmFeeShed.DefInstance
+        Assert.Equal("FS1", fs.cmbFS.Text)
+        Click(fs, fs.TB, "TB_ToolClick", "kAssign")
+        Dim a As frmAssign = Application.OpenForms.OfType(Of frmAssign)().Single()
+        Dim p2 As Infragistics.Win.UltraWinGrid.UltraGridRow = a.gridAssign.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single(Function(x) x.Cells("ProjectID").Text = "P2:")
+        p2.Selected = True
+        Click(a, a.TB, "TB_ToolClick", "kAssign")
+        Assert.Empty(_shown)
+        Assert.Equal("1", p2.Cells("AssignStatus").Value.ToString())
+        Assert.Equal("FS1", Scalar("SELECT FSID FROM Project WHERE ProjectID = 'P2:'"))
+        Assert.IsType(Of DBNull)(Scalar("SELECT FSID FROM Project WHERE ProjectID = 'P1:'"))
+    End Sub
+
 End Class
