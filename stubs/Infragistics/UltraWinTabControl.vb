@@ -317,6 +317,8 @@ Namespace Infragistics.Win.UltraWinTabControl
                 End If
                 If Not same Then
                     SuspendLayout()
+                    ' Focus in a page that goes would move on to the emptied tab control, which fails: it waits on the control.
+                    If ContainsFocus Then Focus()
                     TabPages.Clear()
                     For Each p As TabPage In wanted
                         TabPages.Add(p)

@@ -81,6 +81,7 @@ Public Class ProjectScreensTests
     End Sub
 
 
+
     Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
         Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
     End Function
@@ -156,6 +157,31 @@ Public Class ProjectScreensTests
         Assert.Equal("1", p2.Cells("AssignStatus").Value.ToString())
         Assert.Equal("FS1", Scalar("SELECT FSID FROM Project WHERE ProjectID = 'P2:'"))
         Assert.IsType(Of DBNull)(Scalar("SELECT FSID FROM Project WHERE ProjectID = 'P1:'"))
+    End Sub
+
+    <Fact>
+    Public Sub MessageSentToAnEmployeeIsListedForThemAndMarkedRead()
+        Exec("UPDATE Employee SET BQUser = -1 WHERE EmployeeID = 'E1'")
+        Exec("INSERT INTO MessageTable (MessageID, MessageDate, MessageFrom, MessageTo, Message, MessageReaded, MessageAction) VALUES (?, ?, 'SUPERVISOR', 'E1', 'Older', 0, 6)", Guid.NewGuid(), Today.AddDays(-1))
+        Menu("mnuView", "kMessages")
+        Dim m As frmMessage = frmMessage.DefInstance
+        Click(m, m.TB, "TB_ToolClick", "kNew")
+        m.gridEmployee.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single(Function(x) x.Cells(0).Text = "E1").Selected = True
+        Run(m, "cmdEmpShow_Click", m.cmdEmpShow, EventArgs.Empty)
+        m.txtNewMsg.Text = "Bridge drawings are ready"
+        Click(m, m.TB, "TB_ToolClick", "kSend")
+        Answering(Sub() m.Close())
+        Assert.Empty(_shown)
+
+        ' The employee logs in and opens the messages: the new one is listed, and reading it marks it read.
+        gs_UserID = "E1"
+        Menu("mnuView", "kMessages")
+        m = frmMessage.DefInstance
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = m.gridMessage.Rows(1)
+        Assert.Equal({"SUPERVISOR", "SUPERVISOR"}, m.gridMessage.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells("EmpFullName").Text))
+        r.Activate()
+        Assert.Equal("Bridge drawings are ready", m.txtViewMessage.Text)
+        Assert.Equal({"0", "-1"}, {Scalar("SELECT MessageReaded FROM MessageTable WHERE Message = 'Older'").ToString(), Scalar("SELECT MessageReaded FROM MessageTable WHERE Message <> 'Older'").ToString()})
     End Sub
 
 End Class

@@ -584,6 +584,7 @@ CREATE TABLE [ManInvDetail] (
 
 CREATE TABLE [MessageTable] (
   [Message] LONGTEXT COLLATE NOCASE,
+  [LastUpdated] DATETIME,
   [MessageAction] SHORT DEFAULT 0,
   [MessageDate] DATETIME,
   [MessageFrom] TEXT(65) COLLATE NOCASE,
