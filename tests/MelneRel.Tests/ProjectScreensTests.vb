@@ -184,4 +184,29 @@ Public Class ProjectScreensTests
         Assert.Equal({"0", "-1"}, {Scalar("SELECT MessageReaded FROM MessageTable WHERE Message = 'Older'").ToString(), Scalar("SELECT MessageReaded FROM MessageTable WHERE Message <> 'Older'").ToString()})
     End Sub
 
+    Private Shared Function Reminders(ByVal r As frmReminder) As String()
+        Return r.gridReminder.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).SelectMany(Function(g) g.ChildBands(0).Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)).Select(Function(x) x.Cells(0).Text).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ReminderOfADueProjectAndUnapprovedTimeIsShownAndRemoved()
+        Exec("UPDATE Project SET DueDate = ? WHERE ProjectID = 'P1:'", Today)
+        Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, aHours, ApprovalStatus, TEPosted) VALUES (?, 'E1', 'P1:', 'A1', ?, 2, 1, 0)", Guid.NewGuid(), Today)
+        Menu("mnuView", "mnuViewReminders")
+        Dim f As frmReminder = frmReminder.DefInstance
+        Dim ls_Due As String() = {"1 Project [P1:] is due today.", "Time Entries waiting for your approval for Employee E1"}
+        Assert.Equal({ls_Due(0), " Backup - There is no backup file.", ls_Due(1)}, Reminders(f))
+        For Each ls_Text As String In ls_Due
+            ' A click on the reminder, in its opened group, selects it alone.
+            Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = f.gridReminder.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).SelectMany(Function(g) g.ChildBands(0).Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)).Single(Function(x) x.Cells(0).Text = ls_Text)
+            r.ParentRow.Expanded = True
+            f.gridReminder.Selected.Rows.Clear()
+            r.Selected = True
+            Click(f, f.TB, "TB_ToolClick", "kRemove")
+        Next
+        Assert.Equal({" Backup - There is no backup file."}, Reminders(f))
+        ' Removing the time reminder approves nothing, and says so.
+        Assert.Equal({" The item will be removed from the list for now. However," & vbLf & " Non approved Time Entries will not be marked as Approved" & vbLf}, _shown)
+    End Sub
+
 End Class
