@@ -1095,6 +1095,8 @@ Public Class frmChartOfAccounts
 
         ' The focused control has not lost focus yet, so its typed value is pushed into the row
         ' here, before the row state is checked.
+        ' Mono's EndCurrentEdit does not take the controls' values into the row as .NET's does: each binding writes its own.
+        For Each b As Binding In curMgr.Bindings : b.WriteValue() : Next
         If Not Me.ActiveControl.DataBindings.Count <= 0 Then
             Me.ActiveControl.DataBindings(0).BindingManagerBase.EndCurrentEdit()
         End If

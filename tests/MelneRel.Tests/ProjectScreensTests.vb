@@ -209,4 +209,19 @@ Public Class ProjectScreensTests
         Assert.Equal({" The item will be removed from the list for now. However," & vbLf & " Non approved Time Entries will not be marked as Approved" & vbLf}, _shown)
     End Sub
 
+    <Fact>
+    Public Sub NewAccountIsSavedUnderItsParent()
+        Exec("INSERT INTO AccountTypeList (AccountTypeID, AccountTypeName) VALUES (1, 'Bank'), (10, 'Income')")
+        Exec("INSERT INTO AccountList (AccountID, AccountName, AccountTypeID) VALUES ('1000', 'Cash', 1)")
+        Menu("KeyAccounts", "kChartOfAccount")
+        Dim f As frmChartOfAccounts = Application.OpenForms.OfType(Of frmChartOfAccounts)().Single()
+        Click(f, f.TB, "TB_ToolClick", "kTBNew")
+        f.txtAccountNo.Text = "1010"
+        f.txtAccountName.Text = "Petty cash"
+        f.cmbSubAccount.Value = "1000"
+        Click(f, f.TB, "TB_ToolClick", "kSave")
+        Assert.Empty(_shown)
+        Assert.Equal("Petty cash|1000|10", String.Join("|", {Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT ParentAccountID FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT AccountTypeID FROM AccountList WHERE AccountID = '1010'")}))
+    End Sub
+
 End Class
