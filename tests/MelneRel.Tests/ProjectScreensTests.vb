@@ -43,6 +43,7 @@ Public Class ProjectScreensTests
             If Not TypeOf f Is frmMain Then f.Dispose()
         Next
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gb_LogEvents = False : gs_NetLogPath = ""
         Directory.Delete(_dir, True)
     End Sub
 
@@ -222,6 +223,25 @@ Public Class ProjectScreensTests
         Click(f, f.TB, "TB_ToolClick", "kSave")
         Assert.Empty(_shown)
         Assert.Equal("Petty cash|1000|10", String.Join("|", {Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT ParentAccountID FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT AccountTypeID FROM AccountList WHERE AccountID = '1010'")}))
+    End Sub
+
+    <Fact>
+    Public Sub LogViewerShowsTheLogAndDeletingARowRewritesTheFile()
+        gb_LogEvents = True : gs_NetLogPath = "" : gs_directory = _dir
+        WriteToEventLogFile("SUPERVISOR~" & Chr(246) & "~Client~" & Chr(246) & "~Delete~" & Chr(246) & "~C9")
+        Threading.Thread.Sleep(1100)
+        WriteToEventLogFile("SUPERVISOR~" & Chr(246) & "~Project~" & Chr(246) & "~New~" & Chr(246) & "~P1:")
+        Menu("mnuFile", "kLogViewer")
+        Dim f As frmLogViewer = Application.OpenForms.OfType(Of frmLogViewer)().Single()
+        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdLog")
+        Assert.Equal({"Delete C9", "New P1:"}, g.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))
+        g.Rows(0).Selected = True
+        Click(f, Field(Of UltraToolbarsManager)(f, "utbMain"), "utbMain_ToolClick", "kDelete")
+        Assert.Equal({"Are you sure you want to delete the selected log entry ?"}, _shown)
+        Assert.Equal({"New P1:"}, g.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))
+        Dim ls_Log As String = File.ReadAllText(Directory.GetFiles(_dir, "Co.mdb_Log_BQ2008_*.txt").Single(), Text.Encoding.Default)
+        Assert.DoesNotContain("C9", ls_Log)
+        Assert.Contains("~" & Chr(246) & "~P1:~" & Chr(246) & "~", ls_Log)
     End Sub
 
 End Class
