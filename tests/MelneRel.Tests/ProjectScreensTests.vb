@@ -1,6 +1,7 @@
 Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
+Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
@@ -116,14 +117,14 @@ Public Class ProjectScreensTests
         Next
         ' The control hours, on the second tab's grid.
         f.TBProjCtrl.SelectedTab = f.TBProjCtrl.Tabs(1)
-        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdEmployeeProjectData").DisplayLayout.Bands(0).AddNew()
-        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdEmployeeProjectData")
+        Dim g As UltraGrid = Field(Of UltraGrid)(f, "grdEmployeeProjectData")
+        Dim r As UltraGridRow = g.DisplayLayout.Bands(0).AddNew()
         For Each c As String() In {({"EmployeeID", "E1"}), ({"ID", "A1"}), ({"Units", "12.5"})}
             ' Typed into the cell, as the user does.
             r.Cells(c(0)).Activate()
-            g.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode)
+            g.PerformAction(UltraGridAction.EnterEditMode)
             g.EditingControl.Text = c(1)
-            Answering(Sub() g.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode))
+            Answering(Sub() g.PerformAction(UltraGridAction.ExitEditMode))
         Next
         ' Leaving the row saves it (AfterRowUpdate runs the screen's Save), then Save.
         Answering(Sub() g.UpdateData())
@@ -135,10 +136,10 @@ Public Class ProjectScreensTests
         Menu("mnuProjects", "mnuProjectControl")
         f = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
         f.radActivity.Checked = True
-        Assert.Equal({"A1"}, f.gridAssigned.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells(1).Text))
+        Assert.Equal({"A1"}, f.gridAssigned.Rows.Cast(Of UltraGridRow).Select(Function(x) x.Cells(1).Text))
         f.radEmployee.Checked = True
-        Assert.Equal({"E1"}, f.gridAssigned.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells(1).Text))
-        Dim saved As Infragistics.Win.UltraWinGrid.UltraGridRow = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdEmployeeProjectData").Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single()
+        Assert.Equal({"E1"}, f.gridAssigned.Rows.Cast(Of UltraGridRow).Select(Function(x) x.Cells(1).Text))
+        Dim saved As UltraGridRow = Field(Of UltraGrid)(f, "grdEmployeeProjectData").Rows.Cast(Of UltraGridRow).Single()
         Assert.Equal({"P1:", "E1", "A1", "12.5"}, {saved.Cells("ProjectID").Text, saved.Cells("EmployeeID").Text, saved.Cells("ID").Text, saved.Cells("Units").Text})
     End Sub
 
@@ -151,7 +152,7 @@ Public Class ProjectScreensTests
         Assert.Equal("FS1", fs.cmbFS.Text)
         Click(fs, fs.TB, "TB_ToolClick", "kAssign")
         Dim a As frmAssign = Application.OpenForms.OfType(Of frmAssign)().Single()
-        Dim p2 As Infragistics.Win.UltraWinGrid.UltraGridRow = a.gridAssign.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single(Function(x) x.Cells("ProjectID").Text = "P2:")
+        Dim p2 As UltraGridRow = a.gridAssign.Rows.Cast(Of UltraGridRow).Single(Function(x) x.Cells("ProjectID").Text = "P2:")
         p2.Selected = True
         Click(a, a.TB, "TB_ToolClick", "kAssign")
         Assert.Empty(_shown)
@@ -167,7 +168,7 @@ Public Class ProjectScreensTests
         Menu("mnuView", "kMessages")
         Dim m As frmMessage = frmMessage.DefInstance
         Click(m, m.TB, "TB_ToolClick", "kNew")
-        m.gridEmployee.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single(Function(x) x.Cells(0).Text = "E1").Selected = True
+        m.gridEmployee.Rows.Cast(Of UltraGridRow).Single(Function(x) x.Cells(0).Text = "E1").Selected = True
         Run(m, "cmdEmpShow_Click", m.cmdEmpShow, EventArgs.Empty)
         m.txtNewMsg.Text = "Bridge drawings are ready"
         Click(m, m.TB, "TB_ToolClick", "kSend")
@@ -178,15 +179,15 @@ Public Class ProjectScreensTests
         gs_UserID = "E1"
         Menu("mnuView", "kMessages")
         m = frmMessage.DefInstance
-        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = m.gridMessage.Rows(1)
-        Assert.Equal({"SUPERVISOR", "SUPERVISOR"}, m.gridMessage.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells("EmpFullName").Text))
+        Dim r As UltraGridRow = m.gridMessage.Rows(1)
+        Assert.Equal({"SUPERVISOR", "SUPERVISOR"}, m.gridMessage.Rows.Cast(Of UltraGridRow).Select(Function(x) x.Cells("EmpFullName").Text))
         r.Activate()
         Assert.Equal("Bridge drawings are ready", m.txtViewMessage.Text)
         Assert.Equal({"0", "-1"}, {Scalar("SELECT MessageReaded FROM MessageTable WHERE Message = 'Older'").ToString(), Scalar("SELECT MessageReaded FROM MessageTable WHERE Message <> 'Older'").ToString()})
     End Sub
 
     Private Shared Function Reminders(ByVal r As frmReminder) As String()
-        Return r.gridReminder.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).SelectMany(Function(g) g.ChildBands(0).Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)).Select(Function(x) x.Cells(0).Text).ToArray()
+        Return r.gridReminder.Rows.Cast(Of UltraGridRow).SelectMany(Function(g) g.ChildBands(0).Rows.Cast(Of UltraGridRow)).Select(Function(x) x.Cells(0).Text).ToArray()
     End Function
 
     <Fact>
@@ -199,7 +200,7 @@ Public Class ProjectScreensTests
         Assert.Equal({ls_Due(0), " Backup - There is no backup file.", ls_Due(1)}, Reminders(f))
         For Each ls_Text As String In ls_Due
             ' A click on the reminder, in its opened group, selects it alone.
-            Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = f.gridReminder.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).SelectMany(Function(g) g.ChildBands(0).Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow)).Single(Function(x) x.Cells(0).Text = ls_Text)
+            Dim r As UltraGridRow = f.gridReminder.Rows.Cast(Of UltraGridRow).SelectMany(Function(g) g.ChildBands(0).Rows.Cast(Of UltraGridRow)).Single(Function(x) x.Cells(0).Text = ls_Text)
             r.ParentRow.Expanded = True
             f.gridReminder.Selected.Rows.Clear()
             r.Selected = True
@@ -233,12 +234,12 @@ Public Class ProjectScreensTests
         WriteToEventLogFile("SUPERVISOR~" & Chr(246) & "~Project~" & Chr(246) & "~New~" & Chr(246) & "~P1:")
         Menu("mnuFile", "kLogViewer")
         Dim f As frmLogViewer = Application.OpenForms.OfType(Of frmLogViewer)().Single()
-        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = Field(Of Infragistics.Win.UltraWinGrid.UltraGrid)(f, "grdLog")
-        Assert.Equal({"Delete C9", "New P1:"}, g.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))
+        Dim g As UltraGrid = Field(Of UltraGrid)(f, "grdLog")
+        Assert.Equal({"Delete C9", "New P1:"}, g.Rows.Cast(Of UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))
         g.Rows(0).Selected = True
         Click(f, Field(Of UltraToolbarsManager)(f, "utbMain"), "utbMain_ToolClick", "kDelete")
         Assert.Equal({"Are you sure you want to delete the selected log entry ?"}, _shown)
-        Assert.Equal({"New P1:"}, g.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))
+        Assert.Equal({"New P1:"}, g.Rows.Cast(Of UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))
         Dim ls_Log As String = File.ReadAllText(Directory.GetFiles(_dir, "Co.mdb_Log_BQ2008_*.txt").Single(), Text.Encoding.Default)
         Assert.DoesNotContain("C9", ls_Log)
         Assert.Contains("~" & Chr(246) & "~P1:~" & Chr(246) & "~", ls_Log)
