@@ -960,7 +960,17 @@ Namespace Global.System.Data.OleDb
 
         ' ---------------------------------------------------------------- Jet functions
 
-        <ThreadStatic> Friend Shared CurrentConnection As SqliteConnection
+        ' The connection of the command being run, for DSum. Every assembly that compiles this source registers its own
+        ' functions under the same names, and a connection runs whichever it bound last: the connection is therefore kept
+        ' in a named slot of the thread, which all of them share.
+        Friend Shared Property CurrentConnection As SqliteConnection
+            Get
+                Return CType(Threading.Thread.GetData(Threading.Thread.GetNamedDataSlot("JetSql.CurrentConnection")), SqliteConnection)
+            End Get
+            Set(ByVal value As SqliteConnection)
+                Threading.Thread.SetData(Threading.Thread.GetNamedDataSlot("JetSql.CurrentConnection"), value)
+            End Set
+        End Property
         Private Shared _registered As Boolean
 
         Friend Shared Sub RegisterFunctions()
