@@ -162,7 +162,7 @@ Partial Public Class frmSettings
         Dispose()
     End Sub
 
-    Private Sub cmdDIFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDIFix.Click
+    Private Sub cmdDIFix_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDIFix.Click, cmdDIHr.Click, cmdDIHNTE.Click, cmdDIMrk.Click, cmdDIOH.Click, cmdDIPr.Click, cmdDIRe.Click, cmdDIRNTE.Click, cmdDIMan.Click, cmdJoint.Click
 
         ' The value is cleared first, so a sender that lp_makeDefaultChoice does not list leaves
         ' it empty.
@@ -174,6 +174,7 @@ Partial Public Class frmSettings
 
             fInvSelSS.MdiParent = frmMain.DefInstance
             fInvSelSS.strCallingForm = "SETTINGS"
+            fInvSelSS.Tag = sender.Name
 
             ' This form stays disabled while the invoice selection form is open.
             Enabled = False

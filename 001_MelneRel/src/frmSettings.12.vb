@@ -151,7 +151,7 @@ PROC_ERR:
 
         ' This check runs before On Error is set, so an error raised here is not caught by
         ' PROC_ERR.
-        If Me.ActiveControl.Name = "txtLastInvNum" Then
+        If Me.ActiveControl Is txtLastInvNum Then
             If Not gp_IsInvoiceNumValid(txtLastInvNum.Text) Then Exit Sub
         End If
 

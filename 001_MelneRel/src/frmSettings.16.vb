@@ -95,16 +95,17 @@ Partial Public Class frmSettings
 
 
     ''' <summary>
-    ''' Runs when the form is re-enabled after the invoice template picker closes. ActiveControl is
-    ''' still the button that opened it, so its name chooses the text box to fill. Renaming a button
-    ''' breaks its case here. An empty selection leaves every field unchanged.
+    ''' Runs when the form is re-enabled after the invoice template picker closes. The picker's Tag
+    ''' holds the name of the button that opened it (a disabled form may lose its ActiveControl), so
+    ''' that name chooses the text box to fill. Renaming a button breaks its case here. An empty
+    ''' selection leaves every field unchanged.
     ''' </summary>
     Private Sub frmSettings_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
         If Me.Enabled = True Then
             If Not IsNothing(fInvSelSS.SelectedReport) Then
                 Dim strSelected As String = fInvSelSS.SelectedReport.ToString
                 If strSelected <> "" Then
-                    Select Case Me.ActiveControl.Name
+                    Select Case fInvSelSS.Tag
                         Case Is = "cmdDIFix"
                             txtDIFix.Text = strSelected
                         Case Is = "cmdDIHr"
