@@ -230,15 +230,15 @@ Partial Public Class frmCliCon
                         .txtCity.Text = frmClient.DefInstance.txtCliCity.Text.Trim
                         .txtZip.Text = frmClient.DefInstance.mskCliZip.Text.Trim
                     End If
-                    ' Setting Text in code does not reach the bound row. Ending each edit pushes
-                    ' the copied address into the new contact row so that it is saved with it.
-                    .txtCompany.DataBindings(0).BindingManagerBase.EndCurrentEdit()
-                    .txtStreet1.DataBindings(0).BindingManagerBase.EndCurrentEdit()
-                    .txtStreet2.DataBindings(0).BindingManagerBase.EndCurrentEdit()
-                    .cboState.DataBindings(0).BindingManagerBase.EndCurrentEdit()
-                    .txtCity.DataBindings(0).BindingManagerBase.EndCurrentEdit()
+                    ' Setting Text in code does not reach the bound row. Each binding writes the
+                    ' copied address into the new contact row so that it is saved with it.
+                    .txtCompany.DataBindings(0).WriteValue()
+                    .txtStreet1.DataBindings(0).WriteValue()
+                    .txtStreet2.DataBindings(0).WriteValue()
+                    .cboState.DataBindings(0).WriteValue()
+                    .txtCity.DataBindings(0).WriteValue()
 
-                    .txtZip.DataBindings(0).BindingManagerBase.EndCurrentEdit()
+                    .txtZip.DataBindings(0).WriteValue()
                     .txtCliConID.Focus()
                 Else
                     MessageBox.Show("You do not have permission to add new Contacts", "Message", MessageBoxButtons.OK)
@@ -376,27 +376,25 @@ Partial Public Class frmCliCon
         BQClientForm = frmClient.DefInstance
 
         If BQClientForm.Visible Then
-            With BQClientForm
-                .cboSalt.Text = Me.cboSalt.Text
-                .txtFName.Text = Me.txtFName.Text
-                .txtMI.Text = Me.txtMI.Text
-                .txtLastName.Text = Me.txtLName.Text
-                ' Work telephone and work fax become the client's main phone and main fax.
-                .MaskEdBox1.Text = Me.txtWTel.Text
-                .txtExt.Text = Me.txtExt.Text
-                .MaskEdBox2.Text = Me.txtWFax.Text
-            End With
+            ' Each value is written through its binding as soon as it is set: writing one binding
+            ' refreshes the other controls from the row.
             Try
                 With BQClientForm
-
-                    .txtFName.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-                    .txtLastName.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-                    .txtMI.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-                    .cboSalt.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-                    .MaskEdBox1.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-                    .txtExt.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-                    .MaskEdBox2.DataBindings("Text").BindingManagerBase.EndCurrentEdit()
-
+                    .cboSalt.Text = Me.cboSalt.Text
+                    .cboSalt.DataBindings("Text").WriteValue()
+                    .txtFName.Text = Me.txtFName.Text
+                    .txtFName.DataBindings("Text").WriteValue()
+                    .txtMI.Text = Me.txtMI.Text
+                    .txtMI.DataBindings("Text").WriteValue()
+                    .txtLastName.Text = Me.txtLName.Text
+                    .txtLastName.DataBindings("Text").WriteValue()
+                    ' Work telephone and work fax become the client's main phone and main fax.
+                    .MaskEdBox1.Text = Me.txtWTel.Text
+                    .MaskEdBox1.DataBindings("Text").WriteValue()
+                    .txtExt.Text = Me.txtExt.Text
+                    .txtExt.DataBindings("Text").WriteValue()
+                    .MaskEdBox2.Text = Me.txtWFax.Text
+                    .MaskEdBox2.DataBindings("Text").WriteValue()
                 End With
 
             Catch ex As Exception

@@ -144,7 +144,7 @@ Partial Public Class frmCliCon
             Call gf_SaveRegSetting("BQ90", Me.Name, "kExpand", CType(TB.Tools("kExpand"), StateButtonTool).Checked)
 
             ' This screen leaves the client screen disabled while it is open. Closing restores its
-            ' grid, toolbar rights and system-menu Close, but only if that form is still loaded.
+            ' grid, toolbar rights and close box, but only if that form is still loaded.
             If frmMain.DefInstance.IsLoaded("frmClient", False) Then
                 With frmClient.DefInstance
                     .gridClient.Enabled = True
@@ -155,7 +155,7 @@ Partial Public Class frmCliCon
                         .Tools("kFilters").SharedProps.Enabled = True
                     End With
                     .subEnableDisable(.gridClient.Rows.Count)
-                    EnableMenuItem(GetSystemMenu(.Handle.ToInt32(), 0), SC_CLOSE, MF_BYCOMMAND Or MF_ENABLED)
+                    .ControlBox = True
                 End With
             End If
 

@@ -442,10 +442,9 @@ Error_:
             Me.TB.Tools("kFilters").SharedProps.Enabled = False
             Call subEnableDisable(0)
 
-            Dim hWnd As IntPtr
-            hWnd = Me.Handle
-            ' Changes the state of one item in this form's system menu while contacts are open.
-            EnableMenuItem(GetSystemMenu(hWnd.ToInt32, 0), 61536, 1)
+            ' The window's close box goes while contacts are open (user32's system menu exists only on
+            ' Windows).
+            Me.ControlBox = False
 
             With frmCliCon.DefInstance
                 .MdiParent = frmMain.DefInstance
