@@ -171,9 +171,9 @@ Public Class frmTerms
 
     Public Sub fp_AddNewTerm()
         Try
-            ' Pending edits on the last row are discarded first. Any exception in these steps is
-            ' swallowed, and the add is silently abandoned.
-            gridTerms.GetRow(UltraWinGrid.ChildRow.Last).CancelUpdate()
+            ' Pending edits on the last row, if any, are discarded first. Any exception in these
+            ' steps is swallowed, and the add is silently abandoned.
+            If gridTerms.Rows.Count > 0 Then gridTerms.GetRow(UltraWinGrid.ChildRow.Last).CancelUpdate()
             gridTerms.PerformAction(UltraWinGrid.UltraGridAction.ExitEditMode)
             ' Editing is switched on so the new row can be typed in. AfterRowUpdate sets it back
             ' to whatever gi_TermsSec(1) allows.

@@ -888,11 +888,19 @@ Namespace Infragistics.Win.UltraWinGrid
                     End Try
                 End If
                 If row IsNot Nothing Then
+                    SourcePosition(row)
                     If Fire(GridEventIds.BeforeRowActivate) Then RaiseEvent BeforeRowActivate(Me, New RowEventArgs(row))
                     If Fire(GridEventIds.AfterRowActivate) Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
                 End If
             End If
             If CurrentCell IsNot Nothing AndAlso Fire(GridEventIds.AfterCellActivate) Then RaiseEvent AfterCellActivate(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>The source's own currency manager (which the form's bound controls share) goes to the active row of band 0.</summary>
+        Private Sub SourcePosition(row As UltraGridRow)
+            If _source Is Nothing OrElse row.ParentRow IsNot Nothing OrElse BindingContext Is Nothing Then Return
+            Dim cm As CurrencyManager = TryCast(BindingContext(_source, _member), CurrencyManager)
+            If cm IsNot Nothing AndAlso cm.List Is _data.List AndAlso row.ListIndex >= 0 Then cm.Position = row.ListIndex
         End Sub
 
         Protected Overrides Sub OnRowValidating(e As DataGridViewCellCancelEventArgs)

@@ -45,8 +45,11 @@ Public Class ClientScreensTests
         End Using
     End Function
 
-    ''' <summary>Runs pAction; each message box or modal window it opens is kept and answered with the button pAnswer (else closed).</summary>
-    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action) As List(Of String)
+    ''' <summary>
+    ''' Runs pAction; each message box or modal window it opens is kept and answered with the button pAnswer (else
+    ''' closed); the first modal window that is no message box goes to pDialog instead, where one is given.
+    ''' </summary>
+    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing) As List(Of String)
         _shown.Clear()
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
@@ -54,6 +57,12 @@ Public Class ClientScreensTests
                                        If Not f.Modal Then Continue For
                                        Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                        _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       If fi Is Nothing AndAlso pDialog IsNot Nothing Then
+                                           Dim d As Action(Of Form) = pDialog
+                                           pDialog = Nothing
+                                           d(f)
+                                           Continue For
+                                       End If
                                        Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
                                        If b Is Nothing Then f.Close() Else b.PerformClick()
                                    Next
@@ -66,10 +75,14 @@ Public Class ClientScreensTests
     End Function
 
     ''' <summary>Clicks the tool pKey of the toolbars manager pBar as the user does.</summary>
-    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
-        Dim m As MethodInfo = pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        Return Answering(pAnswer, Sub() m.Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)}))
+    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pDialog As Action(Of Form) = Nothing) As List(Of String)
+        Return Answering(pAnswer, Sub() ToolClick(pBar, pKey), pDialog)
     End Function
+
+    Private Shared Sub ToolClick(ByVal pBar As UltraToolbarsManager, ByVal pKey As String)
+        pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)})
+    End Sub
+
 
     ''' <summary>Clicks the main window's menu item pKey of the menu pMenu (the main window shown first, as after the login).</summary>
     Private Function Menu(ByVal pMenu As String, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
@@ -110,6 +123,39 @@ Public Class ClientScreensTests
         Click(c.TB, "kClose")
         Click(f.TB, "kSave")
         Assert.Equal("Doe", Scalar("SELECT ClientLName FROM Client WHERE ClientID = 'ACME' AND ClientFName = 'John'"))
+    End Sub
+
+    <Fact>
+    Public Sub ClientIsClonedUnderANewID()
+        Scalar("UPDATE Client SET ClientFName = 'Ann', ClientStreet = '1 Main St' WHERE ClientID = 'ACME'")
+        Dim f As frmClient = ClientScreen()
+        Assert.Equal({"Clone"}, Click(f.TB, "kClone", pDialog:=Sub(d)
+                                                                   Dim c As frmClone = CType(d, frmClone)
+                                                                   Assert.Equal("ACME", c.cmbCloneID.Text)
+                                                                   c.txtCloneID.Text = "ACME2"
+                                                                   ToolClick(c.TB, "kOK")
+                                                               End Sub))
+        Assert.Equal("Acme Corp|Ann|1 Main St|Active", String.Join("|", (From col In {"ClientCompany", "ClientFName", "ClientStreet", "Status"} Select Scalar("SELECT " & col & " FROM Client WHERE ClientID = 'ACME2'"))))
+        Assert.Equal("ACME2", f.txtCliID.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TermIsAddedAndDeleted()
+        Assert.Empty(Menu("mnuView", "kTerms"))
+        Dim t As frmTerms = frmTerms.DefInstance
+        Assert.Empty(Click(t.TB, "kAddNew"))
+        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = t.gridTerms
+        ' The new row's name cell is being edited: the user types the name, then the days, and leaves the row.
+        Assert.Empty(Answering("OK", Sub()
+                                         CType(g, DataGridView).EditingControl.Text = "Net 45"
+                                         CType(g, DataGridView).EndEdit()
+                                         g.ActiveRow.Cells("GraceDays").Value = 45
+                                         g.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
+                                     End Sub))
+        Assert.Equal(45, CInt(Scalar("SELECT GraceDays FROM TermsTable WHERE Name = 'Net 45'")))
+        g.ActiveRow.Selected = True
+        Assert.Single(Click(t.TB, "kDelete", "Yes"))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TermsTable WHERE Name = 'Net 45'")))
     End Sub
 
 End Class
