@@ -69,7 +69,7 @@ Public Class clsCustomizeGridControl
                 If Not pb_AllRows And li_Rows > 40 Then li_Rows = 40
                 If li_Band = 0 Then
                     For i As Integer = 0 To li_Rows - 1
-                        li_Width = Math.Max(li_Width, TextRenderer.MeasureText(pGrid.Rows(i).Cells(lo_Col.Key).Text & "", pGrid.Font).Width)
+                        li_Width = Math.Max(li_Width, TextRenderer.MeasureText(pGrid.Rows.Item(i).Cells(lo_Col.Key).Text & "", pGrid.Font).Width)
                     Next
                 End If
                 lo_Col.Width = li_Width + 12

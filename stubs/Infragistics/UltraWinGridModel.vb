@@ -1965,6 +1965,11 @@ Namespace Infragistics.Win.UltraWinGrid
             layout.Data = Me
         End Sub
 
+        ''' <summary>An item of a list of texts or numbers.</summary>
+        Friend Class ListValue
+            Public Property Value As Object
+        End Class
+
         ''' <summary>The list a data source stands for: a DataView for tables and sets (the first table, or the named member).</summary>
         Public Shared Function ResolveList(source As Object, member As String) As IList
             If source Is Nothing Then Return Nothing
@@ -1981,6 +1986,9 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim src As IListSource = TryCast(source, IListSource)
             If src IsNot Nothing Then Return src.GetList()
             Dim l As IList = TryCast(source, IList)
+            Dim it As Type = If(l Is Nothing, Nothing, ListBindingHelper.GetListItemType(l))
+            ' A list of texts or numbers shows each item itself, in its one column.
+            If it Is GetType(String) OrElse (it IsNot Nothing AndAlso it.IsPrimitive) Then Return l.Cast(Of Object)().Select(Function(x) New ListValue With {.Value = x}).ToList()
             If l IsNot Nothing Then Return l
             Dim e As IEnumerable = TryCast(source, IEnumerable)
             If e IsNot Nothing Then Return e.Cast(Of Object)().ToList()

@@ -158,4 +158,18 @@ Public Class ClientScreensTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TermsTable WHERE Name = 'Net 45'")))
     End Sub
 
+    <Fact>
+    Public Sub FindLoadsTheClientFoundByPartOfItsName()
+        Scalar("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('ZETA', 'Zeta Widgets', 'Active')")
+        Assert.Empty(Menu("mnuEdit", "mnuEditFind"))
+        Dim s As frmSearch = frmSearch.DefInstance
+        s.gridTables.ActiveRow = s.gridTables.Rows(3)
+        Assert.Equal("Client", s.gridTables.ActiveRow.Cells(0).Text)
+        s.txtFind1.Text = "widg"
+        Assert.Empty(Click(s.TB, "kFind"))
+        Assert.Equal("ZETA", Assert.Single(s.gridDetails.Rows).Cells(0).Text)
+        Assert.Empty(Click(s.TB, "kLoad"))
+        Assert.Equal("Zeta Widgets", frmClient.DefInstance.txtCliCo.Text)
+    End Sub
+
 End Class
