@@ -79,10 +79,10 @@ Public Class ClientScreensTests
         Return Answering(pAnswer, Sub() ToolClick(pBar, pKey), pDialog)
     End Function
 
+    ''' <summary>Clicks the tool pKey of pBar from within a dialog that is already being answered.</summary>
     Private Shared Sub ToolClick(ByVal pBar As UltraToolbarsManager, ByVal pKey As String)
         pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)})
     End Sub
-
 
     ''' <summary>Clicks the main window's menu item pKey of the menu pMenu (the main window shown first, as after the login).</summary>
     Private Function Menu(ByVal pMenu As String, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
@@ -170,6 +170,24 @@ Public Class ClientScreensTests
         Assert.Equal("ZETA", Assert.Single(s.gridDetails.Rows).Cells(0).Text)
         Assert.Empty(Click(s.TB, "kLoad"))
         Assert.Equal("Zeta Widgets", frmClient.DefInstance.txtCliCo.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CurrencyIsAddedWithItsRate()
+        ' A new file's currencies come from the template file; one stands for them here.
+        Scalar("INSERT INTO CurrencyMultiplier (CurrencyID, Country, CurrentMultiplier, CurrencySymbol, DecimalChar, SeparatorChar) VALUES (?, 'United States (Dollar)', 1, '$', '.', ',')", Guid.NewGuid())
+        Assert.Empty(Menu("mnuSettings", "kCurrencyMultiplier"))
+        Dim c As frmCurrencyMultiplier = Application.OpenForms.OfType(Of frmCurrencyMultiplier)().Single()
+        Assert.Empty(Click(c.tblMain, "kAdd"))
+        Dim g As Infragistics.Win.UltraWinGrid.UltraGrid = c.grdCurrencyType
+        ' The new row's country cell is being edited: the user types the country, then the rate, and leaves the row.
+        Assert.Empty(Answering("OK", Sub()
+                                         CType(g, DataGridView).EditingControl.Text = "Canada (Dollar)"
+                                         CType(g, DataGridView).EndEdit()
+                                         g.ActiveRow.Cells("CurrentMultiplier").Value = 1.35
+                                         g.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.CommitRow)
+                                     End Sub))
+        Assert.Equal(1.35, CDbl(Scalar("SELECT CurrentMultiplier FROM CurrencyMultiplier WHERE Country = 'Canada (Dollar)'")), 5)
     End Sub
 
 End Class
