@@ -1,0 +1,113 @@
+Imports System.Data.OleDb
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>The session jobs of the main window on a new Access data file: switch user, custom labels, archive and restore, exit.</summary>
+Public Class SessionTests
+    Implements IDisposable
+
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_DBPwd = "admin"
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        Answering("OK", Sub() frmMain.DefInstance.Show())
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs pAction; each message box it opens is kept and answered with the button pAnswer. Another modal window of the
+    ''' program is handed once to pDialog (the user's part, run from the message loop), else closed.
+    ''' </summary>
+    Private Sub Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing)
+        Dim handled As New HashSet(Of Form)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not f.Modal OrElse handled.Contains(f) Then Continue For
+                                       handled.Add(f)
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       If fi Is Nothing Then
+                                           If pDialog Is Nothing Then f.Close() Else f.BeginInvoke(pDialog, f)
+                                           Continue For
+                                       End If
+                                       _shown.Add(CStr(fi.GetValue(f)))
+                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+        End Using
+    End Sub
+
+    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pDialog As Action(Of Form) = Nothing)
+        Dim m As frmMain = frmMain.DefInstance
+        Answering(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)), pDialog)
+    End Sub
+
+    <Fact>
+    Public Sub LoginAsAnotherUserClosesTheScreensAndLoadsTheUsersSecurity()
+        ' JANE may not use the Activity codes (Main right 1; the field after the password is not a right).
+        Assert.Equal(0, gf_setSecuritySettings(0, "JANE", DoEncrypt("pw") & "|1|0|", ""))
+        gb_SecurityOn = True
+        Menu("mnuView", "mnuSettingsCompany")
+        Assert.True(frmMain.DefInstance.IsLoaded("frmCompany"))
+        Menu("mnuFile", "mnuFileLogin", pDialog:=Sub(f)
+                                                     Dim l As frmLogin = CType(f, frmLogin)
+                                                     l.txtUserID.Text = "jane"
+                                                     l.txtPassword.Text = "pw"
+                                                     l.cmdOK.PerformClick()
+                                                 End Sub)
+        Assert.False(frmMain.DefInstance.IsLoaded("frmCompany"))
+        Assert.Equal("jane", gs_UserID)
+        Assert.False(frmMain.DefInstance.MainMenu.Tools("mnuViewActivity").SharedProps.Enabled)
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BQUsers WHERE EmployeeID = 'JANE'")))
+    End Sub
+
+End Class
