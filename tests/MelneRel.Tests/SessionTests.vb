@@ -110,4 +110,22 @@ Public Class SessionTests
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BQUsers WHERE EmployeeID = 'JANE'")))
     End Sub
 
+    <Fact>
+    Public Sub RenamedClientLabelIsShownUntilCustomLabelsAreTurnedOff()
+        Menu("mnuSettings", "mnuCustomLabel")
+        Dim f As frmCustomLabel = Application.OpenForms.OfType(Of frmCustomLabel)().Single()
+        Dim client As TreeNode = CType(f.LabelTree, TreeView).Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Client")
+        f.LabelTree.ActiveNode = CType(client.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Caption"), Infragistics.Win.UltraWinTree.UltraTreeNode)
+        f.txtCaption.Text = "Customer"
+        Answering("OK", Sub() GetType(frmCustomLabel).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kSave"), Nothing)}))
+        Assert.Equal("Customer", Scalar("SELECT cFieldCaption FROM CustomLabel WHERE cTableName = 'Client' AND cFieldName = 'Caption'"))
+        Dim m As frmMain = frmMain.DefInstance
+        Assert.Equal("3. Customer", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
+        Dim off As StateButtonTool = CType(CType(m.MainMenu.Tools("mnuSettingsUtils"), PopupMenuTool).Tools("mnuCustomLabelsOff"), StateButtonTool)
+        Answering("OK", Sub() off.Checked = True)
+        Assert.Equal("3. Clients", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
+        Answering("OK", Sub() off.Checked = False)
+        Assert.Equal("3. Customer", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
+    End Sub
+
 End Class
