@@ -61,7 +61,7 @@ Public Class SessionTests
     End Sub
 
     ''' <summary>
-    ''' Runs pAction; each message box it opens is kept and answered with the button pAnswer. Another modal window of the
+    ''' Runs pAction; each message box it opens is kept and answered with the button pAnswer (else OK). Another modal window of the
     ''' program is handed once to pDialog (the user's part, run from the message loop), else closed.
     ''' </summary>
     Private Sub Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing)
@@ -77,7 +77,7 @@ Public Class SessionTests
                                            Continue For
                                        End If
                                        _shown.Add(CStr(fi.GetValue(f)))
-                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
+                                       Dim b As Button = f.Controls.OfType(Of Button)().OrderBy(Function(x) x.Text.Replace("&", "") <> pAnswer).FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer OrElse x.Text = "OK")
                                        If b Is Nothing Then f.Close() Else b.PerformClick()
                                    Next
                                End Sub
@@ -126,6 +126,34 @@ Public Class SessionTests
         Assert.Equal("3. Clients", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
         Answering("OK", Sub() off.Checked = False)
         Assert.Equal("3. Customer", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
+    End Sub
+
+    <Fact>
+    Public Sub ArchivedClientLeavesTheDataFileAndIsRestored()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('P1:', 'C1', 'Tower', 'Active')")
+        Exec("INSERT INTO TimeEntry (TEID, ProjectID, EmployeeID, ActivityID, TEDate, TEHours) VALUES (?, 'P1:', 'E1', 'A1', ?, 2)", Guid.NewGuid(), Today)
+        ' The first archive asks to create <data file>.ar9.
+        Menu("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        Dim begin As Action = Sub()
+                                  f.GridProjCli.Rows(0).Selected = True
+                                  Answering("Yes", Sub() GetType(frmArchiveRestore).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kBegin"), Nothing)}))
+                              End Sub
+        f.optArchive.PerformClick()
+        f.optClient.PerformClick()
+        begin()
+        Assert.Contains("Data Archiving was Successful ", _shown)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Client")) + CInt(Scalar("SELECT COUNT(*) FROM TimeEntry")))
+        Dim live As String = gs_ConnectString
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM Client WHERE ClientID = 'C1'")) + CInt(Scalar("SELECT COUNT(*) FROM TimeEntry WHERE ProjectID = 'P1:'")))
+        gs_ConnectString = live
+        f.optRestore.PerformClick()
+        f.optClient.PerformClick()
+        begin()
+        Assert.Equal("Acme", Scalar("SELECT ClientCompany FROM Client WHERE ClientID = 'C1'"))
+        Assert.Equal(2.0, CDbl(Scalar("SELECT TEHours FROM TimeEntry WHERE ProjectID = 'P1:'")))
     End Sub
 
 End Class
