@@ -154,6 +154,23 @@ Public Class SessionTests
         begin()
         Assert.Equal("Acme", Scalar("SELECT ClientCompany FROM Client WHERE ClientID = 'C1'"))
         Assert.Equal(2.0, CDbl(Scalar("SELECT TEHours FROM TimeEntry WHERE ProjectID = 'P1:'")))
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Client")) + CInt(Scalar("SELECT COUNT(*) FROM TimeEntry")) + CInt(Scalar("SELECT COUNT(*) FROM Project")))
+        gs_ConnectString = live
+    End Sub
+
+    <Fact>
+    Public Sub ExitLogsOffAndRemindsOfTheBackupOnItsSchedule()
+        gf_UserLog(gs_UserID, "LOGON")
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BQUsers")))
+        ff_WriteSettings("REMINDER", "EXIT", "TRUE")
+        Dim m As frmMain = frmMain.DefInstance
+        ' Yes to the exit, and to the backup, whose file dialog is then closed.
+        Menu("mnuFile", "mnuFileExit", "Yes")
+        Assert.True(m.IsDisposed)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM BQUsers")))
+        Assert.Equal("1", gf_GetSettings("MISC", "TOTAL_RUNS"))
+        Assert.Equal({"Do you wish to exit BillQuick?", " Reminder to backup your data file. Would " & vbLf & " you like to backup now? "}, _shown)
     End Sub
 
 End Class
