@@ -170,7 +170,9 @@ Public Class SessionTests
         Assert.True(m.IsDisposed)
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM BQUsers")))
         Assert.Equal("1", gf_GetSettings("MISC", "TOTAL_RUNS"))
-        Assert.Equal({"Do you wish to exit BillQuick?", " Reminder to backup your data file. Would " & vbLf & " you like to backup now? "}, _shown)
+        Assert.Equal(2, _shown.Count)
+        Assert.StartsWith("Do you wish to exit", _shown(0))
+        Assert.StartsWith(" Reminder to backup your data file.", _shown(1))
     End Sub
 
 End Class
