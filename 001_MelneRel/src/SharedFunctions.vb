@@ -91,7 +91,7 @@ Public Class clsCustomizeGridControl
         If Not pGrid.ActiveRow Is Nothing Then li_Start = pGrid.ActiveRow.Index + 1
         For i As Integer = 0 To li_Count - 1
             li_Row = (li_Start + i) Mod li_Count
-            lo_Row = pGrid.Rows(li_Row)
+            lo_Row = pGrid.Rows.Item(li_Row)
             For Each ls_Col As String In Columns
                 If (lo_Row.Cells(ls_Col).Text & "").IndexOf(SearchText, StringComparison.CurrentCultureIgnoreCase) >= 0 Then
                     pGrid.ActiveRow = lo_Row
