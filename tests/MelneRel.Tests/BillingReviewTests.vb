@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
@@ -11,27 +10,14 @@ Imports MelneRel
 ''' data file with one client, project (P1, hourly), employee, activity, time entry (2 h at 100) and expense entry (50).
 ''' </summary>
 Public Class BillingReviewTests
-    Implements IDisposable
+    Inherits DataFileTest
 
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
     ' A day of last month, the period the screen bills by default.
     Private ReadOnly _day As Date = Today.AddDays(1 - Today.Day).AddMonths(-1).AddDays(9)
     Private _f As frmBillRev
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         ' What the start does after the data file opens.
         gp_GetReportDir()
@@ -51,55 +37,9 @@ Public Class BillingReviewTests
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String) As String
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            Return Convert.ToString(cmd.ExecuteScalar())
-        End Using
-    End Function
-
-    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer, any other modal window but a pKeep closed.</summary>
-    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pKeep As Type = Nothing) As List(Of String)
-        _shown.Clear()
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal OrElse f.GetType() Is pKeep Then Continue For
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-            Application.DoEvents()
-        End Using
-        Return _shown.ToList()
-    End Function
-
-    ''' <summary>Clicks the tool pKey of pBar as the user does.</summary>
-    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pKeep As Type = Nothing) As List(Of String)
-        Dim m As MethodInfo = pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        Return Answering(pAnswer, Sub() m.Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)}), pKeep)
+    ''' <summary>The value sql reads, as text.</summary>
+    Private Shared Function Text(ByVal sql As String) As String
+        Return Convert.ToString(Scalar(sql))
     End Function
 
     ''' <summary>Clicks the review's tool pKey; once the dialog T it opens is ready, pWork does the user's part in it.</summary>
@@ -112,7 +52,7 @@ Public Class BillingReviewTests
                                     pWork(d)
                                 End Sub
             tm.Start()
-            Click(_f.TB, pKey, pKeep:=GetType(T))
+            Click(_f.TB, pKey, pUser:=Sub(f) If Not TypeOf f Is T Then f.Close())
         End Using
     End Sub
 
@@ -139,13 +79,13 @@ Public Class BillingReviewTests
         Assert.Empty(Click(_f.TB, "kBillSel"))
         Assert.Equal("1001", _f.gridBR.Rows(0).Cells("Inv").Text)
         Assert.Empty(Click(_f.TB, "kProcess"))
-        Assert.Equal("1001", Scalar("SELECT TransactionInvNum FROM TransactionTable"))
-        Assert.Equal(250D, CDec(Scalar("SELECT TransactionInvBillAmt FROM TransactionTable")))
-        Assert.Equal(200D, CDec(Scalar("SELECT ServiceAmt FROM TransactionTable")))
-        Assert.Equal("K1", Scalar("SELECT CliConID FROM TransactionTable"))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM TimeEntry WHERE TEBillStatus = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
-        Assert.Equal("1", Scalar("SELECT COUNT(*) FROM ExpenseLog WHERE ELBilled = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
-        Assert.Equal("{1001}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("1001", Text("SELECT TransactionInvNum FROM TransactionTable"))
+        Assert.Equal(250D, CDec(Text("SELECT TransactionInvBillAmt FROM TransactionTable")))
+        Assert.Equal(200D, CDec(Text("SELECT ServiceAmt FROM TransactionTable")))
+        Assert.Equal("K1", Text("SELECT CliConID FROM TransactionTable"))
+        Assert.Equal("1", Text("SELECT COUNT(*) FROM TimeEntry WHERE TEBillStatus = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
+        Assert.Equal("1", Text("SELECT COUNT(*) FROM ExpenseLog WHERE ELBilled = 'P' AND TransactionID = (SELECT TransactionID FROM TransactionTable)"))
+        Assert.Equal("{1001}", Text("SELECT LastInvNum FROM Miscellaneous"))
         ' Billed entries are due no more.
         Assert.Equal(0, _f.gridBR.Rows.Count)
     End Sub
@@ -159,7 +99,7 @@ Public Class BillingReviewTests
         ' The print dialog is answered with OK.
         Assert.Equal({"Print"}, Click(_f.TB, "kPrintPre"))
         Assert.Contains("Record selection: {TransactionTable.TransactionInvNum} = '1001'", File.ReadAllText(printed))
-        Assert.Equal("B", Scalar("SELECT TransactionInvSendBillFlag FROM TransactionTable"))
+        Assert.Equal("B", Text("SELECT TransactionInvSendBillFlag FROM TransactionTable"))
     End Sub
 
     <Fact>
@@ -190,10 +130,10 @@ Public Class BillingReviewTests
         Click(_f.TB, "kBillSel")
         Assert.Equal({"1001", "1001"}, {_f.gridBR.Rows(0).Cells("Inv").Text, _f.gridBR.Rows(1).Cells("Inv").Text})
         Assert.Empty(Click(_f.TB, "kDraft"))
-        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM TransactionTable WHERE TransactionInvNum = '<1001>' AND isDraft = -1 AND TransactionJointInv = -1"))
-        Assert.Equal(750D, CDec(Scalar("SELECT SUM(TransactionInvBillAmt) FROM TransactionTable")))
+        Assert.Equal("2", Text("SELECT COUNT(*) FROM TransactionTable WHERE TransactionInvNum = '<1001>' AND isDraft = -1 AND TransactionJointInv = -1"))
+        Assert.Equal(750D, CDec(Text("SELECT SUM(TransactionInvBillAmt) FROM TransactionTable")))
         ' A draft moves the last invoice number on no further.
-        Assert.Equal("{1000}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("{1000}", Text("SELECT LastInvNum FROM Miscellaneous"))
     End Sub
 
     <Fact>
@@ -206,10 +146,10 @@ Public Class BillingReviewTests
         Assert.Equal(50D, Due(0))
         Click(_f.TB, "kBillSel")
         Click(_f.TB, "kProcess")
-        Assert.Equal(50D, CDec(Scalar("SELECT TransactionInvBillAmt FROM TransactionTable")))
-        Assert.Equal("P", Scalar("SELECT ELBilled FROM ExpenseLog"))
+        Assert.Equal(50D, CDec(Text("SELECT TransactionInvBillAmt FROM TransactionTable")))
+        Assert.Equal("P", Text("SELECT ELBilled FROM ExpenseLog"))
         ' The time stays unbilled: the review shows it due again.
-        Assert.Equal("", Scalar("SELECT TransactionID FROM TimeEntry"))
+        Assert.Equal("", Text("SELECT TransactionID FROM TimeEntry"))
         Assert.Equal(200D, Due(0))
     End Sub
 
@@ -235,11 +175,11 @@ Public Class BillingReviewTests
                                  End Sub)
         Assert.Equal("2000", _f.gridBR.Rows(0).Cells("Inv").Text)
         Assert.Empty(Click(_f.TB, "kProcess"))
-        Assert.Equal("2000", Scalar("SELECT TransactionInvNum FROM TransactionTable"))
-        Assert.Equal(230D, CDec(Scalar("SELECT TransactionInvBillAmt FROM TransactionTable")))
-        Assert.Equal("Thank you", Scalar("SELECT TransactionMemo FROM TransactionTable"))
-        Assert.Equal(0.9, CDbl(Scalar("SELECT WUD FROM TimeEntry")), 6)
-        Assert.Equal("{2000}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("2000", Text("SELECT TransactionInvNum FROM TransactionTable"))
+        Assert.Equal(230D, CDec(Text("SELECT TransactionInvBillAmt FROM TransactionTable")))
+        Assert.Equal("Thank you", Text("SELECT TransactionMemo FROM TransactionTable"))
+        Assert.Equal(0.9, CDbl(Text("SELECT WUD FROM TimeEntry")), 6)
+        Assert.Equal("{2000}", Text("SELECT LastInvNum FROM Miscellaneous"))
     End Sub
 
     <Fact>
@@ -250,9 +190,9 @@ Public Class BillingReviewTests
         Assert.Equal(1000D, Due(0))
         Click(_f.TB, "kBillSel")
         Click(_f.TB, "kProcess")
-        Assert.Equal("1001", Scalar("SELECT TransactionInvNum FROM TransactionTable"))
-        Assert.Equal("1", Scalar("SELECT TransactionInvPPNum FROM TransactionTable"))
-        Assert.Equal("P", Scalar("SELECT BSDStatus FROM BillingScheduleDetail WHERE TransactionID = (SELECT TransactionID FROM TransactionTable)"))
+        Assert.Equal("1001", Text("SELECT TransactionInvNum FROM TransactionTable"))
+        Assert.Equal("1", Text("SELECT TransactionInvPPNum FROM TransactionTable"))
+        Assert.Equal("P", Text("SELECT BSDStatus FROM BillingScheduleDetail WHERE TransactionID = (SELECT TransactionID FROM TransactionTable)"))
         Click(_f.TB, "kRefresh")
         Assert.Equal(0, _f.gridBR.Rows.Count)
     End Sub
@@ -266,8 +206,8 @@ Public Class BillingReviewTests
         Dim r As frmInvRev = frmInvRev.DefInstance
         Assert.Equal("1001", Assert.Single(r.dtInv.Rows.Cast(Of DataRow)())("Invoice"))
         Answering("OK", Sub() r.fp_Void(False))
-        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM TransactionTable"))
-        Assert.Equal("N N", Scalar("SELECT TEBillStatus & ' ' & (SELECT ELBilled FROM ExpenseLog) FROM TimeEntry WHERE TransactionID IS NULL"))
+        Assert.Equal("0", Text("SELECT COUNT(*) FROM TransactionTable"))
+        Assert.Equal("N N", Text("SELECT TEBillStatus & ' ' & (SELECT ELBilled FROM ExpenseLog) FROM TimeEntry WHERE TransactionID IS NULL"))
         Click(_f.TB, "kRefresh")
         Assert.Equal(250D, Due(0))
     End Sub
@@ -276,8 +216,8 @@ Public Class BillingReviewTests
     Public Sub ProcessWithNoBillMarkedMakesNoInvoice()
         Refresh("P1", "P1")
         Assert.Equal({"None of the 'B' Columns are checked for processing"}, Click(_f.TB, "kProcess"))
-        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM TransactionTable"))
-        Assert.Equal("{1000}", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("0", Text("SELECT COUNT(*) FROM TransactionTable"))
+        Assert.Equal("{1000}", Text("SELECT LastInvNum FROM Miscellaneous"))
     End Sub
 
 End Class

@@ -6,61 +6,18 @@ Imports MelneRel
 
 ''' <summary>Document management as the main window's Projects menu opens it, on a data file with a client and its project.</summary>
 Public Class DocManagementTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         gs_Client_CusLabels(0) = "Client"
-        Answering(Sub() frmMain.DefInstance.Show())
+        Accepting(Sub() frmMain.DefInstance.Show(), "Yes")
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    ''' <summary>Runs pAction; each message box (or other modal window, by its title) it opens is kept and answered Yes or closed.</summary>
-    Private Sub Answering(ByVal pAction As Action)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       If fi Is Nothing AndAlso Not f.Modal Then Continue For
-                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Yes")
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-        End Using
-    End Sub
-
-    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
-        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
-    End Function
-
     Private Sub Run(ByVal pForm As frmDocManagement, ByVal pMethod As String, ParamArray pArgs() As Object)
-        Answering(Sub() GetType(frmDocManagement).GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pForm, pArgs))
+        Accepting(Sub() GetType(frmDocManagement).GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pForm, pArgs), "Yes")
     End Sub
 
     Private Shared Function Listed(ByVal d As frmDocManagement) As String()
@@ -82,7 +39,7 @@ Public Class DocManagementTests
         ff_WriteSettings("frmDocManagement", "ClientAutoFolder", _dir & "\Client Files\{CLIENTCOMPANY}\Correspondence," & vbCrLf & _dir & "\Client Files\{CLIENTCOMPANY}\Contracts")
         ff_WriteSettings("frmDocManagement", "ProjectAutoFolder", _dir & "\Client Files\{CLIENTCOMPANY}\{PROJECTCODE} {PROJECTNAME}\Drawings")
         Dim m As frmMain = frmMain.DefInstance
-        Answering(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuProjects"), PopupMenuTool).Tools("mnuDocManagement"), Nothing)))
+        Accepting(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuProjects"), PopupMenuTool).Tools("mnuDocManagement"), Nothing)), "Yes")
         Assert.Empty(_shown)
         Dim d As frmDocManagement = Application.OpenForms.OfType(Of frmDocManagement)().Single()
         Assert.Equal("C1", d.gridDoc.ActiveRow.Cells("ClientID").Text)
@@ -110,7 +67,7 @@ Public Class DocManagementTests
 
         ' Closing keeps the screen's settings without an error.
         _shown.Clear()
-        Answering(Sub() d.Close())
+        Accepting(Sub() d.Close(), "Yes")
         Assert.Empty(_shown)
     End Sub
 

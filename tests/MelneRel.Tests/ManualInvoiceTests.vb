@@ -6,85 +6,36 @@ Imports MelneRel
 
 ''' <summary>The manual invoice job (Billing, Manual Invoice) on a new data file, as the main window's menu starts it.</summary>
 Public Class ManualInvoiceTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         ' What the program reads from the data file when it opens one.
         gp_GetReportDir()
         frmSettings.gp_GetDefInvNames()
         gp_GetLastInvNum(-1)
         gp_FloodCustomLabels("ALL")
-        Answering("OK", Sub() frmMain.DefInstance.Show())
+        Answering("OK", Sub() frmMain.DefInstance.Show(), AddressOf PressOK)
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
+    ''' <summary>The user's part in a modal window that is no message box: it is kept by its title and answered with its OK, else closed.</summary>
+    Private Sub PressOK(ByVal f As Form)
+        _shown.Add(f.Text)
+        Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "OK")
+        If b Is Nothing Then f.Close() Else b.PerformClick()
     End Sub
 
-    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer (another modal window: its OK, else it is closed).</summary>
-    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action) As List(Of String)
-        _shown.Clear()
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal Then Continue For
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = If(fi Is Nothing, "OK", pAnswer))
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-            Application.DoEvents()
-        End Using
-        Return _shown.ToList()
-    End Function
-
-    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
-        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
-    End Function
-
     ''' <summary>Clicks the tool pKey of the manual invoice's toolbar.</summary>
-    Private Function Click(ByVal f As frmManInv, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
+    Private Overloads Function Click(ByVal f As frmManInv, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
         Dim m As MethodInfo = GetType(frmManInv).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Return Answering(pAnswer, Sub() m.Invoke(f, {f.TB, New ToolClickEventArgs(f.TB.Tools(pKey), Nothing)}))
+        Return Answering(pAnswer, Sub() m.Invoke(f, {f.TB, New ToolClickEventArgs(f.TB.Tools(pKey), Nothing)}), AddressOf PressOK)
     End Function
 
-    Private Function Menu(ByVal pKey As String) As List(Of String)
+    Private Overloads Function Menu(ByVal pKey As String) As List(Of String)
         Dim m As frmMain = frmMain.DefInstance
-        Return Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuBilling"), PopupMenuTool).Tools(pKey), Nothing)))
+        Return Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuBilling"), PopupMenuTool).Tools(pKey), Nothing)), AddressOf PressOK)
     End Function
 
     ''' <summary>Opens the manual invoice from the Billing menu and picks the project pID from its list (the list closes up on it).</summary>
@@ -100,7 +51,7 @@ Public Class ManualInvoiceTests
     ''' <summary>Sets the combo pCombo to pValue (unless Nothing) and closes its list up, as a pick from the list does.</summary>
     Private Function CloseUp(ByVal pCombo As Infragistics.Win.UltraWinGrid.UltraCombo, ByVal pValue As Object) As List(Of String)
         If pValue IsNot Nothing Then pCombo.Value = pValue
-        Return Answering("Yes", Sub() Run(pCombo, "OnDropDownClosed", EventArgs.Empty))
+        Return Answering("Yes", Sub() Run(pCombo, "OnDropDownClosed", EventArgs.Empty), AddressOf PressOK)
     End Function
 
     ''' <summary>Types a line into the row pRow of the grid, cell by cell, and leaves the grid.</summary>
@@ -221,7 +172,7 @@ Public Class ManualInvoiceTests
         f.DateFrom.Value = Today.AddDays(-30)
         f.DateTo.Value = Today
         f.grpOptions.Expanded = True
-        Answering("Yes", Sub() f.cmdAutoFill.PerformClick())
+        Answering("Yes", Sub() f.cmdAutoFill.PerformClick(), AddressOf PressOK)
         Assert.Equal({"Drawing", "Taxi"}, f.gridManInv.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(r) r.Cells("Description").Text).Where(Function(x) x <> ""))
         ' 2 h at 50 with 10% tax, and the expense of 40.
         Assert.Equal({FormatCurrency(150), FormatCurrency(10)}, {f.lblTotal.Text, f.lblTaxTot.Text})
@@ -251,16 +202,16 @@ Public Class ManualInvoiceTests
         Click(f, "kTD")
         Dim td As frmMITD = Application.OpenForms.OfType(Of frmMITD)().Single()
         td.gridTD.ActiveRow = td.gridTD.Rows(0)
-        Assert.Empty(Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kEdit"), Nothing))))
+        Assert.Empty(Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kEdit"), Nothing)), AddressOf PressOK))
         ' The user clicks into the edit grid, changes the hours and clicks OK.
         td.gridChgTD.Focus()
         td.gridChgTD.ActiveRow = td.gridChgTD.Rows(0)
         td.gridChgTD.Rows(0).Cells("TEHours").Value = 3
-        Assert.Empty(Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kOK"), Nothing))))
+        Assert.Empty(Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kOK"), Nothing)), AddressOf PressOK))
         Assert.Equal(FormatCurrency(150), td.gridTD.Rows(0).Cells("TEAmount").Text)
         td.gridTD.ActiveRow = td.gridTD.Rows(1)
         td.gridTD.Rows(1).Cells("Exclude").Value = True
-        Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kClose"), Nothing)))
+        Answering("OK", Sub() Run(td, "TB_ToolClick", td.TB, New ToolClickEventArgs(td.TB.Tools("kClose"), Nothing)), AddressOf PressOK)
         Line(f, 0, "Fee", 150, 0)
         Click(f, "kProcess", "Yes")
         Assert.Equal({"P", 3D, "1001"}, Row("SELECT TEBillStatus, TEHours, TransactionInvNum FROM TimeEntry INNER JOIN TransactionTable ON TimeEntry.TransactionID = TransactionTable.TransactionID"))

@@ -1,30 +1,13 @@
-Imports System.Data.OleDb
-Imports System.IO
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
-Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
 ''' <summary>Payments and the billing schedule, run on a new data file from the main window's Billing menu.</summary>
 Public Class PaymentTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         gs_Client_CusLabels(0) = "Client"
         gs_Project_CusLabels(0) = "Project"
         ' A client with a project and an open invoice of 500 on it, as the billing screens write one.
@@ -35,60 +18,9 @@ Public Class PaymentTests
         Exec("INSERT INTO TransactionTable (TransactionID, TransactionDate, InvoiceDate, ClientID, ProjectID, TransactionInvNum, TransactionInvBillAmt, TransactionInvDiscount, InvRetainerAmtApplied, TransactionManInv, IsDraft, CurrentMultiplier, CurrencyDataFormat) VALUES (?, ?, ?, 'C1', 'P1', '1001', 500, 0, 0, -1, 0, ?, ?)", Guid.NewGuid(), Today, Today, ll_Multiplier, ls_Format)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Scalar(sql, values)
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    ''' <summary>Runs pAction; each message box it opens is kept and answered with the button pAnswer (else closed).</summary>
-    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action) As List(Of String)
-        _shown.Clear()
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal Then Continue For
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-            Application.DoEvents()
-        End Using
-        Return _shown.ToList()
-    End Function
-
-    ''' <summary>Clicks the main window's Billing menu item pKey (the main window shown first, as after the login).</summary>
-    Private Function Menu(ByVal pKey As String) As List(Of String)
-        Dim m As frmMain = frmMain.DefInstance
-        If Not m.Visible Then Answering("OK", Sub() m.Show())
-        m.fb_IgnoreToolClick = False
-        Return Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools("mnuBilling"), PopupMenuTool).Tools(pKey), Nothing)))
-    End Function
-
-    ''' <summary>Clicks the tool pKey of the toolbars manager pBar as the user does.</summary>
-    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
-        Dim m As MethodInfo = pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        Return Answering(pAnswer, Sub() m.Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)}))
+    ''' <summary>Clicks the main window's Billing menu item pKey.</summary>
+    Private Overloads Function Menu(ByVal pKey As String) As List(Of String)
+        Return Menu("mnuBilling", pKey)
     End Function
 
     ''' <summary>Picks the row pValue from the drop-down of pCombo and closes it, as the user does.</summary>

@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
@@ -10,24 +9,10 @@ Imports MelneRel
 ''' the main window opens it, on a data file with a client, an employee, an activity and a project.
 ''' </summary>
 Public Class ProjectScreensTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
         gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
@@ -35,69 +20,26 @@ Public Class ProjectScreensTests
         Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub) VALUES ('E1', 'Smith', 'Ann', 'Active', 0)")
         Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
         Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
-        Answering(Sub() frmMain.DefInstance.Show())
+        Accepting(Sub() frmMain.DefInstance.Show(), "Yes", "OK")
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         gb_LogEvents = False : gs_NetLogPath = ""
-        Directory.Delete(_dir, True)
     End Sub
 
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String) As Object
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    ''' <summary>Runs pAction; each message box (or other modal window) it opens is kept and answered Yes, OK or closed.</summary>
-    Private Sub Answering(ByVal pAction As Action)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       If fi Is Nothing AndAlso Not f.Modal Then Continue For
-                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Yes" OrElse x.Text = "OK")
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-        End Using
-    End Sub
-
-
-
-    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
-        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
-    End Function
-
-    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String)
+    ''' <summary>Clicks the main window's menu item pTool of the menu pMenu, its message boxes and windows answered Yes or OK.</summary>
+    Private Sub Open(ByVal pMenu As String, ByVal pTool As String)
         Dim m As frmMain = frmMain.DefInstance
-        Answering(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)))
+        Accepting(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)), "Yes", "OK")
     End Sub
 
     Private Sub Run(ByVal pForm As Object, ByVal pMethod As String, ParamArray pArgs() As Object)
-        Answering(Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, pArgs))
+        Accepting(Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, pArgs), "Yes", "OK")
     End Sub
 
-    Private Sub Click(ByVal pForm As Object, ByVal pToolbar As UltraToolbarsManager, ByVal pHandler As String, ByVal pKey As String)
+    Private Overloads Sub Click(ByVal pForm As Object, ByVal pToolbar As UltraToolbarsManager, ByVal pHandler As String, ByVal pKey As String)
         Run(pForm, pHandler, pToolbar, New ToolClickEventArgs(pToolbar.Tools(pKey), Nothing))
     End Sub
 
@@ -107,7 +49,7 @@ Public Class ProjectScreensTests
 
     <Fact>
     Public Sub ProjectControlAssignsAnEmployeeAndAnActivityWithControlHours()
-        Menu("mnuProjects", "mnuProjectControl")
+        Open("mnuProjects", "mnuProjectControl")
         Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
         ' The employee, then the activity, chosen from the available items and assigned.
         For Each rad As RadioButton In {f.radEmployee, f.radActivity}
@@ -124,16 +66,16 @@ Public Class ProjectScreensTests
             r.Cells(c(0)).Activate()
             g.PerformAction(UltraGridAction.EnterEditMode)
             g.EditingControl.Text = c(1)
-            Answering(Sub() g.PerformAction(UltraGridAction.ExitEditMode))
+            Accepting(Sub() g.PerformAction(UltraGridAction.ExitEditMode), "Yes", "OK")
         Next
         ' Leaving the row saves it (AfterRowUpdate runs the screen's Save), then Save.
-        Answering(Sub() g.UpdateData())
+        Accepting(Sub() g.UpdateData(), "Yes", "OK")
         Click(f, f.TB, "TB_ToolClick", "kSave")
         ' Save with nothing left pending: no error.
         Assert.Empty(_shown)
-        Answering(Sub() f.Close())
+        Accepting(Sub() f.Close(), "Yes", "OK")
 
-        Menu("mnuProjects", "mnuProjectControl")
+        Open("mnuProjects", "mnuProjectControl")
         f = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
         f.radActivity.Checked = True
         Assert.Equal({"A1"}, f.gridAssigned.Rows.Cast(Of UltraGridRow).Select(Function(x) x.Cells(1).Text))
@@ -147,7 +89,7 @@ Public Class ProjectScreensTests
     Public Sub FeeScheduleIsAssignedToTheChosenProject()
         Exec("INSERT INTO FeeSchedule (FSID, FSName, Status) VALUES ('FS1', 'Standard', 'Active')")
         Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P2:', 'Tunnel', 'C1', 'Active')")
-        Menu("mnuView", "mnuViewFee")
+        Open("mnuView", "mnuViewFee")
         Dim fs As frmFeeShed = frmFeeShed.DefInstance
         Assert.Equal("FS1", fs.cmbFS.Text)
         Click(fs, fs.TB, "TB_ToolClick", "kAssign")
@@ -165,19 +107,19 @@ Public Class ProjectScreensTests
     Public Sub MessageSentToAnEmployeeIsListedForThemAndMarkedRead()
         Exec("UPDATE Employee SET BQUser = -1 WHERE EmployeeID = 'E1'")
         Exec("INSERT INTO MessageTable (MessageID, MessageDate, MessageFrom, MessageTo, Message, MessageReaded, MessageAction) VALUES (?, ?, 'SUPERVISOR', 'E1', 'Older', 0, 6)", Guid.NewGuid(), Today.AddDays(-1))
-        Menu("mnuView", "kMessages")
+        Open("mnuView", "kMessages")
         Dim m As frmMessage = frmMessage.DefInstance
         Click(m, m.TB, "TB_ToolClick", "kNew")
         m.gridEmployee.Rows.Cast(Of UltraGridRow).Single(Function(x) x.Cells(0).Text = "E1").Selected = True
         Run(m, "cmdEmpShow_Click", m.cmdEmpShow, EventArgs.Empty)
         m.txtNewMsg.Text = "Bridge drawings are ready"
         Click(m, m.TB, "TB_ToolClick", "kSend")
-        Answering(Sub() m.Close())
+        Accepting(Sub() m.Close(), "Yes", "OK")
         Assert.Empty(_shown)
 
         ' The employee logs in and opens the messages: the new one is listed, and reading it marks it read.
         gs_UserID = "E1"
-        Menu("mnuView", "kMessages")
+        Open("mnuView", "kMessages")
         m = frmMessage.DefInstance
         Dim r As UltraGridRow = m.gridMessage.Rows(1)
         Assert.Equal({"SUPERVISOR", "SUPERVISOR"}, m.gridMessage.Rows.Cast(Of UltraGridRow).Select(Function(x) x.Cells("EmpFullName").Text))
@@ -194,7 +136,7 @@ Public Class ProjectScreensTests
     Public Sub ReminderOfADueProjectAndUnapprovedTimeIsShownAndRemoved()
         Exec("UPDATE Project SET DueDate = ? WHERE ProjectID = 'P1:'", Today)
         Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, aHours, ApprovalStatus, TEPosted) VALUES (?, 'E1', 'P1:', 'A1', ?, 2, 1, 0)", Guid.NewGuid(), Today)
-        Menu("mnuView", "mnuViewReminders")
+        Open("mnuView", "mnuViewReminders")
         Dim f As frmReminder = frmReminder.DefInstance
         Dim ls_Due As String() = {"1 Project [P1:] is due today.", "Time Entries waiting for your approval for Employee E1"}
         Assert.Equal({ls_Due(0), " Backup - There is no backup file.", ls_Due(1)}, Reminders(f))
@@ -215,7 +157,7 @@ Public Class ProjectScreensTests
     Public Sub NewAccountIsSavedUnderItsParent()
         Exec("INSERT INTO AccountTypeList (AccountTypeID, AccountTypeName) VALUES (1, 'Bank'), (10, 'Income')")
         Exec("INSERT INTO AccountList (AccountID, AccountName, AccountTypeID) VALUES ('1000', 'Cash', 1)")
-        Menu("KeyAccounts", "kChartOfAccount")
+        Open("KeyAccounts", "kChartOfAccount")
         Dim f As frmChartOfAccounts = Application.OpenForms.OfType(Of frmChartOfAccounts)().Single()
         Click(f, f.TB, "TB_ToolClick", "kTBNew")
         f.txtAccountNo.Text = "1010"
@@ -232,7 +174,7 @@ Public Class ProjectScreensTests
         WriteToEventLogFile("SUPERVISOR~" & Chr(246) & "~Client~" & Chr(246) & "~Delete~" & Chr(246) & "~C9")
         Threading.Thread.Sleep(1100)
         WriteToEventLogFile("SUPERVISOR~" & Chr(246) & "~Project~" & Chr(246) & "~New~" & Chr(246) & "~P1:")
-        Menu("mnuFile", "kLogViewer")
+        Open("mnuFile", "kLogViewer")
         Dim f As frmLogViewer = Application.OpenForms.OfType(Of frmLogViewer)().Single()
         Dim g As UltraGrid = Field(Of UltraGrid)(f, "grdLog")
         Assert.Equal({"Delete C9", "New P1:"}, g.Rows.Cast(Of UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text))

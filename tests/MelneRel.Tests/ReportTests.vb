@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinToolbars
@@ -9,78 +8,31 @@ Imports MelneRel
 ''' temporary folder, a preview the viewer window), spell check and the first-notice letter.
 ''' </summary>
 Public Class ReportTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         gp_GetReportDir()
         gs_Client_CusLabels(0) = "Client"
         ' The report windows are children of the main window, as when the program runs.
-        Answering("OK", Sub() frmMain.DefInstance.Show())
+        AnsweringPrint(Sub() frmMain.DefInstance.Show())
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    ''' <summary>Runs pAction; each message box it opens is kept and answered with pAnswer, a print dialog with OK.</summary>
-    Private Sub Answering(ByVal pAnswer As String, ByVal pAction As Action)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       If fi IsNot Nothing Then _shown.Add(CStr(fi.GetValue(f)))
-                                       If fi Is Nothing AndAlso Not (f.Modal AndAlso f.Text = "Print") Then Continue For
-                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = If(fi Is Nothing, "OK", pAnswer))
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-        End Using
-    End Sub
-
-    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
-        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
-    End Function
-
-    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String)
-        Dim m As frmMain = frmMain.DefInstance
-        Answering("OK", Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)))
+    ''' <summary>Runs pAction; each message box it opens is kept and answered OK, and so is a print dialog.</summary>
+    Private Sub AnsweringPrint(ByVal pAction As Action)
+        Ticking(Sub(f)
+                    Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If fi IsNot Nothing Then _shown.Add(CStr(fi.GetValue(f)))
+                    If fi Is Nothing AndAlso Not (f.Modal AndAlso f.Text = "Print") Then Return
+                    Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = "OK")
+                    If b Is Nothing Then f.Close() Else b.PerformClick()
+                End Sub, pAction)
     End Sub
 
     Private Sub Run(ByVal pForm As Object, ByVal pMethod As String, ParamArray pArgs() As Object)
-        Answering("OK", Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, pArgs))
+        AnsweringPrint(Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, pArgs))
     End Sub
 
     ''' <summary>What the report viewer windows show: the report's title, then the settings the stand-in lists.</summary>

@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinToolbars
@@ -6,103 +5,52 @@ Imports MelneRel
 
 ''' <summary>The utility jobs of the main window's menus (repair, recalculate, change IDs) and the preference and settings screens, on a new data file.</summary>
 Public Class UtilitiesTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        MyBase.New()
         gs_DBPwd = "admin"
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         gs_Client_CusLabels(0) = "Client"
         gs_Project_CusLabels(0) = "Project"
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>
     ''' Runs pAction; each message box it opens is kept and answered with the button pAnswer. A modal window of the program
     ''' is handed once to pDialog (the user's part; run from the message loop, so that its own message boxes are answered too), else closed.
     ''' </summary>
-    Private Sub Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing)
+    Private Sub AnsweringOnce(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing)
         Dim handled As New HashSet(Of Form)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal OrElse handled.Contains(f) Then Continue For
-                                       handled.Add(f)
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       If fi Is Nothing Then
-                                           If pDialog Is Nothing Then f.Close() Else f.BeginInvoke(pDialog, f)
-                                           Continue For
-                                       End If
-                                       _shown.Add(CStr(fi.GetValue(f)))
-                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-            Application.DoEvents()
-        End Using
+        Ticking(Sub(f)
+                    If Not f.Modal OrElse handled.Contains(f) Then Return
+                    handled.Add(f)
+                    Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If fi Is Nothing Then
+                        If pDialog Is Nothing Then f.Close() Else f.BeginInvoke(pDialog, f)
+                        Return
+                    End If
+                    _shown.Add(CStr(fi.GetValue(f)))
+                    Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
+                    If b Is Nothing Then f.Close() Else b.PerformClick()
+                End Sub, Sub()
+                             pAction()
+                             Application.DoEvents()
+                         End Sub)
     End Sub
 
     ''' <summary>Clicks the main window's menu item pKey of the menu pMenu (the main window shown first, as after the login).</summary>
-    Private Sub Menu(ByVal pMenu As String, ByVal pKey As String, Optional ByVal pAnswer As String = "Yes", Optional ByVal pDialog As Action(Of Form) = Nothing)
+    Private Sub MenuOnce(ByVal pMenu As String, ByVal pKey As String, Optional ByVal pAnswer As String = "Yes", Optional ByVal pDialog As Action(Of Form) = Nothing)
         Dim m As frmMain = frmMain.DefInstance
-        If Not m.Visible Then Answering("OK", Sub() m.Show())
+        If Not m.Visible Then AnsweringOnce("OK", Sub() m.Show())
         m.fb_IgnoreToolClick = False
-        Answering(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pKey), Nothing)), pDialog)
-    End Sub
-
-    ''' <summary>Clicks the tool pKey of a screen's toolbar pBar as the user does.</summary>
-    Private Shared Sub Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String)
-        pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)})
+        AnsweringOnce(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pKey), Nothing)), pDialog)
     End Sub
 
     <Fact>
     Public Sub RepairTimeEntriesNormalisesStatusClearsOrphansAndFillsNulls()
         Dim te As Guid = Guid.NewGuid()
         Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, TEDate, TEHours, TEBillStatus, TransactionID, aHours, TETax1, TEBillRate, TECostRate, TEMemoExists) VALUES (?, 'E1', 'P1:', ?, 2.5, 'X', ?, NULL, NULL, NULL, NULL, NULL)", te, Today, Guid.NewGuid())
-        Menu("MenuRepairDB", "mnuSettingsUtilsTime")
+        MenuOnce("MenuRepairDB", "mnuSettingsUtilsTime")
         Assert.Contains("Time Entry table was repaired successfully", _shown)
         Assert.Equal("N", Scalar("SELECT TEBillStatus FROM TimeEntry"))
         Assert.True(IsDBNull(Scalar("SELECT TransactionID FROM TimeEntry")))
@@ -116,7 +64,7 @@ Public Class UtilitiesTests
         Exec("INSERT INTO TransactionTable (TransactionID, ClientID, ProjectID, TransactionInvNum) VALUES (?, 'C1', 'P1:', '1001')", tr)
         Exec("INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ELDate, ELBilled, TransactionID, ELTax1, ELCost, ELMarkup, ELUnits) VALUES (?, 'E1', 'P1:', ?, 'Y', ?, NULL, NULL, NULL, NULL)", Guid.NewGuid(), Today, Guid.NewGuid())
         Exec("INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ELDate, ELBilled, TransactionID, ELUnits) VALUES (?, 'E1', 'P1:', ?, 'P', ?, 3)", Guid.NewGuid(), Today, tr)
-        Menu("MenuRepairDB", "mnuSettingsUtilsExpense")
+        MenuOnce("MenuRepairDB", "mnuSettingsUtilsExpense")
         Assert.Contains("Expense Entry table was repaired successfully", _shown)
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM ExpenseLog WHERE ELBilled = 'N' AND TransactionID IS NULL AND ELTax1 = 0 AND ELCost = 0 AND ELMarkup = 0 AND ELUnits = 1")))
         Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM ExpenseLog WHERE ELBilled = 'P' AND TransactionID = ? AND ELUnits = 3", tr)))
@@ -129,7 +77,7 @@ Public Class UtilitiesTests
         Exec("INSERT INTO Project (ProjectID, ProjectCode, ParentProjectID, ClientID) VALUES ('P1:D', 'P1', 'P1:D', 'C1')")
         Exec("INSERT INTO TransactionTable (TransactionID, ProjectID, TransactionInvNum, TransactionDate, ServiceAmt) VALUES (?, 'P1:', '1001', ?, 100)", Guid.NewGuid(), New Date(2026, 1, 10))
         Exec("INSERT INTO TransactionTable (TransactionID, ProjectID, TransactionInvNum, TransactionDate, ServiceAmt) VALUES (?, 'P1:', '1002', ?, 200)", Guid.NewGuid(), New Date(2026, 2, 10))
-        Menu("MenuRepairDB", "mnuSettingsRepairOtherTables")
+        MenuOnce("MenuRepairDB", "mnuSettingsRepairOtherTables")
         Assert.Contains("Table Repair Successfully Completed", _shown)
         Assert.Equal("C1", Scalar("SELECT ClientID FROM Client"))
         Assert.Equal("P1:", Scalar("SELECT ParentProjectID FROM Project WHERE ProjectID = 'P1:D'"))
@@ -141,7 +89,7 @@ Public Class UtilitiesTests
     Public Sub RecalculateAccountsSumsEachProjectsHoursAndCosts()
         Exec("INSERT INTO Project (ProjectID, ProjectCode, ClientID) VALUES ('P1:', 'P1', 'C1')")
         Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, TEDate, TEHours, aHours, TEBillRate, TECostRate, TETax1, TETax2, TETax3, TEXtraWork) VALUES (?, 'E1', 'P1:', ?, 3, 3, 100, 40, 0, 0, 0, 0)", Guid.NewGuid(), Today)
-        Menu("MenuRepairDB", "munUtilsRecalcAccount", "OK")
+        MenuOnce("MenuRepairDB", "munUtilsRecalcAccount", "OK")
         Assert.Contains("Account summaries successfully updated.", _shown)
         Assert.Equal(3, CDbl(Scalar("SELECT Calc_Total_BHours FROM Project")))
         Assert.Equal(120, CDbl(Scalar("SELECT calc_TotLaborCostWOExtra FROM Project")))
@@ -152,7 +100,7 @@ Public Class UtilitiesTests
     <Fact>
     Public Sub RepairAndCompactKeepsTheDataFile()
         Exec("INSERT INTO Client (ClientID, ClientCompany) VALUES ('C1', 'Acme')")
-        Menu("MenuRepairDB", "mnuSettingsUtilsRepair")
+        MenuOnce("MenuRepairDB", "mnuSettingsUtilsRepair")
         Assert.Contains("Database Repair Successfully Completed", _shown)
         Assert.True(File.Exists(gs_DBDir & ".Pr"))
         Assert.False(File.Exists(gs_DBDir & "2.mdb"))
@@ -165,7 +113,7 @@ Public Class UtilitiesTests
                    Dim c As frmChange = CType(f, frmChange)
                    c.cmbOldID.Text = pOld
                    c.txtNewID.Text = pNew
-                   Click(c.TB, "kOK")
+                   ToolClick(c.TB, "kOK")
                    c.Close()
                End Sub
     End Function
@@ -175,7 +123,7 @@ Public Class UtilitiesTests
         Exec("INSERT INTO Client (ClientID, ClientCompany) VALUES ('C1', 'Acme')")
         Exec("INSERT INTO Project (ProjectID, ProjectCode, ClientID) VALUES ('P1:', 'P1', 'C1')")
         Exec("INSERT INTO TransactionTable (TransactionID, ClientID, ProjectID, TransactionInvNum) VALUES (?, 'C1', 'P1:', '1001')", Guid.NewGuid())
-        Menu("mnuChange", "mnuChangeClientID", "Yes", ChangeId("C1", "C9"))
+        MenuOnce("mnuChange", "mnuChangeClientID", "Yes", ChangeId("C1", "C9"))
         Assert.Equal("Acme", Scalar("SELECT ClientCompany FROM Client WHERE ClientID = 'C9'"))
         Assert.Equal("C9", Scalar("SELECT ClientID FROM Project"))
         Assert.Equal("C9", Scalar("SELECT ClientID FROM TransactionTable"))
@@ -186,7 +134,7 @@ Public Class UtilitiesTests
         Exec("INSERT INTO Project (ProjectID, ProjectCode, ClientID) VALUES ('P1:', 'P1', 'C1')")
         Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, TEDate, TEHours) VALUES (?, 'E1', 'P1:', ?, 1)", Guid.NewGuid(), Today)
         Exec("INSERT INTO ExpenseLog (ELID, EmployeeID, ProjectID, ELDate, ELUnits) VALUES (?, 'E1', 'P1:', ?, 1)", Guid.NewGuid(), Today)
-        Menu("mnuChange", "mnuChangeProjectID", "Yes", ChangeId("P1:", "P2"))
+        MenuOnce("mnuChange", "mnuChangeProjectID", "Yes", ChangeId("P1:", "P2"))
         Assert.Equal("P2", Scalar("SELECT ProjectCode FROM Project WHERE ProjectID = 'P2:'"))
         Assert.Equal("P2:", Scalar("SELECT ProjectID FROM TimeEntry"))
         Assert.Equal("P2:", Scalar("SELECT ProjectID FROM ExpenseLog"))
@@ -194,20 +142,20 @@ Public Class UtilitiesTests
 
     <Fact>
     Public Sub PreferenceSavedIsShownWhenThePreferencesOpenAgain()
-        Menu("mnuSettings", "mnuSettingsPreferences")
+        MenuOnce("mnuSettings", "mnuSettingsPreferences")
         Dim f As frmPrefrences = frmPrefrences.DefInstance
         f.txtACPrefix.Text = "AC-"
-        Answering("OK", Sub() Click(f.TB, "kSave"))
-        Answering("No", Sub() Click(f.TB, "kClose"))
+        AnsweringOnce("OK", Sub() ToolClick(f.TB, "kSave"))
+        AnsweringOnce("No", Sub() ToolClick(f.TB, "kClose"))
         Assert.Equal("AC-", gs_ACPrefix)
-        Menu("mnuSettings", "mnuSettingsPreferences")
+        MenuOnce("mnuSettings", "mnuSettingsPreferences")
         Assert.Equal("AC-", frmPrefrences.DefInstance.txtACPrefix.Text)
     End Sub
 
     <Fact>
     Public Sub InvoiceTemplatePickedInTheSettingsIsSavedToTheDataFile()
         gp_GetReportDir()
-        Menu("mnuSettings", "mnuSettingsSystem")
+        MenuOnce("mnuSettings", "mnuSettingsSystem")
         Dim f As frmSettings = frmSettings.DefInstance
         f.tabSettings.SelectedTab = f.tabSettings.Tabs("Templates ")
         f.cmdDIHr.PerformClick()
@@ -215,10 +163,10 @@ Public Class UtilitiesTests
         pick.lstReports.SelectedItem = "Hourly Invoices\Hourly Invoice(acc sum).rpc"
         pick.cmdOK.PerformClick()
         Assert.Equal("Hourly Invoices\Hourly Invoice(acc sum).rpc", f.txtDIHr.Text)
-        Answering("OK", Sub() Click(f.TB, "kSave"))
-        Answering("No", Sub() Click(f.TB, "kClose"))
+        AnsweringOnce("OK", Sub() ToolClick(f.TB, "kSave"))
+        AnsweringOnce("No", Sub() ToolClick(f.TB, "kClose"))
         Assert.Equal("Hourly Invoices\Hourly Invoice(acc sum).rpc", gf_GetSettings("REPORTS", "HOURLYINV"))
-        Menu("mnuSettings", "mnuSettingsSystem")
+        MenuOnce("mnuSettings", "mnuSettingsSystem")
         Assert.Equal("Hourly Invoices\Hourly Invoice(acc sum).rpc", frmSettings.DefInstance.txtDIHr.Text)
     End Sub
 
@@ -232,12 +180,12 @@ Public Class UtilitiesTests
 
     <Fact>
     Public Sub BackupAndRestoreOfTheDataFile()
-        Menu("mnuSettingsUtils", "mnuFileBackup", "Yes", FileDialog("Save"))
+        MenuOnce("mnuSettingsUtils", "mnuFileBackup", "Yes", FileDialog("Save"))
         Dim backup As String = Path.Combine(_dir, "Co" & Format(Now, "_yyyyMMdd") & ".bak")
         Assert.Contains("Backup completed: " & backup, _shown)
         Assert.Equal(Format(Now, "Short Date"), gf_GetSettings("REMINDER", "LASTBACKUPON"))
         Exec("INSERT INTO Client (ClientID, ClientCompany) VALUES ('C1', 'Acme')")
-        Menu("mnuSettingsUtils", "mnuFileRestore", "Yes", FileDialog("Open", backup))
+        MenuOnce("mnuSettingsUtils", "mnuFileRestore", "Yes", FileDialog("Open", backup))
         Assert.Contains("Restore completed.", _shown)
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Client")))
     End Sub
