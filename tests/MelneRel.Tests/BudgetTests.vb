@@ -149,4 +149,17 @@ Public Class BudgetTests
         Assert.Equal("", f.gridFSExp.Rows(f.gridFSExp.Rows.Count - 1).Cells("FSCounter").Text)
     End Sub
 
+    <Fact>
+    Public Sub EmployeeControlShowsTheEmployeesProjects()
+        Exec("INSERT INTO EmployeeControl (EmployeeControlID, EmployeeID, ControlType, ControlID) VALUES (?, 'E1', 1, 'P1:')", Guid.NewGuid())
+        Menu("mnuSettings", "mnuEmpControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        Assert.Equal(gs_Employee_CusLabels(0) & " Control", f.Text)
+        Assert.Equal("E1", CStr(f.cmbEmployeeID.Value))
+        ' In this view the first choice lists projects.
+        Assert.Equal(gs_Project_CusLabels(0), f.radEmployee.Text)
+        f.radEmployee.Checked = True
+        Assert.Contains("P1:", f.gridAssigned.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Select(Function(x) x.Cells(1).Text))
+    End Sub
+
 End Class
