@@ -14,20 +14,9 @@ Public MustInherit Class DataFileTest
 
     Protected ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
     Protected ReadOnly _shown As New List(Of String)
-    ' A message box still open after a whole second (one the program shows outside a test's Answering, as the message
-    ' loop's timing decides) is closed, so that a test fails on what it checks rather than waits for ever.
-    Private ReadOnly _watch As New Timer With {.Interval = 1000}
-    Private _seen As New List(Of Form)
+    Private ReadOnly _watch As New MessageBoxWatch()
 
     Protected Sub New()
-        AddHandler _watch.Tick, Sub()
-                                    Dim ll_Open As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing).ToList()
-                                    For Each f As Form In ll_Open.Intersect(_seen).ToList()
-                                        f.Close()
-                                    Next
-                                    _seen = ll_Open
-                                End Sub
-        _watch.Start()
         Directory.CreateDirectory(_dir)
         gs_DBDir = Path.Combine(_dir, "Co.mdb")
         Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
@@ -141,5 +130,32 @@ Public MustInherit Class DataFileTest
         m.fb_IgnoreToolClick = False
         Return Answering(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pKey), Nothing)), pUser)
     End Function
+
+End Class
+
+''' <summary>
+''' Closes a message box still open after a whole second: one the program shows outside a test's answering (where the
+''' message loop's timing puts it), so that the test fails on what it checks rather than waits for ever.
+''' </summary>
+Public NotInheritable Class MessageBoxWatch
+    Implements IDisposable
+
+    Private ReadOnly _timer As New Timer With {.Interval = 1000}
+    Private _seen As New List(Of Form)
+
+    Public Sub New()
+        AddHandler _timer.Tick, Sub()
+                                    Dim ll_Open As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance) IsNot Nothing).ToList()
+                                    For Each f As Form In ll_Open.Intersect(_seen).ToList()
+                                        f.Close()
+                                    Next
+                                    _seen = ll_Open
+                                End Sub
+        _timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
 
 End Class

@@ -9,6 +9,8 @@ Imports MelneRel
 Public Class ExistingScreensTests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _forms As FormsCollection = Forms
     Private ReadOnly _provider As String = gs_DataProvider
@@ -48,6 +50,7 @@ Public Class ExistingScreensTests
         Forms = _forms : gs_DataProvider = _provider : gs_DBDir = _dbDir
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     Public Shared ReadOnly Property Screens As IEnumerable(Of Object())

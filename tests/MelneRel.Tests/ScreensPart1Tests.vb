@@ -11,6 +11,8 @@ Imports Infragistics.Win.UltraWinToolbars
 Public Class ScreensPart1Tests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _shown As New List(Of String)
 
@@ -36,6 +38,7 @@ Public Class ScreensPart1Tests
         Next
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     ' The test's own connection: OleDb objects of the program's assembly do not pass to this one.

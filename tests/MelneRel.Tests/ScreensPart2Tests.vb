@@ -7,6 +7,8 @@ Imports MelneRel
 Public Class ScreensPart2Tests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
@@ -30,6 +32,7 @@ Public Class ScreensPart2Tests
         frmExpLog.DefInstance.Dispose()
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     ''' <summary>Runs a statement on a connection of the test's own to the same data file.</summary>

@@ -6,6 +6,8 @@ Imports MelneRel
 Public Class ScreensPart3Tests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
@@ -21,6 +23,7 @@ Public Class ScreensPart3Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     ''' <summary>Writes the rows a test starts from, on a connection of its own to the data file.</summary>

@@ -13,6 +13,8 @@ Imports MelneRel
 Public Class SqlDataFileTests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _shown As New List(Of String)
     Private ReadOnly _saved As New Dictionary(Of String, Object)
@@ -60,6 +62,7 @@ Public Class SqlDataFileTests
         Environment.SetEnvironmentVariable("OLEDB_SERVER_DIR", _prevServerDir)
         SqliteConnection.ClearAllPools()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     Private Shared Function SqlConnect(ByVal sDB As String) As String

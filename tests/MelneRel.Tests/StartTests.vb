@@ -6,6 +6,8 @@ Imports BQConnection90
 Public Class StartTests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
@@ -15,6 +17,7 @@ Public Class StartTests
     Public Sub Dispose() Implements IDisposable.Dispose
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     ''' <summary>Does what the user would do with each window the code shows modally while the timer runs.</summary>

@@ -7,6 +7,8 @@ Imports MelneRel
 Public Class TimerTests
     Implements IDisposable
 
+    Private ReadOnly _watch As New MessageBoxWatch()
+
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _forms As FormsCollection = Forms
 
@@ -39,6 +41,7 @@ Public Class TimerTests
         gi_TimerControlObject = Nothing
         If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
         Directory.Delete(_dir, True)
+        _watch.Dispose()
     End Sub
 
     Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
