@@ -1,96 +1,14 @@
-Imports System.Data.OleDb
-Imports System.IO
 Imports System.Reflection
-Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
 ''' <summary>The jobs of the screens the client screen opens (contacts, clone, terms, find, currencies), each run on a new data file as the program reaches it.</summary>
 Public Class ClientScreensTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
+        MyBase.New()
         Scalar("INSERT INTO Client (ClientID, ClientCompany, ClientCity, Status) VALUES ('ACME', 'Acme Corp', 'Springfield', 'Active')")
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    ''' <summary>
-    ''' Runs pAction; each message box or modal window it opens is kept and answered with the button pAnswer (else
-    ''' closed); the first modal window that is no message box goes to pDialog instead, where one is given.
-    ''' </summary>
-    Private Function Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing) As List(Of String)
-        _shown.Clear()
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If Not f.Modal Then Continue For
-                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                                       If fi Is Nothing AndAlso pDialog IsNot Nothing Then
-                                           Dim d As Action(Of Form) = pDialog
-                                           pDialog = Nothing
-                                           d(f)
-                                           Continue For
-                                       End If
-                                       Dim b As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = pAnswer)
-                                       If b Is Nothing Then f.Close() Else b.PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            pAction()
-            Application.DoEvents()
-        End Using
-        Return _shown.ToList()
-    End Function
-
-    ''' <summary>Clicks the tool pKey of the toolbars manager pBar as the user does.</summary>
-    Private Function Click(ByVal pBar As UltraToolbarsManager, ByVal pKey As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pDialog As Action(Of Form) = Nothing) As List(Of String)
-        Return Answering(pAnswer, Sub() ToolClick(pBar, pKey), pDialog)
-    End Function
-
-    ''' <summary>Clicks the tool pKey of pBar from within a dialog that is already being answered.</summary>
-    Private Shared Sub ToolClick(ByVal pBar As UltraToolbarsManager, ByVal pKey As String)
-        pBar.GetType().GetMethod("OnToolClick", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pBar, {New ToolClickEventArgs(pBar.Tools(pKey), Nothing)})
-    End Sub
-
-    ''' <summary>Clicks the main window's menu item pKey of the menu pMenu (the main window shown first, as after the login).</summary>
-    Private Function Menu(ByVal pMenu As String, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
-        Dim m As frmMain = frmMain.DefInstance
-        If Not m.Visible Then Answering("OK", Sub() m.Show())
-        m.fb_IgnoreToolClick = False
-        Return Answering(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pKey), Nothing)))
-    End Function
 
     ''' <summary>Types pText into pBox and leaves it, as the user does: the box validates, which writes the text to its binding.</summary>
     Private Shared Sub Type(ByVal pBox As Control, ByVal pText As String)
@@ -129,12 +47,13 @@ Public Class ClientScreensTests
     Public Sub ClientIsClonedUnderANewID()
         Scalar("UPDATE Client SET ClientFName = 'Ann', ClientStreet = '1 Main St' WHERE ClientID = 'ACME'")
         Dim f As frmClient = ClientScreen()
-        Assert.Equal({"Clone"}, Click(f.TB, "kClone", pDialog:=Sub(d)
-                                                                   Dim c As frmClone = CType(d, frmClone)
-                                                                   Assert.Equal("ACME", c.cmbCloneID.Text)
-                                                                   c.txtCloneID.Text = "ACME2"
-                                                                   ToolClick(c.TB, "kOK")
-                                                               End Sub))
+        Assert.Equal({"Clone"}, Click(f.TB, "kClone", pUser:=Sub(d)
+                                                                 _shown.Add(d.Text)
+                                                                 Dim c As frmClone = CType(d, frmClone)
+                                                                 Assert.Equal("ACME", c.cmbCloneID.Text)
+                                                                 c.txtCloneID.Text = "ACME2"
+                                                                 ToolClick(c.TB, "kOK")
+                                                             End Sub))
         Assert.Equal("Acme Corp|Ann|1 Main St|Active", String.Join("|", (From col In {"ClientCompany", "ClientFName", "ClientStreet", "Status"} Select Scalar("SELECT " & col & " FROM Client WHERE ClientID = 'ACME2'"))))
         Assert.Equal("ACME2", f.txtCliID.Text)
     End Sub

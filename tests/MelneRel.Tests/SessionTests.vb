@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
 Imports Infragistics.Win.UltraWinToolbars
@@ -6,65 +5,28 @@ Imports MelneRel
 
 ''' <summary>The session jobs of the main window on a new Access data file: switch user, custom labels, archive and restore, exit.</summary>
 Public Class SessionTests
-    Implements IDisposable
-
-    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _shown As New List(Of String)
+    Inherits DataFileTest
 
     Public Sub New()
-        Directory.CreateDirectory(_dir)
-        gs_DBDir = Path.Combine(_dir, "Co.mdb")
-        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        MyBase.New()
         gs_DBPwd = "admin"
-        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
-        gs_DataProvider = "JET"
-        gb_SecurityOn = False
-        gs_UserID = "SUPERVISOR"
-        gvi_NumOfPaidUsers = 5
-        gp_cnGlobal(True)
-        gp_fillSecurityArrays()
-        If Forms Is Nothing Then Forms = New FormsCollection()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        Answering("OK", Sub() frmMain.DefInstance.Show())
+        AnswerOnce("OK", Sub() frmMain.DefInstance.Show())
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not TypeOf f Is frmMain Then f.Dispose()
-        Next
+    Public Overrides Sub Dispose()
         gb_SecurityOn = False
         gs_UserID = "SUPERVISOR"
-        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
-        Directory.Delete(_dir, True)
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String, ByVal ParamArray values() As Object) As Object
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
-        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
-            cn.Open()
-            For Each v As Object In values
-                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
-            Next
-            cmd.ExecuteNonQuery()
-        End Using
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>
     ''' Runs pAction; each message box it opens is kept and answered with the button pAnswer (else OK). Another modal window of the
-    ''' program is handed once to pDialog (the user's part, run from the message loop), else closed.
+    ''' program is handed once to pDialog (the user's part, run from the message loop), else closed. Each window is answered once
+    ''' (DataFileTest's Answering answers at each tick and keeps other windows' titles, which the archive and exit need otherwise).
     ''' </summary>
-    Private Sub Answering(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing)
+    Private Sub AnswerOnce(ByVal pAnswer As String, ByVal pAction As Action, Optional ByVal pDialog As Action(Of Form) = Nothing)
         Dim handled As New HashSet(Of Form)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
@@ -86,9 +48,9 @@ Public Class SessionTests
         End Using
     End Sub
 
-    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pDialog As Action(Of Form) = Nothing)
+    Private Sub MenuOnce(ByVal pMenu As String, ByVal pTool As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pDialog As Action(Of Form) = Nothing)
         Dim m As frmMain = frmMain.DefInstance
-        Answering(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)), pDialog)
+        AnswerOnce(pAnswer, Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)), pDialog)
     End Sub
 
     <Fact>
@@ -96,9 +58,9 @@ Public Class SessionTests
         ' JANE may not use the Activity codes (Main right 1; the field after the password is not a right).
         Assert.Equal(0, gf_setSecuritySettings(0, "JANE", DoEncrypt("pw") & "|1|0|", ""))
         gb_SecurityOn = True
-        Menu("mnuView", "mnuSettingsCompany")
+        MenuOnce("mnuView", "mnuSettingsCompany")
         Assert.True(frmMain.DefInstance.IsLoaded("frmCompany"))
-        Menu("mnuFile", "mnuFileLogin", pDialog:=Sub(f)
+        MenuOnce("mnuFile", "mnuFileLogin", pDialog:=Sub(f)
                                                      Dim l As frmLogin = CType(f, frmLogin)
                                                      l.txtUserID.Text = "jane"
                                                      l.txtPassword.Text = "pw"
@@ -112,19 +74,19 @@ Public Class SessionTests
 
     <Fact>
     Public Sub RenamedClientLabelIsShownUntilCustomLabelsAreTurnedOff()
-        Menu("mnuSettings", "mnuCustomLabel")
+        MenuOnce("mnuSettings", "mnuCustomLabel")
         Dim f As frmCustomLabel = Application.OpenForms.OfType(Of frmCustomLabel)().Single()
         Dim client As TreeNode = CType(f.LabelTree, TreeView).Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Client")
         f.LabelTree.ActiveNode = CType(client.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Caption"), Infragistics.Win.UltraWinTree.UltraTreeNode)
         f.txtCaption.Text = "Customer"
-        Answering("OK", Sub() GetType(frmCustomLabel).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kSave"), Nothing)}))
+        AnswerOnce("OK", Sub() GetType(frmCustomLabel).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kSave"), Nothing)}))
         Assert.Equal("Customer", Scalar("SELECT cFieldCaption FROM CustomLabel WHERE cTableName = 'Client' AND cFieldName = 'Caption'"))
         Dim m As frmMain = frmMain.DefInstance
         Assert.Equal("3. Customer", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
         Dim off As StateButtonTool = CType(CType(m.MainMenu.Tools("mnuSettingsUtils"), PopupMenuTool).Tools("mnuCustomLabelsOff"), StateButtonTool)
-        Answering("OK", Sub() off.Checked = True)
+        AnswerOnce("OK", Sub() off.Checked = True)
         Assert.Equal("3. Clients", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
-        Answering("OK", Sub() off.Checked = False)
+        AnswerOnce("OK", Sub() off.Checked = False)
         Assert.Equal("3. Customer", m.MainMenu.Tools("mnuViewClient").SharedProps.Caption)
     End Sub
 
@@ -134,11 +96,11 @@ Public Class SessionTests
         Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('P1:', 'C1', 'Tower', 'Active')")
         Exec("INSERT INTO TimeEntry (TEID, ProjectID, EmployeeID, ActivityID, TEDate, TEHours) VALUES (?, 'P1:', 'E1', 'A1', ?, 2)", Guid.NewGuid(), Today)
         ' The first archive asks to create <data file>.ar9.
-        Menu("mnuSettingsUtils", "mnuArchive", "Yes")
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
         Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
         Dim begin As Action = Sub()
                                   f.GridProjCli.Rows(0).Selected = True
-                                  Answering("Yes", Sub() GetType(frmArchiveRestore).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kBegin"), Nothing)}))
+                                  AnswerOnce("Yes", Sub() GetType(frmArchiveRestore).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kBegin"), Nothing)}))
                               End Sub
         f.optArchive.PerformClick()
         f.optClient.PerformClick()
@@ -166,7 +128,7 @@ Public Class SessionTests
         ff_WriteSettings("REMINDER", "EXIT", "TRUE")
         Dim m As frmMain = frmMain.DefInstance
         ' Yes to the exit, and to the backup, whose file dialog is then closed.
-        Menu("mnuFile", "mnuFileExit", "Yes")
+        MenuOnce("mnuFile", "mnuFileExit", "Yes")
         Assert.True(m.IsDisposed)
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM BQUsers")))
         Assert.Equal("1", gf_GetSettings("MISC", "TOTAL_RUNS"))
