@@ -782,9 +782,6 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim dd As UltraDropDown = TryCast(cell.Column.ValueList, UltraDropDown)
             If dd IsNot Nothing AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then dd.CloseUpOn(cell.Value)
             AfterCellUpdateDone(cell)
-            ' A row being added is committed as a whole when it is left, not after each of its cells.
-            Dim drv As DataRowView = TryCast(cell.Row.Item, DataRowView)
-            If drv IsNot Nothing AndAlso drv.IsNew Then Return
             If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
         End Sub
 

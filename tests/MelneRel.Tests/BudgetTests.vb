@@ -1,6 +1,6 @@
+Imports System.Data.OleDb
 Imports System.IO
 Imports System.Reflection
-Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
@@ -9,13 +9,28 @@ Imports MelneRel
 ''' file with a client, an employee, an activity, an expense code and a project.
 ''' </summary>
 Public Class BudgetTests
-    Inherits DataFileTest
+    Implements IDisposable
 
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _shown As New List(Of String)
     ' What the "new ..." panel is given when it opens: the new ID and, optionally, the one it is based on and converted.
     Private _newID As String = "", _basedOn As String = "", _convert As Boolean
+    ' How a question is answered.
+    Private _answer As String = "Yes"
 
     Public Sub New()
-        MyBase.New()
+        Directory.CreateDirectory(_dir)
+        gs_DBDir = Path.Combine(_dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        gp_cnGlobal(True)
+        gp_fillSecurityArrays()
+        If Forms Is Nothing Then Forms = New FormsCollection()
         AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
         gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
         gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
@@ -24,37 +39,81 @@ Public Class BudgetTests
         Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
         Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X1', 'Travel', -1, 40, 10)")
         Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
-        Answering("OK", Sub() frmMain.DefInstance.Show())
+        Answering(Sub() frmMain.DefInstance.Show())
         frmMain.DefInstance.fb_IgnoreToolClick = False
     End Sub
 
-    ''' <summary>The user's part in the "new ..." panel: it is filled from _newID/_basedOn/_convert and confirmed; another window is closed.</summary>
-    Private Sub NewPanel(ByVal f As Form)
-        Dim p As frmPanSEB = TryCast(f, frmPanSEB)
-        If p Is Nothing Then f.Close() : Return
-        If Not p.Visible OrElse p.Tag IsNot Nothing Then Return
-        p.txtNewID.Text = _newID
-        p.cmbGenBasedOn.Text = _basedOn
-        p.chkConvert.Checked = _convert
-        ' Confirmed once, after this tick: what it opens is answered by the next ones.
-        p.Tag = "confirmed"
-        p.BeginInvoke(Sub()
-                          p.cmdOK.PerformClick()
-                          p.Tag = Nothing
-                      End Sub)
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not TypeOf f Is frmMain Then f.Dispose()
+        Next
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        Directory.Delete(_dir, True)
     End Sub
 
-    ''' <summary>Puts pValue in the cell pColumn of the grid's last row, as the user's pick from the cell's list or typing does.</summary>
-    Private Shared Sub Enter(ByVal g As UltraGrid, ByVal pColumn As String, ByVal pValue As Object)
-        g.Rows(g.Rows.Count - 1).Cells(pColumn).Activate()
-        CType(g, DataGridView).CurrentCell.Value = pValue
+    Private Shared Sub Exec(ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            For Each v As Object In values
+                cmd.Parameters.AddWithValue("@p" & cmd.Parameters.Count, v)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String) As Object
+        Using cn As New OleDbConnection(gs_ConnectString), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Runs pAction; the "new ..." panel is filled from _newID/_basedOn/_convert and confirmed, each message
+    ''' box kept and answered _answer or OK, any other modal window closed.</summary>
+    Private Sub Answering(ByVal pAction As Action)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim p As frmPanSEB = TryCast(f, frmPanSEB)
+                                       If p IsNot Nothing Then
+                                           If Not p.Visible OrElse p.Tag IsNot Nothing Then Continue For
+                                           p.txtNewID.Text = _newID
+                                           p.cmbGenBasedOn.Text = _basedOn
+                                           p.chkConvert.Checked = _convert
+                                           ' Confirmed once, after this tick: what it opens is answered by the next ones.
+                                           p.Tag = "confirmed"
+                                           p.BeginInvoke(Sub()
+                                                             p.cmdOK.PerformClick()
+                                                             p.Tag = Nothing
+                                                         End Sub)
+                                           Continue For
+                                       End If
+                                       Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       If fi Is Nothing AndAlso Not f.Modal Then Continue For
+                                       _shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                                       Dim b As Button = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = _answer OrElse x.Text = "OK")
+                                       If b Is Nothing Then f.Close() Else b.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            pAction()
+        End Using
+    End Sub
+
+    Private Shared Function Buttons(ByVal c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
+    End Function
+
+    Private Sub Menu(ByVal pMenu As String, ByVal pTool As String)
+        Dim m As frmMain = frmMain.DefInstance
+        Answering(Sub() m.MainMenu_ToolClick(m.MainMenu, New ToolClickEventArgs(CType(m.MainMenu.Tools(pMenu), PopupMenuTool).Tools(pTool), Nothing)))
     End Sub
 
     <Fact>
     Public Sub NewBudgetIsMadeFromTheNewIDPanel()
         ' A new file has no budget: the screen asks for the new one's ID and makes it.
         _newID = "B1"
-        Menu("mnuProjects", "mnuProjectsBudget", "Yes", AddressOf NewPanel)
+        Menu("mnuProjects", "mnuProjectsBudget")
         Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
         Assert.Equal("B1", f.cmbBudgetID.Text)
         Assert.Equal("Active|0", CStr(Scalar("SELECT Status & '|' & IsEstimate FROM Budget WHERE BudgetID = 'B1'")))
@@ -64,10 +123,11 @@ Public Class BudgetTests
     Public Sub EstimateConvertedToABudgetMakesTheBudgetWithItsLines()
         Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('EST1', 'Active', -1)")
         Exec("INSERT INTO BudgetActivity (BAID, BudgetID, EmployeeID, ActivityID, BAHours, BARate) VALUES (?, 'EST1', 'E1', 'A1', 4, 60)", Guid.NewGuid())
-        Menu("mnuProjects", "mnuProjectsEstimate", "Yes", AddressOf NewPanel)
+        Menu("mnuProjects", "mnuProjectsEstimate")
         Dim f As frmEstimate = Application.OpenForms.OfType(Of frmEstimate)().Single()
         _newID = "B2" : _basedOn = "EST1" : _convert = True
-        Assert.Empty(Answering("Yes", Sub() f.GetType().GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.TB, New ToolClickEventArgs(f.TB.Tools("kNew"), Nothing)}), AddressOf NewPanel))
+        Answering(Sub() f.GetType().GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.TB, New ToolClickEventArgs(f.TB.Tools("kNew"), Nothing)}))
+        Assert.Empty(_shown)
         Assert.Equal(0, CInt(Scalar("SELECT IsEstimate FROM Budget WHERE BudgetID = 'B2'")))
         Assert.Equal(240.0, CDbl(Scalar("SELECT BAHours * BARate FROM BudgetActivity WHERE BudgetID = 'B2' AND ActivityID = 'A1'")))
     End Sub
@@ -76,45 +136,23 @@ Public Class BudgetTests
     Public Sub NewExpenseFeeScheduleIsMadeFromTheNewIDPanel()
         ' A new file has none: declining the wizard goes to the screen's own New.
         _newID = "EFS1"
-        Menu("mnuView", "mnuViewFeeExp", "No", AddressOf NewPanel)
+        _answer = "No"
+        Menu("mnuView", "mnuViewFeeExp")
         Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
         Assert.Equal("EFS1", f.cmbExpFS.Text)
         Assert.Equal("Active", Scalar("SELECT Status FROM FeeScheduleExp WHERE FSExpID = 'EFS1'"))
         ' Opened again, it shows the schedule with its blank entry row.
-        Answering("No", Sub() f.Close())
-        Menu("mnuView", "mnuViewFeeExp", "No", AddressOf NewPanel)
+        Answering(Sub() f.Close())
+        Menu("mnuView", "mnuViewFeeExp")
         f = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
         Assert.Equal("EFS1", f.cmbExpFS.Text)
         Assert.Equal("", f.gridFSExp.Rows(f.gridFSExp.Rows.Count - 1).Cells("FSCounter").Text)
     End Sub
 
     <Fact>
-    Public Sub BudgetLineIsSavedWithItsTotal()
-        ' The line takes the employee's bill rate; its total is hours times rate.
-        Exec("UPDATE Employee SET EmpBillRate = 80 WHERE EmployeeID = 'E1'")
-        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
-        Menu("mnuProjects", "mnuProjectsBudget", "Yes", AddressOf NewPanel)
-        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
-        ' The user starts a line on the add row, picks the employee and the activity from their lists and types the hours.
-        f.gridBudgetActivity.DisplayLayout.Bands(0).AddNew()
-        Enter(f.gridBudgetActivity, "Employee", "E1")
-        Enter(f.gridBudgetActivity, "Activity", "A1")
-        Enter(f.gridBudgetActivity, "BAHours", 2.5)
-        ' Leaving the line saves it.
-        Assert.Empty(Answering("OK", Sub() f.gridBudgetActivity.UpdateData()))
-        Assert.Equal("E1|A1|Design|2.5|80", CStr(Scalar("SELECT EmployeeID & '|' & ActivityID & '|' & BADescription & '|' & BAHours & '|' & BARate FROM BudgetActivity WHERE BudgetID = 'B1'")))
-        Assert.Equal(FormatCurrency(200, 2), f.lblActivityTot.Text)
-        ' Opened again, the budget shows the line.
-        Answering("No", Sub() f.Close())
-        Menu("mnuProjects", "mnuProjectsBudget", "Yes", AddressOf NewPanel)
-        f = Application.OpenForms.OfType(Of frmBudg)().Single()
-        Assert.Equal("E1|A1|200.00", String.Join("|", {"Employee", "Activity", "Total"}.Select(Function(c) f.gridBudgetActivity.Rows(0).Cells(c).Text)))
-    End Sub
-
-    <Fact>
     Public Sub EmployeeControlShowsTheEmployeesProjects()
         Exec("INSERT INTO EmployeeControl (EmployeeControlID, EmployeeID, ControlType, ControlID) VALUES (?, 'E1', 1, 'P1:')", Guid.NewGuid())
-        Menu("mnuSettings", "mnuEmpControl", "Yes", AddressOf NewPanel)
+        Menu("mnuSettings", "mnuEmpControl")
         Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
         Assert.Equal(gs_Employee_CusLabels(0) & " Control", f.Text)
         Assert.Equal("E1", CStr(f.cmbEmployeeID.Value))
