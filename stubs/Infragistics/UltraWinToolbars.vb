@@ -563,8 +563,22 @@ Namespace Infragistics.Win.UltraWinToolbars
             MyBase.ClearItems()
         End Sub
 
+        ''' <summary>Removes the manager's tool of this key, and its instances from every menu and toolbar that holds them.</summary>
         Public Overloads Sub Remove(tool As ToolBase)
-            MyBase.Remove(tool)
+            Dim r As ToolBase = Find(tool.Key)
+            If r IsNot Nothing Then MyBase.Remove(r)
+            Dim holders As New List(Of ToolsCollection)
+            For Each m As PopupMenuTool In Me.OfType(Of PopupMenuTool)()
+                holders.Add(m.Tools)
+            Next
+            For Each tb As UltraToolbar In ToolbarsManager.Toolbars
+                holders.Add(tb.Tools)
+            Next
+            For Each c As ToolsCollection In holders
+                For i As Integer = c.Count - 1 To 0 Step -1
+                    If String.Equals(c(i).Key, tool.Key, StringComparison.OrdinalIgnoreCase) Then c.RemoveAt(i)
+                Next
+            Next
         End Sub
     End Class
 
