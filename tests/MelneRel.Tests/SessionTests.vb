@@ -58,6 +58,9 @@ Public Class SessionTests
         ' JANE may not use the Activity codes (Main right 1; the field after the password is not a right).
         Assert.Equal(0, gf_setSecuritySettings(0, "JANE", DoEncrypt("pw") & "|1|0|", ""))
         gb_SecurityOn = True
+        ' A memorized report is in the menu: the login builds that menu again (once, not for ever).
+        Exec("INSERT INTO Query (QueryID, QueryName, QueryReport) VALUES (?, 'Acme only', 'Client\Client List.rpt')", Guid.NewGuid())
+        frmMain.DefInstance.fp_AddMemorizedReports()
         MenuOnce("mnuView", "mnuSettingsCompany")
         Assert.True(frmMain.DefInstance.IsLoaded("frmCompany"))
         MenuOnce("mnuFile", "mnuFileLogin", pDialog:=Sub(f)
@@ -70,6 +73,7 @@ Public Class SessionTests
         Assert.Equal("jane", gs_UserID)
         Assert.False(frmMain.DefInstance.MainMenu.Tools("mnuViewActivity").SharedProps.Enabled)
         Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BQUsers WHERE EmployeeID = 'JANE'")))
+        Assert.Equal(1, CType(frmMain.DefInstance.MainMenu.Tools("mnuMemorizedReports"), PopupMenuTool).Tools.Count)
     End Sub
 
     <Fact>
