@@ -44,7 +44,7 @@ Partial Public Class frmMain
                     ' Process.Start, so the values are in place by the time the updater runs.
                     GetRegistrySettings.gf_SaveRegSetting("BQ90", "QU08", "ConnectionString", gs_ConnectString)
                     GetRegistrySettings.gf_SaveRegSetting("BQ90", "QU08", "DataProvider", gs_DataProvider)
-                    Dim QuickUpdatePath As String = AppPath & "\QuickUpdate2008.exe"
+                    Dim QuickUpdatePath As String = IO.Path.Combine(AppPath, "QuickUpdate2008.exe")
                     ' There is no Try here, so a missing executable makes Process.Start throw out
                     ' of this handler.
                     Process.Start(QuickUpdatePath)
@@ -66,7 +66,7 @@ Partial Public Class frmMain
                     Exit Sub
                 End If
 
-                Dim ImportPath As String = AppPath & "\Import2008.exe"
+                Dim ImportPath As String = IO.Path.Combine(AppPath, "Import2008.exe")
                 Process.Start(ImportPath)
 
             Case "mnuFileBackup"

@@ -188,7 +188,7 @@ Partial Public Class frmMain
             gs_ReportDesigner = AppPath
         End If
 
-        ls_CRW32 = gs_ReportDesigner & "\crw32.exe "
+        ls_CRW32 = IO.Path.Combine(gs_ReportDesigner, "crw32.exe")
 
         ' The designer is started without waiting for it to exit, and the returned task ID is not
         ' used.

@@ -440,7 +440,7 @@ Public Class frmSSDB
                     Dim sProcessAdd As String
                     ' BQConvert90.exe is expected in the same folder as the running executable.
                     sProcessAdd = IO.Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)
-                    Dim x As Process = System.Diagnostics.Process.Start(sProcessAdd + "\BQConvert90.exe")
+                    Dim x As Process = System.Diagnostics.Process.Start(IO.Path.Combine(sProcessAdd, "BQConvert90.exe"))
                     ' Blocks until the converter exits. Its outcome is then read back from
                     ' "ConversionResult" in the registry.
                     x.WaitForExit()

@@ -322,11 +322,11 @@ Convert:
                         End If
 
                         Dim currentAppPath As String
-                        currentAppPath = IO.Path.GetDirectoryName(Application.ExecutablePath)
+                        currentAppPath = AppPath
 
                         ' Blocks this thread until the converter exits. Its outcome is then read
                         ' back from the ConversionResult registry value.
-                        Dim execp As Process = Process.Start(currentAppPath & "\BQConvert90.exe")
+                        Dim execp As Process = Process.Start(IO.Path.Combine(currentAppPath, "BQConvert90.exe"))
                         execp.WaitForExit()
                         execp.Dispose()
 

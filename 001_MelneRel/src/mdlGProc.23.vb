@@ -209,7 +209,7 @@ Partial Module mdlGProc
     ''' Starts the Timeslips conversion wizard from the program's folder (File menu, Wizards).
     ''' </summary>
     Public Sub gp_BQTSWizLaunch()
-        Dim ls_Path As String = AppPath & "\BQTSWiz90.exe"
+        Dim ls_Path As String = IO.Path.Combine(AppPath, "BQTSWiz90.exe")
 
         If Not IO.File.Exists(ls_Path) Then
             MessageBox.Show("The Timeslips conversion wizard is not installed:" & vbCrLf & ls_Path, "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)

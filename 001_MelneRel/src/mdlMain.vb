@@ -353,7 +353,7 @@ CheckSecurity:
 
       If gf_GetRegSetting("BQ90", "GENERAL", "RunUpdate", "0") = "1" Then
         If MsgBox("Would you like to install the recently downloaded update?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Question") = MsgBoxResult.Yes Then
-          Call Shell(AppPath & "\bqupdate.exe")
+          Call Shell(IO.Path.Combine(AppPath, "bqupdate.exe"))
           gf_SaveRegSetting("BQ90", "GENERAL", "RunUpdate", "0")
         End If
       End If
