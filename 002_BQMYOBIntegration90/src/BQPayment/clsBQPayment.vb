@@ -421,11 +421,11 @@ label_Nxt:
                     End If
                     'SET RECEIVE FROM ACCOUNT
                     sBankAccount = gf_GetSettings("MYOB", "PAYMENT_SEND_DEPOSIT_ACCOUNT", cnGlobal, "")
-                    ' Exit For leaves the loop but not the method, so the LASTSEND timestamp below
-                    ' is still written.
+                    ' Exit Sub leaves before the LASTSEND timestamp below, so the next send offers
+                    ' these payments again.
                     If sBankAccount = "" Then
                         MessageBox.Show("You need to specify a Deposit Account For Transferring Payments in the Sync Settings Form!", "WELLEZA--MYOB Sync", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        Exit For
+                        Exit Sub
                     End If
                     'EXTRACT VARIABLES FROM TABLE
                     myDate1 = rsTemp.Rows(a).Item("PayDate") & ""
@@ -682,8 +682,6 @@ label_Nxt:
             End If
 
             If CheckID = "" Then
-                ' The timestamp is also reached after the Exit For taken when no deposit account
-                ' is set.
                 gf_TimeStampSync("MYOB_PAYMENT_LASTSEND", cnGlobal)
             End If
 
