@@ -118,8 +118,12 @@ Public Class CBQQBBridge
         Return True
     End Function
 
-    ''' <summary>True turns real-time sync with QuickBooks on (QB_SUBSCRIBED in the settings), False off.</summary>
+    ''' <summary>
+    ''' True turns real-time sync with QuickBooks on (QB_SUBSCRIBED in the settings), False off; without a
+    ''' ConnectString, on the data file the program has open (its registry entry, as BQConnection90 reads it).
+    ''' </summary>
     Public Sub SubscribeToQBEvents(ByVal pSubscribe As Boolean)
+        If ConnectString = "" Then BQConnection90.GetDBConnectString("BQ90", "", ConnectString, "", "", "")
         Using cn As New OleDbConnection(ConnectString)
             cn.Open()
             gp_WriteSettings(cs_Section, "SUBSCRIBED", pSubscribe.ToString, cn)
