@@ -165,7 +165,7 @@ Partial Public Class frmNavBM
         ImgCustomize.Tag = 0
 
         imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
-        ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75.png"))
+        ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75.png"))
         ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75.png"))
         ImgProject.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
         ImgBudget.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "budget_75x75.png"))
@@ -238,7 +238,7 @@ Partial Public Class frmNavBM
             If imgClient.Enabled = True Then _
             imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
             If ImgEstimate.Enabled = True Then _
-            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75.png"))
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75.png"))
             If ImgClientGroup.Enabled = True Then _
             ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75.png"))
             If ImgProject.Enabled = True Then _
@@ -312,7 +312,7 @@ Partial Public Class frmNavBM
             If imgClient.Enabled = True Then _
             imgClient.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "client_75x75.png"))
             If ImgEstimate.Enabled = True Then _
-            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75.png"))
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75.png"))
             If ImgClientGroup.Enabled = True Then _
             ImgClientGroup.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Groups_75x75.png"))
 
@@ -442,7 +442,7 @@ Partial Public Class frmNavBM
                                       ByVal e As System.Windows.Forms.MouseEventArgs) _
     Handles ImgEstimate.MouseMove
         If sender.tag = 0 Then
-            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75_Glow.png"))
+            ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75_Glow.png"))
             lblEstimate.ForeColor = Color.OliveDrab
             Application.DoEvents()
             fb_GlowOn = True

@@ -393,7 +393,7 @@ Partial Public Class frmNavBM
 
 				Case 33 ' Estimates
 					ImgEstimate.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblEstimate.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))
-					If Not ImgEstimate.Enabled Then ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "Estimate_75x75_Grey.png"))
+					If Not ImgEstimate.Enabled Then ImgEstimate.BackgroundImage = Image.FromFile(IO.Path.Combine(fs_LoadPath, "estimate_75x75_Grey.png"))
 
 				Case 34 ' Document Management
 					ImgDM.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr)) : lblDM.Enabled = CBool(gi_MainSec.GetValue(iLoopCtr))

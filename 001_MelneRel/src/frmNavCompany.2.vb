@@ -135,7 +135,7 @@ Partial Public Class frmNavCompany
         ImgPayment.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "payment_75x75.png"))
         IMgProject.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "project_75x75.png"))
         IMgRestore.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "restore_75x75.png"))
-        ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "tutorial_75x75.png"))
+        ImgTutorial.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Tutorial_75x75.png"))
         ImgVendor.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Vendor_75x75.png"))
         ImgCompany.BackgroundImage = System.Drawing.Image.FromFile(IO.Path.Combine(fs_LoadPath, "Company_75x75.png"))
 
