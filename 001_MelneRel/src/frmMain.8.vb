@@ -450,9 +450,9 @@ Partial Public Class frmMain
                 End If
                 ' The converter is expected in the application folder; Process.Start throws if the
                 ' file is not there.
-                Dim s_Path As String = AppPath & "\SolleVel.exe"
+                Dim s_Path As String = IO.Path.Combine(AppPath, "SolleVel.exe")
 
-                Call System.Diagnostics.Process.Start(s_Path)
+                Call System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(s_Path) With {.WorkingDirectory = AppPath})
         End Select
     End Sub
 
