@@ -83,12 +83,15 @@ Module mdlMain
           End Select
       End Select
 
-      If Not GetSystemMetrics(SM_REMOTESESSION) = 0 Then
+      ' user32 is not there under Mono: a remote-session test that fails counts as no remote session.
+      Dim lb_Remote As Boolean
+      Try : lb_Remote = GetSystemMetrics(SM_REMOTESESSION) <> 0 : Catch : End Try
+      If lb_Remote Then
         PrevInstance = False
       Else
 
         If System.Diagnostics.Process.GetProcessesByName( _
-                System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 Then
+                System.Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 OrElse fp_MonoCopies() > 0 Then
           PrevInstance = True
         Else
           PrevInstance = False
@@ -96,6 +99,15 @@ Module mdlMain
       End If
     Catch ex As Exception
     End Try
+  End Function
+
+  ''' <summary>
+  ''' The other copies of the program in this X display under Mono, where one shows as the runtime (mono-sgen) with the
+  ''' program's file among its arguments.
+  ''' </summary>
+  Private Function fp_MonoCopies() As Integer
+    Dim ls_Exe As String = IO.Path.GetFileName(System.Reflection.Assembly.GetEntryAssembly.Location)
+    Return System.Diagnostics.Process.GetProcessesByName("mono-sgen").Count(Function(p) IO.File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(Chr(0)).Any(Function(a) IO.Path.GetFileName(a) = ls_Exe) AndAlso IO.File.ReadAllText("/proc/" & p.Id & "/environ").Split(Chr(0)).Contains("DISPLAY=" & Environment.GetEnvironmentVariable("DISPLAY")))
   End Function
 
 
