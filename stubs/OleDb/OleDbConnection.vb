@@ -144,14 +144,15 @@ Namespace Global.System.Data.OleDb
                     cmd.CommandText = "PRAGMA busy_timeout = 30000;"
                     cmd.ExecuteNonQuery()
                     If file <> ":memory:" Then
-                        ' Write-ahead log: a reader left open on one connection doesn't lock out the writers of
-                        ' another, as with Jet. It stays with the file; other code that opens these files with
-                        ' Mono.Data.Sqlite directly while the program has them open passes Journal Mode=Default.
+                        ' Rollback journal, as Jet keeps the whole database in its file: a copy of the file taken
+                        ' while other connections are open (Repair & Compact) is the whole database (the readers
+                        ' keep no lock: they read their rows at once). A file left in write-ahead-log mode goes
+                        ' back to it once no other connection has it open.
                         cmd.CommandText = "PRAGMA journal_mode;"
-                        If Not String.Equals(Convert.ToString(cmd.ExecuteScalar()), "wal", StringComparison.OrdinalIgnoreCase) Then
+                        If Not String.Equals(Convert.ToString(cmd.ExecuteScalar()), "delete", StringComparison.OrdinalIgnoreCase) Then
                             Try
                                 cmd.CommandTimeout = 1
-                                cmd.CommandText = "PRAGMA journal_mode = WAL;"
+                                cmd.CommandText = "PRAGMA journal_mode = DELETE;"
                                 cmd.ExecuteNonQuery()
                             Catch ex As SqliteException
                             End Try
