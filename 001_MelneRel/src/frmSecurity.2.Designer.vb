@@ -765,7 +765,7 @@ Partial Public Class frmSecurity
         Me.chkSecurityOn.Size = New System.Drawing.Size(92, 20)
         Me.chkSecurityOn.TabIndex = 10
         Me.chkSecurityOn.Text = "Security On"
-        Me.chkSecurityOn.Visible = False
+        Me.chkSecurityOn.Visible = True
         '
         'Label1
         '
