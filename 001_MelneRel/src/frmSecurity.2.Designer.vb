@@ -1001,7 +1001,7 @@ Partial Public Class frmSecurity
         UltraTreeNode48.Text = "Vendor Bill"
         UltraTreeNode2.Nodes.AddRange(New Infragistics.Win.UltraWinTree.UltraTreeNode() {UltraTreeNode3, UltraTreeNode4, UltraTreeNode5, UltraTreeNode6, UltraTreeNode7, UltraTreeNode8, UltraTreeNode9, UltraTreeNode10, UltraTreeNode11, UltraTreeNode12, UltraTreeNode13, UltraTreeNode14, UltraTreeNode15, UltraTreeNode16, UltraTreeNode17, UltraTreeNode18, UltraTreeNode19, UltraTreeNode20, UltraTreeNode21, UltraTreeNode22, UltraTreeNode23, UltraTreeNode24, UltraTreeNode25, UltraTreeNode26, UltraTreeNode27, UltraTreeNode28, UltraTreeNode29, UltraTreeNode30, UltraTreeNode31, UltraTreeNode32, UltraTreeNode33, UltraTreeNode34, UltraTreeNode35, UltraTreeNode36, UltraTreeNode37, UltraTreeNode38, UltraTreeNode39, UltraTreeNode40, UltraTreeNode41, UltraTreeNode42, UltraTreeNode43, UltraTreeNode44, UltraTreeNode45, UltraTreeNode46, UltraTreeNode47, UltraTreeNode48})
         UltraTreeNode2.Text = "Main"
-        UltraTreeNode2.Visible = False
+        UltraTreeNode2.Visible = True
         UltraTreeNode49.Key = "kActivityNode"
         UltraTreeNode50.Text = "Allow Read"
         UltraTreeNode51.Text = "Allow Update"

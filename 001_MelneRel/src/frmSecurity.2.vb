@@ -24,10 +24,10 @@ Partial Public Class frmSecurity
         Try
 
 
-            ' Grid row ListIndex n maps to field n+2 for SUPERVISOR and n+1 for others, which
+            ' Module n (the row's ModuleID; the list is sorted) maps to field n+2 for SUPERVISOR and n+1 for others, which
             ' skips the password field and, for SUPERVISOR, the flag field. Example: the first row
-            ' (ListIndex 0) is field 2 for SUPERVISOR.
-            liS_ModuleID = e.Cell.Row.ListIndex - 1
+            ' (ModuleID 0) is field 2 for SUPERVISOR.
+            liS_ModuleID = e.Cell.Row.Cells("ModuleID").Value - 1
             liI_SecuritySett = 46
 
             If cmbEmpId.Text.ToUpper = "SUPERVISOR" Then
@@ -214,9 +214,9 @@ Partial Public Class frmSecurity
             End If
 
 
-            ' ModuleID is taken as the position of the active gridMod row. A null ActiveRow throws
+            ' ModuleID is taken from the active gridMod row. A null ActiveRow throws
             ' and is passed to the exception handler.
-            lda_RowModule = f_dsSecurity.Tables(0).Select("ModuleID=" & gridMod.ActiveRow.ListIndex)
+            lda_RowModule = f_dsSecurity.Tables(0).Select("ModuleID=" & gridMod.ActiveRow.Cells("ModuleID").Value)
             If lda_RowModule.Length > 0 Then
                 liS_Temp = Split(lda_RowModule(0).Item("Settings"), "|")
                 liI_SettingsColumnCount = liS_Temp.Length
@@ -241,7 +241,7 @@ Partial Public Class frmSecurity
                 lda_RowModule(0).EndEdit()
 
                 If f_dsSecurity.HasChanges() Then
-                    If gridMod.ActiveRow.ListIndex = 0 And fi_AllClicked = False Then
+                    If gridMod.ActiveRow.Cells("ModuleID").Value = 0 And fi_AllClicked = False Then
                         ' BeginUpdate and EndUpdate keep gridMod from repainting while it is
                         ' refilled from the changed ModuleID 0 settings.
                         gridMod.BeginUpdate()
@@ -293,7 +293,7 @@ Partial Public Class frmSecurity
 
             ' This must be set before fp_FloodGridDescription and before any detail edit, because
             ' both depend on the active module index.
-            fi_SelectedRowIndex = gridMod.ActiveRow.ListIndex
+            fi_SelectedRowIndex = gridMod.ActiveRow.Cells("ModuleID").Value
 
             fp_FloodGridDescription(fi_SelectedRowIndex)
 

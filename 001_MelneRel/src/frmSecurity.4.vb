@@ -193,7 +193,7 @@ Partial Public Class frmSecurity
     ''' <summary>Sets every right of the active module to pValue.</summary>
     Private Sub fp_SetAllRights(ByVal pValue As Short)
         If gridMod.ActiveRow Is Nothing OrElse Not fb_AllowUpdate Then Exit Sub
-        Dim li_Module As Short = gridMod.ActiveRow.ListIndex
+        Dim li_Module As Short = gridMod.ActiveRow.Cells("ModuleID").Value
         Dim li_Off As Integer = If(li_Module = 0, fp_MainOffset() + 1, 0)
         fi_AllClicked = True
         For li_Row As Integer = 0 To RightsTable.Rows.Count - 1
@@ -392,7 +392,7 @@ Partial Public Class frmSecurity
                 Next
             Next
         End With
-        If gridMod.ActiveRow IsNot Nothing Then fp_FloodGridDescription(gridMod.ActiveRow.ListIndex)
+        If gridMod.ActiveRow IsNot Nothing Then fp_FloodGridDescription(gridMod.ActiveRow.Cells("ModuleID").Value)
         TB.Tools("kSave").SharedProps.Enabled = True
     End Sub
 

@@ -65,16 +65,19 @@ Public Class StartPlatformTests
     <Fact>
     Public Sub RightTickedInTheGridHoldsAtTheEmployeesNextLogin()
         Exec("INSERT INTO Employee (EmployeeID, EmpFName, Status, IsSub) VALUES ('JANE', 'Jane', 'Active', 0)")
+        ' JANE may use every screen; of the Message screen's rights, neither read nor send mail.
+        Assert.Equal(0, gf_setSecuritySettings(0, "JANE", "|" & String.Join("|", Enumerable.Repeat("1", 48)) & "|", ""))
+        Assert.Equal(0, gf_setSecuritySettings(gi_module_Message, "JANE", "0|0|", ""))
         Dim s As frmSecurity = SecurityFor("JANE")
-        ' The Message screen's first right (read) is off for a new employee; SUPERVISOR ticks it and saves.
-        s.gridMod.ActiveRow = s.gridMod.Rows(gi_module_Message)
+        ' SUPERVISOR picks the Message row in the module list (sorted by name), ticks its first right (read) and saves.
+        s.gridMod.ActiveRow = s.gridMod.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Single(Function(r) CStr(r.Cells("ModuleName").Value) = "Message")
         Dim cell = s.gridDescription.Rows(0).Cells("AccessLevel")
         Assert.False(CBool(cell.Value))
         cell.Value = True
         Click(s.TB, "kSave")
         gs_UserID = "JANE"
         gp_fillSecurityArrays()
-        Assert.Equal("1", gi_MessageSec(0))
+        Assert.Equal({"1", "0"}, gi_MessageSec.Take(2))
     End Sub
 
     <Fact>
