@@ -100,7 +100,7 @@ Public Class StartPlatformTests
         Menu("mnuFile", "kBQWind2")
         Threading.Thread.Sleep(8000)
         ' The wizard runs on (a TypeLoadException would have ended it), from the program folder.
-        Dim wizard As Process = Process.GetProcessesByName("mono-sgen").Where(Function(p) Not before.Contains(p.Id)).Single(Function(p) File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("SolleVel.exe"))
+        Dim wizard As Process = Process.GetProcessesByName("mono-sgen").Where(Function(p) Not before.Contains(p.Id)).Single(Function(p) File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("SolleVel.exe") AndAlso File.ReadAllText("/proc/" & p.Id & "/environ").Contains("DISPLAY=" & Environment.GetEnvironmentVariable("DISPLAY") & Chr(0)))
         Try
             Assert.True(File.Exists("/proc/" & wizard.Id & "/cwd/SolleVel.exe"))
             Assert.False(wizard.HasExited)
