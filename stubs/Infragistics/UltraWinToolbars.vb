@@ -852,7 +852,8 @@ Namespace Infragistics.Win.UltraWinToolbars
             ' Docked controls stack in reverse order of adding, so add the last row first.
             ordered.Reverse()
             For Each tb As UltraToolbar In ordered
-                Dim isMenu As Boolean = tb.Tools.OfType(Of PopupMenuTool)().Any()
+                ' A menu bar (menus only) is a menu strip; any other toolbar a tool strip, whose tools past the edge go to its overflow arrow.
+                Dim isMenu As Boolean = tb.Tools.Count > 0 AndAlso tb.Tools.All(Function(t) TypeOf t Is PopupMenuTool)
                 Dim strip As ToolStrip = If(isMenu, New MenuStrip(), New ToolStrip())
                 strip.Name = tb.Key
                 strip.Text = tb.Text

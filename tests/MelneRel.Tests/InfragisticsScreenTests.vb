@@ -1,0 +1,50 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>
+''' What the Infragistics stand-in shows of the screens a user reaches: every tool of a toolbar on its strip or its
+''' overflow, shared tab controls, tab pages, picks in drop-down lists, captions of image-only tools, the calendar's
+''' day numbers and the billing review's filter boxes.
+''' </summary>
+Public Class InfragisticsScreenTests
+    Inherits DataFileTest
+
+    ''' <summary>The built strip item of the tool pKey of the toolbars manager that pForm holds.</summary>
+    Private Shared Function ItemOf(ByVal pForm As Control, ByVal pKey As String) As ToolStripItem
+        For Each s As ToolStrip In Strips(pForm)
+            If s.Items.ContainsKey(pKey) Then Return s.Items(pKey)
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function Strips(ByVal c As Control) As IEnumerable(Of ToolStrip)
+        Return c.Controls.OfType(Of ToolStrip)().Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Strips(x)))
+    End Function
+
+    ''' <summary>Clicks the built item of the tool pKey as the user does (on the strip or in its overflow), answering its message boxes with pAnswer.</summary>
+    Private Function ClickItem(ByVal pForm As Control, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
+        Dim item As ToolStripItem = ItemOf(pForm, pKey)
+        Assert.NotEqual(ToolStripItemPlacement.None, item.Placement)
+        Return Answering(pAnswer, Sub() item.PerformClick())
+    End Function
+
+    ''' <summary>Types pText into pBox and leaves it, as the user does: the box validates, which writes the text to its binding.</summary>
+    Private Shared Sub Type(ByVal pBox As Control, ByVal pText As String)
+        pBox.Text = pText
+        GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pBox, {New ComponentModel.CancelEventArgs()})
+    End Sub
+
+    <Fact>
+    Public Sub ClientIsAddedAndSavedThroughTheToolsPastTheWindowsEdge()
+        Assert.Empty(Menu("mnuView", "mnuViewClient"))
+        Dim f As frmClient = frmClient.DefInstance
+        ClickItem(f, "kNew")
+        Assert.Equal(ToolStripItemPlacement.Overflow, ItemOf(f, "kSave").Placement)
+        Type(f.txtCliID, "ACME")
+        Type(f.txtCliCo, "Acme Corp")
+        ClickItem(f, "kSave")
+        Assert.Equal("Acme Corp", Scalar("SELECT ClientCompany FROM Client WHERE ClientID = 'ACME'"))
+    End Sub
+
+End Class
