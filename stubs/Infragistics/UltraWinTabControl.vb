@@ -241,10 +241,11 @@ Namespace Infragistics.Win.UltraWinTabControl
             Tabs = New UltraTabsCollection(Me)
         End Sub
 
-        ' The designer brackets its settings with BeginInit/EndInit; nothing to defer here.
+        ' The designer brackets its settings with BeginInit/EndInit; at the end the shared controls go onto the selected page.
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            MoveSharedControls()
         End Sub
 
         Protected Overrides Function CreateControlsInstance() As Control.ControlCollection

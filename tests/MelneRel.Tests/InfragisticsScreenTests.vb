@@ -47,4 +47,15 @@ Public Class InfragisticsScreenTests
         Assert.Equal("Acme Corp", Scalar("SELECT ClientCompany FROM Client WHERE ClientID = 'ACME'"))
     End Sub
 
+    <Fact>
+    Public Sub SqlDatabaseDialogShowsItsServerAndLoginBoxes()
+        Dim ll_Seen As New List(Of Boolean)
+        Menu("mnuFileNew", "mnuNewSSDB", "OK", Sub(d)
+                                               Dim s As frmSSDB = TryCast(d, frmSSDB)
+                                               If s IsNot Nothing AndAlso s.Visible Then ll_Seen.AddRange(From c As Control In {s.cmbServerName, s.txtUserID, s.chkUseWinAuth} Select s.Contains(c) AndAlso c.Visible)
+                                               d.Close()
+                                           End Sub)
+        Assert.Equal({True, True, True}, ll_Seen.Take(3))
+    End Sub
+
 End Class
