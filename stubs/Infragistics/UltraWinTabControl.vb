@@ -248,6 +248,13 @@ Namespace Infragistics.Win.UltraWinTabControl
             MoveSharedControls()
         End Sub
 
+        ' Mono can leave the window of a control made before its form's other controls under them (the chart of accounts'
+        ' empty fill panel covered its tabs): once the form is made, the window goes where the control's index puts it.
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            BeginInvoke(New MethodInvoker(AddressOf UpdateZOrder))
+        End Sub
+
         Protected Overrides Function CreateControlsInstance() As Control.ControlCollection
             Return New PageCollection(Me)
         End Function

@@ -852,8 +852,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             ' Docked controls stack in reverse order of adding, so add the last row first.
             ordered.Reverse()
             For Each tb As UltraToolbar In ordered
-                ' A menu bar (menus only) is a menu strip; any other toolbar a tool strip, whose tools past the edge go to its overflow arrow.
-                Dim isMenu As Boolean = tb.Tools.Count > 0 AndAlso tb.Tools.All(Function(t) TypeOf t Is PopupMenuTool)
+                Dim isMenu As Boolean = tb.Tools.OfType(Of PopupMenuTool)().Any()
                 Dim strip As ToolStrip = If(isMenu, New MenuStrip(), New ToolStrip())
                 strip.Name = tb.Key
                 strip.Text = tb.Text
@@ -866,7 +865,8 @@ Namespace Infragistics.Win.UltraWinToolbars
                     Case DockedPosition.Right : strip.Dock = DockStyle.Right
                     Case Else : strip.Dock = DockStyle.Top
                 End Select
-                If pos = DockedPosition.Left OrElse pos = DockedPosition.Right Then strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
+                ' A strip along the top or bottom wraps its tools into more rows where the window is narrower than the strip.
+                strip.LayoutStyle = If(pos = DockedPosition.Left OrElse pos = DockedPosition.Right, ToolStripLayoutStyle.VerticalStackWithOverflow, ToolStripLayoutStyle.Flow)
                 AddItems(strip.Items, tb.Tools, isMenu)
                 _strips(tb) = strip
                 Dim area As UltraToolbarsDockArea = _areas.FirstOrDefault(Function(a) a.DockedPosition = pos)

@@ -25,7 +25,8 @@ Public Class InfragisticsScreenTests
     ''' <summary>Clicks the built item of the tool pKey as the user does (on the strip or in its overflow), answering its message boxes with pAnswer.</summary>
     Private Function ClickItem(ByVal pForm As Control, ByVal pKey As String, Optional ByVal pAnswer As String = "OK") As List(Of String)
         Dim item As ToolStripItem = ItemOf(pForm, pKey)
-        Assert.NotEqual(ToolStripItemPlacement.None, item.Placement)
+        Assert.Equal(ToolStripItemPlacement.Main, item.Placement)
+        Assert.InRange(item.Bounds.Right, 1, item.Owner.Width)
         Return Answering(pAnswer, Sub() item.PerformClick())
     End Function
 
@@ -40,7 +41,6 @@ Public Class InfragisticsScreenTests
         Assert.Empty(Menu("mnuView", "mnuViewClient"))
         Dim f As frmClient = frmClient.DefInstance
         ClickItem(f, "kNew")
-        Assert.Equal(ToolStripItemPlacement.Overflow, ItemOf(f, "kSave").Placement)
         Type(f.txtCliID, "ACME")
         Type(f.txtCliCo, "Acme Corp")
         ClickItem(f, "kSave")
@@ -56,6 +56,19 @@ Public Class InfragisticsScreenTests
                                                d.Close()
                                            End Sub)
         Assert.Equal({True, True, True}, ll_Seen.Take(3))
+    End Sub
+
+    <Fact>
+    Public Sub AccountIsMadeOnTheChartOfAccountsNewPage()
+        Exec("INSERT INTO AccountTypeList (AccountTypeID, AccountTypeName) VALUES (1, 'Bank'), (10, 'Income')")
+        Menu("KeyAccounts", "kChartOfAccount")
+        Dim f As frmChartOfAccounts = Application.OpenForms.OfType(Of frmChartOfAccounts)().Single()
+        ClickItem(f, "kTBNew")
+        Assert.True(f.Contains(f.txtAccountNo) AndAlso f.txtAccountNo.Visible)
+        Type(f.txtAccountNo, "1010")
+        Type(f.txtAccountName, "Petty cash")
+        Assert.Empty(ClickItem(f, "kSave"))
+        Assert.Equal("Petty cash", Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"))
     End Sub
 
 End Class
