@@ -207,6 +207,9 @@ Partial Public Class frmPO
         dsPO.Tables("PO").Rows.Add(dr)
         txtPONumber.Text = ff_GetPONum()
         dtPODate.Value = Today
+        ' No line picked: Mono keeps the first line selected under an emptied text, so picking it changed nothing.
+        cmbVendor.SelectedIndex = -1
+        cmbProject.SelectedIndex = -1
         cmbVendor.Text = ""
         cmbProject.Text = ""
         txtMemo.Text = ""

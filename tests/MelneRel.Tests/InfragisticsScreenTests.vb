@@ -71,4 +71,18 @@ Public Class InfragisticsScreenTests
         Assert.Equal("Petty cash", Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"))
     End Sub
 
+    <Fact>
+    Public Sub PurchaseOrderIsSavedWithTheVendorAndJobPickedFromTheLists()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('V1', 'Supply Co', 'Active', -1)")
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
+        Menu("KeyAccounts", "kPurchaseOrder")
+        Dim f As frmPO = Application.OpenForms.OfType(Of frmPO)().Single()
+        ' The user picks the first (only) line of each list.
+        f.cmbVendor.SelectedIndex = 0
+        f.cmbProject.SelectedIndex = 0
+        Assert.Empty(ClickItem(f, "kSave"))
+        Assert.Equal("V1|P1:|C1", String.Join("|", From c In {"VendorID", "ProjectID", "ClientID"} Select Scalar("SELECT " & c & " FROM PurchaseOrder WHERE PONumber = ?", f.txtPONumber.Text)))
+    End Sub
+
 End Class
