@@ -189,7 +189,7 @@ Partial Class frmBillRev
         '
         'cboContractType2
         '
-        Me.cboContractType2.Location = New System.Drawing.Point(8, 8)
+        Me.cboContractType2.Location = New System.Drawing.Point(124, 97)
         Me.cboContractType2.Size = New System.Drawing.Size(150, 21)
         Me.cboContractType2.Name = "cboContractType2"
         Me.cboContractType2.DisplayMember = ""
@@ -259,7 +259,7 @@ Partial Class frmBillRev
         '
         'cmbPeriod
         '
-        Me.cmbPeriod.Location = New System.Drawing.Point(8, 35)
+        Me.cmbPeriod.Location = New System.Drawing.Point(124, 16)
         Me.cmbPeriod.Size = New System.Drawing.Size(150, 21)
         Me.cmbPeriod.Name = "cmbPeriod"
         Me.cmbPeriod.DisplayMember = ""
@@ -267,14 +267,14 @@ Partial Class frmBillRev
         '
         'lblCreateRetInv
         '
-        Me.lblCreateRetInv.Location = New System.Drawing.Point(8, 34)
-        Me.lblCreateRetInv.Size = New System.Drawing.Size(110, 20)
+        Me.lblCreateRetInv.Location = New System.Drawing.Point(760, 40)
+        Me.lblCreateRetInv.Size = New System.Drawing.Size(160, 20)
         Me.lblCreateRetInv.Name = "lblCreateRetInv"
         Me.lblCreateRetInv.Text = "Create Retainer Invoice"
         '
         'lblInvRev
         '
-        Me.lblInvRev.Location = New System.Drawing.Point(8, 60)
+        Me.lblInvRev.Location = New System.Drawing.Point(760, 66)
         Me.lblInvRev.Size = New System.Drawing.Size(110, 20)
         Me.lblInvRev.Name = "lblInvRev"
         Me.lblInvRev.Text = "Invoice Review"
@@ -305,21 +305,21 @@ Partial Class frmBillRev
         '
         'lblPercentComplete
         '
-        Me.lblPercentComplete.Location = New System.Drawing.Point(8, 62)
+        Me.lblPercentComplete.Location = New System.Drawing.Point(290, 97)
         Me.lblPercentComplete.Size = New System.Drawing.Size(110, 20)
         Me.lblPercentComplete.Name = "lblPercentComplete"
         Me.lblPercentComplete.Text = "Percent Complete"
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(8, 88)
+        Me.Label7.Location = New System.Drawing.Point(572, 43)
         Me.Label7.Size = New System.Drawing.Size(110, 20)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = ""
         '
         'cmbViewBy
         '
-        Me.cmbViewBy.Location = New System.Drawing.Point(8, 114)
+        Me.cmbViewBy.Location = New System.Drawing.Point(124, 43)
         Me.cmbViewBy.Size = New System.Drawing.Size(150, 21)
         Me.cmbViewBy.Name = "cmbViewBy"
         Me.cmbViewBy.DisplayMember = ""
@@ -327,28 +327,28 @@ Partial Class frmBillRev
         '
         'lblInvNum
         '
-        Me.lblInvNum.Location = New System.Drawing.Point(8, 141)
+        Me.lblInvNum.Location = New System.Drawing.Point(572, 16)
         Me.lblInvNum.Size = New System.Drawing.Size(110, 20)
         Me.lblInvNum.Name = "lblInvNum"
         Me.lblInvNum.Text = "Inv Num"
         '
         'lblTo
         '
-        Me.lblTo.Location = New System.Drawing.Point(8, 167)
+        Me.lblTo.Location = New System.Drawing.Point(290, 43)
         Me.lblTo.Size = New System.Drawing.Size(110, 20)
         Me.lblTo.Name = "lblTo"
         Me.lblTo.Text = "To"
         '
         'Label3
         '
-        Me.Label3.Location = New System.Drawing.Point(8, 194)
+        Me.Label3.Location = New System.Drawing.Point(8, 16)
         Me.Label3.Size = New System.Drawing.Size(110, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Period:"
         '
         'cmbProject2
         '
-        Me.cmbProject2.Location = New System.Drawing.Point(8, 220)
+        Me.cmbProject2.Location = New System.Drawing.Point(124, 97)
         Me.cmbProject2.Size = New System.Drawing.Size(150, 21)
         Me.cmbProject2.Name = "cmbProject2"
         Me.cmbProject2.DisplayMember = ""
@@ -356,7 +356,7 @@ Partial Class frmBillRev
         '
         'cmbEmp2
         '
-        Me.cmbEmp2.Location = New System.Drawing.Point(8, 247)
+        Me.cmbEmp2.Location = New System.Drawing.Point(124, 97)
         Me.cmbEmp2.Size = New System.Drawing.Size(150, 21)
         Me.cmbEmp2.Name = "cmbEmp2"
         Me.cmbEmp2.DisplayMember = ""
@@ -364,7 +364,7 @@ Partial Class frmBillRev
         '
         'cmbProject
         '
-        Me.cmbProject.Location = New System.Drawing.Point(164, 220)
+        Me.cmbProject.Location = New System.Drawing.Point(124, 70)
         Me.cmbProject.Size = New System.Drawing.Size(150, 21)
         Me.cmbProject.Name = "cmbProject"
         Me.cmbProject.DisplayMember = ""
@@ -372,7 +372,7 @@ Partial Class frmBillRev
         '
         'cmbClient
         '
-        Me.cmbClient.Location = New System.Drawing.Point(8, 274)
+        Me.cmbClient.Location = New System.Drawing.Point(124, 70)
         Me.cmbClient.Size = New System.Drawing.Size(150, 21)
         Me.cmbClient.Name = "cmbClient"
         Me.cmbClient.DisplayMember = ""
@@ -380,7 +380,7 @@ Partial Class frmBillRev
         '
         'cmbEmp
         '
-        Me.cmbEmp.Location = New System.Drawing.Point(164, 247)
+        Me.cmbEmp.Location = New System.Drawing.Point(124, 70)
         Me.cmbEmp.Size = New System.Drawing.Size(150, 21)
         Me.cmbEmp.Name = "cmbEmp"
         Me.cmbEmp.DisplayMember = ""
@@ -388,7 +388,7 @@ Partial Class frmBillRev
         '
         'cmbClient2
         '
-        Me.cmbClient2.Location = New System.Drawing.Point(164, 274)
+        Me.cmbClient2.Location = New System.Drawing.Point(124, 97)
         Me.cmbClient2.Size = New System.Drawing.Size(150, 21)
         Me.cmbClient2.Name = "cmbClient2"
         Me.cmbClient2.DisplayMember = ""
@@ -396,8 +396,9 @@ Partial Class frmBillRev
         '
         'gridBR
         '
-        Me.gridBR.Location = New System.Drawing.Point(8, 86)
-        Me.gridBR.Size = New System.Drawing.Size(900, 320)
+        Me.gridBR.Location = New System.Drawing.Point(8, 168)
+        Me.gridBR.Size = New System.Drawing.Size(1040, 580)
+        Me.gridBR.Anchor = CType(System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.gridBR.Name = "gridBR"
         '
         'pnlProjectList
@@ -420,14 +421,14 @@ Partial Class frmBillRev
         '
         'lblMinAmt
         '
-        Me.lblMinAmt.Location = New System.Drawing.Point(8, 301)
+        Me.lblMinAmt.Location = New System.Drawing.Point(290, 70)
         Me.lblMinAmt.Size = New System.Drawing.Size(110, 20)
         Me.lblMinAmt.Name = "lblMinAmt"
         Me.lblMinAmt.Text = "Minimum Bill Amount:"
         '
         'txtminBillAmt
         '
-        Me.txtminBillAmt.Location = New System.Drawing.Point(8, 327)
+        Me.txtminBillAmt.Location = New System.Drawing.Point(406, 70)
         Me.txtminBillAmt.Size = New System.Drawing.Size(150, 20)
         Me.txtminBillAmt.Name = "txtminBillAmt"
         '
@@ -453,7 +454,7 @@ Partial Class frmBillRev
         '
         'cboClientMgr
         '
-        Me.cboClientMgr.Location = New System.Drawing.Point(320, 274)
+        Me.cboClientMgr.Location = New System.Drawing.Point(124, 70)
         Me.cboClientMgr.Size = New System.Drawing.Size(150, 21)
         Me.cboClientMgr.Name = "cboClientMgr"
         Me.cboClientMgr.DisplayMember = ""
@@ -461,7 +462,7 @@ Partial Class frmBillRev
         '
         'cboClientMgr2
         '
-        Me.cboClientMgr2.Location = New System.Drawing.Point(8, 353)
+        Me.cboClientMgr2.Location = New System.Drawing.Point(124, 97)
         Me.cboClientMgr2.Size = New System.Drawing.Size(150, 21)
         Me.cboClientMgr2.Name = "cboClientMgr2"
         Me.cboClientMgr2.DisplayMember = ""
@@ -469,7 +470,7 @@ Partial Class frmBillRev
         '
         'cboContractType
         '
-        Me.cboContractType.Location = New System.Drawing.Point(164, 8)
+        Me.cboContractType.Location = New System.Drawing.Point(124, 70)
         Me.cboContractType.Size = New System.Drawing.Size(150, 21)
         Me.cboContractType.Name = "cboContractType"
         Me.cboContractType.DisplayMember = ""
@@ -513,13 +514,13 @@ Partial Class frmBillRev
         Me.Panel2.Controls.Add(Me.lblEmpProj)
         Me.Panel2.Controls.Add(Me.Label1)
         Me.Panel2.Location = New System.Drawing.Point(8, 34)
-        Me.Panel2.Size = New System.Drawing.Size(734, 272)
+        Me.Panel2.Size = New System.Drawing.Size(734, 128)
         Me.Panel2.Name = "Panel2"
         Me.Panel2.Text = "View By"
         '
         'cboCG2
         '
-        Me.cboCG2.Location = New System.Drawing.Point(8, 380)
+        Me.cboCG2.Location = New System.Drawing.Point(124, 97)
         Me.cboCG2.Size = New System.Drawing.Size(150, 21)
         Me.cboCG2.Name = "cboCG2"
         Me.cboCG2.DisplayMember = ""
@@ -527,7 +528,7 @@ Partial Class frmBillRev
         '
         'cboEG
         '
-        Me.cboEG.Location = New System.Drawing.Point(486, 8)
+        Me.cboEG.Location = New System.Drawing.Point(124, 70)
         Me.cboEG.Size = New System.Drawing.Size(150, 21)
         Me.cboEG.Name = "cboEG"
         Me.cboEG.DisplayMember = ""
@@ -535,7 +536,7 @@ Partial Class frmBillRev
         '
         'cboEG2
         '
-        Me.cboEG2.Location = New System.Drawing.Point(486, 35)
+        Me.cboEG2.Location = New System.Drawing.Point(124, 97)
         Me.cboEG2.Size = New System.Drawing.Size(150, 21)
         Me.cboEG2.Name = "cboEG2"
         Me.cboEG2.DisplayMember = ""
@@ -543,7 +544,7 @@ Partial Class frmBillRev
         '
         'cboPG
         '
-        Me.cboPG.Location = New System.Drawing.Point(486, 62)
+        Me.cboPG.Location = New System.Drawing.Point(124, 70)
         Me.cboPG.Size = New System.Drawing.Size(150, 21)
         Me.cboPG.Name = "cboPG"
         Me.cboPG.DisplayMember = ""
@@ -551,7 +552,7 @@ Partial Class frmBillRev
         '
         'cboPG2
         '
-        Me.cboPG2.Location = New System.Drawing.Point(486, 89)
+        Me.cboPG2.Location = New System.Drawing.Point(124, 97)
         Me.cboPG2.Size = New System.Drawing.Size(150, 21)
         Me.cboPG2.Name = "cboPG2"
         Me.cboPG2.DisplayMember = ""
@@ -559,7 +560,7 @@ Partial Class frmBillRev
         '
         'cboCG
         '
-        Me.cboCG.Location = New System.Drawing.Point(486, 116)
+        Me.cboCG.Location = New System.Drawing.Point(124, 70)
         Me.cboCG.Size = New System.Drawing.Size(150, 21)
         Me.cboCG.Name = "cboCG"
         Me.cboCG.DisplayMember = ""
@@ -567,40 +568,40 @@ Partial Class frmBillRev
         '
         'dateTo
         '
-        Me.dateTo.Location = New System.Drawing.Point(124, 167)
+        Me.dateTo.Location = New System.Drawing.Point(406, 43)
         Me.dateTo.Size = New System.Drawing.Size(110, 21)
         Me.dateTo.Name = "dateTo"
         '
         'dateFrom
         '
-        Me.dateFrom.Location = New System.Drawing.Point(602, 143)
+        Me.dateFrom.Location = New System.Drawing.Point(406, 16)
         Me.dateFrom.Size = New System.Drawing.Size(110, 21)
         Me.dateFrom.Name = "dateFrom"
         '
         'lblFrom
         '
-        Me.lblFrom.Location = New System.Drawing.Point(486, 143)
+        Me.lblFrom.Location = New System.Drawing.Point(290, 16)
         Me.lblFrom.Size = New System.Drawing.Size(110, 20)
         Me.lblFrom.Name = "lblFrom"
         Me.lblFrom.Text = "From"
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(486, 170)
+        Me.Label4.Location = New System.Drawing.Point(8, 97)
         Me.Label4.Size = New System.Drawing.Size(110, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = ""
         '
         'lblEmpProj
         '
-        Me.lblEmpProj.Location = New System.Drawing.Point(486, 196)
+        Me.lblEmpProj.Location = New System.Drawing.Point(8, 70)
         Me.lblEmpProj.Size = New System.Drawing.Size(110, 20)
         Me.lblEmpProj.Name = "lblEmpProj"
         Me.lblEmpProj.Text = "Emp Proj"
         '
         'Label1
         '
-        Me.Label1.Location = New System.Drawing.Point(486, 222)
+        Me.Label1.Location = New System.Drawing.Point(8, 43)
         Me.Label1.Size = New System.Drawing.Size(110, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "View By:"

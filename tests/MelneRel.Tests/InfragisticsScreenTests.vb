@@ -85,4 +85,16 @@ Public Class InfragisticsScreenTests
         Assert.Equal("V1|P1:|C1", String.Join("|", From c In {"VendorID", "ProjectID", "ClientID"} Select Scalar("SELECT " & c & " FROM PurchaseOrder WHERE PONumber = ?", f.txtPONumber.Text)))
     End Sub
 
+    <Fact>
+    Public Sub BillingReviewsFilterBoxesLieAboveItsGrid()
+        Assert.Empty(Menu("mnuBilling", "mnuBillingReview"))
+        Dim f As frmBillRev = frmBillRev.DefInstance
+        f.cmbViewBy.Text = "Project"
+        Dim lr_Grid As Rectangle = f.gridBR.RectangleToScreen(f.gridBR.ClientRectangle)
+        For Each c As Control In {f.cmbPeriod, f.cmbViewBy, f.cmbProject, f.cmbProject2, f.dateFrom, f.dateTo, f.txtminBillAmt}
+            Dim r As Rectangle = c.RectangleToScreen(c.ClientRectangle)
+            Assert.True(c.Visible AndAlso f.Panel2.RectangleToScreen(f.Panel2.ClientRectangle).Contains(r) AndAlso Not r.IntersectsWith(lr_Grid), c.Name)
+        Next
+    End Sub
+
 End Class
