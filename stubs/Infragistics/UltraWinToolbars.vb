@@ -991,7 +991,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             If Not inMenu AndAlso (TypeOf item Is ToolStripButton OrElse TypeOf item Is ToolStripDropDownButton) Then
                 Select Case display
                     Case ToolDisplayStyle.TextOnlyAlways : item.DisplayStyle = ToolStripItemDisplayStyle.Text
-                    Case ToolDisplayStyle.ImageOnlyOnToolbars : item.DisplayStyle = If(img Is Nothing, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.Image)
+                    Case ToolDisplayStyle.ImageOnlyOnToolbars : item.DisplayStyle = If(img Is Nothing OrElse IsBlank(img), ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.Image)
                     Case Else : item.DisplayStyle = If(img Is Nothing, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.ImageAndText)
                 End Select
                 If ToolbarSettings.CaptionPlacement = TextPlacement.BelowImage Then item.TextImageRelation = TextImageRelation.ImageAboveText
@@ -1039,6 +1039,19 @@ Namespace Infragistics.Win.UltraWinToolbars
                 If TypeOf value Is String AndAlso ImageListSmall.Images.ContainsKey(CStr(value)) Then Return ImageListSmall.Images(CStr(value))
             End If
             Return Nothing
+        End Function
+
+        ''' <summary>True for an image of one colour only (missing art is a blank placeholder): a tool showing it alone shows nothing.</summary>
+        Private Shared Function IsBlank(img As Image) As Boolean
+            Dim bmp As Bitmap = TryCast(img, Bitmap)
+            If bmp Is Nothing Then Return False
+            Dim first As Color = bmp.GetPixel(0, 0)
+            For x As Integer = 0 To bmp.Width - 1
+                For y As Integer = 0 To bmp.Height - 1
+                    If bmp.GetPixel(x, y) <> first Then Return False
+                Next
+            Next
+            Return True
         End Function
 
         ''' <summary>Brings the built items of a key in step with the tool's state.</summary>

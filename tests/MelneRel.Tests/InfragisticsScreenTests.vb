@@ -97,4 +97,12 @@ Public Class InfragisticsScreenTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub CurrencyManagersImageOnlyToolsShowTheirCaptions()
+        Assert.Empty(Menu("mnuSettings", "kCurrencyMultiplier"))
+        Dim f As frmCurrencyMultiplier = Application.OpenForms.OfType(Of frmCurrencyMultiplier)().Single()
+        Dim ll_Read As List(Of String) = (From i As ToolStripItem In ItemOf(f, "kAdd").Owner.Items Where i.Available AndAlso i.DisplayStyle <> ToolStripItemDisplayStyle.Image AndAlso i.Text <> "" Select i.Text.Replace("&", "")).ToList()
+        Assert.Subset(New HashSet(Of String)(ll_Read), New HashSet(Of String) From {"New", "Delete", "Close"})
+    End Sub
+
 End Class
