@@ -27,6 +27,8 @@ Partial Class frmCalView
         Me.SuspendLayout()
         Me.calMonth.Dock = System.Windows.Forms.DockStyle.Left
         Me.calMonth.MaxSelectionCount = 1
+        ' At Mono's default 8.25 point the day names and numbers do not fit their cells and are not drawn.
+        Me.calMonth.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!)
         Me.calMonth.Name = "calMonth"
         Me.lblTotal.Dock = System.Windows.Forms.DockStyle.Top
         Me.lblTotal.Height = 24

@@ -105,4 +105,27 @@ Public Class InfragisticsScreenTests
         Assert.Subset(New HashSet(Of String)(ll_Read), New HashSet(Of String) From {"New", "Delete", "Close"})
     End Sub
 
+    <Fact>
+    Public Sub CalendarViewDrawsItsDayNumbersAndShowsThePickedDaysTime()
+        Dim ld_Day As Date = Today.AddDays(1 - Today.Day).AddDays(9)
+        Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, TEHours) VALUES (?, 'E1', 'P1:', 'A1', ?, 3)", Guid.NewGuid(), ld_Day)
+        Menu("mnuTimeExpense", "mnuCalendarView")
+        Dim f As frmCalView = frmCalView.DefInstance
+        ' The rows of day numbers (below the title and the day names) hold dark text.
+        Dim li_Dark As Integer = 0
+        Using bmp As New Bitmap(f.calMonth.Width, f.calMonth.Height)
+            f.calMonth.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+            For x As Integer = 0 To bmp.Width - 1
+                For y As Integer = 45 To 100
+                    Dim c As Color = bmp.GetPixel(x, y)
+                    If c.R < 100 AndAlso c.G < 100 AndAlso c.B < 100 Then li_Dark += 1
+                Next
+            Next
+        End Using
+        Assert.InRange(li_Dark, 100, Integer.MaxValue)
+        f.calMonth.SetDate(ld_Day)
+        Assert.EndsWith(":  3.00 hours", f.lblTotal.Text)
+        Assert.Equal(1, f.gridDay.Rows.Count)
+    End Sub
+
 End Class
