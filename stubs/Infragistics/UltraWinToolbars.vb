@@ -684,8 +684,20 @@ Namespace Infragistics.Win.UltraWinToolbars
     Public Class UltraToolbarsDockArea
         Inherits Panel
         Private _manager As UltraToolbarsManager
+        Private _position As DockedPosition
 
+        ''' <summary>The edge the area docks to; it is as big as the toolbars in it (none: nothing, so an empty area covers no tools).</summary>
         Public Property DockedPosition As DockedPosition
+            Get
+                Return _position
+            End Get
+            Set(value As DockedPosition)
+                _position = value
+                Dock = If(value = DockedPosition.Bottom, DockStyle.Bottom, If(value = DockedPosition.Left, DockStyle.Left, If(value = DockedPosition.Right, DockStyle.Right, DockStyle.Top)))
+                AutoSize = True
+                AutoSizeMode = AutoSizeMode.GrowAndShrink
+            End Set
+        End Property
         Public Property AlphaBlendMode As AlphaBlendMode
 
         Public Property ToolbarsManager As UltraToolbarsManager

@@ -86,10 +86,13 @@ Public Class InfragisticsScreenTests
     End Sub
 
     <Fact>
-    Public Sub BillingReviewsFilterBoxesLieAboveItsGrid()
+    Public Sub BillingReviewsFilterBoxesLieBetweenItsToolbarAndGrid()
         Assert.Empty(Menu("mnuBilling", "mnuBillingReview"))
         Dim f As frmBillRev = frmBillRev.DefInstance
         f.cmbViewBy.Text = "Project"
+        ' Nothing lies over its toolbar either (the empty dock areas did).
+        Dim lo_Bar As Control = ItemOf(f, "kShowActiveOnly").Owner.Parent
+        Assert.Empty(From c As Control In f.Controls Where c.Visible AndAlso c IsNot lo_Bar AndAlso c.Bounds.IntersectsWith(lo_Bar.Bounds) Select c.Name)
         Dim lr_Grid As Rectangle = f.gridBR.RectangleToScreen(f.gridBR.ClientRectangle)
         For Each c As Control In {f.cmbPeriod, f.cmbViewBy, f.cmbProject, f.cmbProject2, f.dateFrom, f.dateTo, f.txtminBillAmt}
             Dim r As Rectangle = c.RectangleToScreen(c.ClientRectangle)
