@@ -241,10 +241,18 @@ Namespace Infragistics.Win.UltraWinTabControl
             Tabs = New UltraTabsCollection(Me)
         End Sub
 
-        ' The designer brackets its settings with BeginInit/EndInit; nothing to defer here.
+        ' The designer brackets its settings with BeginInit/EndInit; at the end the shared controls go onto the selected page.
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            MoveSharedControls()
+        End Sub
+
+        ' Mono can leave the window of a control made before its form's other controls under them (the chart of accounts'
+        ' empty fill panel covered its tabs): once the form is made, the window goes where the control's index puts it.
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            BeginInvoke(New MethodInvoker(AddressOf UpdateZOrder))
         End Sub
 
         Protected Overrides Function CreateControlsInstance() As Control.ControlCollection

@@ -684,8 +684,20 @@ Namespace Infragistics.Win.UltraWinToolbars
     Public Class UltraToolbarsDockArea
         Inherits Panel
         Private _manager As UltraToolbarsManager
+        Private _position As DockedPosition
 
+        ''' <summary>The edge the area docks to; it is as big as the toolbars in it (none: nothing, so an empty area covers no tools).</summary>
         Public Property DockedPosition As DockedPosition
+            Get
+                Return _position
+            End Get
+            Set(value As DockedPosition)
+                _position = value
+                Dock = If(value = DockedPosition.Bottom, DockStyle.Bottom, If(value = DockedPosition.Left, DockStyle.Left, If(value = DockedPosition.Right, DockStyle.Right, DockStyle.Top)))
+                AutoSize = True
+                AutoSizeMode = AutoSizeMode.GrowAndShrink
+            End Set
+        End Property
         Public Property AlphaBlendMode As AlphaBlendMode
 
         Public Property ToolbarsManager As UltraToolbarsManager
@@ -865,7 +877,8 @@ Namespace Infragistics.Win.UltraWinToolbars
                     Case DockedPosition.Right : strip.Dock = DockStyle.Right
                     Case Else : strip.Dock = DockStyle.Top
                 End Select
-                If pos = DockedPosition.Left OrElse pos = DockedPosition.Right Then strip.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
+                ' A strip along the top or bottom wraps its tools into more rows where the window is narrower than the strip.
+                strip.LayoutStyle = If(pos = DockedPosition.Left OrElse pos = DockedPosition.Right, ToolStripLayoutStyle.VerticalStackWithOverflow, ToolStripLayoutStyle.Flow)
                 AddItems(strip.Items, tb.Tools, isMenu)
                 _strips(tb) = strip
                 Dim area As UltraToolbarsDockArea = _areas.FirstOrDefault(Function(a) a.DockedPosition = pos)
@@ -990,7 +1003,7 @@ Namespace Infragistics.Win.UltraWinToolbars
             If Not inMenu AndAlso (TypeOf item Is ToolStripButton OrElse TypeOf item Is ToolStripDropDownButton) Then
                 Select Case display
                     Case ToolDisplayStyle.TextOnlyAlways : item.DisplayStyle = ToolStripItemDisplayStyle.Text
-                    Case ToolDisplayStyle.ImageOnlyOnToolbars : item.DisplayStyle = If(img Is Nothing, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.Image)
+                    Case ToolDisplayStyle.ImageOnlyOnToolbars : item.DisplayStyle = If(img Is Nothing OrElse IsBlank(img), ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.Image)
                     Case Else : item.DisplayStyle = If(img Is Nothing, ToolStripItemDisplayStyle.Text, ToolStripItemDisplayStyle.ImageAndText)
                 End Select
                 If ToolbarSettings.CaptionPlacement = TextPlacement.BelowImage Then item.TextImageRelation = TextImageRelation.ImageAboveText
@@ -1038,6 +1051,19 @@ Namespace Infragistics.Win.UltraWinToolbars
                 If TypeOf value Is String AndAlso ImageListSmall.Images.ContainsKey(CStr(value)) Then Return ImageListSmall.Images(CStr(value))
             End If
             Return Nothing
+        End Function
+
+        ''' <summary>True for an image of one colour only (missing art is a blank placeholder): a tool showing it alone shows nothing.</summary>
+        Private Shared Function IsBlank(img As Image) As Boolean
+            Dim bmp As Bitmap = TryCast(img, Bitmap)
+            If bmp Is Nothing Then Return False
+            Dim first As Color = bmp.GetPixel(0, 0)
+            For x As Integer = 0 To bmp.Width - 1
+                For y As Integer = 0 To bmp.Height - 1
+                    If bmp.GetPixel(x, y) <> first Then Return False
+                Next
+            Next
+            Return True
         End Function
 
         ''' <summary>Brings the built items of a key in step with the tool's state.</summary>
