@@ -509,9 +509,14 @@ Partial Public Class frmBudg
 
     Private Sub DropDowns_AfterCloseUp(ByVal sender As Object, ByVal e As DropDownEventArgs) Handles ActivityDropDown.AfterCloseUp, EmployeeDropDown.AfterCloseUp, ExpenseDropDown.AfterCloseUp, dropdownAG.AfterCloseUp, dropdownActivity.AfterCloseUp, dropdownEmpGroup.AfterCloseUp, dropdownEmpID.AfterCloseUp, dropdownExpense.AfterCloseUp, dropdownExpenseGroup.AfterCloseUp
         Dim lo_DD As UltraDropDown = CType(sender, UltraDropDown)
-        If lo_DD.SelectedRow Is Nothing OrElse lo_DD.SelectedRow.Index <> 0 Then Exit Sub
-        If CStr(lo_DD.SelectedRow.Cells(0).Value & "") <> "_Add New ..." Then Exit Sub
+        If lo_DD.SelectedRow Is Nothing Then Exit Sub
         Dim lo_Grid As UltraGrid = fp_GridOf(sender)
+        ' A pick in the "Employee", "Activity" or "Expense" column is the line's employee, activity or expense ID.
+        Dim lo_Cell As UltraGridCell = lo_Grid.ActiveCell
+        If lo_Cell IsNot Nothing AndAlso lo_Cell.Column.ValueList Is lo_DD AndAlso (sender Is EmployeeDropDown OrElse sender Is ActivityDropDown OrElse sender Is ExpenseDropDown) Then
+            lo_Cell.Row.Cells(If(sender Is ExpenseDropDown, "ExpID", lo_Cell.Column.Key & "ID")).Value = lo_DD.SelectedRow.Cells(0).Value
+        End If
+        If lo_DD.SelectedRow.Index <> 0 OrElse CStr(lo_DD.SelectedRow.Cells(0).Value & "") <> "_Add New ..." Then Exit Sub
         lo_Grid.EventManager.AllEventsEnabled = False
         lo_Grid.PerformAction(UltraGridAction.CancelRowEdit)
         lo_Grid.EventManager.AllEventsEnabled = True

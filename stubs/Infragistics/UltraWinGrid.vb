@@ -259,6 +259,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _lastRow As UltraGridRow
         Private _initRowDepth As Integer
         Private _refreshQueued As Boolean
+        Private _shown As ShownList
 
         Public ReadOnly Property EventManager As New GridEventManager()
         Public ReadOnly Property Selected As Selected
@@ -369,7 +370,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 MyBase.DataSource = Nothing
                 Columns.Clear()
                 If source IsNot Nothing AndAlso Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
-                MyBase.DataSource = _data.List
+                If _shown IsNot Nothing Then _shown.Detach()
+                _shown = If(TypeOf _data.List Is DataView, New ShownList(CType(_data.List, DataView)), Nothing)
+                MyBase.DataSource = If(_shown, _data.List)
                 ApplyLayout()
             Finally
                 _applying -= 1
@@ -466,6 +469,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim band As UltraGridBand = Band0
             Dim allowUpdate As DefaultableBoolean = _layout.Resolve(band, Function(o) o.AllowUpdate, DefaultableBoolean.Default)
             MyBase.ReadOnly = (allowUpdate = DefaultableBoolean.False)
+            ' A template add row (TemplateOnBottom, TemplateOnTopWithTabRepeat, FixedAddRowOnTop) is the grid's last row.
+            AllowUserToAddRows = Not MyBase.ReadOnly AndAlso _layout.Resolve(band, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnBottom
             Dim click As CellClickAction = _layout.Resolve(band, Function(o) o.CellClickAction, CellClickAction.Default)
             Dim selType As SelectType = _layout.Resolve(band, Function(o) o.SelectTypeRow, SelectType.Default)
             If click = CellClickAction.RowSelect OrElse selType = SelectType.None Then
@@ -632,6 +637,8 @@ Namespace Infragistics.Win.UltraWinGrid
                     k.Selected = True
                 Next
             Catch ex As InvalidOperationException
+            Catch ex As ArgumentOutOfRangeException
+                ' Mono's grid scrolls to the row index it was given after the rows were re-sorted or reloaded under it.
             End Try
             _data.ActiveRow = ActiveRow
         End Sub
@@ -782,6 +789,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim dd As UltraDropDown = TryCast(cell.Column.ValueList, UltraDropDown)
             If dd IsNot Nothing AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then dd.CloseUpOn(cell.Value)
             AfterCellUpdateDone(cell)
+            ' A row being added (not yet saved) is checked and saved as a whole when it is left, not after each of its cells.
+            If IsRowBeingAdded(cell.Row) Then Return
             If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
         End Sub
 
@@ -1004,10 +1013,35 @@ Namespace Infragistics.Win.UltraWinGrid
             If Fire(GridEventIds.AfterRowInsert) Then RaiseEvent AfterRowInsert(Me, New RowEventArgs(row))
         End Sub
 
+        ''' <summary>
+        ''' Going to the template add row adds a row as the band's AddNew does (BeforeRowInsert, AfterRowInsert) and goes to
+        ''' that row instead (Mono's grid would add it through the currency manager, twice, and lose its current cell).
+        ''' </summary>
+        Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
+            If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse Band0 Is Nothing OrElse _applying > 0 Then
+                Dim done As Boolean = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+                ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the caller's row
+                ' index then no longer is the current row's, and is not used further.
+                Return done AndAlso (rowIndex < 0 OrElse (CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex))
+            End If
+            If _adding OrElse (IsCurrentCellInEditMode AndAlso Not EndEdit()) Then Return False
+            Dim gr As DataGridViewRow
+            _adding = True
+            Try
+                ' A row still being added goes into its table first: the list holds one such row at a time.
+                Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
+                If cm IsNot Nothing AndAlso cm.Count > 0 Then cm.EndCurrentEdit()
+                gr = ViewRow(Band0.AddNew())
+            Finally
+                _adding = False
+            End Try
+            If gr Is Nothing OrElse gr.Index = NewRowIndex Then Return False
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, gr.Index, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        End Function
+        Private _adding As Boolean
+
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
-            MyBase.OnUserAddedRow(e)
-            Dim row As UltraGridRow = ModelRow(e.Row.Index - 1)
-            If row IsNot Nothing AndAlso Fire(GridEventIds.AfterRowInsert) Then RaiseEvent AfterRowInsert(Me, New RowEventArgs(row))
+            If Band0 Is Nothing Then MyBase.OnUserAddedRow(e)
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
@@ -1022,7 +1056,28 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnKeyDown(e)
         End Sub
 
+        ' Mono gives the focus to the editing control and back to the grid at each edit, raising Enter (and, as the editing
+        ' control goes, Leave) on the grid: the user neither enters nor leaves the grid then.
+        Private _editFocus As Boolean
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            If EditingControl IsNot Nothing OrElse _editFocus Then Return
+            MyBase.OnEnter(e)
+        End Sub
+
+        Protected Overrides Sub OnControlRemoved(e As ControlEventArgs)
+            If e.Control.Focused AndAlso IsHandleCreated Then
+                _editFocus = True
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  _editFocus = False
+                                                  If Not ContainsFocus Then OnLeave(EventArgs.Empty)
+                                              End Sub))
+            End If
+            MyBase.OnControlRemoved(e)
+        End Sub
+
         Protected Overrides Sub OnLeave(e As EventArgs)
+            If _editFocus Then Return
             MyBase.OnLeave(e)
             If UpdateMode = UpdateMode.OnCellChangeOrLostFocus OrElse UpdateMode = UpdateMode.OnRowChangeOrLostFocus Then
                 Try
@@ -1033,6 +1088,11 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         ' ---- commits and deletes
+
+        Private Shared Function IsRowBeingAdded(row As UltraGridRow) As Boolean
+            Dim drv As DataRowView = TryCast(row.Item, DataRowView)
+            Return drv IsNot Nothing AndAlso (drv.IsNew OrElse drv.Row.RowState = DataRowState.Added)
+        End Function
 
         Private Sub CommitRow(row As UltraGridRow)
             If row Is Nothing OrElse Not row.DataChanged Then Return
@@ -1128,6 +1188,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 If ci < 0 Then ci = cols.Count - 1 : ri -= 1
             End If
             If dy = Integer.MaxValue Then ri = MyBase.Rows.GetLastRow(DataGridViewElementStates.Visible) Else ri += dy
+            ' The last row in the grid is its last data row, not the template add row.
+            If dy = Integer.MaxValue AndAlso ri = NewRowIndex Then ri = MyBase.Rows.GetPreviousRow(ri, DataGridViewElementStates.Visible)
             If ri < 0 OrElse ri >= MyBase.Rows.Count OrElse ci < 0 Then Return
             CurrentCell = MyBase.Rows(ri).Cells(cols(ci).Index)
         End Sub

@@ -1949,6 +1949,166 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ' ---------------------------------------------------------------- binding
 
+    ''' <summary>
+    ''' What the grid's DataGridView is bound to for a DataView: the view itself, except that the second ItemAdded Mono's
+    ''' DataView raises when a row being added is ended (the view does not grow) is passed on as ItemChanged, so that the
+    ''' grid shows that row once.
+    ''' </summary>
+    Friend Class ShownList
+        Implements IBindingList, ITypedList
+        Private ReadOnly _view As IBindingList
+        Private _count As Integer
+
+        Public Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
+
+        Public Sub New(view As DataView)
+            _view = view
+            _count = view.Count
+            AddHandler _view.ListChanged, AddressOf ViewChanged
+        End Sub
+
+        Public Sub Detach()
+            RemoveHandler _view.ListChanged, AddressOf ViewChanged
+        End Sub
+
+        Private Sub ViewChanged(sender As Object, e As ListChangedEventArgs)
+            Dim grew As Boolean = _view.Count > _count
+            _count = _view.Count
+            If e.ListChangedType = ListChangedType.ItemAdded AndAlso Not grew Then e = New ListChangedEventArgs(ListChangedType.ItemChanged, e.NewIndex)
+            RaiseEvent ListChanged(Me, e)
+        End Sub
+
+        Default Public Property Item(index As Integer) As Object Implements IList.Item
+            Get
+                Return _view(index)
+            End Get
+            Set(value As Object)
+                _view(index) = value
+            End Set
+        End Property
+        Public ReadOnly Property IsReadOnly As Boolean Implements IList.IsReadOnly
+            Get
+                Return _view.IsReadOnly
+            End Get
+        End Property
+        Public ReadOnly Property IsFixedSize As Boolean Implements IList.IsFixedSize
+            Get
+                Return _view.IsFixedSize
+            End Get
+        End Property
+        Public ReadOnly Property Count As Integer Implements ICollection.Count
+            Get
+                Return _view.Count
+            End Get
+        End Property
+        Public ReadOnly Property SyncRoot As Object Implements ICollection.SyncRoot
+            Get
+                Return _view.SyncRoot
+            End Get
+        End Property
+        Public ReadOnly Property IsSynchronized As Boolean Implements ICollection.IsSynchronized
+            Get
+                Return _view.IsSynchronized
+            End Get
+        End Property
+        Public ReadOnly Property AllowNew As Boolean Implements IBindingList.AllowNew
+            Get
+                Return _view.AllowNew
+            End Get
+        End Property
+        Public ReadOnly Property AllowEdit As Boolean Implements IBindingList.AllowEdit
+            Get
+                Return _view.AllowEdit
+            End Get
+        End Property
+        Public ReadOnly Property AllowRemove As Boolean Implements IBindingList.AllowRemove
+            Get
+                Return _view.AllowRemove
+            End Get
+        End Property
+        Public ReadOnly Property SupportsChangeNotification As Boolean Implements IBindingList.SupportsChangeNotification
+            Get
+                Return True
+            End Get
+        End Property
+        Public ReadOnly Property SupportsSearching As Boolean Implements IBindingList.SupportsSearching
+            Get
+                Return _view.SupportsSearching
+            End Get
+        End Property
+        Public ReadOnly Property SupportsSorting As Boolean Implements IBindingList.SupportsSorting
+            Get
+                Return _view.SupportsSorting
+            End Get
+        End Property
+        Public ReadOnly Property IsSorted As Boolean Implements IBindingList.IsSorted
+            Get
+                Return _view.IsSorted
+            End Get
+        End Property
+        Public ReadOnly Property SortProperty As PropertyDescriptor Implements IBindingList.SortProperty
+            Get
+                Return _view.SortProperty
+            End Get
+        End Property
+        Public ReadOnly Property SortDirection As ListSortDirection Implements IBindingList.SortDirection
+            Get
+                Return _view.SortDirection
+            End Get
+        End Property
+        Public Function Add(value As Object) As Integer Implements IList.Add
+            Return _view.Add(value)
+        End Function
+        Public Function Contains(value As Object) As Boolean Implements IList.Contains
+            Return _view.Contains(value)
+        End Function
+        Public Function IndexOf(value As Object) As Integer Implements IList.IndexOf
+            Return _view.IndexOf(value)
+        End Function
+        Public Sub Clear() Implements IList.Clear
+            _view.Clear()
+        End Sub
+        Public Sub Insert(index As Integer, value As Object) Implements IList.Insert
+            _view.Insert(index, value)
+        End Sub
+        Public Sub Remove(value As Object) Implements IList.Remove
+            _view.Remove(value)
+        End Sub
+        Public Sub RemoveAt(index As Integer) Implements IList.RemoveAt
+            _view.RemoveAt(index)
+        End Sub
+        Public Sub CopyTo(array As Array, index As Integer) Implements ICollection.CopyTo
+            _view.CopyTo(array, index)
+        End Sub
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _view.GetEnumerator()
+        End Function
+        Public Function AddNew() As Object Implements IBindingList.AddNew
+            Return _view.AddNew()
+        End Function
+        Public Sub AddIndex([property] As PropertyDescriptor) Implements IBindingList.AddIndex
+            _view.AddIndex([property])
+        End Sub
+        Public Sub ApplySort([property] As PropertyDescriptor, direction As ListSortDirection) Implements IBindingList.ApplySort
+            _view.ApplySort([property], direction)
+        End Sub
+        Public Function Find([property] As PropertyDescriptor, key As Object) As Integer Implements IBindingList.Find
+            Return _view.Find([property], key)
+        End Function
+        Public Sub RemoveIndex([property] As PropertyDescriptor) Implements IBindingList.RemoveIndex
+            _view.RemoveIndex([property])
+        End Sub
+        Public Sub RemoveSort() Implements IBindingList.RemoveSort
+            _view.RemoveSort()
+        End Sub
+        Public Function GetItemProperties(listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+            Return CType(_view, ITypedList).GetItemProperties(listAccessors)
+        End Function
+        Public Function GetListName(listAccessors() As PropertyDescriptor) As String Implements ITypedList.GetListName
+            Return CType(_view, ITypedList).GetListName(listAccessors)
+        End Function
+    End Class
+
     ''' <summary>Turns a data source into bands and rows and keeps them in step with it.</summary>
     Friend Class GridData
         Public ReadOnly Layout As UltraGridLayout

@@ -1,0 +1,61 @@
+Imports System.IO
+Imports Infragistics.Win.UltraWinGrid
+Imports MelneRel
+
+''' <summary>
+''' Lines typed into the grids' add rows (budget, fee schedules, project control, custom reports, currencies) and
+''' child rows under an expanded row (report manager, reminders), each on a data file with a client, an employee,
+''' an activity, an expense code and a project.
+''' </summary>
+Public Class GridRowsTests
+    Inherits DataFileTest
+
+    Public Sub New()
+        MyBase.New()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
+        gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub, EmpBillRate) VALUES ('E1', 'Smith', 'Ann', 'Active', 0, 80)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
+        Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X1', 'Travel', -1, 40, 10)")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
+    End Sub
+
+    ''' <summary>Types pText into the cell pColumn of row pRow (-1: the template add row, which adds the row) and ends the edit as Tab does.</summary>
+    Private Shared Sub Type(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal pText As String)
+        Dim v As DataGridView = g
+        v.FindForm().Activate()
+        v.Focus()
+        v.CurrentCell = v.Rows(If(pRow < 0, v.NewRowIndex, pRow)).Cells(pColumn)
+        v.BeginEdit(True)
+        v.EditingControl.Text = pText
+        v.NotifyCurrentCellDirty(True)
+        v.EndEdit()
+    End Sub
+
+    ''' <summary>Clicks the cell pColumn of row pRow (-1: the template add row): the row left is saved.</summary>
+    Private Shared Sub Leave(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String)
+        Dim v As DataGridView = g
+        v.CurrentCell = v.Rows(If(pRow < 0, v.NewRowIndex, pRow)).Cells(pColumn)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub BudgetLineIsSavedWithItsTotal()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' The user types the line into the grid's add row and leaves it: it takes the employee's bill rate.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridBudgetActivity, -1, "Employee", "E1")
+                                         Type(f.gridBudgetActivity, 0, "Activity", "A1")
+                                         Type(f.gridBudgetActivity, 0, "BAHours", "2.5")
+                                         Leave(f.gridBudgetActivity, -1, "Employee")
+                                     End Sub))
+        Assert.Equal("E1|A1|2.5|80", CStr(Scalar("SELECT EmployeeID & '|' & ActivityID & '|' & BAHours & '|' & BARate FROM BudgetActivity WHERE BudgetID = 'B1'")))
+        Assert.Equal(FormatCurrency(200, 2), f.lblActivityTot.Text)
+    End Sub
+
+End Class
