@@ -71,6 +71,7 @@ Partial Public Class frmFeeShed
                     ' the screen empty.
                     frmPanSEB.DefInstance.txtNewID.Focus()
                     cmdNewFS_Click()
+                    If f_dsFeeSchedule.Tables("FeeSchedule").Rows.Count > 0 Then tabFS.Enabled = True : gridFS.Enabled = True : cmbFS.Enabled = True : cmbStatus.Enabled = True
                 End If
             Else
                 MessageBox.Show("You do not have permission to add new Service Fee Schedule record.", "Security Message", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -633,6 +633,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 ' Making a row active in code leaves the rows that are selected as they were.
                 Dim kept As List(Of DataGridViewRow) = If(MultiSelect, SelectedRows.Cast(Of DataGridViewRow)().ToList(), New List(Of DataGridViewRow))
                 CurrentCell = gr.Cells(gc.Index)
+                ' Mono's grid can land on another cell of a row that a commit re-sorted under it: the cell asked for is made current.
+                If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = gr.Index AndAlso CurrentCell.ColumnIndex <> gc.Index Then SetCurrentCellAddressCore(gc.Index, gr.Index, True, False, False)
                 For Each k As DataGridViewRow In kept.Where(Function(x) Not x.Selected)
                     k.Selected = True
                 Next
@@ -765,6 +767,14 @@ Namespace Infragistics.Win.UltraWinGrid
             End Try
         End Sub
 
+        ''' <summary>A row that a commit re-sorted or reloaded under the current cell has no cells to enter yet: the move goes on.</summary>
+        Protected Overrides Sub OnCellEnter(e As DataGridViewCellEventArgs)
+            Try
+                MyBase.OnCellEnter(e)
+            Catch ex As ArgumentOutOfRangeException
+            End Try
+        End Sub
+
         Protected Overrides Sub OnCellParsing(e As DataGridViewCellParsingEventArgs)
             MyBase.OnCellParsing(e)
             Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
@@ -776,7 +786,21 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        Private _changing As DataGridViewCell
+
         Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
+            ' When the handlers move the current cell, Mono's grid ends the same edit again: that is no second change.
+            If _changing IsNot Nothing AndAlso _changing.RowIndex = e.RowIndex AndAlso _changing.ColumnIndex = e.ColumnIndex Then Return
+            Dim outer As DataGridViewCell = _changing
+            _changing = If(e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex), Nothing)
+            Try
+                CellValueChanged(e)
+            Finally
+                _changing = outer
+            End Try
+        End Sub
+
+        Private Sub CellValueChanged(e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
             If _applying > 0 Then Return
             Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
@@ -1019,10 +1043,14 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' </summary>
         Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
             If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse Band0 Is Nothing OrElse _applying > 0 Then
+                Dim wanted As DataRow = DataRowAt(rowIndex)
                 Dim done As Boolean = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
-                ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the caller's row
-                ' index then no longer is the current row's, and is not used further.
-                Return done AndAlso (rowIndex < 0 OrElse (CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex))
+                ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the row asked for
+                ' is made current where it went, and the caller's row index is not used further.
+                If Not done OrElse rowIndex < 0 OrElse wanted Is Nothing OrElse CurrentCell Is Nothing OrElse DataRowAt(CurrentCell.RowIndex) Is wanted Then Return done AndAlso (rowIndex < 0 OrElse (CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex))
+                Dim moved As DataGridViewRow = MyBase.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) DataRowAt(r.Index) Is wanted)
+                If moved IsNot Nothing AndAlso columnIndex >= 0 Then MyBase.SetCurrentCellAddressCore(columnIndex, moved.Index, setAnchorCellAddress, False, False)
+                Return False
             End If
             If _adding OrElse (IsCurrentCellInEditMode AndAlso Not EndEdit()) Then Return False
             Dim gr As DataGridViewRow
@@ -1039,6 +1067,12 @@ Namespace Infragistics.Win.UltraWinGrid
             Return MyBase.SetCurrentCellAddressCore(columnIndex, gr.Index, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
         End Function
         Private _adding As Boolean
+
+        Private Function DataRowAt(index As Integer) As DataRow
+            If index < 0 OrElse index >= MyBase.Rows.Count OrElse index = NewRowIndex Then Return Nothing
+            Dim drv As DataRowView = TryCast(MyBase.Rows.SharedRow(index).DataBoundItem, DataRowView)
+            Return If(drv Is Nothing, Nothing, drv.Row)
+        End Function
 
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
             If Band0 Is Nothing Then MyBase.OnUserAddedRow(e)

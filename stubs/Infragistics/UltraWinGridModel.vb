@@ -1410,7 +1410,7 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>One row: a bound item (usually a DataRowView) of a band.</summary>
     Public Class UltraGridRow
         Friend ReadOnly Data As GridData
-        Friend ReadOnly Item As Object
+        Friend Item As Object
         Friend ReadOnly Rows As RowsCollection
         Private ReadOnly _unbound As New Dictionary(Of UltraGridColumn, Object)
         Private ReadOnly _original As New Dictionary(Of UltraGridColumn, Object)
@@ -1775,12 +1775,9 @@ Namespace Infragistics.Win.UltraWinGrid
                     _byItem(k) = row
                     made.Add(row)
                 ElseIf TypeOf item Is DataRowView AndAlso row.Item IsNot item Then
-                    ' The view handed out a new DataRowView for the same row: keep the row, follow the view.
-                    Dim old As UltraGridRow = row
-                    row = New UltraGridRow(_data, Me, Band, _parent, item)
-                    row.SelectedFlag = old.SelectedFlag
-                    If old.AppearanceIfSet IsNot Nothing Then row.Appearance = old.Appearance
-                    _byItem(k) = row
+                    ' The view handed out a new DataRowView for the same row (a row being added was ended): the row, with
+                    ' its changes still to commit, follows the view.
+                    row.Item = item
                 End If
                 fresh.Add(row)
             Next
@@ -1950,20 +1947,22 @@ Namespace Infragistics.Win.UltraWinGrid
     ' ---------------------------------------------------------------- binding
 
     ''' <summary>
-    ''' What the grid's DataGridView is bound to for a DataView: the view itself, except that the second ItemAdded Mono's
-    ''' DataView raises when a row being added is ended (the view does not grow) is passed on as ItemChanged, so that the
-    ''' grid shows that row once.
+    ''' What the grid's DataGridView is bound to for a DataView: the view itself, except that a row moved by the view's sort
+    ''' (Mono's DataView raises a second ItemAdded when a row being added is ended, the view not growing) is passed on as
+    ''' its removal and insertion, so that Mono's grid, which keeps each row's values, shows every row once and in place.
     ''' </summary>
     Friend Class ShownList
         Implements IBindingList, ITypedList
         Private ReadOnly _view As IBindingList
         Private _count As Integer
+        Private _order As New List(Of Object)
 
         Public Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
 
         Public Sub New(view As DataView)
             _view = view
             _count = view.Count
+            _order = view.Cast(Of DataRowView)().Select(Function(r) CObj(r.Row)).ToList()
             AddHandler _view.ListChanged, AddressOf ViewChanged
         End Sub
 
@@ -1973,8 +1972,18 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private Sub ViewChanged(sender As Object, e As ListChangedEventArgs)
             Dim grew As Boolean = _view.Count > _count
+            Dim before As List(Of Object) = _order
             _count = _view.Count
-            If e.ListChangedType = ListChangedType.ItemAdded AndAlso Not grew Then e = New ListChangedEventArgs(ListChangedType.ItemChanged, e.NewIndex)
+            _order = _view.Cast(Of DataRowView)().Select(Function(r) CObj(r.Row)).ToList()
+            If (e.ListChangedType = ListChangedType.ItemAdded AndAlso Not grew) OrElse e.ListChangedType = ListChangedType.ItemMoved Then
+                Dim old As Integer = If(e.NewIndex >= 0 AndAlso e.NewIndex < _order.Count, before.IndexOf(_order(e.NewIndex)), -1)
+                If old < 0 OrElse old = e.NewIndex Then
+                    e = New ListChangedEventArgs(ListChangedType.ItemChanged, e.NewIndex)
+                Else
+                    RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemDeleted, old))
+                    e = New ListChangedEventArgs(ListChangedType.ItemAdded, e.NewIndex)
+                End If
+            End If
             RaiseEvent ListChanged(Me, e)
         End Sub
 

@@ -18,16 +18,35 @@ Public Class GridRowsTests
         Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
         Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub, EmpBillRate) VALUES ('E1', 'Smith', 'Ann', 'Active', 0, 80)")
         Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A2', 'Survey', -1)")
         Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X1', 'Travel', -1, 40, 10)")
         Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
     End Sub
 
-    ''' <summary>Types pText into the cell pColumn of row pRow (-1: the template add row, which adds the row) and ends the edit as Tab does.</summary>
+    ''' <summary>The user's part in the "new ..." panel: the new ID pID, confirmed.</summary>
+    Private Shared Function NewPanel(ByVal pID As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim p As frmPanSEB = TryCast(f, frmPanSEB)
+                   If p Is Nothing Then f.Close() : Return
+                   If Not p.Visible OrElse p.Tag IsNot Nothing Then Return
+                   p.txtNewID.Text = pID
+                   p.Tag = "confirmed"
+                   p.BeginInvoke(Sub() p.cmdOK.PerformClick())
+               End Sub
+    End Function
+
+    ''' <summary>The row (its index on the screen) whose cell pColumn shows pText (blank: the entry row the user types a new line into).</summary>
+    Private Shared Function Find(ByVal g As UltraGrid, ByVal pColumn As String, Optional ByVal pText As String = "") As Integer
+        Dim v As DataGridView = g
+        Return v.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells(pColumn).FormattedValue) = pText).Index
+    End Function
+
+    ''' <summary>Types pText into the cell pColumn of row pRow (-1: the template add row, which adds the row; -2: the current row) and ends the edit as Tab does.</summary>
     Private Shared Sub Type(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal pText As String)
         Dim v As DataGridView = g
         v.FindForm().Activate()
         v.Focus()
-        v.CurrentCell = v.Rows(If(pRow < 0, v.NewRowIndex, pRow)).Cells(pColumn)
+        v.CurrentCell = v.Rows(If(pRow = -1, v.NewRowIndex, If(pRow = -2, v.CurrentCell.RowIndex, pRow))).Cells(pColumn)
         v.BeginEdit(True)
         v.EditingControl.Text = pText
         v.NotifyCurrentCellDirty(True)
@@ -56,6 +75,15 @@ Public Class GridRowsTests
                                      End Sub))
         Assert.Equal("E1|A1|2.5|80", CStr(Scalar("SELECT EmployeeID & '|' & ActivityID & '|' & BAHours & '|' & BARate FROM BudgetActivity WHERE BudgetID = 'B1'")))
         Assert.Equal(FormatCurrency(200, 2), f.lblActivityTot.Text)
+    End Sub
+
+    <Fact>
+    Public Sub FirstServiceFeeScheduleTakesLinesAtOnce()
+        ' A file with none: the wizard declined, schedule STD is made in the New ID panel; its grid is open for lines.
+        Menu("mnuView", "mnuViewFee", "No", NewPanel("STD"))
+        Dim f As frmFeeShed = Application.OpenForms.OfType(Of frmFeeShed)().Single()
+        Assert.Equal("Active", Scalar("SELECT Status FROM FeeSchedule WHERE FSID = 'STD'"))
+        Assert.True(f.gridFS.Enabled AndAlso f.tabFS.Enabled)
     End Sub
 
 End Class
