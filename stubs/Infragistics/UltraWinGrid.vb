@@ -1042,7 +1042,7 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' that row instead (Mono's grid would add it through the currency manager, twice, and lose its current cell).
         ''' </summary>
         Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
-            If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse Band0 Is Nothing OrElse _applying > 0 Then
+            If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse rowIndex < ListCount OrElse Band0 Is Nothing OrElse _applying > 0 Then
                 Dim wanted As DataRow = DataRowAt(rowIndex)
                 Dim done As Boolean = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
                 ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the row asked for
@@ -1068,8 +1068,15 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
         Private _adding As Boolean
 
+        ''' <summary>The bound list's items (the template add row comes after them).</summary>
+        Private ReadOnly Property ListCount As Integer
+            Get
+                Return If(_data.List Is Nothing, 0, _data.List.Count)
+            End Get
+        End Property
+
         Private Function DataRowAt(index As Integer) As DataRow
-            If index < 0 OrElse index >= MyBase.Rows.Count OrElse index = NewRowIndex Then Return Nothing
+            If index < 0 OrElse index >= MyBase.Rows.Count OrElse index >= ListCount Then Return Nothing
             Dim drv As DataRowView = TryCast(MyBase.Rows.SharedRow(index).DataBoundItem, DataRowView)
             Return If(drv Is Nothing, Nothing, drv.Row)
         End Function

@@ -86,4 +86,56 @@ Public Class GridRowsTests
         Assert.True(f.gridFS.Enabled AndAlso f.tabFS.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub CurrencyIsAddedAndAnothersMultiplierChanged()
+        Exec("INSERT INTO CurrencyMultiplier (CurrencyID, Country, CurrentMultiplier, CurrencySymbol) VALUES (?, 'Canada', 1.25, 'C')", Guid.NewGuid())
+        Exec("INSERT INTO CurrencyMultiplier (CurrencyID, Country, CurrentMultiplier, CurrencySymbol) VALUES (?, 'Mexico', 17, 'P')", Guid.NewGuid())
+        Menu("mnuSettings", "kCurrencyMultiplier")
+        Dim f As frmCurrencyMultiplier = Application.OpenForms.OfType(Of frmCurrencyMultiplier)().Single()
+        f.WindowState = FormWindowState.Maximized
+        Dim g As UltraGrid = f.grdCurrencyType
+        ' Japan is typed into the add row and saved when another row is clicked, where the list re-sorts it.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, -1, "Country", "Japan")
+                                         Type(g, -2, "CurrentMultiplier", "150")
+                                         Type(g, -2, "CurrencySymbol", "Y")
+                                         Leave(g, Find(g, "Country", "Canada"), "Country")
+                                         Type(g, Find(g, "Country", "Canada"), "CurrentMultiplier", "1.35")
+                                         Leave(g, Find(g, "Country", "Mexico"), "Country")
+                                     End Sub))
+        Assert.Equal("Canada 1.35|Japan 150 Y|Mexico 17", CStr(Scalar("SELECT group_concat(Country || ' ' || CurrentMultiplier || IIf(Country = 'Japan', ' ' || CurrencySymbol, ''), '|') FROM (SELECT * FROM CurrencyMultiplier ORDER BY Country)")))
+        Assert.False(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ControlHoursAreSavedInProjectControl()
+        Menu("mnuProjects", "mnuProjectControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' On the Allocate tab, the project's control hours of an employee on an activity are typed into the add row.
+        f.TBProjCtrl.Tabs(1).Selected = True
+        Dim g As UltraGrid = CType(f.Controls.Find("grdEmployeeProjectData", True).Single(), UltraGrid)
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, -1, "EmployeeID", "E1")
+                                         Type(g, -2, "ID", "A1")
+                                         Type(g, -2, "Units", "12")
+                                         Leave(g, -1, "EmployeeID")
+                                     End Sub).Where(Function(m) Not m.Contains("Successfully")))
+        Assert.Equal("E1|P1:|A1|12.0", CStr(Scalar("SELECT EmployeeID || '|' || ProjectID || '|' || ID || '|' || Units FROM EmployeeProjectData")))
+    End Sub
+
+    <Fact>
+    Public Sub CustomReportIsAddedToTheList()
+        Menu("mnuReports", "kReportList")
+        Dim f As frmReportList = Application.OpenForms.OfType(Of frmReportList)().Single()
+        f.WindowState = FormWindowState.Maximized
+        Dim g As UltraGrid = f.gridReportList
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, -1, "ReportName", "Fees by month")
+                                         Type(g, -2, "ReportFileName", "Custom\Fees.rpt")
+                                         Leave(g, -1, "ReportName")
+                                     End Sub))
+        Assert.Equal("Fees by month|Custom\Fees.rpt|Custom", CStr(Scalar("SELECT ReportName || '|' || ReportFileName || '|' || ReportGroup FROM ReportList")))
+    End Sub
+
 End Class
