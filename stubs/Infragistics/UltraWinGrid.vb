@@ -260,6 +260,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _initRowDepth As Integer
         Private _refreshQueued As Boolean
         Private _shown As ShownList
+        Private _childRows As ChildRowsList
 
         Public ReadOnly Property EventManager As New GridEventManager()
         Public ReadOnly Property Selected As Selected
@@ -309,6 +310,7 @@ Namespace Infragistics.Win.UltraWinGrid
             _data = New GridData(_layout)
             _data.DeleteHandler = AddressOf DeleteRowsAsked
             AddHandler _data.Changed, AddressOf DataChanged
+            AddHandler _data.Expansion, AddressOf ShowChildRows
             _data.Bind(Nothing, "")
             Selected = New Selected(Function() _data)
             ActiveRowScrollRegion = New RowScrollRegion(Me)
@@ -371,6 +373,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Columns.Clear()
                 If source IsNot Nothing AndAlso Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
                 If _shown IsNot Nothing Then _shown.Detach()
+                _childRows = Nothing
                 _shown = If(TypeOf _data.List Is DataView, New ShownList(CType(_data.List, DataView)), Nothing)
                 MyBase.DataSource = If(_shown, _data.List)
                 ApplyLayout()
@@ -380,14 +383,51 @@ Namespace Infragistics.Win.UltraWinGrid
             _data.Rows.Current()
             ShowHiddenRows()
             _lastRow = ActiveRow
+            ShowChildRows(Nothing, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>
+        ''' The child rows of each expanded band-0 row show under it (the grid then shows a list of both); a band-0 row with
+        ''' child rows is marked + or - in its row selector, where a click expands or collapses it.
+        ''' </summary>
+        Private Sub ShowChildRows(sender As Object, e As EventArgs)
+            If _data.Rows Is Nothing OrElse _applying > 0 OrElse _layout.Bands.Count < 2 Then Return
+            Dim expanded As Boolean = _data.Rows.Current().Any(Function(r) r.IsExpanded AndAlso r.HasChild())
+            If expanded OrElse _childRows IsNot Nothing Then
+                _applying += 1
+                Try
+                    _childRows = If(expanded, New ChildRowsList(_data.Rows), Nothing)
+                    MyBase.DataSource = If(CObj(_childRows), If(_shown, _data.List))
+                    ApplyLayout()
+                Finally
+                    _applying -= 1
+                End Try
+                _lastRow = ActiveRow
+                ShowHiddenRows()
+            End If
+            For Each r As UltraGridRow In _data.Rows.Current()
+                Dim gr As DataGridViewRow = ViewRow(r)
+                If gr IsNot Nothing AndAlso r.HasChild() Then gr.HeaderCell.Value = If(r.IsExpanded, "-", "+")
+            Next
+            If _childRows Is Nothing Then Return
+            For Each c As DataGridViewRow In MyBase.Rows
+                If c.Index < _childRows.Count AndAlso _data.Rows.RowOf(_childRows(c.Index)) Is Nothing Then c.DefaultCellStyle.Padding = New Padding(16, 0, 0, 0)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnRowHeaderMouseClick(e)
+            Dim row As UltraGridRow = ModelRow(e.RowIndex)
+            If row IsNot Nothing AndAlso row.ParentRow Is Nothing AndAlso _layout.Bands.Count > 1 AndAlso row.HasChild() Then row.Expanded = Not row.IsExpanded
         End Sub
 
         Private Sub DataChanged(sender As Object, e As EventArgs)
-            If sender Is _data.Rows AndAlso Not _refreshQueued AndAlso IsHandleCreated Then
+            If (sender Is _data.Rows OrElse _childRows IsNot Nothing) AndAlso Not _refreshQueued AndAlso IsHandleCreated Then
                 _refreshQueued = True
                 BeginInvoke(New MethodInvoker(Sub()
                                                   _refreshQueued = False
                                                   If _data.Rows IsNot Nothing Then _data.Rows.Current()
+                                                  If _childRows IsNot Nothing Then ShowChildRows(Nothing, EventArgs.Empty)
                                                   ShowHiddenRows()
                                                   Invalidate()
                                               End Sub))
@@ -551,10 +591,23 @@ Namespace Infragistics.Win.UltraWinGrid
             If index < 0 OrElse index >= MyBase.Rows.Count OrElse _data.Rows Is Nothing Then Return Nothing
             Dim gr As DataGridViewRow = MyBase.Rows(index)
             If gr.IsNewRow Then Return Nothing
-            Return _data.Rows.RowOf(gr.DataBoundItem)
+            Dim row As UltraGridRow = _data.Rows.RowOf(gr.DataBoundItem)
+            If row IsNot Nothing OrElse _childRows Is Nothing Then Return row
+            ' A child row shown under its expanded row.
+            For Each r As UltraGridRow In _data.Rows.Current().Where(Function(x) x.IsExpanded)
+                For Each cb As UltraGridChildBand In r.ChildBands
+                    row = cb.Rows.RowOf(gr.DataBoundItem)
+                    If row IsNot Nothing Then Return row
+                Next
+            Next
+            Return Nothing
         End Function
 
         Friend Function ViewRow(row As UltraGridRow) As DataGridViewRow
+            If row IsNot Nothing AndAlso _childRows IsNot Nothing Then
+                Dim j As Integer = _childRows.IndexOf(row.Item)
+                Return If(j >= 0 AndAlso j < MyBase.Rows.Count, MyBase.Rows(j), Nothing)
+            End If
             If row Is Nothing OrElse row.Rows IsNot _data.Rows Then Return Nothing
             Dim i As Integer = row.ListIndex
             If i < 0 OrElse i >= MyBase.Rows.Count Then Return Nothing
@@ -629,8 +682,11 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim gc As DataGridViewColumn = If(cell Is Nothing, Nothing, GridColumn(cell.Column))
             If gc Is Nothing OrElse Not gc.Visible Then gc = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault()
             If gc Is Nothing OrElse Not gr.Visible Then Return
+            If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = gr.Index AndAlso (cell Is Nothing OrElse CurrentCell.ColumnIndex = gc.Index) Then _data.ActiveRow = ActiveRow : Return
+            Dim resetting As Boolean = _data.Resetting
             Try
-                ' Making a row active in code leaves the rows that are selected as they were.
+                ' Making a row active in code leaves the rows that are selected as they were (no selection change is raised).
+                _data.Resetting = True
                 Dim kept As List(Of DataGridViewRow) = If(MultiSelect, SelectedRows.Cast(Of DataGridViewRow)().ToList(), New List(Of DataGridViewRow))
                 CurrentCell = gr.Cells(gc.Index)
                 ' Mono's grid can land on another cell of a row that a commit re-sorted under it: the cell asked for is made current.
@@ -641,6 +697,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Catch ex As InvalidOperationException
             Catch ex As ArgumentOutOfRangeException
                 ' Mono's grid scrolls to the row index it was given after the rows were re-sorted or reloaded under it.
+            Finally
+                _data.Resetting = resetting
             End Try
             _data.ActiveRow = ActiveRow
         End Sub
@@ -686,7 +744,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim row As UltraGridRow = ActiveRow
                 If row Is Nothing OrElse _activeRow IsNot Nothing OrElse CurrentCell Is Nothing Then Return Nothing
                 Dim col As UltraGridColumn = ModelColumn(Columns(CurrentCell.ColumnIndex))
-                Return If(col Is Nothing, Nothing, row.Cells(col))
+                Return If(col Is Nothing OrElse col.Band IsNot row.Band, Nothing, row.Cells(col))
             End Get
             Set(value As UltraGridCell)
                 If value Is Nothing Then CurrentCell = Nothing Else Activate(value.Row, value)
@@ -738,7 +796,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim row As UltraGridRow = ModelRow(rowIndex)
             If row Is Nothing OrElse columnIndex < 0 Then Return Nothing
             Dim col As UltraGridColumn = ModelColumn(Columns(columnIndex))
-            Return If(col Is Nothing, Nothing, row.Cells(col))
+            Return If(col Is Nothing OrElse col.Band IsNot row.Band, Nothing, row.Cells(col))
         End Function
 
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
@@ -833,7 +891,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim row As UltraGridRow = ModelRow(e.RowIndex)
             If row Is Nothing OrElse e.ColumnIndex < 0 Then Return
             Dim col As UltraGridColumn = ModelColumn(Columns(e.ColumnIndex))
-            If col Is Nothing Then Return
+            If col Is Nothing OrElse col.Band IsNot row.Band Then Return
             If Not col.IsBound Then
                 Dim v As Object = row.GetValue(col)
                 If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then

@@ -1564,6 +1564,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As Boolean)
                 _expanded = value
+                If Data IsNot Nothing Then Data.ExpansionChanged()
             End Set
         End Property
 
@@ -1578,6 +1579,7 @@ Namespace Infragistics.Win.UltraWinGrid
             For Each cb As UltraGridChildBand In ChildBands
                 cb.Rows.ExpandAll()
             Next
+            If Data IsNot Nothing Then Data.ExpansionChanged()
         End Sub
 
         Public Sub CollapseAll()
@@ -1587,6 +1589,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     cb.Rows.CollapseAll()
                 Next
             End If
+            If Data IsNot Nothing Then Data.ExpansionChanged()
         End Sub
 
         Public ReadOnly Property DataChanged As Boolean
@@ -1947,6 +1950,101 @@ Namespace Infragistics.Win.UltraWinGrid
     ' ---------------------------------------------------------------- binding
 
     ''' <summary>
+    ''' What the grid's DataGridView shows while rows of band 0 are expanded: each band-0 item, followed by the items of
+    ''' its child rows when it is expanded. A child item shows its band's visible columns under the band-0 columns in
+    ''' the same visible order.
+    ''' </summary>
+    Friend Class ChildRowsList
+        Inherits List(Of Object)
+        Implements ITypedList
+        Private ReadOnly _props As PropertyDescriptorCollection
+
+        Public Sub New(rows As RowsCollection)
+            Dim band0 As UltraGridBand = rows.Band
+            For Each r As UltraGridRow In rows.Current()
+                Add(r.Item)
+                If Not r.IsExpanded Then Continue For
+                For Each cb As UltraGridChildBand In r.ChildBands
+                    For Each c As UltraGridRow In cb.Rows.Current()
+                        Add(c.Item)
+                    Next
+                Next
+            Next
+            Dim children As New Dictionary(Of DataTable, List(Of String))
+            For Each b As UltraGridBand In band0.Layout.Bands.Where(Function(x) x.ParentBand Is band0 AndAlso x.Relation IsNot Nothing)
+                children(b.Relation.ChildTable) = b.VisibleColumns().Select(Function(c) c.Key).ToList()
+            Next
+            Dim dv As DataView = TryCast(rows.List, DataView)
+            Dim shown As List(Of UltraGridColumn) = band0.VisibleColumns()
+            Dim list As New List(Of PropertyDescriptor)
+            For Each col As UltraGridColumn In band0.Columns
+                If col.Descriptor IsNot Nothing Then list.Add(New ChildColumn(col.Descriptor, shown.IndexOf(col), If(dv Is Nothing, Nothing, dv.Table), children))
+            Next
+            _props = New PropertyDescriptorCollection(list.ToArray())
+        End Sub
+
+        Public Function GetItemProperties(listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+            Return _props
+        End Function
+
+        Public Function GetListName(listAccessors() As PropertyDescriptor) As String Implements ITypedList.GetListName
+            Return ""
+        End Function
+
+        ''' <summary>A band-0 column: its own value for a band-0 item, the child band's column at the same visible place for a child item.</summary>
+        Private Class ChildColumn
+            Inherits PropertyDescriptor
+            Private ReadOnly _inner As PropertyDescriptor
+            Private ReadOnly _place As Integer
+            Private ReadOnly _table As DataTable
+            Private ReadOnly _children As Dictionary(Of DataTable, List(Of String))
+
+            Public Sub New(inner As PropertyDescriptor, place As Integer, table As DataTable, children As Dictionary(Of DataTable, List(Of String)))
+                MyBase.New(inner.Name, Nothing)
+                _inner = inner
+                _place = place
+                _table = table
+                _children = children
+            End Sub
+
+            Public Overrides Function GetValue(component As Object) As Object
+                Dim drv As DataRowView = TryCast(component, DataRowView)
+                If drv Is Nothing OrElse drv.Row.Table Is _table Then Return _inner.GetValue(component)
+                Dim keys As List(Of String) = Nothing
+                If drv.Row.RowState = DataRowState.Deleted OrElse drv.Row.RowState = DataRowState.Detached Then Return Nothing
+                If _place < 0 OrElse Not _children.TryGetValue(drv.Row.Table, keys) OrElse _place >= keys.Count Then Return Nothing
+                Return drv(keys(_place))
+            End Function
+
+            Public Overrides ReadOnly Property ComponentType As Type
+                Get
+                    Return _inner.ComponentType
+                End Get
+            End Property
+            Public Overrides ReadOnly Property IsReadOnly As Boolean
+                Get
+                    Return True
+                End Get
+            End Property
+            Public Overrides ReadOnly Property PropertyType As Type
+                Get
+                    Return GetType(Object)
+                End Get
+            End Property
+            Public Overrides Function CanResetValue(component As Object) As Boolean
+                Return False
+            End Function
+            Public Overrides Sub ResetValue(component As Object)
+            End Sub
+            Public Overrides Sub SetValue(component As Object, value As Object)
+            End Sub
+            Public Overrides Function ShouldSerializeValue(component As Object) As Boolean
+                Return False
+            End Function
+        End Class
+    End Class
+
+    ''' <summary>
     ''' What the grid's DataGridView is bound to for a DataView: the view itself, except that a row moved by the view's sort
     ''' (Mono's DataView raises a second ItemAdded when a row being added is ended, the view not growing) is passed on as
     ''' its removal and insertion, so that Mono's grid, which keeps each row's values, shows every row once and in place.
@@ -2262,6 +2360,12 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Public Event Changed As EventHandler
+        ''' <summary>A row was expanded or collapsed: the grid shows or hides the child rows under it.</summary>
+        Public Event Expansion As EventHandler
+
+        Public Sub ExpansionChanged()
+            RaiseEvent Expansion(Me, EventArgs.Empty)
+        End Sub
 
         Public Sub RowsChanged(rows As RowsCollection)
             rows.Dirty = True

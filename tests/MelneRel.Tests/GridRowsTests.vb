@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
 Imports MelneRel
 
@@ -35,10 +36,10 @@ Public Class GridRowsTests
                End Sub
     End Function
 
-    ''' <summary>The row (its index on the screen) whose cell pColumn shows pText (blank: the entry row the user types a new line into).</summary>
+    ''' <summary>The row (its index on the screen) whose cell pColumn shows pText (a Like pattern).</summary>
     Private Shared Function Find(ByVal g As UltraGrid, ByVal pColumn As String, Optional ByVal pText As String = "") As Integer
         Dim v As DataGridView = g
-        Return v.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells(pColumn).FormattedValue) = pText).Index
+        Return v.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells(pColumn).FormattedValue) Like pText).Index
     End Function
 
     ''' <summary>Types pText into the cell pColumn of row pRow (-1: the template add row, which adds the row; -2: the current row) and ends the edit as Tab does.</summary>
@@ -51,6 +52,11 @@ Public Class GridRowsTests
         v.EditingControl.Text = pText
         v.NotifyCurrentCellDirty(True)
         v.EndEdit()
+    End Sub
+
+    ''' <summary>Clicks the row selector of row pRow (a row with child rows shows or hides them).</summary>
+    Private Shared Sub ClickRowSelector(ByVal g As UltraGrid, ByVal pRow As Integer)
+        g.GetType().GetMethod("OnRowHeaderMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellMouseEventArgs(-1, pRow, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
     End Sub
 
     ''' <summary>Clicks the cell pColumn of row pRow (-1: the template add row): the row left is saved.</summary>
@@ -136,6 +142,37 @@ Public Class GridRowsTests
                                          Leave(g, -1, "ReportName")
                                      End Sub))
         Assert.Equal("Fees by month|Custom\Fees.rpt|Custom", CStr(Scalar("SELECT ReportName || '|' || ReportFileName || '|' || ReportGroup FROM ReportList")))
+    End Sub
+
+    <Fact>
+    Public Sub ReportPickedFromTheReportManagersListIsPreviewed()
+        gp_GetReportDir()
+        Menu("mnuReports", "mnuMoreReports")
+        Dim f As frmReports = Application.OpenForms.OfType(Of frmReports)().Single()
+        Dim g As UltraGrid = f.gridFileList
+        ' The Aging group's row selector shows its reports under it; a click on one picks it, and Preview shows it.
+        ClickRowSelector(g, Find(g, "Group", "Aging"))
+        Leave(g, Find(g, "Group", "Aging Report.rpt"), "Group")
+        Click(f.TB, "kPreview")
+        Assert.Contains(gs_ReportDir & "Aging\Aging Report.rpt", String.Join(vbLf, Application.OpenForms.OfType(Of frmRptView)().Select(Function(v) CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())))
+    End Sub
+
+    <Fact>
+    Public Sub ReminderIsViewedAndOneRemoved()
+        Exec("UPDATE Project SET DueDate = ? WHERE ProjectID = 'P1:'", Today)
+        Menu("mnuView", "mnuViewReminders")
+        Dim f As frmReminder = frmReminder.DefInstance
+        Dim g As UltraGrid = f.gridReminder
+        ' The project group's row selector shows its reminders; the one clicked is viewed (its project opens), then removed.
+        ClickRowSelector(g, Find(g, "ReminderGroupDesc", "Project*"))
+        Dim ls_Due As String = "1 Project ?P1:? is due today."
+        Leave(g, Find(g, "ReminderGroupDesc", ls_Due), "ReminderGroupDesc")
+        Dim ll_Open As Integer = Application.OpenForms.Count
+        Click(f.TB, "kView")
+        Assert.True(Application.OpenForms.Count > ll_Open)
+        Leave(g, Find(g, "ReminderGroupDesc", ls_Due), "ReminderGroupDesc")
+        Click(f.TB, "kRemove")
+        Assert.Throws(Of InvalidOperationException)(Sub() Find(g, "ReminderGroupDesc", ls_Due))
     End Sub
 
 End Class
