@@ -404,6 +404,17 @@ Namespace Infragistics.Win.UltraWinGrid
                 End Try
                 _lastRow = ActiveRow
                 ShowHiddenRows()
+                ' The rows selected stay so (binding again selects the first row).
+                _data.Resetting = True
+                Try
+                    ClearSelection()
+                    For Each r As UltraGridRow In _data.AllLoadedRows().Where(Function(x) x.SelectedFlag)
+                        Dim gr As DataGridViewRow = ViewRow(r)
+                        If gr IsNot Nothing Then gr.Selected = True
+                    Next
+                Finally
+                    _data.Resetting = False
+                End Try
             End If
             For Each r As UltraGridRow In _data.Rows.Current()
                 Dim gr As DataGridViewRow = ViewRow(r)
@@ -422,6 +433,8 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Private Sub DataChanged(sender As Object, e As EventArgs)
+            ' Child rows shown under their row follow their list at once.
+            If _childRows IsNot Nothing AndAlso sender IsNot _data.Rows Then ShowChildRows(Nothing, EventArgs.Empty)
             If (sender Is _data.Rows OrElse _childRows IsNot Nothing) AndAlso Not _refreshQueued AndAlso IsHandleCreated Then
                 _refreshQueued = True
                 BeginInvoke(New MethodInvoker(Sub()
@@ -590,7 +603,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Function ModelRow(index As Integer) As UltraGridRow
             If index < 0 OrElse index >= MyBase.Rows.Count OrElse _data.Rows Is Nothing Then Return Nothing
             Dim gr As DataGridViewRow = MyBase.Rows(index)
-            If gr.IsNewRow Then Return Nothing
+            If gr.IsNewRow AndAlso index >= ListCount Then Return Nothing
             Dim row As UltraGridRow = _data.Rows.RowOf(gr.DataBoundItem)
             If row IsNot Nothing OrElse _childRows Is Nothing Then Return row
             ' A child row shown under its expanded row.

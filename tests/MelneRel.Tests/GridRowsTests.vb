@@ -84,6 +84,22 @@ Public Class GridRowsTests
     End Sub
 
     <Fact>
+    Public Sub BudgetExpenseLineIsSavedWithItsAmount()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' The expense line is typed into the expense grid's add row: it takes the expense code's cost.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridBudgetExpense, -1, "Employee", "E1")
+                                         Type(f.gridBudgetExpense, -2, "Expense", "X1")
+                                         Type(f.gridBudgetExpense, -2, "BEUnits", "3")
+                                         Leave(f.gridBudgetExpense, -1, "Employee")
+                                     End Sub))
+        Assert.Equal("E1|X1|3.0|40", CStr(Scalar("SELECT EmployeeID || '|' || ExpID || '|' || BEUnits || '|' || BEAmt FROM BudgetExpense WHERE BudgetID = 'B1'")))
+    End Sub
+
+    <Fact>
     Public Sub FirstServiceFeeScheduleTakesLinesAtOnce()
         ' A file with none: the wizard declined, schedule STD is made in the New ID panel; its grid is open for lines.
         Menu("mnuView", "mnuViewFee", "No", NewPanel("STD"))
