@@ -31,8 +31,12 @@ Public Class GridRowsTests
                    If p Is Nothing Then f.Close() : Return
                    If Not p.Visible OrElse p.Tag IsNot Nothing Then Return
                    p.txtNewID.Text = pID
+                   ' Confirmed once, after this tick (the panel is one instance for the whole run).
                    p.Tag = "confirmed"
-                   p.BeginInvoke(Sub() p.cmdOK.PerformClick())
+                   p.BeginInvoke(Sub()
+                                     p.cmdOK.PerformClick()
+                                     p.Tag = Nothing
+                                 End Sub)
                End Sub
     End Function
 
