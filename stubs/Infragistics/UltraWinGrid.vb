@@ -1,5 +1,6 @@
 ' Stand-in for Infragistics Windows Forms grids (Infragistics.Win.UltraWinGrid), part 2: the controls.
-' UltraGrid is a DataGridView that shows band 0 of its data source with the layout's settings and raises the
+' UltraGrid is a DataGridView that shows band 0 of its data source (with the child rows of an expanded row under it,
+' and the template add row that Override.AllowAddNew asks for) with the layout's settings and raises the
 ' grid events at their moments; UltraCombo is a ComboBox over the same row model (ValueMember/DisplayMember,
 ' Value/Text/SelectedRow agree; it can serve as a column's value list too); UltraDropDown is a hidden value list
 ' for grid columns. Print preview draws the rows plainly; the Excel exporter writes the visible rows as
@@ -244,7 +245,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ' ---------------------------------------------------------------- the grid
 
-    ''' <summary>The grid: a DataGridView showing band 0 of the data source.</summary>
+    ''' <summary>The grid: a DataGridView showing band 0 of the data source, and the child rows of its expanded rows.</summary>
     Public Class UltraGrid
         Inherits DataGridView
         Implements IGridHost
