@@ -1,5 +1,6 @@
 ' Stand-in for Infragistics Windows Forms grids (Infragistics.Win.UltraWinGrid), part 2: the controls.
-' UltraGrid is a DataGridView that shows band 0 of its data source with the layout's settings and raises the
+' UltraGrid is a DataGridView that shows band 0 of its data source (with the child rows of an expanded row under it,
+' and the template add row that Override.AllowAddNew asks for) with the layout's settings and raises the
 ' grid events at their moments; UltraCombo is a ComboBox over the same row model (ValueMember/DisplayMember,
 ' Value/Text/SelectedRow agree; it can serve as a column's value list too); UltraDropDown is a hidden value list
 ' for grid columns. Print preview draws the rows plainly; the Excel exporter writes the visible rows as
@@ -244,7 +245,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ' ---------------------------------------------------------------- the grid
 
-    ''' <summary>The grid: a DataGridView showing band 0 of the data source.</summary>
+    ''' <summary>The grid: a DataGridView showing band 0 of the data source, and the child rows of its expanded rows.</summary>
     Public Class UltraGrid
         Inherits DataGridView
         Implements IGridHost
@@ -259,6 +260,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _lastRow As UltraGridRow
         Private _initRowDepth As Integer
         Private _refreshQueued As Boolean
+        Private _shown As ShownList
+        Private _childRows As ChildRowsList
 
         Public ReadOnly Property EventManager As New GridEventManager()
         Public ReadOnly Property Selected As Selected
@@ -308,6 +311,7 @@ Namespace Infragistics.Win.UltraWinGrid
             _data = New GridData(_layout)
             _data.DeleteHandler = AddressOf DeleteRowsAsked
             AddHandler _data.Changed, AddressOf DataChanged
+            AddHandler _data.Expansion, AddressOf ShowChildRows
             _data.Bind(Nothing, "")
             Selected = New Selected(Function() _data)
             ActiveRowScrollRegion = New RowScrollRegion(Me)
@@ -369,7 +373,10 @@ Namespace Infragistics.Win.UltraWinGrid
                 MyBase.DataSource = Nothing
                 Columns.Clear()
                 If source IsNot Nothing AndAlso Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
-                MyBase.DataSource = _data.List
+                If _shown IsNot Nothing Then _shown.Detach()
+                _childRows = Nothing
+                _shown = If(TypeOf _data.List Is DataView, New ShownList(CType(_data.List, DataView)), Nothing)
+                MyBase.DataSource = If(_shown, _data.List)
                 ApplyLayout()
             Finally
                 _applying -= 1
@@ -377,14 +384,64 @@ Namespace Infragistics.Win.UltraWinGrid
             _data.Rows.Current()
             ShowHiddenRows()
             _lastRow = ActiveRow
+            ShowChildRows(Nothing, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>
+        ''' The child rows of each expanded band-0 row show under it (the grid then shows a list of both); a band-0 row with
+        ''' child rows is marked + or - in its row selector, where a click expands or collapses it.
+        ''' </summary>
+        Private Sub ShowChildRows(sender As Object, e As EventArgs)
+            If _data.Rows Is Nothing OrElse _applying > 0 OrElse _layout.Bands.Count < 2 Then Return
+            Dim expanded As Boolean = _data.Rows.Current().Any(Function(r) r.IsExpanded AndAlso r.HasChild())
+            If expanded OrElse _childRows IsNot Nothing Then
+                _applying += 1
+                Try
+                    _childRows = If(expanded, New ChildRowsList(_data.Rows), Nothing)
+                    MyBase.DataSource = If(CObj(_childRows), If(_shown, _data.List))
+                    ApplyLayout()
+                Finally
+                    _applying -= 1
+                End Try
+                _lastRow = ActiveRow
+                ShowHiddenRows()
+                ' The rows selected stay so (binding again selects the first row).
+                _data.Resetting = True
+                Try
+                    ClearSelection()
+                    For Each r As UltraGridRow In _data.AllLoadedRows().Where(Function(x) x.SelectedFlag)
+                        Dim gr As DataGridViewRow = ViewRow(r)
+                        If gr IsNot Nothing Then gr.Selected = True
+                    Next
+                Finally
+                    _data.Resetting = False
+                End Try
+            End If
+            For Each r As UltraGridRow In _data.Rows.Current()
+                Dim gr As DataGridViewRow = ViewRow(r)
+                If gr IsNot Nothing AndAlso r.HasChild() Then gr.HeaderCell.Value = If(r.IsExpanded, "-", "+")
+            Next
+            If _childRows Is Nothing Then Return
+            For Each c As DataGridViewRow In MyBase.Rows
+                If c.Index < _childRows.Count AndAlso _data.Rows.RowOf(_childRows(c.Index)) Is Nothing Then c.DefaultCellStyle.Padding = New Padding(16, 0, 0, 0)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnRowHeaderMouseClick(e As DataGridViewCellMouseEventArgs)
+            MyBase.OnRowHeaderMouseClick(e)
+            Dim row As UltraGridRow = ModelRow(e.RowIndex)
+            If row IsNot Nothing AndAlso row.ParentRow Is Nothing AndAlso _layout.Bands.Count > 1 AndAlso row.HasChild() Then row.Expanded = Not row.IsExpanded
         End Sub
 
         Private Sub DataChanged(sender As Object, e As EventArgs)
-            If sender Is _data.Rows AndAlso Not _refreshQueued AndAlso IsHandleCreated Then
+            ' Child rows shown under their row follow their list at once.
+            If _childRows IsNot Nothing AndAlso sender IsNot _data.Rows Then ShowChildRows(Nothing, EventArgs.Empty)
+            If (sender Is _data.Rows OrElse _childRows IsNot Nothing) AndAlso Not _refreshQueued AndAlso IsHandleCreated Then
                 _refreshQueued = True
                 BeginInvoke(New MethodInvoker(Sub()
                                                   _refreshQueued = False
                                                   If _data.Rows IsNot Nothing Then _data.Rows.Current()
+                                                  If _childRows IsNot Nothing Then ShowChildRows(Nothing, EventArgs.Empty)
                                                   ShowHiddenRows()
                                                   Invalidate()
                                               End Sub))
@@ -466,6 +523,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim band As UltraGridBand = Band0
             Dim allowUpdate As DefaultableBoolean = _layout.Resolve(band, Function(o) o.AllowUpdate, DefaultableBoolean.Default)
             MyBase.ReadOnly = (allowUpdate = DefaultableBoolean.False)
+            ' A template add row (TemplateOnBottom, TemplateOnTopWithTabRepeat, FixedAddRowOnTop) is the grid's last row.
+            AllowUserToAddRows = Not MyBase.ReadOnly AndAlso _layout.Resolve(band, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnBottom
             Dim click As CellClickAction = _layout.Resolve(band, Function(o) o.CellClickAction, CellClickAction.Default)
             Dim selType As SelectType = _layout.Resolve(band, Function(o) o.SelectTypeRow, SelectType.Default)
             If click = CellClickAction.RowSelect OrElse selType = SelectType.None Then
@@ -545,11 +604,24 @@ Namespace Infragistics.Win.UltraWinGrid
         Friend Function ModelRow(index As Integer) As UltraGridRow
             If index < 0 OrElse index >= MyBase.Rows.Count OrElse _data.Rows Is Nothing Then Return Nothing
             Dim gr As DataGridViewRow = MyBase.Rows(index)
-            If gr.IsNewRow Then Return Nothing
-            Return _data.Rows.RowOf(gr.DataBoundItem)
+            If gr.IsNewRow AndAlso index >= ListCount Then Return Nothing
+            Dim row As UltraGridRow = _data.Rows.RowOf(gr.DataBoundItem)
+            If row IsNot Nothing OrElse _childRows Is Nothing Then Return row
+            ' A child row shown under its expanded row.
+            For Each r As UltraGridRow In _data.Rows.Current().Where(Function(x) x.IsExpanded)
+                For Each cb As UltraGridChildBand In r.ChildBands
+                    row = cb.Rows.RowOf(gr.DataBoundItem)
+                    If row IsNot Nothing Then Return row
+                Next
+            Next
+            Return Nothing
         End Function
 
         Friend Function ViewRow(row As UltraGridRow) As DataGridViewRow
+            If row IsNot Nothing AndAlso _childRows IsNot Nothing Then
+                Dim j As Integer = _childRows.IndexOf(row.Item)
+                Return If(j >= 0 AndAlso j < MyBase.Rows.Count, MyBase.Rows(j), Nothing)
+            End If
             If row Is Nothing OrElse row.Rows IsNot _data.Rows Then Return Nothing
             Dim i As Integer = row.ListIndex
             If i < 0 OrElse i >= MyBase.Rows.Count Then Return Nothing
@@ -624,14 +696,23 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim gc As DataGridViewColumn = If(cell Is Nothing, Nothing, GridColumn(cell.Column))
             If gc Is Nothing OrElse Not gc.Visible Then gc = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault()
             If gc Is Nothing OrElse Not gr.Visible Then Return
+            If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = gr.Index AndAlso (cell Is Nothing OrElse CurrentCell.ColumnIndex = gc.Index) Then _data.ActiveRow = ActiveRow : Return
+            Dim resetting As Boolean = _data.Resetting
             Try
-                ' Making a row active in code leaves the rows that are selected as they were.
+                ' Making a row active in code leaves the rows that are selected as they were (no selection change is raised).
+                _data.Resetting = True
                 Dim kept As List(Of DataGridViewRow) = If(MultiSelect, SelectedRows.Cast(Of DataGridViewRow)().ToList(), New List(Of DataGridViewRow))
                 CurrentCell = gr.Cells(gc.Index)
+                ' Mono's grid can land on another cell of a row that a commit re-sorted under it: the cell asked for is made current.
+                If CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = gr.Index AndAlso CurrentCell.ColumnIndex <> gc.Index Then SetCurrentCellAddressCore(gc.Index, gr.Index, True, False, False)
                 For Each k As DataGridViewRow In kept.Where(Function(x) Not x.Selected)
                     k.Selected = True
                 Next
             Catch ex As InvalidOperationException
+            Catch ex As ArgumentOutOfRangeException
+                ' Mono's grid scrolls to the row index it was given after the rows were re-sorted or reloaded under it.
+            Finally
+                _data.Resetting = resetting
             End Try
             _data.ActiveRow = ActiveRow
         End Sub
@@ -677,7 +758,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim row As UltraGridRow = ActiveRow
                 If row Is Nothing OrElse _activeRow IsNot Nothing OrElse CurrentCell Is Nothing Then Return Nothing
                 Dim col As UltraGridColumn = ModelColumn(Columns(CurrentCell.ColumnIndex))
-                Return If(col Is Nothing, Nothing, row.Cells(col))
+                Return If(col Is Nothing OrElse col.Band IsNot row.Band, Nothing, row.Cells(col))
             End Get
             Set(value As UltraGridCell)
                 If value Is Nothing Then CurrentCell = Nothing Else Activate(value.Row, value)
@@ -729,7 +810,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim row As UltraGridRow = ModelRow(rowIndex)
             If row Is Nothing OrElse columnIndex < 0 Then Return Nothing
             Dim col As UltraGridColumn = ModelColumn(Columns(columnIndex))
-            Return If(col Is Nothing, Nothing, row.Cells(col))
+            Return If(col Is Nothing OrElse col.Band IsNot row.Band, Nothing, row.Cells(col))
         End Function
 
         Protected Overrides Sub OnCellValidating(e As DataGridViewCellValidatingEventArgs)
@@ -758,6 +839,14 @@ Namespace Infragistics.Win.UltraWinGrid
             End Try
         End Sub
 
+        ''' <summary>A row that a commit re-sorted or reloaded under the current cell has no cells to enter yet: the move goes on.</summary>
+        Protected Overrides Sub OnCellEnter(e As DataGridViewCellEventArgs)
+            Try
+                MyBase.OnCellEnter(e)
+            Catch ex As ArgumentOutOfRangeException
+            End Try
+        End Sub
+
         Protected Overrides Sub OnCellParsing(e As DataGridViewCellParsingEventArgs)
             MyBase.OnCellParsing(e)
             Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
@@ -769,7 +858,21 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        Private _changing As DataGridViewCell
+
         Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
+            ' When the handlers move the current cell, Mono's grid ends the same edit again: that is no second change.
+            If _changing IsNot Nothing AndAlso _changing.RowIndex = e.RowIndex AndAlso _changing.ColumnIndex = e.ColumnIndex Then Return
+            Dim outer As DataGridViewCell = _changing
+            _changing = If(e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0, MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex), Nothing)
+            Try
+                CellValueChanged(e)
+            Finally
+                _changing = outer
+            End Try
+        End Sub
+
+        Private Sub CellValueChanged(e As DataGridViewCellEventArgs)
             MyBase.OnCellValueChanged(e)
             If _applying > 0 Then Return
             Dim cell As UltraGridCell = CellAt(e.RowIndex, e.ColumnIndex)
@@ -782,6 +885,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim dd As UltraDropDown = TryCast(cell.Column.ValueList, UltraDropDown)
             If dd IsNot Nothing AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = e.RowIndex AndAlso CurrentCell.ColumnIndex = e.ColumnIndex Then dd.CloseUpOn(cell.Value)
             AfterCellUpdateDone(cell)
+            ' A row being added (not yet saved) is checked and saved as a whole when it is left, not after each of its cells.
+            If IsRowBeingAdded(cell.Row) Then Return
             If UpdateMode = UpdateMode.OnCellChange OrElse UpdateMode = UpdateMode.OnCellChangeOrLostFocus Then CommitRow(cell.Row)
         End Sub
 
@@ -800,7 +905,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim row As UltraGridRow = ModelRow(e.RowIndex)
             If row Is Nothing OrElse e.ColumnIndex < 0 Then Return
             Dim col As UltraGridColumn = ModelColumn(Columns(e.ColumnIndex))
-            If col Is Nothing Then Return
+            If col Is Nothing OrElse col.Band IsNot row.Band Then Return
             If Not col.IsBound Then
                 Dim v As Object = row.GetValue(col)
                 If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
@@ -1004,10 +1109,52 @@ Namespace Infragistics.Win.UltraWinGrid
             If Fire(GridEventIds.AfterRowInsert) Then RaiseEvent AfterRowInsert(Me, New RowEventArgs(row))
         End Sub
 
+        ''' <summary>
+        ''' Going to the template add row adds a row as the band's AddNew does (BeforeRowInsert, AfterRowInsert) and goes to
+        ''' that row instead (Mono's grid would add it through the currency manager, twice, and lose its current cell).
+        ''' </summary>
+        Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
+            If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse rowIndex < ListCount OrElse Band0 Is Nothing OrElse _applying > 0 Then
+                Dim wanted As DataRow = DataRowAt(rowIndex)
+                Dim done As Boolean = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+                ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the row asked for
+                ' is made current where it went, and the caller's row index is not used further.
+                If Not done OrElse rowIndex < 0 OrElse wanted Is Nothing OrElse CurrentCell Is Nothing OrElse DataRowAt(CurrentCell.RowIndex) Is wanted Then Return done AndAlso (rowIndex < 0 OrElse (CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex))
+                Dim moved As DataGridViewRow = MyBase.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) DataRowAt(r.Index) Is wanted)
+                If moved IsNot Nothing AndAlso columnIndex >= 0 Then MyBase.SetCurrentCellAddressCore(columnIndex, moved.Index, setAnchorCellAddress, False, False)
+                Return False
+            End If
+            If _adding OrElse (IsCurrentCellInEditMode AndAlso Not EndEdit()) Then Return False
+            Dim gr As DataGridViewRow
+            _adding = True
+            Try
+                ' A row still being added goes into its table first: the list holds one such row at a time.
+                Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
+                If cm IsNot Nothing AndAlso cm.Count > 0 Then cm.EndCurrentEdit()
+                gr = ViewRow(Band0.AddNew())
+            Finally
+                _adding = False
+            End Try
+            If gr Is Nothing OrElse gr.Index = NewRowIndex Then Return False
+            Return MyBase.SetCurrentCellAddressCore(columnIndex, gr.Index, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+        End Function
+        Private _adding As Boolean
+
+        ''' <summary>The bound list's items (the template add row comes after them).</summary>
+        Private ReadOnly Property ListCount As Integer
+            Get
+                Return If(_data.List Is Nothing, 0, _data.List.Count)
+            End Get
+        End Property
+
+        Private Function DataRowAt(index As Integer) As DataRow
+            If index < 0 OrElse index >= MyBase.Rows.Count OrElse index >= ListCount Then Return Nothing
+            Dim drv As DataRowView = TryCast(MyBase.Rows.SharedRow(index).DataBoundItem, DataRowView)
+            Return If(drv Is Nothing, Nothing, drv.Row)
+        End Function
+
         Protected Overrides Sub OnUserAddedRow(e As DataGridViewRowEventArgs)
-            MyBase.OnUserAddedRow(e)
-            Dim row As UltraGridRow = ModelRow(e.Row.Index - 1)
-            If row IsNot Nothing AndAlso Fire(GridEventIds.AfterRowInsert) Then RaiseEvent AfterRowInsert(Me, New RowEventArgs(row))
+            If Band0 Is Nothing Then MyBase.OnUserAddedRow(e)
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
@@ -1022,7 +1169,28 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnKeyDown(e)
         End Sub
 
+        ' Mono gives the focus to the editing control and back to the grid at each edit, raising Enter (and, as the editing
+        ' control goes, Leave) on the grid: the user neither enters nor leaves the grid then.
+        Private _editFocus As Boolean
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            If EditingControl IsNot Nothing OrElse _editFocus Then Return
+            MyBase.OnEnter(e)
+        End Sub
+
+        Protected Overrides Sub OnControlRemoved(e As ControlEventArgs)
+            If e.Control.Focused AndAlso IsHandleCreated Then
+                _editFocus = True
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  _editFocus = False
+                                                  If Not ContainsFocus Then OnLeave(EventArgs.Empty)
+                                              End Sub))
+            End If
+            MyBase.OnControlRemoved(e)
+        End Sub
+
         Protected Overrides Sub OnLeave(e As EventArgs)
+            If _editFocus Then Return
             MyBase.OnLeave(e)
             If UpdateMode = UpdateMode.OnCellChangeOrLostFocus OrElse UpdateMode = UpdateMode.OnRowChangeOrLostFocus Then
                 Try
@@ -1033,6 +1201,11 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         ' ---- commits and deletes
+
+        Private Shared Function IsRowBeingAdded(row As UltraGridRow) As Boolean
+            Dim drv As DataRowView = TryCast(row.Item, DataRowView)
+            Return drv IsNot Nothing AndAlso (drv.IsNew OrElse drv.Row.RowState = DataRowState.Added)
+        End Function
 
         Private Sub CommitRow(row As UltraGridRow)
             If row Is Nothing OrElse Not row.DataChanged Then Return
@@ -1128,6 +1301,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 If ci < 0 Then ci = cols.Count - 1 : ri -= 1
             End If
             If dy = Integer.MaxValue Then ri = MyBase.Rows.GetLastRow(DataGridViewElementStates.Visible) Else ri += dy
+            ' The last row in the grid is its last data row, not the template add row.
+            If dy = Integer.MaxValue AndAlso ri = NewRowIndex Then ri = MyBase.Rows.GetPreviousRow(ri, DataGridViewElementStates.Visible)
             If ri < 0 OrElse ri >= MyBase.Rows.Count OrElse ci < 0 Then Return
             CurrentCell = MyBase.Rows(ri).Cells(cols(ci).Index)
         End Sub

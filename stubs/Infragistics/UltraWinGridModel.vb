@@ -1410,7 +1410,7 @@ Namespace Infragistics.Win.UltraWinGrid
     ''' <summary>One row: a bound item (usually a DataRowView) of a band.</summary>
     Public Class UltraGridRow
         Friend ReadOnly Data As GridData
-        Friend ReadOnly Item As Object
+        Friend Item As Object
         Friend ReadOnly Rows As RowsCollection
         Private ReadOnly _unbound As New Dictionary(Of UltraGridColumn, Object)
         Private ReadOnly _original As New Dictionary(Of UltraGridColumn, Object)
@@ -1564,6 +1564,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As Boolean)
                 _expanded = value
+                If Data IsNot Nothing Then Data.ExpansionChanged()
             End Set
         End Property
 
@@ -1578,6 +1579,7 @@ Namespace Infragistics.Win.UltraWinGrid
             For Each cb As UltraGridChildBand In ChildBands
                 cb.Rows.ExpandAll()
             Next
+            If Data IsNot Nothing Then Data.ExpansionChanged()
         End Sub
 
         Public Sub CollapseAll()
@@ -1587,6 +1589,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     cb.Rows.CollapseAll()
                 Next
             End If
+            If Data IsNot Nothing Then Data.ExpansionChanged()
         End Sub
 
         Public ReadOnly Property DataChanged As Boolean
@@ -1775,12 +1778,9 @@ Namespace Infragistics.Win.UltraWinGrid
                     _byItem(k) = row
                     made.Add(row)
                 ElseIf TypeOf item Is DataRowView AndAlso row.Item IsNot item Then
-                    ' The view handed out a new DataRowView for the same row: keep the row, follow the view.
-                    Dim old As UltraGridRow = row
-                    row = New UltraGridRow(_data, Me, Band, _parent, item)
-                    row.SelectedFlag = old.SelectedFlag
-                    If old.AppearanceIfSet IsNot Nothing Then row.Appearance = old.Appearance
-                    _byItem(k) = row
+                    ' The view handed out a new DataRowView for the same row (a row being added was ended): the row, with
+                    ' its changes still to commit, follows the view.
+                    row.Item = item
                 End If
                 fresh.Add(row)
             Next
@@ -1949,6 +1949,273 @@ Namespace Infragistics.Win.UltraWinGrid
 
     ' ---------------------------------------------------------------- binding
 
+    ''' <summary>
+    ''' What the grid's DataGridView shows while rows of band 0 are expanded: each band-0 item, followed by the items of
+    ''' its child rows when it is expanded. A child item shows its band's visible columns under the band-0 columns in
+    ''' the same visible order.
+    ''' </summary>
+    Friend Class ChildRowsList
+        Inherits List(Of Object)
+        Implements ITypedList
+        Private ReadOnly _props As PropertyDescriptorCollection
+
+        Public Sub New(rows As RowsCollection)
+            Dim band0 As UltraGridBand = rows.Band
+            For Each r As UltraGridRow In rows.Current()
+                Add(r.Item)
+                If Not r.IsExpanded Then Continue For
+                For Each cb As UltraGridChildBand In r.ChildBands
+                    For Each c As UltraGridRow In cb.Rows.Current()
+                        Add(c.Item)
+                    Next
+                Next
+            Next
+            Dim children As New Dictionary(Of DataTable, List(Of String))
+            For Each b As UltraGridBand In band0.Layout.Bands.Where(Function(x) x.ParentBand Is band0 AndAlso x.Relation IsNot Nothing)
+                children(b.Relation.ChildTable) = b.VisibleColumns().Select(Function(c) c.Key).ToList()
+            Next
+            Dim dv As DataView = TryCast(rows.List, DataView)
+            Dim shown As List(Of UltraGridColumn) = band0.VisibleColumns()
+            Dim list As New List(Of PropertyDescriptor)
+            For Each col As UltraGridColumn In band0.Columns
+                If col.Descriptor IsNot Nothing Then list.Add(New ChildColumn(col.Descriptor, shown.IndexOf(col), If(dv Is Nothing, Nothing, dv.Table), children))
+            Next
+            _props = New PropertyDescriptorCollection(list.ToArray())
+        End Sub
+
+        Public Function GetItemProperties(listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+            Return _props
+        End Function
+
+        Public Function GetListName(listAccessors() As PropertyDescriptor) As String Implements ITypedList.GetListName
+            Return ""
+        End Function
+
+        ''' <summary>A band-0 column: its own value for a band-0 item, the child band's column at the same visible place for a child item.</summary>
+        Private Class ChildColumn
+            Inherits PropertyDescriptor
+            Private ReadOnly _inner As PropertyDescriptor
+            Private ReadOnly _place As Integer
+            Private ReadOnly _table As DataTable
+            Private ReadOnly _children As Dictionary(Of DataTable, List(Of String))
+
+            Public Sub New(inner As PropertyDescriptor, place As Integer, table As DataTable, children As Dictionary(Of DataTable, List(Of String)))
+                MyBase.New(inner.Name, Nothing)
+                _inner = inner
+                _place = place
+                _table = table
+                _children = children
+            End Sub
+
+            Public Overrides Function GetValue(component As Object) As Object
+                Dim drv As DataRowView = TryCast(component, DataRowView)
+                If drv Is Nothing OrElse drv.Row.Table Is _table Then Return _inner.GetValue(component)
+                Dim keys As List(Of String) = Nothing
+                If drv.Row.RowState = DataRowState.Deleted OrElse drv.Row.RowState = DataRowState.Detached Then Return Nothing
+                If _place < 0 OrElse Not _children.TryGetValue(drv.Row.Table, keys) OrElse _place >= keys.Count Then Return Nothing
+                Return drv(keys(_place))
+            End Function
+
+            Public Overrides ReadOnly Property ComponentType As Type
+                Get
+                    Return _inner.ComponentType
+                End Get
+            End Property
+            Public Overrides ReadOnly Property IsReadOnly As Boolean
+                Get
+                    Return True
+                End Get
+            End Property
+            Public Overrides ReadOnly Property PropertyType As Type
+                Get
+                    Return GetType(Object)
+                End Get
+            End Property
+            Public Overrides Function CanResetValue(component As Object) As Boolean
+                Return False
+            End Function
+            Public Overrides Sub ResetValue(component As Object)
+            End Sub
+            Public Overrides Sub SetValue(component As Object, value As Object)
+            End Sub
+            Public Overrides Function ShouldSerializeValue(component As Object) As Boolean
+                Return False
+            End Function
+        End Class
+    End Class
+
+    ''' <summary>
+    ''' What the grid's DataGridView is bound to for a DataView: the view itself, except that a row moved by the view's sort
+    ''' (Mono's DataView raises a second ItemAdded when a row being added is ended, the view not growing) is passed on as
+    ''' its removal and insertion, so that Mono's grid, which keeps each row's values, shows every row once and in place.
+    ''' </summary>
+    Friend Class ShownList
+        Implements IBindingList, ITypedList
+        Private ReadOnly _view As IBindingList
+        Private _count As Integer
+        Private _order As New List(Of Object)
+
+        Public Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
+
+        Public Sub New(view As DataView)
+            _view = view
+            _count = view.Count
+            _order = view.Cast(Of DataRowView)().Select(Function(r) CObj(r.Row)).ToList()
+            AddHandler _view.ListChanged, AddressOf ViewChanged
+        End Sub
+
+        Public Sub Detach()
+            RemoveHandler _view.ListChanged, AddressOf ViewChanged
+        End Sub
+
+        Private Sub ViewChanged(sender As Object, e As ListChangedEventArgs)
+            Dim grew As Boolean = _view.Count > _count
+            Dim before As List(Of Object) = _order
+            _count = _view.Count
+            _order = _view.Cast(Of DataRowView)().Select(Function(r) CObj(r.Row)).ToList()
+            If (e.ListChangedType = ListChangedType.ItemAdded AndAlso Not grew) OrElse e.ListChangedType = ListChangedType.ItemMoved Then
+                Dim old As Integer = If(e.NewIndex >= 0 AndAlso e.NewIndex < _order.Count, before.IndexOf(_order(e.NewIndex)), -1)
+                If old < 0 OrElse old = e.NewIndex Then
+                    e = New ListChangedEventArgs(ListChangedType.ItemChanged, e.NewIndex)
+                Else
+                    RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemDeleted, old))
+                    e = New ListChangedEventArgs(ListChangedType.ItemAdded, e.NewIndex)
+                End If
+            End If
+            RaiseEvent ListChanged(Me, e)
+        End Sub
+
+        Default Public Property Item(index As Integer) As Object Implements IList.Item
+            Get
+                Return _view(index)
+            End Get
+            Set(value As Object)
+                _view(index) = value
+            End Set
+        End Property
+        Public ReadOnly Property IsReadOnly As Boolean Implements IList.IsReadOnly
+            Get
+                Return _view.IsReadOnly
+            End Get
+        End Property
+        Public ReadOnly Property IsFixedSize As Boolean Implements IList.IsFixedSize
+            Get
+                Return _view.IsFixedSize
+            End Get
+        End Property
+        Public ReadOnly Property Count As Integer Implements ICollection.Count
+            Get
+                Return _view.Count
+            End Get
+        End Property
+        Public ReadOnly Property SyncRoot As Object Implements ICollection.SyncRoot
+            Get
+                Return _view.SyncRoot
+            End Get
+        End Property
+        Public ReadOnly Property IsSynchronized As Boolean Implements ICollection.IsSynchronized
+            Get
+                Return _view.IsSynchronized
+            End Get
+        End Property
+        Public ReadOnly Property AllowNew As Boolean Implements IBindingList.AllowNew
+            Get
+                Return _view.AllowNew
+            End Get
+        End Property
+        Public ReadOnly Property AllowEdit As Boolean Implements IBindingList.AllowEdit
+            Get
+                Return _view.AllowEdit
+            End Get
+        End Property
+        Public ReadOnly Property AllowRemove As Boolean Implements IBindingList.AllowRemove
+            Get
+                Return _view.AllowRemove
+            End Get
+        End Property
+        Public ReadOnly Property SupportsChangeNotification As Boolean Implements IBindingList.SupportsChangeNotification
+            Get
+                Return True
+            End Get
+        End Property
+        Public ReadOnly Property SupportsSearching As Boolean Implements IBindingList.SupportsSearching
+            Get
+                Return _view.SupportsSearching
+            End Get
+        End Property
+        Public ReadOnly Property SupportsSorting As Boolean Implements IBindingList.SupportsSorting
+            Get
+                Return _view.SupportsSorting
+            End Get
+        End Property
+        Public ReadOnly Property IsSorted As Boolean Implements IBindingList.IsSorted
+            Get
+                Return _view.IsSorted
+            End Get
+        End Property
+        Public ReadOnly Property SortProperty As PropertyDescriptor Implements IBindingList.SortProperty
+            Get
+                Return _view.SortProperty
+            End Get
+        End Property
+        Public ReadOnly Property SortDirection As ListSortDirection Implements IBindingList.SortDirection
+            Get
+                Return _view.SortDirection
+            End Get
+        End Property
+        Public Function Add(value As Object) As Integer Implements IList.Add
+            Return _view.Add(value)
+        End Function
+        Public Function Contains(value As Object) As Boolean Implements IList.Contains
+            Return _view.Contains(value)
+        End Function
+        Public Function IndexOf(value As Object) As Integer Implements IList.IndexOf
+            Return _view.IndexOf(value)
+        End Function
+        Public Sub Clear() Implements IList.Clear
+            _view.Clear()
+        End Sub
+        Public Sub Insert(index As Integer, value As Object) Implements IList.Insert
+            _view.Insert(index, value)
+        End Sub
+        Public Sub Remove(value As Object) Implements IList.Remove
+            _view.Remove(value)
+        End Sub
+        Public Sub RemoveAt(index As Integer) Implements IList.RemoveAt
+            _view.RemoveAt(index)
+        End Sub
+        Public Sub CopyTo(array As Array, index As Integer) Implements ICollection.CopyTo
+            _view.CopyTo(array, index)
+        End Sub
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _view.GetEnumerator()
+        End Function
+        Public Function AddNew() As Object Implements IBindingList.AddNew
+            Return _view.AddNew()
+        End Function
+        Public Sub AddIndex([property] As PropertyDescriptor) Implements IBindingList.AddIndex
+            _view.AddIndex([property])
+        End Sub
+        Public Sub ApplySort([property] As PropertyDescriptor, direction As ListSortDirection) Implements IBindingList.ApplySort
+            _view.ApplySort([property], direction)
+        End Sub
+        Public Function Find([property] As PropertyDescriptor, key As Object) As Integer Implements IBindingList.Find
+            Return _view.Find([property], key)
+        End Function
+        Public Sub RemoveIndex([property] As PropertyDescriptor) Implements IBindingList.RemoveIndex
+            _view.RemoveIndex([property])
+        End Sub
+        Public Sub RemoveSort() Implements IBindingList.RemoveSort
+            _view.RemoveSort()
+        End Sub
+        Public Function GetItemProperties(listAccessors() As PropertyDescriptor) As PropertyDescriptorCollection Implements ITypedList.GetItemProperties
+            Return CType(_view, ITypedList).GetItemProperties(listAccessors)
+        End Function
+        Public Function GetListName(listAccessors() As PropertyDescriptor) As String Implements ITypedList.GetListName
+            Return CType(_view, ITypedList).GetListName(listAccessors)
+        End Function
+    End Class
+
     ''' <summary>Turns a data source into bands and rows and keeps them in step with it.</summary>
     Friend Class GridData
         Public ReadOnly Layout As UltraGridLayout
@@ -2093,6 +2360,12 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Public Event Changed As EventHandler
+        ''' <summary>A row was expanded or collapsed: the grid shows or hides the child rows under it.</summary>
+        Public Event Expansion As EventHandler
+
+        Public Sub ExpansionChanged()
+            RaiseEvent Expansion(Me, EventArgs.Empty)
+        End Sub
 
         Public Sub RowsChanged(rows As RowsCollection)
             rows.Dirty = True

@@ -1,0 +1,198 @@
+Imports System.IO
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinGrid
+Imports MelneRel
+
+''' <summary>
+''' Lines typed into the grids' add rows (budget, fee schedules, project control, custom reports, currencies) and
+''' child rows under an expanded row (report manager, reminders), each on a data file with a client, an employee,
+''' an activity, an expense code and a project.
+''' </summary>
+Public Class GridRowsTests
+    Inherits DataFileTest
+
+    Public Sub New()
+        MyBase.New()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
+        gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub, EmpBillRate) VALUES ('E1', 'Smith', 'Ann', 'Active', 0, 80)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A2', 'Survey', -1)")
+        Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X1', 'Travel', -1, 40, 10)")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('P1:', 'Bridge', 'C1', 'Active')")
+    End Sub
+
+    ''' <summary>The user's part in the "new ..." panel: the new ID pID, confirmed.</summary>
+    Private Shared Function NewPanel(ByVal pID As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim p As frmPanSEB = TryCast(f, frmPanSEB)
+                   If p Is Nothing Then f.Close() : Return
+                   If Not p.Visible OrElse p.Tag IsNot Nothing Then Return
+                   p.txtNewID.Text = pID
+                   ' Confirmed once, after this tick (the panel is one instance for the whole run).
+                   p.Tag = "confirmed"
+                   p.BeginInvoke(Sub()
+                                     p.cmdOK.PerformClick()
+                                     p.Tag = Nothing
+                                 End Sub)
+               End Sub
+    End Function
+
+    ''' <summary>The row (its index on the screen) whose cell pColumn shows pText (a Like pattern).</summary>
+    Private Shared Function Find(ByVal g As UltraGrid, ByVal pColumn As String, Optional ByVal pText As String = "") As Integer
+        Dim v As DataGridView = g
+        Return v.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells(pColumn).FormattedValue) Like pText).Index
+    End Function
+
+    ''' <summary>Types pText into the cell pColumn of row pRow (-1: the template add row, which adds the row; -2: the current row) and ends the edit as Tab does.</summary>
+    Private Shared Sub Type(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal pText As String)
+        Dim v As DataGridView = g
+        v.FindForm().Activate()
+        v.Focus()
+        v.CurrentCell = v.Rows(If(pRow = -1, v.NewRowIndex, If(pRow = -2, v.CurrentCell.RowIndex, pRow))).Cells(pColumn)
+        v.BeginEdit(True)
+        v.EditingControl.Text = pText
+        v.NotifyCurrentCellDirty(True)
+        v.EndEdit()
+    End Sub
+
+    ''' <summary>Clicks the row selector of row pRow (a row with child rows shows or hides them).</summary>
+    Private Shared Sub ClickRowSelector(ByVal g As UltraGrid, ByVal pRow As Integer)
+        g.GetType().GetMethod("OnRowHeaderMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellMouseEventArgs(-1, pRow, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
+    End Sub
+
+    ''' <summary>Clicks the cell pColumn of row pRow (-1: the template add row): the row left is saved.</summary>
+    Private Shared Sub Leave(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String)
+        Dim v As DataGridView = g
+        v.CurrentCell = v.Rows(If(pRow < 0, v.NewRowIndex, pRow)).Cells(pColumn)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub BudgetLineIsSavedWithItsTotal()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' The user types the line into the grid's add row and leaves it: it takes the employee's bill rate.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridBudgetActivity, -1, "Employee", "E1")
+                                         Type(f.gridBudgetActivity, 0, "Activity", "A1")
+                                         Type(f.gridBudgetActivity, 0, "BAHours", "2.5")
+                                         Leave(f.gridBudgetActivity, -1, "Employee")
+                                     End Sub))
+        Assert.Equal("E1|A1|2.5|80", CStr(Scalar("SELECT EmployeeID & '|' & ActivityID & '|' & BAHours & '|' & BARate FROM BudgetActivity WHERE BudgetID = 'B1'")))
+        Assert.Equal(FormatCurrency(200, 2), f.lblActivityTot.Text)
+    End Sub
+
+    <Fact>
+    Public Sub BudgetExpenseLineIsSavedWithItsAmount()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' The expense line is typed into the expense grid's add row: it takes the expense code's cost.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridBudgetExpense, -1, "Employee", "E1")
+                                         Type(f.gridBudgetExpense, -2, "Expense", "X1")
+                                         Type(f.gridBudgetExpense, -2, "BEUnits", "3")
+                                         Leave(f.gridBudgetExpense, -1, "Employee")
+                                     End Sub))
+        Assert.Equal("E1|X1|3.0|40", CStr(Scalar("SELECT EmployeeID || '|' || ExpID || '|' || BEUnits || '|' || BEAmt FROM BudgetExpense WHERE BudgetID = 'B1'")))
+    End Sub
+
+    <Fact>
+    Public Sub FirstServiceFeeScheduleTakesLinesAtOnce()
+        ' A file with none: the wizard declined, schedule STD is made in the New ID panel; its grid is open for lines.
+        Menu("mnuView", "mnuViewFee", "No", NewPanel("STD"))
+        Dim f As frmFeeShed = Application.OpenForms.OfType(Of frmFeeShed)().Single()
+        Assert.Equal("Active", Scalar("SELECT Status FROM FeeSchedule WHERE FSID = 'STD'"))
+        Assert.True(f.gridFS.Enabled AndAlso f.tabFS.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub CurrencyIsAddedAndAnothersMultiplierChanged()
+        Exec("INSERT INTO CurrencyMultiplier (CurrencyID, Country, CurrentMultiplier, CurrencySymbol) VALUES (?, 'Canada', 1.25, 'C')", Guid.NewGuid())
+        Exec("INSERT INTO CurrencyMultiplier (CurrencyID, Country, CurrentMultiplier, CurrencySymbol) VALUES (?, 'Mexico', 17, 'P')", Guid.NewGuid())
+        Menu("mnuSettings", "kCurrencyMultiplier")
+        Dim f As frmCurrencyMultiplier = Application.OpenForms.OfType(Of frmCurrencyMultiplier)().Single()
+        f.WindowState = FormWindowState.Maximized
+        Dim g As UltraGrid = f.grdCurrencyType
+        ' Japan is typed into the add row and saved when another row is clicked, where the list re-sorts it.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, -1, "Country", "Japan")
+                                         Type(g, -2, "CurrentMultiplier", "150")
+                                         Type(g, -2, "CurrencySymbol", "Y")
+                                         Leave(g, Find(g, "Country", "Canada"), "Country")
+                                         Type(g, Find(g, "Country", "Canada"), "CurrentMultiplier", "1.35")
+                                         Leave(g, Find(g, "Country", "Mexico"), "Country")
+                                     End Sub))
+        Assert.Equal("Canada 1.35|Japan 150 Y|Mexico 17", CStr(Scalar("SELECT group_concat(Country || ' ' || CurrentMultiplier || IIf(Country = 'Japan', ' ' || CurrencySymbol, ''), '|') FROM (SELECT * FROM CurrencyMultiplier ORDER BY Country)")))
+        Assert.False(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ControlHoursAreSavedInProjectControl()
+        Menu("mnuProjects", "mnuProjectControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' On the Allocate tab, the project's control hours of an employee on an activity are typed into the add row.
+        f.TBProjCtrl.Tabs(1).Selected = True
+        Dim g As UltraGrid = CType(f.Controls.Find("grdEmployeeProjectData", True).Single(), UltraGrid)
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, -1, "EmployeeID", "E1")
+                                         Type(g, -2, "ID", "A1")
+                                         Type(g, -2, "Units", "12")
+                                         Leave(g, -1, "EmployeeID")
+                                     End Sub).Where(Function(m) Not m.Contains("Successfully")))
+        Assert.Equal("E1|P1:|A1|12.0", CStr(Scalar("SELECT EmployeeID || '|' || ProjectID || '|' || ID || '|' || Units FROM EmployeeProjectData")))
+    End Sub
+
+    <Fact>
+    Public Sub CustomReportIsAddedToTheList()
+        Menu("mnuReports", "kReportList")
+        Dim f As frmReportList = Application.OpenForms.OfType(Of frmReportList)().Single()
+        f.WindowState = FormWindowState.Maximized
+        Dim g As UltraGrid = f.gridReportList
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, -1, "ReportName", "Fees by month")
+                                         Type(g, -2, "ReportFileName", "Custom\Fees.rpt")
+                                         Leave(g, -1, "ReportName")
+                                     End Sub))
+        Assert.Equal("Fees by month|Custom\Fees.rpt|Custom", CStr(Scalar("SELECT ReportName || '|' || ReportFileName || '|' || ReportGroup FROM ReportList")))
+    End Sub
+
+    <Fact>
+    Public Sub ReportPickedFromTheReportManagersListIsPreviewed()
+        gp_GetReportDir()
+        Menu("mnuReports", "mnuMoreReports")
+        Dim f As frmReports = Application.OpenForms.OfType(Of frmReports)().Single()
+        Dim g As UltraGrid = f.gridFileList
+        ' The Aging group's row selector shows its reports under it; a click on one picks it, and Preview shows it.
+        ClickRowSelector(g, Find(g, "Group", "Aging"))
+        Leave(g, Find(g, "Group", "Aging Report.rpt"), "Group")
+        Click(f.TB, "kPreview")
+        Assert.Contains(gs_ReportDir & "Aging\Aging Report.rpt", String.Join(vbLf, Application.OpenForms.OfType(Of frmRptView)().Select(Function(v) CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())))
+    End Sub
+
+    <Fact>
+    Public Sub ReminderIsViewedAndOneRemoved()
+        Exec("UPDATE Project SET DueDate = ? WHERE ProjectID = 'P1:'", Today)
+        Menu("mnuView", "mnuViewReminders")
+        Dim f As frmReminder = frmReminder.DefInstance
+        Dim g As UltraGrid = f.gridReminder
+        ' The project group's row selector shows its reminders; the one clicked is viewed (its project opens), then removed.
+        ClickRowSelector(g, Find(g, "ReminderGroupDesc", "Project*"))
+        Dim ls_Due As String = "1 Project ?P1:? is due today."
+        Leave(g, Find(g, "ReminderGroupDesc", ls_Due), "ReminderGroupDesc")
+        Dim ll_Open As Integer = Application.OpenForms.Count
+        Click(f.TB, "kView")
+        Assert.True(Application.OpenForms.Count > ll_Open)
+        Leave(g, Find(g, "ReminderGroupDesc", ls_Due), "ReminderGroupDesc")
+        Click(f.TB, "kRemove")
+        Assert.Throws(Of InvalidOperationException)(Sub() Find(g, "ReminderGroupDesc", ls_Due))
+    End Sub
+
+End Class
