@@ -58,13 +58,13 @@ L0:
                 ' fp_BillRevModTot without a row argument, must see the row being changed.
                 gridTD.ActiveRow = gridTD.Rows(i)
                 If gridTD.ActiveRow.Cells("Exclude").Value = False Then
-                    ' CellChange events are off only while MarkPaid and TEBillStatus are written.
+                    ' AfterCellUpdate events are off only while MarkPaid and TEBillStatus are written.
                     ' They come back on before Exclude is set, so only that write can reach the
-                    ' grid's CellChange handling.
-                    gridTD.EventManager.SetEnabled(GridEventIds.CellChange, False)
+                    ' grid's AfterCellUpdate handling.
+                    gridTD.EventManager.SetEnabled(GridEventIds.AfterCellUpdate, False)
                     gridTD.ActiveRow.Cells("MarkPaid").Value = 0
                     gridTD.ActiveRow.Cells("TEBillStatus").Value = "N"
-                    gridTD.EventManager.SetEnabled(GridEventIds.CellChange, True)
+                    gridTD.EventManager.SetEnabled(GridEventIds.AfterCellUpdate, True)
                     gridTD.ActiveRow.Cells("Exclude").Value = -1
                 End If
             Next
