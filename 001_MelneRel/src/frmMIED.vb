@@ -122,13 +122,12 @@ Error_Renamed:
             For i = 0 To gridED.Rows.Count - 1
                 Me.gridED.ActiveRow = Me.gridED.Rows(i)
                 If Me.gridED.ActiveRow.Cells("Exclude").Value = False Then
-                    Me.gridED.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterRowUpdate, False)
-                    ' Each cell change runs gridED_AfterCellUpdate. Clearing MarkPaid first puts a
-                    ' marked-billed entry back into the bill-review totals. Setting Exclude last
-                    ' then runs the exclude branch while MarkPaid is already clear.
+                    Me.gridED.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterCellUpdate, False)
+                    ' AfterCellUpdate is off while MarkPaid and ELBilled are written. Setting
+                    ' Exclude last then runs the exclude branch of gridED_AfterCellUpdate once.
                     Me.gridED.ActiveRow.Cells("MarkPaid").Value = 0
                     Me.gridED.ActiveRow.Cells("ELBilled").Value = "N"
-                    Me.gridED.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterRowUpdate, True)
+                    Me.gridED.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterCellUpdate, True)
                     ' Assigning -1 to the Boolean column stores True, which the cell handler reads
                     ' as the text "True".
                     Me.gridED.ActiveRow.Cells("Exclude").Value = -1
