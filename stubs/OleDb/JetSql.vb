@@ -145,7 +145,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>The type of a computed column, from all its values.</summary>
-        Friend Shared Function ColumnTypeOfValues(ByVal values As List(Of Object)) As ColumnType
+        Friend Shared Function ColumnTypeOfValues(ByVal values As List(Of Object), Optional ByVal sql As String = Nothing, Optional ByVal name As String = Nothing) As ColumnType
             Dim strings, dates, guids, longs, doubles, blobs, others As Integer
             Dim small As Boolean = True
             For Each v As Object In values
@@ -167,6 +167,8 @@ Namespace Global.System.Data.OleDb
                 End If
             Next
             Dim total As Integer = strings + longs + doubles + blobs + others
+            ' A text literal ('0' AS IsVoid) is a text column whatever the row count.
+            If total = 0 AndAlso sql IsNot Nothing AndAlso Regex.IsMatch(sql, "'[^']*'\s+AS\s+\[?" & Regex.Escape(name) & "\b", RegexOptions.IgnoreCase) Then Return New ColumnType(Kinds.Computed, GetType(String), OleDbType.VarWChar, 255)
             If total = 0 OrElse others > 0 Then Return New ColumnType(Kinds.Computed, GetType(Object), OleDbType.Variant, 0)
             If strings = total Then
                 If dates = total Then Return New ColumnType(Kinds.Computed, GetType(DateTime), OleDbType.Date, 8)

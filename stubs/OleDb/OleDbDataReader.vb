@@ -34,7 +34,7 @@ Namespace Global.System.Data.OleDb
             _behavior = behavior
             Try
                 Do
-                    _sets.Add(Load(inner, behavior))
+                    _sets.Add(Load(inner, behavior, command.CommandText))
                 Loop While (behavior And CommandBehavior.SchemaOnly) = 0 AndAlso inner.NextResult()
                 _recordsAffected = inner.RecordsAffected
             Finally
@@ -43,7 +43,7 @@ Namespace Global.System.Data.OleDb
             End Try
         End Sub
 
-        Private Shared Function Load(ByVal inner As SqliteDataReader, ByVal behavior As CommandBehavior) As ResultSet
+        Private Shared Function Load(ByVal inner As SqliteDataReader, ByVal behavior As CommandBehavior, ByVal sql As String) As ResultSet
             Dim rs As New ResultSet()
             Dim n As Integer = inner.FieldCount
             ReDim rs.Names(n - 1)
@@ -71,7 +71,7 @@ Namespace Global.System.Data.OleDb
                     For Each r As Object() In rs.Rows
                         values.Add(r(i))
                     Next
-                    rs.Types(i) = JetSql.ColumnTypeOfValues(values)
+                    rs.Types(i) = JetSql.ColumnTypeOfValues(values, sql, rs.Names(i))
                 End If
             Next
             Return rs
