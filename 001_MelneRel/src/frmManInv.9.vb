@@ -332,15 +332,14 @@ ErrHandler:
         'Tax fields include Amt, TaxAmt, TaxPercent
         On Error Resume Next
 
-        ' Cells are matched by column index, not by key, so a change in the data source column
-        ' order changes which cells get defaulted. Any conversion error, such as CDbl on empty
+        ' Cells are matched by column key. Any conversion error, such as CDbl on empty
         ' text, is skipped by On Error Resume Next.
-        Select Case e.Cell.Column.Index
-            Case 1, 2  'Amount, TaxAmt
+        Select Case e.Cell.Column.Key
+            Case "Amount", "TaxAmt"  'Amount, TaxAmt
                 If CDbl(e.NewValue) = 0 Then
                     e.Cell.Value = "0"
                 End If
-            Case 4   'TaxPercent
+            Case "Taxpercent"   'TaxPercent
                 ' A null tax percent is stored as 0 so that row totals have a number to use.
                 If IsDBNull(e.NewValue) Then
                     e.Cell.Value = "0"
