@@ -751,7 +751,7 @@ Public Class frmSelectReport
             Case "FRMRETAINERBILLING"
                 dr_temp = fdt_RptList.NewRow
                 dr_temp(0) = "Retainer Invoice"
-                dr_temp(1) = gs_ReportDir & "Payment\Retainer Invoice.rpr"
+                dr_temp(1) = gs_ReportDir & "Payment\Retainer Invoice.rpt"
                 fdt_RptList.Rows.Add(dr_temp)
 
 
