@@ -252,6 +252,18 @@ Partial Module mdlGProc
                 Case enTables.tblInvoice
                     bRet = objBQClient.SendDataToQB(BQQBClient90.enTables.tblInvoice)
 
+                Case enTables.Vendors
+                    bRet = objBQClient.SendDataToQB(BQQBClient90.enTables.tblVendor)
+
+                Case enTables.ExpenseLog
+                    bRet = objBQClient.SendDataToQB(BQQBClient90.enTables.tblExpenseLog)
+
+                Case enTables.TimeEntries
+                    bRet = objBQClient.SendDataToQB(BQQBClient90.enTables.tblTimeEntry)
+
+                Case enTables.All
+                    bRet = objBQClient.SendDataToQB(BQQBClient90.enTables.tblAll)
+
             End Select
 
             If bRet And Not NoMessages = True Then

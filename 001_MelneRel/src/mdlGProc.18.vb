@@ -139,7 +139,6 @@ nextitem:
             strQueryString = Trim(dr("QueryString") & "")
             'NB: Custom sql from setup
             If strQueryString.Trim <> "" Then
-                If strFilterString <> "" Then
                     If strFilterString.Trim.Length > 0 Then
                         If dr("QSon") <> 0 Then
                             If dr("QSAnd") <> 0 Then
@@ -151,7 +150,6 @@ nextitem:
                     Else 'If there is no existing filter string, just insert the custom string
                         strFilterString = "(" & strQueryString & ")"
                     End If
-                End If
             End If
         Catch ex As Exception
         End Try
