@@ -2,8 +2,9 @@
 ' renderer exists here. A ReportDocument keeps what the program sets on it (the file loaded, the
 ' record selection formula, formula fields, table log-on info, print and export options);
 ' Export and PrintToPrinter write a plain text file that names the report and lists those settings.
-' The report files shipped are empty placeholders, so a loaded report has no tables, sections or
-' formula fields of its own: a formula field the program sets by name is kept as it is set.
+' The report files shipped are placeholders, so a loaded report has no sections or formula fields of
+' its own (a formula field the program sets by name is kept as it is set), and tables only for the
+' groups its file lists, a line "Group {Table.Field}" each (the viewer lists the groups' values).
 Imports System.IO
 Imports System.Text
 Imports CrystalDecisions.Shared
@@ -54,9 +55,18 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
+        ''' <summary>The report's groups, "{Table.Field}" each: a line "Group {Table.Field}" of its file; the group's table is one of the report's tables.</summary>
+        Public ReadOnly Property GroupFields As New List(Of String)
+
         Public Sub Load(ByVal filename As String)
             If Not File.Exists(filename) Then Throw New FileNotFoundException("Load report failed.", filename)
             m_FileName = filename
+            For Each ls_Line As String In File.ReadAllLines(filename)
+                If Not (ls_Line.StartsWith("Group {") AndAlso ls_Line.EndsWith("}") AndAlso ls_Line.Contains(".")) Then Continue For
+                GroupFields.Add(ls_Line.Substring(6))
+                Dim ls_Table As String = ls_Line.Substring(7, ls_Line.IndexOf(".") - 7)
+                If Not m_Database.Tables.Any(Function(t) t.Name = ls_Table) Then m_Database.Tables.Add(New Table With {.Name = ls_Table})
+            Next
         End Sub
 
         Public Sub Close()

@@ -18,7 +18,8 @@ Public Class ReportFixesTests
     End Sub
 
     Private Function Run(ByVal pForm As Object, ByVal pMethod As String, Optional ByVal pAnswer As String = "OK", Optional ByVal pUser As Action(Of Form) = Nothing) As List(Of String)
-        Return Answering(pAnswer, Sub() pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(pForm, {Nothing, EventArgs.Empty}), pUser)
+        Dim m As MethodInfo = pForm.GetType().GetMethod(pMethod, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        Return Answering(pAnswer, Sub() m.Invoke(pForm, If(m.GetParameters().Length = 0, Nothing, {Nothing, EventArgs.Empty})), pUser)
     End Function
 
     Private Shared Function MemorizedReports() As String()
@@ -65,6 +66,22 @@ Public Class ReportFixesTests
         Menu("mnuMemorizedReports", CType(frmMain.DefInstance.MainMenu.Tools("mnuMemorizedReports"), PopupMenuTool).Tools(0).Key)
         Dim v As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single()
         Assert.Contains("Record selection: ({Client.ClientID} = 'C1')", CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOnAnInvoiceNumberInThePreviewedRegisterPreviewsTheInvoice()
+        Exec("INSERT INTO TransactionTable (TransactionID, ClientID, ProjectID, TransactionInvNum, TransactionInvBillAmt, InvoiceDate) VALUES (?, 'C1', 'P1:', '1001', 500, ?)", Guid.NewGuid(), Today)
+        frmSettings.gp_GetDefInvNames()
+        Menu("mnuBillings", "mnuBilling4")
+        Assert.Empty(Run(frmRptFilter.DefInstance, "btnPreview_Click"))
+        Dim v As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single()
+        Dim page As TextBox = v.CrystalReportViewer1.Controls.OfType(Of TextBox)().Single()
+        Assert.Contains("TransactionTable.TransactionInvNum[1001]", page.Lines)
+        page.SelectionStart = page.GetFirstCharIndexFromLine(Array.IndexOf(page.Lines, "TransactionTable.TransactionInvNum[1001]"))
+        Answering("OK", Sub() GetType(Control).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(page, {EventArgs.Empty}))
+        Dim inv As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single(Function(x) x IsNot v)
+        Assert.Equal("Hourly Invoice(acc sum).rpc", inv.Text)
+        Assert.Contains("Record selection: {TransactionTable.TransactionInvNum}= '1001' and IsNull({TransactionTable.PayID})", CType(inv.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())
     End Sub
 
     <Fact>
