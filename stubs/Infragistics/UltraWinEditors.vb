@@ -102,6 +102,16 @@ Namespace Infragistics.Win.UltraWinEditors
             End Set
         End Property
 
+        ''' <summary>Text that is a date sets the date (a bound date column's text carries its time, which the picker's own Text refuses).</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                If IsDate(value) Then Me.Value = CDate(value) Else MyBase.Text = value
+            End Set
+        End Property
+
         ''' <summary>A change made in the picker clears the empty state (or is undone when read-only).</summary>
         Protected Overrides Sub OnValueChanged(eventargs As EventArgs)
             If _setting Then
