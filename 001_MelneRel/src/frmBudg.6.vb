@@ -324,6 +324,7 @@ PROC_ERR:
         Call lp_Summary()
 
         'Save pending edits in the cMgr
+        gp_WriteFocused(Me)
         cMgr.EndCurrentEdit()
 
         ' Only modified rows are checked. Rows that were only added or deleted don't start a save.

@@ -37,6 +37,7 @@ Partial Public Class frmCliCon
         Try
 
             'Commit changes
+            gp_WriteFocused(Me)
             f_crmgCliCon.EndCurrentEdit()
 
             'Save any pending transactions
@@ -548,6 +549,7 @@ Partial Public Class frmCliCon
         Cursor.Current = Cursors.WaitCursor
 
         Try
+            gp_WriteFocused(Me)
             f_crmgCliCon.EndCurrentEdit()
 
             'Now check for changes.  If present then commit to the database.

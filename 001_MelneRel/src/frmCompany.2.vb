@@ -199,6 +199,7 @@ Partial Public Class frmCompany
             ' Commits the value still being edited in the focused bound control into the row.
             ' Without this, HasChanges could miss the last field typed. Only the control's first
             ' binding is ended.
+            gp_WriteFocused(Me)
             If Me.ActiveControl.DataBindings.Count > 0 Then
                 Me.ActiveControl.DataBindings(0).BindingManagerBase.EndCurrentEdit()
             End If

@@ -149,6 +149,7 @@ errHand:
 
         Call lp_Summary()
         ' EndCurrentEdit pushes any pending edit into the row so that HasChanges can see it.
+        gp_WriteFocused(Me)
         cMgr.EndCurrentEdit()
         ' Only modified estimate rows are saved here.
         If (dsBudget.HasChanges(DataRowState.Modified)) Then

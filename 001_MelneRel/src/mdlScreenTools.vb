@@ -174,6 +174,12 @@ Friend Module mdlScreenTools
         Return -1
     End Function
 
+    ''' <summary>Writes the text of pForm's focused box to its bound row: on Mono ending the edit takes nothing from the boxes.</summary>
+    Friend Sub gp_WriteFocused(ByVal pForm As ContainerControl)
+        If pForm.ActiveControl Is Nothing Then Exit Sub
+        For Each b As Binding In pForm.ActiveControl.DataBindings : b.WriteValue() : Next
+    End Sub
+
     ''' <summary>
     ''' Ends the edit of a one-record screen's current record; when a record changed, saves the
     ''' table after asking (where the user may update) or drops its changes.

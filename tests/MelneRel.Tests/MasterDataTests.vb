@@ -1,0 +1,60 @@
+Imports System.Reflection
+Imports Infragistics.Win.UltraWinToolbars
+Imports MelneRel
+
+''' <summary>Master data on a new data file in Pro: the client the explorer bar's wizard makes, contacts, estimates and employee control.</summary>
+Public Class MasterDataTests
+    Inherits DataFileTest
+
+    ''' <summary>Types pText into pBox and leaves it: the box validates, which writes the text to its binding.</summary>
+    Private Shared Sub Type(ByVal pBox As Control, ByVal pText As String)
+        pBox.Text = pText
+        GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pBox, {New ComponentModel.CancelEventArgs()})
+    End Sub
+
+    ''' <summary>Types pText into pBox, which keeps the focus (the user goes on to the toolbar).</summary>
+    Private Shared Sub TypeLast(ByVal pBox As Control, ByVal pText As String)
+        pBox.FindForm().ActiveControl = pBox
+        pBox.Text = pText
+    End Sub
+
+    <Fact>
+    Public Sub ClientMadeByTheWizardOpensInTheClientScreenAndIsSaved()
+        Dim m As frmMain = frmMain.DefInstance
+        If Not m.Visible Then Answering("OK", Sub() m.Show())
+        Dim lo_Item As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = m.MainExpBar.Groups.Cast(Of Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup).SelectMany(Function(g) g.Items.Cast(Of Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem)).First(Function(i) CStr(i.Tag) = "ClientW")
+        ' The wizard: the user types the ID (its first box) and presses Finish.
+        Answering("OK", Sub() GetType(frmMain).GetMethod("MainExpBar_ItemClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, {m.MainExpBar, New Infragistics.Win.UltraWinExplorerBar.ItemEventArgs(lo_Item)}),
+                  Sub(w)
+                      If w.Text <> "Client Wizard" Then Return
+                      Controls(w).OfType(Of TextBox).First().Text = "WIZ1"
+                      CType(w.GetType().GetField("_cmdFinish", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w), Button).PerformClick()
+                  End Sub)
+        Assert.Empty(Menu("mnuView", "mnuViewClient"))
+        Dim f As frmClient = frmClient.DefInstance
+        Assert.Equal("WIZ1", f.txtCliID.Text)
+        Assert.Equal(Today, CDate(f.ssDateCliSince.Value))
+        TypeLast(f.txtCliCity, "Dayton")
+        Assert.Empty(Click(f.TB, "kSave"))
+        Assert.Equal("Dayton", Scalar("SELECT ClientCity FROM Client WHERE ClientID = 'WIZ1'"))
+    End Sub
+
+    <Fact>
+    Public Sub ContactKeepsTheFieldTypedLastBeforeSave()
+        Scalar("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('ACME', 'Acme Corp', 'Active')")
+        Assert.Empty(Menu("mnuView", "mnuViewClient"))
+        Click(frmClient.DefInstance.TB, "kContacts")
+        Dim c As frmCliCon = frmCliCon.DefInstance
+        Type(c.txtCliConID, "JDOE")
+        Type(c.txtLName, "Doe")
+        TypeLast(c.txtEmail, "jd@acme.test")
+        Click(c.TB, "kSave")
+        Assert.Equal("jd@acme.test", Scalar("SELECT CliConEmail FROM ClientContact WHERE CliConID = 'JDOE'"))
+    End Sub
+
+    ''' <summary>The controls within c, at every depth.</summary>
+    Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
+    End Function
+
+End Class
