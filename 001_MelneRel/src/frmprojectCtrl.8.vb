@@ -231,6 +231,8 @@ Partial Public Class frmprojectCtrl
     End Sub
     Private Sub cmbProjectIDTb2_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmbProjectIDTb2.Validating
 
+        ' Closing the form validates every control on Mono: only the combo the user is leaving is checked.
+        If Not cmbProjectIDTb2.ContainsFocus Then Exit Sub
         If cmbProjectIDTb2.SelectedRow Is Nothing Or cmbProjectIDTb2.Text = "_Add New ...".ToUpper Then
             MessageBox.Show("Invalid Value", "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
             e.Cancel = True
