@@ -44,7 +44,6 @@ Partial Public Class frmBudg
         Cursor.Current = Cursors.WaitCursor
         ' Commits any edit still pending in the bound controls, such as mskMisc, so the HasChanges
         ' check below can see it.
-        gp_WriteFocused(Me)
         cMgr.EndCurrentEdit()
         If TB.Tools("kSave").SharedProps.Enabled = True Then
             ' Only modified rows raise the prompt; rows that were only added or deleted do not.

@@ -219,7 +219,6 @@ Partial Public Class frmCliCon
 	Private Sub subSaveChanges()
 		' End the binding edit first so text typed in the bound fields reaches the DataSet before
 		' HasChanges is checked.
-		gp_WriteFocused(Me)
 		f_crmgCliCon.EndCurrentEdit()
 		If dsCliCon.HasChanges Then
 			If MessageBox.Show("Do you want to Save the changes?", "Question", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then

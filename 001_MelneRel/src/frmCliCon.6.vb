@@ -37,7 +37,6 @@ Partial Public Class frmCliCon
         Try
 
             'Commit changes
-            gp_WriteFocused(Me)
             f_crmgCliCon.EndCurrentEdit()
 
             'Save any pending transactions

@@ -170,7 +170,6 @@ Partial Public Class frmCompany
         Try
             ' Pushes the pending value of the focused bound control into the dataset, so that
             ' HasChanges below sees an edit the user has not yet committed.
-            gp_WriteFocused(Me)
             If Me.ActiveControl.DataBindings.Count > 0 Then
                 Me.ActiveControl.DataBindings(0).BindingManagerBase.EndCurrentEdit()
             End If

@@ -11,7 +11,6 @@ Partial Public Class frmEstimate
 		System.Windows.Forms.Application.DoEvents()
 		' Commit the pending grid edit first, or a cell still being edited would not count as a
 		' change in the check below.
-		gp_WriteFocused(Me)
 		cMgr.EndCurrentEdit()
 		If TB.Tools("kSave").SharedProps.Enabled = True Then 'If Save is enabled then ask for save
 			' Only modified rows raise the prompt. Added or deleted rows alone do not.
