@@ -38,7 +38,7 @@ Partial Public Class frmPanSEB
         Dim lbBudget As Boolean
         fs_Kind = (gs_Formload & "").Trim.ToUpper
         Select Case fs_Kind
-            Case "BUDGET", "ESTIMATE"
+            Case "BUDGET", "ESTIMATE", "ESTIMATETOBUDGET"
                 lbBudget = True
                 fs_Table = "Budget"
                 fs_IDColumn = "BudgetID"
@@ -87,6 +87,12 @@ Partial Public Class frmPanSEB
             gp_ExceptionHandler(ex, False, True)
         End Try
         cmbGenBasedOn.SelectedIndex = 0
+        ' Converting: the new budget is made from the estimate on screen.
+        If fs_Kind = "ESTIMATETOBUDGET" Then
+            Me.Text = "Convert to " & gs_Budget_Cuslabels(0)
+            cmbGenBasedOn.Text = frmEstimate.DefInstance.cmbBudgetID.Text.Trim
+            chkConvert.Checked = True
+        End If
         txtNewID.Focus()
     End Sub
 
@@ -135,7 +141,7 @@ Partial Public Class frmPanSEB
                 Case "BUDGET"
                     If lsBase <> "" Then lsType = "BudgetID"
                     Call If(TypeOf Me.Owner Is frmBudg, CType(Me.Owner, frmBudg), frmBudg.DefInstance).fp_NewBudget(lsType, lsBase, chkConvert.Checked)
-                Case "ESTIMATE"
+                Case "ESTIMATE", "ESTIMATETOBUDGET"
                     If lsBase <> "" Then lsType = "BudgetID"
                     Call If(TypeOf Me.Owner Is frmEstimate, CType(Me.Owner, frmEstimate), frmEstimate.DefInstance).fp_NewEstimate(lsType, lsBase, chkConvert.Checked)
                 Case "EFS"

@@ -52,6 +52,42 @@ Public Class MasterDataTests
         Assert.Equal("jd@acme.test", Scalar("SELECT CliConEmail FROM ClientContact WHERE CliConID = 'JDOE'"))
     End Sub
 
+    <Fact>
+    Public Sub EstimateConvertedByItsBudgetToolBecomesABudgetWithItsLines()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('EST1', 'Active', -1)")
+        Exec("INSERT INTO BudgetActivity (BAID, BudgetID, EmployeeID, ActivityID, BAHours, BARate) VALUES (?, 'EST1', 'E1', 'A1', 4, 60)", Guid.NewGuid())
+        Assert.Empty(Menu("mnuProjects", "mnuProjectsEstimate"))
+        Dim f As frmEstimate = frmEstimate.DefInstance
+        Dim ls_Based As String = ""
+        ' The convert panel: the user types the new ID and description and presses OK.
+        Assert.Empty(Click(f.TB, "kConvertBudget", pUser:=Sub(d)
+                                                              Dim p As frmPanSEB = CType(d, frmPanSEB)
+                                                              If p.txtNewID.Text <> "" Then Return
+                                                              ls_Based = p.cmbGenBasedOn.Text
+                                                              p.txtNewID.Text = "BE1"
+                                                              p.txtNewDesc.Text = "Lobby budget"
+                                                              p.cmdOK.PerformClick()
+                                                          End Sub))
+        Assert.Equal("EST1", ls_Based)
+        Assert.Equal("Lobby budget|0", Scalar("SELECT BudgetGroupDesc & '|' & IsEstimate FROM Budget WHERE BudgetID = 'BE1'"))
+        Assert.Equal(240.0, CDbl(Scalar("SELECT BAHours * BARate FROM BudgetActivity WHERE BudgetID = 'BE1' AND ActivityID = 'A1'")))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM FeeSchedule")))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeControlClosesAfterAnAssignment()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('E1', 'Smith', 'Active', 0)")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ProjectStatus) VALUES ('P1:', 'Bridge', 'Active')")
+        Assert.Empty(Menu("mnuSettings", "mnuEmpControl"))
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        ' In this view the first choice lists projects.
+        f.radEmployee.Checked = True
+        Assert.Empty(Answering("OK", Sub() f.cmdAddAll.PerformClick()))
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM EmployeeControl WHERE EmployeeID = 'E1' AND ControlID = 'P1:'")))
+        Assert.Empty(Click(f.TB, "kClose", "No"))
+        Assert.True(f.IsDisposed)
+    End Sub
+
     ''' <summary>The controls within c, at every depth.</summary>
     Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
