@@ -61,12 +61,14 @@ Public Class MasterDataTests
         Dim ls_Based As String = ""
         ' The convert panel: the user types the new ID and description and presses OK.
         Assert.Empty(Click(f.TB, "kConvertBudget", pUser:=Sub(d)
-                                                              Dim p As frmPanSEB = CType(d, frmPanSEB)
+                                                              Dim p As frmPanSEB = TryCast(d, frmPanSEB)
+                                                              If p Is Nothing Then _shown.Add(d.Text) : d.Close() : Return
                                                               If p.txtNewID.Text <> "" Then Return
                                                               ls_Based = p.cmbGenBasedOn.Text
                                                               p.txtNewID.Text = "BE1"
                                                               p.txtNewDesc.Text = "Lobby budget"
-                                                              p.cmdOK.PerformClick()
+                                                              ' Pressed after this tick, so that what it opens is answered by the next ones.
+                                                              p.BeginInvoke(Sub() p.cmdOK.PerformClick())
                                                           End Sub))
         Assert.Equal("EST1", ls_Based)
         Assert.Equal("Lobby budget|0", Scalar("SELECT BudgetGroupDesc & '|' & IsEstimate FROM Budget WHERE BudgetID = 'BE1'"))
