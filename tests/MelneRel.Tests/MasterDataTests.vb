@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
 ''' <summary>Master data on a new data file in Pro: the client the explorer bar's wizard makes, contacts, estimates and employee control.</summary>
