@@ -548,6 +548,7 @@ Partial Public Class frmCliCon
         Cursor.Current = Cursors.WaitCursor
 
         Try
+            gp_WriteFocused(Me)
             f_crmgCliCon.EndCurrentEdit()
 
             'Now check for changes.  If present then commit to the database.
