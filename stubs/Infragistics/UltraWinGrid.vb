@@ -373,9 +373,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 MyBase.DataSource = Nothing
                 Columns.Clear()
                 If source IsNot Nothing AndAlso Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
-                If _shown IsNot Nothing Then _shown.Detach()
                 _childRows = Nothing
-                _shown = If(TypeOf _data.List Is DataView, New ShownList(CType(_data.List, DataView)), Nothing)
+                _shown = _data.Shown
                 MyBase.DataSource = If(_shown, _data.List)
                 ApplyLayout()
             Finally
@@ -986,7 +985,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim previous As UltraGridRow = _lastRow
                 _lastRow = row
                 _data.ActiveRow = row
-                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then
+                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso Not previous.BlankNew AndAlso UpdateMode <> UpdateMode.OnUpdate Then
                     ' The row being left is still the active row while it is updated, before the next one is activated.
                     Dim keep As UltraGridRow = _activeRow
                     _activeRow = previous
@@ -1009,7 +1008,9 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub SourcePosition(row As UltraGridRow)
             If _source Is Nothing OrElse row.ParentRow IsNot Nothing OrElse BindingContext Is Nothing Then Return
             Dim cm As CurrencyManager = TryCast(BindingContext(_source, _member), CurrencyManager)
-            If cm IsNot Nothing AndAlso cm.List Is _data.List AndAlso row.ListIndex >= 0 Then cm.Position = row.ListIndex
+            ' It stays on a blank entry row still being added (moving would end it into its table).
+            If cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso _data.Rows.RowOf(cm.Current) IsNot Nothing AndAlso _data.Rows.RowOf(cm.Current).BlankNew Then Return
+            If cm IsNot Nothing AndAlso cm.List Is _data.List AndAlso _data.List.IndexOf(row.Item) >= 0 Then cm.Position = _data.List.IndexOf(row.Item)
         End Sub
 
         Protected Overrides Sub OnRowValidating(e As DataGridViewCellCancelEventArgs)
@@ -1116,7 +1117,15 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
             If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse rowIndex < ListCount OrElse Band0 Is Nothing OrElse _applying > 0 Then
                 Dim wanted As DataRow = DataRowAt(rowIndex)
-                Dim done As Boolean = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+                ' A row being added that nobody typed in (a screen's blank entry row) stays one when it is left, as in the real grid.
+                Dim left As UltraGridRow = If(CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex <> rowIndex, ModelRow(CurrentCell.RowIndex), Nothing)
+                If _shown IsNot Nothing AndAlso left IsNot Nothing Then _shown.KeepNew = left.BlankNew
+                Dim done As Boolean
+                Try
+                    done = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+                Finally
+                    If _shown IsNot Nothing Then _shown.KeepNew = False
+                End Try
                 ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the row asked for
                 ' is made current where it went, and the caller's row index is not used further.
                 If Not done OrElse rowIndex < 0 OrElse wanted Is Nothing OrElse CurrentCell Is Nothing OrElse DataRowAt(CurrentCell.RowIndex) Is wanted Then Return done AndAlso (rowIndex < 0 OrElse (CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex))

@@ -1592,6 +1592,13 @@ Namespace Infragistics.Win.UltraWinGrid
             If Data IsNot Nothing Then Data.ExpansionChanged()
         End Sub
 
+        ''' <summary>A row being added that nobody has typed in or set a cell of (a screen's blank entry row).</summary>
+        Friend ReadOnly Property BlankNew As Boolean
+            Get
+                Return _original.Count = 0 AndAlso Not Pending AndAlso TypeOf Item Is DataRowView AndAlso CType(Item, DataRowView).IsNew
+            End Get
+        End Property
+
         Public ReadOnly Property DataChanged As Boolean
             Get
                 If _original.Count > 0 OrElse Pending Then Return True
@@ -2045,22 +2052,22 @@ Namespace Infragistics.Win.UltraWinGrid
     End Class
 
     ''' <summary>
-    ''' What the grid's DataGridView is bound to for a DataView: the view itself, except that a row moved by the view's sort
-    ''' (Mono's DataView raises a second ItemAdded when a row being added is ended, the view not growing) is passed on as
-    ''' its removal and insertion, so that Mono's grid, which keeps each row's values, shows every row once and in place.
+    ''' What the grid's DataGridView and band 0's rows are bound to for a DataView: the view's rows in the grid's own order.
+    ''' As in the real grid, a row stays where it is while it is edited or committed (Mono's sorted DataView moves it at once);
+    ''' a new row comes last and a row gone is dropped; the view's order is taken again only when the view is reset (sorted).
     ''' </summary>
     Friend Class ShownList
         Implements IBindingList, ITypedList
         Private ReadOnly _view As IBindingList
-        Private _count As Integer
-        Private _order As New List(Of Object)
+        Private _order As List(Of DataRowView)
+        ''' <summary>While set, a row being added is not handed out (the currency manager then does not end it into its table).</summary>
+        Friend KeepNew As Boolean
 
         Public Event ListChanged As ListChangedEventHandler Implements IBindingList.ListChanged
 
         Public Sub New(view As DataView)
             _view = view
-            _count = view.Count
-            _order = view.Cast(Of DataRowView)().Select(Function(r) CObj(r.Row)).ToList()
+            _order = view.Cast(Of DataRowView)().ToList()
             AddHandler _view.ListChanged, AddressOf ViewChanged
         End Sub
 
@@ -2069,28 +2076,40 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Private Sub ViewChanged(sender As Object, e As ListChangedEventArgs)
-            Dim grew As Boolean = _view.Count > _count
-            Dim before As List(Of Object) = _order
-            _count = _view.Count
-            _order = _view.Cast(Of DataRowView)().Select(Function(r) CObj(r.Row)).ToList()
-            If (e.ListChangedType = ListChangedType.ItemAdded AndAlso Not grew) OrElse e.ListChangedType = ListChangedType.ItemMoved Then
-                Dim old As Integer = If(e.NewIndex >= 0 AndAlso e.NewIndex < _order.Count, before.IndexOf(_order(e.NewIndex)), -1)
-                If old < 0 OrElse old = e.NewIndex Then
-                    e = New ListChangedEventArgs(ListChangedType.ItemChanged, e.NewIndex)
-                Else
-                    RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemDeleted, old))
-                    e = New ListChangedEventArgs(ListChangedType.ItemAdded, e.NewIndex)
-                End If
+            Dim now As List(Of DataRowView) = _view.Cast(Of DataRowView)().ToList()
+            If e.ListChangedType = ListChangedType.Reset OrElse e.ListChangedType >= ListChangedType.PropertyDescriptorAdded Then
+                _order = now
+                RaiseEvent ListChanged(Me, e)
+                Return
             End If
-            RaiseEvent ListChanged(Me, e)
+            Dim byRow As Dictionary(Of DataRow, DataRowView) = now.ToDictionary(Function(r) r.Row)
+            For i As Integer = _order.Count - 1 To 0 Step -1
+                Dim v As DataRowView = Nothing
+                If byRow.TryGetValue(_order(i).Row, v) Then
+                    _order(i) = v
+                Else
+                    _order.RemoveAt(i)
+                    RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemDeleted, i))
+                End If
+            Next
+            Dim known As New HashSet(Of DataRow)(_order.Select(Function(r) r.Row))
+            Dim added As Boolean = False
+            For Each v As DataRowView In now.Where(Function(r) Not known.Contains(r.Row))
+                _order.Add(v)
+                added = True
+                RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemAdded, _order.Count - 1))
+            Next
+            If added OrElse e.ListChangedType = ListChangedType.ItemDeleted OrElse e.NewIndex < 0 OrElse e.NewIndex >= now.Count Then Return
+            Dim at As Integer = _order.IndexOf(now(e.NewIndex))
+            If at >= 0 Then RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemChanged, at))
         End Sub
 
         Default Public Property Item(index As Integer) As Object Implements IList.Item
             Get
-                Return _view(index)
+                Return If(KeepNew AndAlso _order(index).IsNew, Nothing, _order(index))
             End Get
             Set(value As Object)
-                _view(index) = value
+                Throw New NotSupportedException()
             End Set
         End Property
         Public ReadOnly Property IsReadOnly As Boolean Implements IList.IsReadOnly
@@ -2105,7 +2124,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Property
         Public ReadOnly Property Count As Integer Implements ICollection.Count
             Get
-                Return _view.Count
+                Return _order.Count
             End Get
         End Property
         Public ReadOnly Property SyncRoot As Object Implements ICollection.SyncRoot
@@ -2167,10 +2186,11 @@ Namespace Infragistics.Win.UltraWinGrid
             Return _view.Add(value)
         End Function
         Public Function Contains(value As Object) As Boolean Implements IList.Contains
-            Return _view.Contains(value)
+            Return IndexOf(value) >= 0
         End Function
         Public Function IndexOf(value As Object) As Integer Implements IList.IndexOf
-            Return _view.IndexOf(value)
+            Dim drv As DataRowView = TryCast(value, DataRowView)
+            Return If(drv Is Nothing, -1, _order.FindIndex(Function(r) r.Row Is drv.Row))
         End Function
         Public Sub Clear() Implements IList.Clear
             _view.Clear()
@@ -2182,13 +2202,13 @@ Namespace Infragistics.Win.UltraWinGrid
             _view.Remove(value)
         End Sub
         Public Sub RemoveAt(index As Integer) Implements IList.RemoveAt
-            _view.RemoveAt(index)
+            _order(index).Delete()
         End Sub
         Public Sub CopyTo(array As Array, index As Integer) Implements ICollection.CopyTo
-            _view.CopyTo(array, index)
+            CType(_order, ICollection).CopyTo(array, index)
         End Sub
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return _view.GetEnumerator()
+            Return _order.GetEnumerator()
         End Function
         Public Function AddNew() As Object Implements IBindingList.AddNew
             Return _view.AddNew()
@@ -2200,7 +2220,8 @@ Namespace Infragistics.Win.UltraWinGrid
             _view.ApplySort([property], direction)
         End Sub
         Public Function Find([property] As PropertyDescriptor, key As Object) As Integer Implements IBindingList.Find
-            Return _view.Find([property], key)
+            Dim i As Integer = _view.Find([property], key)
+            Return If(i < 0, i, IndexOf(_view(i)))
         End Function
         Public Sub RemoveIndex([property] As PropertyDescriptor) Implements IBindingList.RemoveIndex
             _view.RemoveIndex([property])
@@ -2223,6 +2244,8 @@ Namespace Infragistics.Win.UltraWinGrid
         Public ActiveRow As UltraGridRow
         Public Source As Object
         Public List As IList
+        ''' <summary>Band 0's rows in the grid's own order, for a DataView.</summary>
+        Public Shown As ShownList
         ''' <summary>True while the rows are re-sorted or rebound: selection changes then are not the user's.</summary>
         Public Resetting As Boolean
         Private ReadOnly _childRows As New List(Of RowsCollection)
@@ -2270,6 +2293,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             _childRows.Clear()
             If Rows IsNot Nothing Then Rows.Detach()
+            If Shown IsNot Nothing Then Shown.Detach()
+            Shown = Nothing
             Rows = Nothing
             ActiveRow = Nothing
             List = ResolveList(source, member)
@@ -2287,7 +2312,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim dv As DataView = TryCast(List, DataView)
             Dim band0 As UltraGridBand = MakeBand(If(dv IsNot Nothing, dv.Table.TableName, ""), ListBindingHelper.GetListItemProperties(List), old, 0)
             If dv IsNot Nothing Then AddChildBands(band0, dv.Table, old, New HashSet(Of DataTable) From {dv.Table})
-            Rows = New RowsCollection(Me, band0, Nothing, List)
+            If dv IsNot Nothing Then Shown = New ShownList(dv)
+            Rows = New RowsCollection(Me, band0, Nothing, If(CType(Shown, IList), List))
         End Sub
 
         Private Function MakeBand(key As String, props As PropertyDescriptorCollection, old As List(Of UltraGridBand), index As Integer) As UltraGridBand

@@ -1,0 +1,94 @@
+Imports System.IO
+Imports Infragistics.Win.UltraWinGrid
+Imports MelneRel
+
+''' <summary>
+''' Lines typed into the entry rows of the service and expense fee schedules, saved when left and shown again on
+''' reopening, on a data file with an employee, two activities and two expense codes.
+''' </summary>
+Public Class FeeScheduleLinesTests
+    Inherits DataFileTest
+
+    Public Sub New()
+        MyBase.New()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
+        gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub, EmpBillRate) VALUES ('E1', 'Smith', 'Ann', 'Active', 0, 80)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A1', 'Design', -1)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('A2', 'Survey', -1)")
+        Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X1', 'Travel', -1, 40, 10)")
+        Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X2', 'Meals', -1, 25, 0)")
+    End Sub
+
+    ''' <summary>Types pText into the cell pColumn of the current row, or of the entry row (the row with no FSCounter yet), and ends the edit as Tab does; with no text, only clicks the cell.</summary>
+    Private Shared Sub Type(ByVal g As UltraGrid, ByVal pColumn As String, ByVal pText As String, Optional ByVal pEntry As Boolean = False)
+        Dim v As DataGridView = g
+        v.FindForm().Activate()
+        v.Focus()
+        If pEntry Then v.CurrentCell = v.Rows.Cast(Of DataGridViewRow).Last(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells("FSCounter").FormattedValue) = "").Cells(pColumn)
+        v.CurrentCell = v.CurrentRow.Cells(pColumn)
+        If pText Is Nothing Then Application.DoEvents() : Return
+        v.BeginEdit(True)
+        v.EditingControl.Text = pText
+        v.NotifyCurrentCellDirty(True)
+        v.EndEdit()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The lines the grid shows, each its cells pColumns joined by spaces, in order.</summary>
+    Private Shared Function Shown(ByVal g As UltraGrid, ByVal ParamArray pColumns() As String) As String
+        Return String.Join("|", g.Rows.Cast(Of UltraGridRow).Where(Function(r) r.Cells("FSCounter").Text <> "").Select(Function(r) String.Join(" ", pColumns.Select(Function(c) r.Cells(c).Text))))
+    End Function
+
+    <Fact>
+    Public Sub TwoServiceFeeScheduleLinesAreSavedAndShownAgain()
+        Exec("INSERT INTO FeeSchedule (FSID, FSName, Status) VALUES ('STD', 'Standard', 'Active')")
+        Menu("mnuView", "mnuViewFee")
+        Dim f As frmFeeShed = Application.OpenForms.OfType(Of frmFeeShed)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' Each line is typed into the entry row, employee then activity; starting the next line leaves (saves) it.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridFS, "EmployeeID", "E1", True)
+                                         Type(f.gridFS, "ActivityID", "A1")
+                                         Type(f.gridFS, "EmployeeID", "E1", True)
+                                         Type(f.gridFS, "ActivityID", "A2")
+                                         Type(f.gridFS, "EmployeeID", Nothing, True)
+                                     End Sub))
+        Assert.Equal("E1 A1|E1 A2", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ActivityID, '|') FROM (SELECT * FROM FeeScheduleDetail WHERE FSID = 'STD' ORDER BY ActivityID)")))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM FeeScheduleDetail")))
+        Answering("No", Sub() f.Close())
+        Menu("mnuView", "mnuViewFee")
+        f = Application.OpenForms.OfType(Of frmFeeShed)().Single()
+        Assert.Equal("E1 A1|E1 A2", Shown(f.gridFS, "EmployeeID", "ActivityID"))
+    End Sub
+
+    <Fact>
+    Public Sub TwoExpenseFeeScheduleLinesAreSavedAndShownAgain()
+        Exec("INSERT INTO FeeScheduleExp (FSExpID, FSName, Status) VALUES ('EFS1', 'Expenses', 'Active')")
+        Menu("mnuView", "mnuViewFeeExp")
+        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' Each line: employee, expense code, cost, markup and tax typed into the entry row.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridFSExp, "EmployeeID", "E1", True)
+                                         Type(f.gridFSExp, "ExpID", "X1")
+                                         Type(f.gridFSExp, "ExpCost", "45")
+                                         Type(f.gridFSExp, "FSExpMarkup", "10")
+                                         Type(f.gridFSExp, "Tax1_Rate", "5")
+                                         Type(f.gridFSExp, "EmployeeID", "E1", True)
+                                         Type(f.gridFSExp, "ExpID", "X2")
+                                         Type(f.gridFSExp, "ExpCost", "30")
+                                         Type(f.gridFSExp, "FSExpMarkup", "0")
+                                         Type(f.gridFSExp, "Tax1_Rate", "8")
+                                         Type(f.gridFSExp, "EmployeeID", Nothing, True)
+                                     End Sub))
+        Assert.Equal("E1 X1 45 10 5|E1 X2 30 0 8", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ExpID || ' ' || ExpCost || ' ' || FSExpMarkup || ' ' || Tax1_Rate, '|') FROM (SELECT * FROM FeeScheduleDetailExp WHERE FSExpID = 'EFS1' ORDER BY ExpID)")))
+        Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM FeeScheduleDetailExp")))
+        Answering("No", Sub() f.Close())
+        Menu("mnuView", "mnuViewFeeExp")
+        f = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        Assert.Equal("E1 X1|E1 X2", Shown(f.gridFSExp, "EmployeeID", "ExpID"))
+    End Sub
+
+End Class
