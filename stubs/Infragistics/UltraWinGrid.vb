@@ -931,6 +931,14 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
             Dim box As TextBox = TryCast(e.Control, TextBox)
+            ' Each change the user types raises CellChange (Mono's grid raises no CurrentCellDirtyStateChanged for it).
+            If box IsNot Nothing Then
+                RemoveHandler box.TextChanged, AddressOf EditTextChanged
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  RemoveHandler box.TextChanged, AddressOf EditTextChanged
+                                                  AddHandler box.TextChanged, AddressOf EditTextChanged
+                                              End Sub))
+            End If
             Dim col As UltraGridColumn = If(CurrentCell Is Nothing, Nothing, ModelColumn(Columns(CurrentCell.ColumnIndex)))
             If box Is Nothing OrElse col Is Nothing Then Return
             ' A formatted number (currency, groups) is edited bare, as the grid edits it, so that the text reads back as
@@ -953,6 +961,12 @@ Namespace Infragistics.Win.UltraWinGrid
             box.CharacterCasing = CharacterCasing.Normal
             Dim click As CellClickAction = If(col.CellClickAction <> CellClickAction.Default, col.CellClickAction, _layout.Resolve(col.Band, Function(x) x.CellClickAction, CellClickAction.Default))
             If click = CellClickAction.EditAndSelectText Then box.SelectAll()
+        End Sub
+
+        Private Sub EditTextChanged(sender As Object, e As EventArgs)
+            If Not IsCurrentCellInEditMode OrElse EditingControl IsNot sender OrElse CurrentCell Is Nothing Then Return
+            Dim cell As UltraGridCell = CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex)
+            If cell IsNot Nothing AndAlso Fire(GridEventIds.CellChange) Then RaiseEvent CellChange(Me, New CellEventArgs(cell))
         End Sub
 
         Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
@@ -1118,8 +1132,8 @@ Namespace Infragistics.Win.UltraWinGrid
             If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse rowIndex < ListCount OrElse Band0 Is Nothing OrElse _applying > 0 Then
                 Dim wanted As DataRow = DataRowAt(rowIndex)
                 ' A row being added that nobody typed in (a screen's blank entry row) stays one when it is left, as in the real grid.
-                Dim left As UltraGridRow = If(CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex <> rowIndex, ModelRow(CurrentCell.RowIndex), Nothing)
-                If _shown IsNot Nothing AndAlso left IsNot Nothing Then _shown.KeepNew = left.BlankNew
+                Dim cm As CurrencyManager = If(_shown Is Nothing OrElse MyBase.DataSource IsNot _shown OrElse BindingContext Is Nothing, Nothing, TryCast(BindingContext(_shown), CurrencyManager))
+                If cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso cm.Position <> rowIndex AndAlso _data.Rows.RowOf(cm.Current) IsNot Nothing Then _shown.KeepNew = _data.Rows.RowOf(cm.Current).BlankNew
                 Dim done As Boolean
                 Try
                     done = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)

@@ -1943,7 +1943,18 @@ Namespace Infragistics.Win.UltraWinGrid
 
     Public Class GridEventManager
         Private ReadOnly _off As New HashSet(Of GridEventIds)
-        Public Property AllEventsEnabled As Boolean = True
+        Private _all As Boolean = True
+
+        ''' <summary>Set True, it turns on every event again, those turned off one by one too (as the real grid does).</summary>
+        Public Property AllEventsEnabled As Boolean
+            Get
+                Return _all
+            End Get
+            Set(value As Boolean)
+                _all = value
+                If value Then _off.Clear()
+            End Set
+        End Property
 
         Public Sub SetEnabled(id As GridEventIds, enabled As Boolean)
             If enabled Then _off.Remove(id) Else _off.Add(id)

@@ -30,6 +30,7 @@ Public Class FeeScheduleLinesTests
         v.CurrentCell = v.CurrentRow.Cells(pColumn)
         If pText Is Nothing Then Application.DoEvents() : Return
         v.BeginEdit(True)
+        Application.DoEvents()
         v.EditingControl.Text = pText
         v.NotifyCurrentCellDirty(True)
         v.EndEdit()
@@ -69,7 +70,7 @@ Public Class FeeScheduleLinesTests
         Menu("mnuView", "mnuViewFeeExp")
         Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
         f.WindowState = FormWindowState.Maximized
-        ' Each line: employee, expense code, cost, markup and tax typed into the entry row.
+        ' Each line: employee, expense code (which fills its cost, markup and tax), then cost, markup and tax typed over.
         Assert.Empty(Answering("OK", Sub()
                                          Type(f.gridFSExp, "EmployeeID", "E1", True)
                                          Type(f.gridFSExp, "ExpID", "X1")
@@ -83,7 +84,7 @@ Public Class FeeScheduleLinesTests
                                          Type(f.gridFSExp, "Tax1_Rate", "8")
                                          Type(f.gridFSExp, "EmployeeID", Nothing, True)
                                      End Sub))
-        Assert.Equal("E1 X1 45 10 5|E1 X2 30 0 8", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ExpID || ' ' || ExpCost || ' ' || FSExpMarkup || ' ' || Tax1_Rate, '|') FROM (SELECT * FROM FeeScheduleDetailExp WHERE FSExpID = 'EFS1' ORDER BY ExpID)")))
+        Assert.Equal("E1 X1 45 10 5|E1 X2 30 0 8", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ExpID || printf(' %g %g %g', ExpCost, FSExpMarkup, Tax1_Rate), '|') FROM (SELECT * FROM FeeScheduleDetailExp WHERE FSExpID = 'EFS1' ORDER BY ExpID)")))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM FeeScheduleDetailExp")))
         Answering("No", Sub() f.Close())
         Menu("mnuView", "mnuViewFeeExp")
