@@ -999,7 +999,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim previous As UltraGridRow = _lastRow
                 _lastRow = row
                 _data.ActiveRow = row
-                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso Not previous.BlankNew AndAlso UpdateMode <> UpdateMode.OnUpdate Then
+                ' A row no longer in its list (reloaded under it) is not updated.
+                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso Not previous.BlankNew AndAlso previous.Index >= 0 AndAlso UpdateMode <> UpdateMode.OnUpdate Then
                     ' The row being left is still the active row while it is updated, before the next one is activated.
                     Dim keep As UltraGridRow = _activeRow
                     _activeRow = previous

@@ -44,8 +44,18 @@ Public Class FeeScheduleLinesTests
 
     <Fact>
     Public Sub TwoServiceFeeScheduleLinesAreSavedAndShownAgain()
-        Exec("INSERT INTO FeeSchedule (FSID, FSName, Status) VALUES ('STD', 'Standard', 'Active')")
-        Menu("mnuView", "mnuViewFee")
+        ' A file with none: the wizard declined, schedule STD is made in the New ID panel; only the wizard's question is shown.
+        Assert.Single(Menu("mnuView", "mnuViewFee", "No", Sub(p)
+                                                              Dim panel As frmPanSEB = TryCast(p, frmPanSEB)
+                                                              If panel Is Nothing Then p.Close() : Return
+                                                              If Not panel.Visible OrElse panel.Tag IsNot Nothing Then Return
+                                                              panel.txtNewID.Text = "STD"
+                                                              panel.Tag = "confirmed"
+                                                              panel.BeginInvoke(Sub()
+                                                                                    panel.cmdOK.PerformClick()
+                                                                                    panel.Tag = Nothing
+                                                                                End Sub)
+                                                          End Sub))
         Dim f As frmFeeShed = Application.OpenForms.OfType(Of frmFeeShed)().Single()
         f.WindowState = FormWindowState.Maximized
         ' Each line is typed into the entry row, employee then activity; starting the next line leaves (saves) it.
