@@ -1661,6 +1661,9 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Friend Function GetValue(column As UltraGridColumn) As Object
+            ' A row being added that holds no values yet (Mono's view can hand one out) reads as empty.
+            Dim drv As DataRowView = TryCast(Item, DataRowView)
+            If drv IsNot Nothing AndAlso drv.Row.RowState = DataRowState.Detached AndAlso Not drv.Row.HasVersion(DataRowVersion.Proposed) AndAlso column.Descriptor IsNot Nothing AndAlso column.Band Is Band Then Return DBNull.Value
             If column.Descriptor IsNot Nothing AndAlso column.Band Is Band Then
                 Dim v As Object = column.Descriptor.GetValue(Item)
                 Return If(v, DBNull.Value)

@@ -69,7 +69,7 @@ Public Class FeeScheduleLinesTests
         Assert.Equal("E1 A1|E1 A2", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ActivityID, '|') FROM (SELECT * FROM FeeScheduleDetail WHERE FSID = 'STD' ORDER BY ActivityID)")))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM FeeScheduleDetail")))
         Answering("No", Sub() f.Close())
-        Menu("mnuView", "mnuViewFee")
+        Assert.Empty(Menu("mnuView", "mnuViewFee"))
         f = Application.OpenForms.OfType(Of frmFeeShed)().Single()
         Assert.Equal("E1 A1|E1 A2", Shown(f.gridFS, "EmployeeID", "ActivityID"))
     End Sub
@@ -97,7 +97,7 @@ Public Class FeeScheduleLinesTests
         Assert.Equal("E1 X1 45 10 5|E1 X2 30 0 8", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ExpID || printf(' %g %g %g', ExpCost, FSExpMarkup, Tax1_Rate), '|') FROM (SELECT * FROM FeeScheduleDetailExp WHERE FSExpID = 'EFS1' ORDER BY ExpID)")))
         Assert.Equal(2, CInt(Scalar("SELECT COUNT(*) FROM FeeScheduleDetailExp")))
         Answering("No", Sub() f.Close())
-        Menu("mnuView", "mnuViewFeeExp")
+        Assert.Empty(Menu("mnuView", "mnuViewFeeExp"))
         f = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
         Assert.Equal("E1 X1|E1 X2", Shown(f.gridFSExp, "EmployeeID", "ExpID"))
     End Sub
