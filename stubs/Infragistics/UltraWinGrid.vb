@@ -373,9 +373,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 MyBase.DataSource = Nothing
                 Columns.Clear()
                 If source IsNot Nothing AndAlso Fire(GridEventIds.InitializeLayout) Then RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(_layout))
-                If _shown IsNot Nothing Then _shown.Detach()
                 _childRows = Nothing
-                _shown = If(TypeOf _data.List Is DataView, New ShownList(CType(_data.List, DataView)), Nothing)
+                _shown = _data.Shown
                 MyBase.DataSource = If(_shown, _data.List)
                 ApplyLayout()
             Finally
@@ -932,6 +931,14 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
             Dim box As TextBox = TryCast(e.Control, TextBox)
+            ' Each change the user types raises CellChange (Mono's grid raises no CurrentCellDirtyStateChanged for it).
+            If box IsNot Nothing Then
+                RemoveHandler box.TextChanged, AddressOf EditTextChanged
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  RemoveHandler box.TextChanged, AddressOf EditTextChanged
+                                                  AddHandler box.TextChanged, AddressOf EditTextChanged
+                                              End Sub))
+            End If
             Dim col As UltraGridColumn = If(CurrentCell Is Nothing, Nothing, ModelColumn(Columns(CurrentCell.ColumnIndex)))
             If box Is Nothing OrElse col Is Nothing Then Return
             ' A formatted number (currency, groups) is edited bare, as the grid edits it, so that the text reads back as
@@ -954,6 +961,12 @@ Namespace Infragistics.Win.UltraWinGrid
             box.CharacterCasing = CharacterCasing.Normal
             Dim click As CellClickAction = If(col.CellClickAction <> CellClickAction.Default, col.CellClickAction, _layout.Resolve(col.Band, Function(x) x.CellClickAction, CellClickAction.Default))
             If click = CellClickAction.EditAndSelectText Then box.SelectAll()
+        End Sub
+
+        Private Sub EditTextChanged(sender As Object, e As EventArgs)
+            If Not IsCurrentCellInEditMode OrElse EditingControl IsNot sender OrElse CurrentCell Is Nothing Then Return
+            Dim cell As UltraGridCell = CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex)
+            If cell IsNot Nothing AndAlso Fire(GridEventIds.CellChange) Then RaiseEvent CellChange(Me, New CellEventArgs(cell))
         End Sub
 
         Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
@@ -986,7 +999,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim previous As UltraGridRow = _lastRow
                 _lastRow = row
                 _data.ActiveRow = row
-                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso UpdateMode <> UpdateMode.OnUpdate Then
+                ' A row no longer in its list (reloaded under it) is not updated.
+                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso Not previous.BlankNew AndAlso previous.Index >= 0 AndAlso UpdateMode <> UpdateMode.OnUpdate Then
                     ' The row being left is still the active row while it is updated, before the next one is activated.
                     Dim keep As UltraGridRow = _activeRow
                     _activeRow = previous
@@ -1009,7 +1023,9 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub SourcePosition(row As UltraGridRow)
             If _source Is Nothing OrElse row.ParentRow IsNot Nothing OrElse BindingContext Is Nothing Then Return
             Dim cm As CurrencyManager = TryCast(BindingContext(_source, _member), CurrencyManager)
-            If cm IsNot Nothing AndAlso cm.List Is _data.List AndAlso row.ListIndex >= 0 Then cm.Position = row.ListIndex
+            ' It stays on a blank entry row still being added (moving would end it into its table).
+            If cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso _data.Rows.RowOf(cm.Current) IsNot Nothing AndAlso _data.Rows.RowOf(cm.Current).BlankNew Then Return
+            If cm IsNot Nothing AndAlso cm.List Is _data.List AndAlso _data.List.IndexOf(row.Item) >= 0 Then cm.Position = _data.List.IndexOf(row.Item)
         End Sub
 
         Protected Overrides Sub OnRowValidating(e As DataGridViewCellCancelEventArgs)
@@ -1116,7 +1132,15 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
             If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse rowIndex < ListCount OrElse Band0 Is Nothing OrElse _applying > 0 Then
                 Dim wanted As DataRow = DataRowAt(rowIndex)
-                Dim done As Boolean = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+                ' A row being added that nobody typed in (a screen's blank entry row) stays one when it is left, as in the real grid.
+                Dim cm As CurrencyManager = If(_shown Is Nothing OrElse MyBase.DataSource IsNot _shown OrElse BindingContext Is Nothing, Nothing, TryCast(BindingContext(_shown), CurrencyManager))
+                If cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso cm.Position <> rowIndex AndAlso _data.Rows.RowOf(cm.Current) IsNot Nothing Then _shown.KeepNew = _data.Rows.RowOf(cm.Current).BlankNew
+                Dim done As Boolean
+                Try
+                    done = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+                Finally
+                    If _shown IsNot Nothing Then _shown.KeepNew = False
+                End Try
                 ' The commit of the row left can re-sort or reload the rows (and move the currency manager): the row asked for
                 ' is made current where it went, and the caller's row index is not used further.
                 If Not done OrElse rowIndex < 0 OrElse wanted Is Nothing OrElse CurrentCell Is Nothing OrElse DataRowAt(CurrentCell.RowIndex) Is wanted Then Return done AndAlso (rowIndex < 0 OrElse (CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex = rowIndex))
