@@ -2109,9 +2109,11 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim known As New HashSet(Of DataRow)(_order.Select(Function(r) r.Row))
             Dim added As Boolean = False
             For Each v As DataRowView In now.Where(Function(r) Not known.Contains(r.Row))
-                _order.Add(v)
+                ' A row added in the grid comes last; one the code puts into the table goes where the view shows it.
+                Dim place As Integer = If(v.IsNew, _order.Count, Math.Min(now.IndexOf(v), _order.Count))
+                _order.Insert(place, v)
                 added = True
-                RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemAdded, _order.Count - 1))
+                RaiseEvent ListChanged(Me, New ListChangedEventArgs(ListChangedType.ItemAdded, place))
             Next
             If added OrElse e.ListChangedType = ListChangedType.ItemDeleted OrElse e.NewIndex < 0 OrElse e.NewIndex >= now.Count Then Return
             Dim at As Integer = _order.IndexOf(now(e.NewIndex))
