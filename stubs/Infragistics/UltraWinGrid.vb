@@ -1023,9 +1023,12 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub SourcePosition(row As UltraGridRow)
             If _source Is Nothing OrElse row.ParentRow IsNot Nothing OrElse BindingContext Is Nothing Then Return
             Dim cm As CurrencyManager = TryCast(BindingContext(_source, _member), CurrencyManager)
+            If cm Is Nothing Then Return
             ' It stays on a blank entry row still being added (moving would end it into its table).
-            If cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso _data.Rows.RowOf(cm.Current) IsNot Nothing AndAlso _data.Rows.RowOf(cm.Current).BlankNew Then Return
-            If cm IsNot Nothing AndAlso cm.List Is _data.List AndAlso _data.List.IndexOf(row.Item) >= 0 Then cm.Position = _data.List.IndexOf(row.Item)
+            Dim current As UltraGridRow = If(cm.Position >= 0 AndAlso cm.Position < cm.Count, _data.Rows.RowOf(cm.Current), Nothing)
+            If current IsNot Nothing AndAlso current.BlankNew Then Return
+            Dim at As Integer = If(cm.List Is _data.List, _data.List.IndexOf(row.Item), -1)
+            If at >= 0 Then cm.Position = at
         End Sub
 
         Protected Overrides Sub OnRowValidating(e As DataGridViewCellCancelEventArgs)
@@ -1134,7 +1137,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim wanted As DataRow = DataRowAt(rowIndex)
                 ' A row being added that nobody typed in (a screen's blank entry row) stays one when it is left, as in the real grid.
                 Dim cm As CurrencyManager = If(_shown Is Nothing OrElse MyBase.DataSource IsNot _shown OrElse BindingContext Is Nothing, Nothing, TryCast(BindingContext(_shown), CurrencyManager))
-                If cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso cm.Position <> rowIndex AndAlso _data.Rows.RowOf(cm.Current) IsNot Nothing Then _shown.KeepNew = _data.Rows.RowOf(cm.Current).BlankNew
+                Dim current As UltraGridRow = If(cm IsNot Nothing AndAlso cm.Position >= 0 AndAlso cm.Position < cm.Count AndAlso cm.Position <> rowIndex, _data.Rows.RowOf(cm.Current), Nothing)
+                If current IsNot Nothing Then _shown.KeepNew = current.BlankNew
                 Dim done As Boolean
                 Try
                     done = MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
