@@ -242,7 +242,7 @@ Partial Public Class frmPayment
     Private Sub cmbProj_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbProj.AfterCloseUp
         If cmbProj.ActiveRow Is Nothing Then Exit Sub
         fp_RetrievePaymentDetails()
-        fp_FillPaymentCombo()
+        If cmbViewBy.Text.Trim = gs_Project_CusLabels(0) Then fp_viewByProjects() Else fp_FillPaymentCombo()
     End Sub
 
     Private Sub cmbInv_AfterCloseUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbInv.AfterCloseUp

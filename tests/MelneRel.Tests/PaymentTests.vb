@@ -149,4 +149,20 @@ Public Class PaymentTests
         Assert.Equal(CheckState.Checked, f.chkRetainer.CheckState)
     End Sub
 
+    <Fact>
+    Public Sub ProjectPickedInTheProjectViewListsItsPayment()
+        Menu("mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        Pick(f.cmbClient, "C1")
+        Type(f.mskPayAmt, "650")
+        Type(f.gridP, 0, "AmtApplied", "500")
+        Click(f.TB, "kSave", "Yes")
+        ' View By Project, then the project is picked: its payment is listed with the amount applied to it.
+        f.cmbViewBy.SelectedIndex = 1
+        Assert.Empty(Pick(f.cmbProj, "P1"))
+        Assert.Equal({"500"}, f.cmbPay.Rows.Cast(Of UltraGridRow).Select(Function(r) r.Cells("PayAmt").Text))
+        Assert.Empty(Pick(f.cmbPay, f.cmbPay.Rows(0).Cells("PayID").Value))
+        Assert.Equal("500", f.mskPayAmt.Text)
+    End Sub
+
 End Class
