@@ -372,8 +372,21 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)
+            If IsHandleCreated AndAlso Not Created AndAlso MyBase.SelectedTab IsNot Nothing Then MakeWindows(MyBase.SelectedTab)
             MoveSharedControls()
             If Not _showing AndAlso EventManager.AllEventsEnabled Then RaiseEvent SelectedTabChanged(Me, New SelectedTabChangedEventArgs(SelectedTab))
+        End Sub
+
+        ''' <summary>
+        ''' Makes the windows of the page shown and of the controls on it. Mono makes them only while the tab control counts as
+        ''' created; once the form's windows are made again (an MDI parent set after Show) it counts so only if the form is then
+        ''' shown unmaximized (the chart of accounts opened maximized showed no boxes on its New page).
+        ''' </summary>
+        Private Shared Sub MakeWindows(c As Control)
+            Dim h As IntPtr = c.Handle
+            For Each child As Control In c.Controls
+                If child.Visible Then MakeWindows(child)
+            Next
         End Sub
 
         ''' <summary>Shows the shared controls on the selected page.</summary>

@@ -59,15 +59,22 @@ Public Class InfragisticsScreenTests
     End Sub
 
     <Fact>
-    Public Sub AccountIsMadeOnTheChartOfAccountsNewPage()
+    Public Sub AccountIsMadeOnTheChartOfAccountsNewPageOpenedMaximized()
         Exec("INSERT INTO AccountTypeList (AccountTypeID, AccountTypeName) VALUES (1, 'Bank'), (10, 'Income')")
+        ' With the purchase order screen maximized, the chart of accounts opens maximized too.
+        Menu("KeyAccounts", "kPurchaseOrder")
+        Application.OpenForms.OfType(Of frmPO)().Single().WindowState = FormWindowState.Maximized
         Menu("KeyAccounts", "kChartOfAccount")
-        Dim f As frmChartOfAccounts = Application.OpenForms.OfType(Of frmChartOfAccounts)().Single()
+        Dim f As frmChartOfAccounts = frmMain.DefInstance.MdiChildren.OfType(Of frmChartOfAccounts)().Single()
+        Assert.Equal(FormWindowState.Maximized, f.WindowState)
         ClickItem(f, "kTBNew")
-        Assert.True(f.Contains(f.txtAccountNo) AndAlso f.txtAccountNo.Visible)
+        ' The account boxes are on the screen: each, and each control holding it, has its window.
+        Dim ll_NoWindow As List(Of String) = (From c As Control In {f.txtAccountNo, f.txtAccountName, f.lblAccNo}, p In {c, c.Parent, c.Parent.Parent} Where Not p.IsHandleCreated Select p.Name).ToList()
         Type(f.txtAccountNo, "1010")
         Type(f.txtAccountName, "Petty cash")
         Assert.Empty(ClickItem(f, "kSave"))
+        ClickItem(f, "kClose")
+        Assert.Empty(ll_NoWindow)
         Assert.Equal("Petty cash", Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"))
     End Sub
 
