@@ -999,17 +999,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim previous As UltraGridRow = _lastRow
                 _lastRow = row
                 _data.ActiveRow = row
-                ' A row no longer in its list (reloaded under it) is not updated.
-                If previous IsNot Nothing AndAlso previous.DataChanged AndAlso Not previous.BlankNew AndAlso previous.Index >= 0 AndAlso UpdateMode <> UpdateMode.OnUpdate Then
-                    ' The row being left is still the active row while it is updated, before the next one is activated.
-                    Dim keep As UltraGridRow = _activeRow
-                    _activeRow = previous
-                    Try
-                        CommitRow(previous)
-                    Finally
-                        _activeRow = keep
-                    End Try
-                End If
+                CommitLeft(previous)
                 If row IsNot Nothing Then
                     SourcePosition(row)
                     If Fire(GridEventIds.BeforeRowActivate) Then RaiseEvent BeforeRowActivate(Me, New RowEventArgs(row))
@@ -1018,6 +1008,21 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
             If CurrentCell IsNot Nothing AndAlso Fire(GridEventIds.AfterCellActivate) Then RaiseEvent AfterCellActivate(Me, EventArgs.Empty)
         End Sub
+
+        ''' <summary>Updates a row being left, if changed: False when its BeforeRowUpdate keeps it out of its source.</summary>
+        Private Function CommitLeft(previous As UltraGridRow) As Boolean
+            ' A row no longer in its list (reloaded under it) is not updated.
+            If previous Is Nothing OrElse Not previous.DataChanged OrElse previous.BlankNew OrElse previous.Index < 0 OrElse UpdateMode = UpdateMode.OnUpdate Then Return True
+            ' The row being left is still the active row while it is updated, before the next one is activated.
+            Dim keep As UltraGridRow = _activeRow
+            _activeRow = previous
+            Try
+                CommitRow(previous)
+            Finally
+                _activeRow = keep
+            End Try
+            Return Not previous.DataChanged
+        End Function
 
         ''' <summary>The source's own currency manager (which the form's bound controls share) goes to the active row of band 0.</summary>
         Private Sub SourcePosition(row As UltraGridRow)
@@ -1133,6 +1138,10 @@ Namespace Infragistics.Win.UltraWinGrid
         ''' that row instead (Mono's grid would add it through the currency manager, twice, and lose its current cell).
         ''' </summary>
         Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
+            ' The row being left gets its BeforeRowUpdate before the move ends it into its source; a cancel keeps it active.
+            If _applying = 0 AndAlso Not _adding AndAlso rowIndex >= 0 AndAlso CurrentCell IsNot Nothing AndAlso rowIndex <> CurrentCell.RowIndex Then
+                If (IsCurrentCellInEditMode AndAlso Not EndEdit()) OrElse Not CommitLeft(ModelRow(CurrentCell.RowIndex)) Then Return False
+            End If
             If rowIndex < 0 OrElse rowIndex <> NewRowIndex OrElse rowIndex < ListCount OrElse Band0 Is Nothing OrElse _applying > 0 Then
                 Dim wanted As DataRow = DataRowAt(rowIndex)
                 ' A row being added that nobody typed in (a screen's blank entry row) stays one when it is left, as in the real grid.

@@ -165,6 +165,26 @@ Public Class GridRowsTests
     End Sub
 
     <Fact>
+    Public Sub TermLeftForTheNextRowIsSavedAndItsNameThenRefused()
+        Menu("mnuView", "kTerms")
+        Dim t As frmTerms = frmTerms.DefInstance
+        Dim v As DataGridView = t.gridTerms
+        Assert.Empty(Click(t.TB, "kAddNew"))
+        ' In the new row's name cell: Net 30, Tab, 30, Return (to the row below); then Net 30 again, and a click on the first row.
+        Assert.Equal({" You entered a duplicate Term Name."}, Answering("OK", Sub()
+                                                                                   v.EditingControl.Text = "Net 30"
+                                                                                   v.CurrentCell = v.CurrentRow.Cells("GraceDays")
+                                                                                   v.BeginEdit(True)
+                                                                                   v.EditingControl.Text = "30"
+                                                                                   Leave(t.gridTerms, -1, "Name")
+                                                                                   v.BeginEdit(True)
+                                                                                   v.EditingControl.Text = "Net 30"
+                                                                                   Leave(t.gridTerms, 0, "Name")
+                                                                               End Sub).Distinct())
+        Assert.Equal("Net 30|30", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM TermsTable")))
+    End Sub
+
+    <Fact>
     Public Sub ReportPickedFromTheReportManagersListIsPreviewed()
         gp_GetReportDir()
         Menu("mnuReports", "mnuMoreReports")
