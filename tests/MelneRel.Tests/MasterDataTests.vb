@@ -89,6 +89,35 @@ Public Class MasterDataTests
         Assert.True(f.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub ExpenseFeeScheduleMadeInTheNewIDPanelTakesALine()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('E1', 'Smith', 'Active', 0)")
+        Exec("INSERT INTO Expense (ExpID, ExpDescription, ExpBillable, ExpCost, ExpMarkup) VALUES ('X1', 'Travel', -1, 40, 10)")
+        ' A file with none: the wizard declined, EX1 is made in the New ID panel.
+        Menu("mnuView", "mnuViewFeeExp", "No", Sub(d)
+                                                   Dim p As frmPanSEB = TryCast(d, frmPanSEB)
+                                                   If p Is Nothing Then d.Close() : Return
+                                                   If p.txtNewID.Text <> "" Then Return
+                                                   p.txtNewID.Text = "EX1"
+                                                   p.BeginInvoke(Sub() p.cmdOK.PerformClick())
+                                               End Sub)
+        Dim g As DataGridView = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single().gridFSExp
+        ' E1 and X1 typed in the entry row; going to the next row leaves (saves) it.
+        Assert.Empty(Answering("OK", Sub()
+                                         g.Focus()
+                                         For Each ls_Cell As String() In {({"EmployeeID", "E1"}), ({"ExpID", "X1"})}
+                                             g.CurrentCell = g.Rows(0).Cells(ls_Cell(0))
+                                             g.BeginEdit(True)
+                                             Application.DoEvents()
+                                             g.EditingControl.Text = ls_Cell(1)
+                                             g.NotifyCurrentCellDirty(True)
+                                             g.EndEdit()
+                                         Next
+                                         g.CurrentCell = g.Rows(g.Rows.Count - 1).Cells("ExpID")
+                                     End Sub))
+        Assert.Equal("EX1", Scalar("SELECT FSExpID FROM FeeScheduleDetailExp WHERE ExpID = 'X1'"))
+    End Sub
+
     ''' <summary>The controls within c, at every depth.</summary>
     Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
