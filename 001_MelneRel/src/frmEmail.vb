@@ -131,7 +131,9 @@ ERROR_Renamed:
     End Sub
 
     Private Sub txtTo_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtTo.Validating
-        ' Focus cannot leave txtTo until the address passes the check.
+        ' Focus cannot leave txtTo until the address passes the check. Closing the form validates every control on Mono,
+        ' the hidden To box too: it is checked only while it is shown.
+        If Not txtTo.Visible Then Exit Sub
         e.Cancel = Not gf_IsEmailAddressCorrect(sender.Text.Trim)
     End Sub
 

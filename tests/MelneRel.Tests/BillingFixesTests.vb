@@ -194,4 +194,27 @@ Public Class BillingFixesTests
         Assert.Equal("Retainer Invoice.rpt", v.Text)
     End Sub
 
+    <Fact>
+    Public Sub RetainerInvoiceIsEmailedWithTheBodyTypedAndNoWarning()
+        Exec("UPDATE Client SET ClientEmail = 'ap@acme.test'")
+        Exec("INSERT INTO RetainerHistory (TransactionID, ClientID, ProjectID, EmployeeID, InvoiceDate, TransactionInvBillAmt, TransactionMemo) VALUES (?, 'C1', 'P1', 'E1', ?, 250, '')", Guid.NewGuid(), Today)
+        Menu("mnuBilling", "mnuRetainerH")
+        Dim h As frmRetainerHistory = Application.OpenForms.OfType(Of frmRetainerHistory)().Single()
+        h.gridRHReceived.Rows(0).Selected = True
+        ' Retainer Invoice picked, OK; Yes to change the body, which is typed, OK.
+        Dim ll_Shown As List(Of String) = Click(h.TBPayment, "kEmail", "Yes", Sub(x)
+                                                                                Dim s As frmSelectReport = TryCast(x, frmSelectReport)
+                                                                                Dim m As frmEmail = TryCast(x, frmEmail)
+                                                                                If s IsNot Nothing AndAlso s.Visible AndAlso s.gridReportList.Rows.Count > 0 Then
+                                                                                    s.gridReportList.ActiveRow = s.gridReportList.Rows(0)
+                                                                                    GetType(frmSelectReport).GetMethod("cmdPreview_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(s, Nothing)
+                                                                                ElseIf m IsNot Nothing AndAlso m.Visible AndAlso m.txtEmailBody.Text = "" Then
+                                                                                    m.txtEmailBody.Text = "Retainer due"
+                                                                                    m.BeginInvoke(Sub() ToolClick(m.TB, "kOK"))
+                                                                                End If
+                                                                            End Sub)
+        Assert.Equal({"Would you like to change the body of the Email for the selected Invoices?"}, ll_Shown)
+        Assert.StartsWith("To: ap@acme.test", File.ReadAllText(Path.Combine(Path.GetTempPath(), "Retainer Invoice.mail.txt")))
+    End Sub
+
 End Class
