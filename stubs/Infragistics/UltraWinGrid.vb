@@ -1775,6 +1775,8 @@ Namespace Infragistics.Win.UltraWinGrid
             If CharacterCasing = CharacterCasing.Upper Then e.KeyChar = Char.ToUpper(e.KeyChar)
             If CharacterCasing = CharacterCasing.Lower Then e.KeyChar = Char.ToLower(e.KeyChar)
             MyBase.OnKeyPress(e)
+            ' Return types nothing; unhandled, Mono hands it to the text part, which drops the row picked by keys.
+            If e.KeyChar = ChrW(13) Then e.Handled = True
         End Sub
 
         Protected Overrides Sub OnValidating(e As CancelEventArgs)

@@ -187,4 +187,18 @@ Public Class ProjectScreensTests
         Assert.Contains("~" & Chr(246) & "~P1:~" & Chr(246) & "~", ls_Log)
     End Sub
 
+    <Fact>
+    Public Sub ProjectPickedInPaymentsByTheKeyboardIsInTheList()
+        Open("mnuBilling", "mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        ' Alt+Down opens the project box; Down and Return reach it as the key messages a key press sends; then the box is left.
+        f.cmbProj.DroppedDown = True
+        For Each m As Message In {Message.Create(f.cmbProj.Handle, &H100, New IntPtr(Keys.Down), IntPtr.Zero), Message.Create(f.cmbProj.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero), Message.Create(f.cmbProj.Handle, &H102, New IntPtr(13), IntPtr.Zero)}
+            Run(f.cmbProj, "WndProc", m)
+        Next
+        Run(f.cmbProj, "OnValidating", New ComponentModel.CancelEventArgs())
+        Assert.Empty(_shown)
+        Assert.Equal("P1:", f.cmbProj.Value)
+    End Sub
+
 End Class
