@@ -258,6 +258,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private _activeRow As UltraGridRow
         Private _noActiveRow As Boolean
         Private _lastRow As UltraGridRow
+        Private _bound As Boolean
         Private _initRowDepth As Integer
         Private _refreshQueued As Boolean
         Private _shown As ShownList
@@ -362,6 +363,8 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Binds: builds the bands, raises InitializeLayout, shows band 0 and raises InitializeRow per row.</summary>
         Public Sub SetDataBinding(source As Object, member As String)
+            Dim again As Boolean = _bound
+            _bound = _bound OrElse source IsNot Nothing
             _source = source
             _member = If(member, "")
             _activeRow = Nothing
@@ -384,6 +387,8 @@ Namespace Infragistics.Win.UltraWinGrid
             ShowHiddenRows()
             _lastRow = ActiveRow
             ShowChildRows(Nothing, EventArgs.Empty)
+            ' A grid bound again once shown stands on its first row anew, as its first binding did when the grid was made.
+            If again AndAlso _lastRow IsNot Nothing AndAlso IsHandleCreated AndAlso Fire(GridEventIds.AfterRowActivate) Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>

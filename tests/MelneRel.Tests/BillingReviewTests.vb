@@ -220,4 +220,19 @@ Public Class BillingReviewTests
         Assert.Equal("{1000}", Text("SELECT LastInvNum FROM Miscellaneous"))
     End Sub
 
+    <Fact>
+    Public Sub RetainerInvoiceIsMadeFromTheClientRowOfRetainerHistory()
+        Menu("mnuBilling", "mnuRetainerH")
+        Dim h As frmRetainerHistory = Application.OpenForms.OfType(Of frmRetainerHistory)().Single()
+        ' The client row of Acme, which has project P1, is clicked.
+        h.gridClient.ActiveRow = h.gridClient.Rows(0)
+        Assert.True(h.btnRetInvoice.Enabled)
+        h.btnRetInvoice.PerformClick()
+        Dim b As frmRetainerBilling = frmRetainerBilling.DefInstance
+        Assert.Equal("P1", b.cmbProject.Text)
+        b.txtAmount.Text = "300"
+        Assert.Empty(Click(b.TB, "kSave"))
+        Assert.Equal("C1 P1 300", Text("SELECT ClientID & ' ' & ProjectID & ' ' & TransactionInvBillAmt FROM RetainerHistory"))
+    End Sub
+
 End Class
