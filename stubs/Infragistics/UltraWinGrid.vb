@@ -966,7 +966,29 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub EditTextChanged(sender As Object, e As EventArgs)
             If Not IsCurrentCellInEditMode OrElse EditingControl IsNot sender OrElse CurrentCell Is Nothing Then Return
             Dim cell As UltraGridCell = CellAt(CurrentCell.RowIndex, CurrentCell.ColumnIndex)
-            If cell IsNot Nothing AndAlso Fire(GridEventIds.CellChange) Then RaiseEvent CellChange(Me, New CellEventArgs(cell))
+            Dim editing As DataGridViewCell = CurrentCell
+            ' The box is still taking its key (its auto-complete list comes after): an edit that a handler ends meanwhile
+            ' keeps the box (Mono's grid disposes it), for the cell's next edit or, with none begun, until the key is done.
+            _typing = True
+            Try
+                If cell IsNot Nothing AndAlso Fire(GridEventIds.CellChange) Then RaiseEvent CellChange(Me, New CellEventArgs(cell))
+            Finally
+                _typing = False
+            End Try
+            If Not IsCurrentCellInEditMode Then BeginInvoke(New MethodInvoker(Sub() If Not IsCurrentCellInEditMode AndAlso editing.DataGridView Is Me Then editing.DetachEditingControl()))
+        End Sub
+        Private _typing As Boolean
+
+        Private Class TextCell
+            Inherits DataGridViewTextBoxCell
+            Public Overrides Sub DetachEditingControl()
+                If Not DirectCast(DataGridView, UltraGrid)._typing Then MyBase.DetachEditingControl()
+            End Sub
+        End Class
+
+        Protected Overrides Sub OnColumnAdded(e As DataGridViewColumnEventArgs)
+            If e.Column.CellTemplate IsNot Nothing AndAlso e.Column.CellTemplate.GetType() Is GetType(DataGridViewTextBoxCell) Then e.Column.CellTemplate = New TextCell()
+            MyBase.OnColumnAdded(e)
         End Sub
 
         Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)

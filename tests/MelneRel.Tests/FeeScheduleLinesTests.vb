@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
 Imports MelneRel
 
@@ -34,6 +35,15 @@ Public Class FeeScheduleLinesTests
         v.EditingControl.Text = pText
         v.NotifyCurrentCellDirty(True)
         v.EndEdit()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Types pKeys (as SendKeys writes them) at the keyboard: each key reaches the control that has the focus when it comes, as the X server's do.</summary>
+    Private Shared Sub Keyboard(ByVal pKeys As String)
+        Dim bf As BindingFlags = BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim x As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        GetType(SendKeys).GetMethod("Parse", bf).Invoke(Nothing, {pKeys})
+        x.GetMethod("SendInput", bf).Invoke(Nothing, {x.GetMethod("GetFocus", bf).Invoke(Nothing, Nothing), GetType(SendKeys).GetField("keys", bf).GetValue(Nothing)})
         Application.DoEvents()
     End Sub
 
@@ -100,6 +110,23 @@ Public Class FeeScheduleLinesTests
         Assert.Empty(Menu("mnuView", "mnuViewFeeExp"))
         f = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
         Assert.Equal("E1 X1|E1 X2", Shown(f.gridFSExp, "EmployeeID", "ExpID"))
+    End Sub
+
+    <Fact>
+    Public Sub AnEmployeeGroupTypedQuicklyIsSaved()
+        Exec("INSERT INTO FeeScheduleExp (FSExpID, FSName, Status) VALUES ('EX1', 'Expenses', 'Active')")
+        Menu("mnuView", "mnuViewFeeExp")
+        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' ALL typed quickly into the entry row's EG ID cell, its list of groups offered as it is typed (the first change
+        ' adds the next entry row), then the line's expense code; starting the next line leaves (saves) it.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridFSExp, "EGID", Nothing, True)
+                                         Keyboard("ALL")
+                                         Type(f.gridFSExp, "ExpID", "X1")
+                                         Type(f.gridFSExp, "EmployeeID", Nothing, True)
+                                     End Sub))
+        Assert.Equal("ALL X1", CStr(Scalar("SELECT group_concat(EGID || ' ' || ExpID) FROM FeeScheduleDetailExp WHERE FSExpID = 'EX1'")))
     End Sub
 
 End Class
