@@ -159,6 +159,13 @@ Partial Public Class frmCompany
         End If
     End Sub
 
+    ' Mono validates every box when a form closes, and each bound box then writes its text to the company row, changed
+    ' or not, so a close always found changes: as on Windows, a close takes the focused box only.
+    Public Overrides Function ValidateChildren() As Boolean
+        gp_WriteFocused(Me)
+        Return True
+    End Function
+
     Private Sub frmCompany_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing is refused while the company name is blank.
         If txtCoName.Text.Trim = "" Then

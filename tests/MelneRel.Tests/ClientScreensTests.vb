@@ -109,4 +109,16 @@ Public Class ClientScreensTests
         Assert.Equal(1.35, CDbl(Scalar("SELECT CurrentMultiplier FROM CurrencyMultiplier WHERE Country = 'Canada (Dollar)'")), 5)
     End Sub
 
+    <Fact>
+    Public Sub CompanySavedClosesWithoutAskingAgain()
+        Assert.Empty(Menu("mnuView", "mnuSettingsCompany"))
+        Dim f As frmCompany = CType(frmMain.DefInstance.ActiveMdiChild, frmCompany)
+        f.txtCoName.Focus()
+        f.txtCoName.Text = "Acme Testing"
+        Click(f.TB, "kSave")
+        Assert.Equal("Acme Testing", Scalar("SELECT CoName FROM Company"))
+        ' Everything is saved: the screen closes without a second save question.
+        Assert.Empty(Click(f.TB, "kClose", "No"))
+    End Sub
+
 End Class
