@@ -217,7 +217,7 @@ L0:
                     'Show, UserControl - New Expense Fee Schedule screen
                     frmPanSEB.DefInstance.txtNewID.Focus()
                     cmdNewFS_Click()
-                    If dsEFS.Tables("EFS").Rows.Count > 0 Then cmbExpFS.Enabled = True : gridFSExp.Enabled = True : cmbStatus.Enabled = True : cmbExpFS_AfterCloseUp(cmbExpFS, New System.EventArgs())
+                    If dsEFS.Tables("EFS").Rows.Count > 0 Then cmbExpFS.Enabled = True : gridFSExp.Enabled = True : cmbStatus.Enabled = True : TB.Tools("kDelete").SharedProps.Enabled = (gi_FeeScheduleExpSec(4) = 1) : TB.Tools("kDeleteEFS").SharedProps.Enabled = (gi_FeeScheduleExpSec(2) = 1) : cmbExpFS_AfterCloseUp(cmbExpFS, New System.EventArgs())
                 ElseIf ansFSEXP = MsgBoxResult.Cancel Then
                 End If
 
