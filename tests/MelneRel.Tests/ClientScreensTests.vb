@@ -109,4 +109,32 @@ Public Class ClientScreensTests
         Assert.Equal(1.35, CDbl(Scalar("SELECT CurrentMultiplier FROM CurrencyMultiplier WHERE Country = 'Canada (Dollar)'")), 5)
     End Sub
 
+    <Fact>
+    Public Sub CompanySavedClosesWithoutAskingAgain()
+        Assert.Empty(Menu("mnuView", "mnuSettingsCompany"))
+        Dim f As frmCompany = CType(frmMain.DefInstance.ActiveMdiChild, frmCompany)
+        f.txtCoName.Focus()
+        f.txtCoName.Text = "Acme Testing"
+        Click(f.TB, "kSave")
+        Assert.Equal("Acme Testing", Scalar("SELECT CoName FROM Company"))
+        ' Everything is saved: the screen closes without a second save question.
+        Assert.Empty(Click(f.TB, "kClose", "No"))
+    End Sub
+
+    <Fact>
+    Public Sub ExpenseFeeScheduleMadeAfterNoToTheWizardHasItsDeleteTools()
+        ' A file with none: the wizard declined, EX1 is made in the New ID panel.
+        Menu("mnuView", "mnuViewFeeExp", "No", Sub(d)
+                                                   Dim p As frmPanSEB = TryCast(d, frmPanSEB)
+                                                   If p Is Nothing Then d.Close() : Return
+                                                   If p.txtNewID.Text <> "" Then Return
+                                                   p.txtNewID.Text = "EX1"
+                                                   p.BeginInvoke(Sub() p.cmdOK.PerformClick())
+                                               End Sub)
+        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        ' Delete (an entry) and Delete EFS are not greyed.
+        Assert.True(f.TB.Tools("kDelete").SharedProps.Enabled)
+        Assert.True(f.TB.Tools("kDeleteEFS").SharedProps.Enabled)
+    End Sub
+
 End Class
