@@ -507,10 +507,10 @@ Namespace Infragistics.Win.UltraWinGrid
                     ApplyColumn(col, gc)
                 Next
                 Dim order As List(Of UltraGridColumn) = band.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
-                Dim i As Integer = 0
+                ' Mono shifts no other column for a DisplayIndex; a tie keeps the earlier column first. Each goes last, in order.
                 For Each col As UltraGridColumn In order
                     Dim gc As DataGridViewColumn = GridColumn(col)
-                    If gc IsNot Nothing Then gc.DisplayIndex = Math.Min(i, Columns.Count - 1) : i += 1
+                    If gc IsNot Nothing Then gc.DisplayIndex = Columns.Count
                 Next
                 ApplyGridSettings()
             Finally
@@ -582,10 +582,9 @@ Namespace Infragistics.Win.UltraWinGrid
             Try
                 ApplyColumn(column, gc)
                 Dim order As List(Of UltraGridColumn) = Band0.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
-                Dim i As Integer = 0
                 For Each c As UltraGridColumn In order
                     Dim g As DataGridViewColumn = GridColumn(c)
-                    If g IsNot Nothing Then g.DisplayIndex = Math.Min(i, Columns.Count - 1) : i += 1
+                    If g IsNot Nothing Then g.DisplayIndex = Columns.Count
                 Next
             Finally
                 _applying -= 1

@@ -185,6 +185,18 @@ Public Class GridRowsTests
     End Sub
 
     <Fact>
+    Public Sub TabFromANewTermsNameReachesItsGraceDays()
+        Menu("mnuView", "kTerms")
+        Dim v As DataGridView = frmTerms.DefInstance.gridTerms
+        Assert.Empty(Click(frmTerms.DefInstance.TB, "kAddNew"))
+        ' Add New opens the new row's Term Name, the first column shown; Tab goes on to its Grace Days.
+        Dim ls_Name As String = v.CurrentCell.RowIndex & " " & v.CurrentCell.OwningColumn.Name
+        v.GetType().GetMethod("ProcessDataGridViewKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v, {New KeyEventArgs(Keys.Tab)})
+        Assert.Equal({"Name", "GraceDays"}, v.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name))
+        Assert.Equal(ls_Name.Replace("Name", "GraceDays"), v.CurrentCell.RowIndex & " " & v.CurrentCell.OwningColumn.Name)
+    End Sub
+
+    <Fact>
     Public Sub ReportPickedFromTheReportManagersListIsPreviewed()
         gp_GetReportDir()
         Menu("mnuReports", "mnuMoreReports")
