@@ -504,8 +504,15 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return _pos
             End Get
             Set(value As Integer)
-                _pos = value
                 Dim col As UltraGridColumn = TryCast(Owner, UltraGridColumn)
+                ' The header moves to that place: the band's other headers keep their order around it.
+                If col IsNot Nothing AndAlso col.Band IsNot Nothing Then
+                    Dim i As Integer = 0
+                    For Each c As UltraGridColumn In col.Band.Columns.Where(Function(x) x IsNot col).OrderBy(Function(x) x.Header.VisiblePosition).ThenBy(Function(x) x.Index).ToList()
+                        c.Header._pos = If(i >= value, i + 1, i) : i += 1
+                    Next
+                End If
+                _pos = value
                 If col IsNot Nothing Then col.Changed()
             End Set
         End Property
