@@ -1630,7 +1630,10 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return SelectedRow
             End Get
             Set(value As UltraGridRow)
+                ' With the list open the row is only marked there; the text part keeps what the user is typing.
+                Dim typed As String = MyBase.Text, at As Integer = SelectionStart, n As Integer = SelectionLength
                 SelectedRow = value
+                If DroppedDown AndAlso MyBase.DropDownStyle <> ComboBoxStyle.DropDownList Then MyBase.Text = typed : [Select](at, n)
             End Set
         End Property
 
@@ -1789,7 +1792,6 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Sub OnValidating(e As CancelEventArgs)
-            MyBase.OnValidating(e)
             If SelectedRow Is Nothing AndAlso MyBase.Text <> "" Then
                 Dim i As Integer = FindStringExact(MyBase.Text)
                 If i >= 0 Then
@@ -1798,6 +1800,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     e.Cancel = True
                 End If
             End If
+            MyBase.OnValidating(e)
         End Sub
 
         ' the model's host: the combo shows only its list

@@ -201,4 +201,21 @@ Public Class ProjectScreensTests
         Assert.Equal("P1:", f.cmbProj.Value)
     End Sub
 
+    <Fact>
+    Public Sub ProjectIDTypedInPaymentsIsKeptWholeAndInTheList()
+        Open("mnuBilling", "mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        ' The keys of "P1:" reach the empty project box as the key messages a key press sends; then the box is left.
+        Dim lk_Keys() As Keys = {Keys.P, Keys.D1, Keys.Oem1}
+        For i As Integer = 0 To 2
+            For Each m As Message In {Message.Create(f.cmbProj.Handle, &H100, New IntPtr(lk_Keys(i)), IntPtr.Zero), Message.Create(f.cmbProj.Handle, &H102, New IntPtr(AscW("P1:"(i))), IntPtr.Zero)}
+                Run(f.cmbProj, "WndProc", m)
+            Next
+        Next
+        Assert.Equal("P1:", f.cmbProj.Text)
+        Run(f.cmbProj, "OnValidating", New ComponentModel.CancelEventArgs())
+        Assert.Empty(_shown)
+        Assert.Equal("P1:", f.cmbProj.Value)
+    End Sub
+
 End Class
