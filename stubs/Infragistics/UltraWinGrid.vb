@@ -1656,7 +1656,10 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return SelectedRow
             End Get
             Set(value As UltraGridRow)
+                ' With the list open the row is only marked there; the text part keeps what the user is typing.
+                Dim typed As String = MyBase.Text, at As Integer = SelectionStart, n As Integer = SelectionLength
                 SelectedRow = value
+                If DroppedDown AndAlso MyBase.DropDownStyle <> ComboBoxStyle.DropDownList Then MyBase.Text = typed : [Select](at, n)
             End Set
         End Property
 
@@ -1815,7 +1818,6 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Sub OnValidating(e As CancelEventArgs)
-            MyBase.OnValidating(e)
             If SelectedRow Is Nothing AndAlso MyBase.Text <> "" Then
                 Dim i As Integer = FindStringExact(MyBase.Text)
                 If i >= 0 Then
@@ -1824,6 +1826,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     e.Cancel = True
                 End If
             End If
+            MyBase.OnValidating(e)
         End Sub
 
         ' the model's host: the combo shows only its list
