@@ -1234,7 +1234,8 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         ' Mono gives the focus to the editing control and back to the grid at each edit, raising Enter (and, as the editing
-        ' control goes, Leave) on the grid: the user neither enters nor leaves the grid then.
+        ' control goes, Leave) on the grid: the user neither enters nor leaves the grid then. Focus gone to another window
+        ' (a message box shown while the row is updated) leaves no control of the grid's form: no Leave either.
         Private _editFocus As Boolean
 
         Protected Overrides Sub OnEnter(e As EventArgs)
@@ -1247,7 +1248,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 _editFocus = True
                 BeginInvoke(New MethodInvoker(Sub()
                                                   _editFocus = False
-                                                  If Not ContainsFocus Then OnLeave(EventArgs.Empty)
+                                                  If Not ContainsFocus AndAlso FindForm()?.ContainsFocus Then OnLeave(EventArgs.Empty)
                                               End Sub))
             End If
             MyBase.OnControlRemoved(e)

@@ -170,7 +170,7 @@ Public Class GridRowsTests
         Dim t As frmTerms = frmTerms.DefInstance
         Dim v As DataGridView = t.gridTerms
         Assert.Empty(Click(t.TB, "kAddNew"))
-        ' In the new row's name cell: Net 30, Tab, 30, Return (to the row below); then Net 30 again, and a click on the first row.
+        ' In the new row's name cell: Net 30, Tab, 30, Return (to the row below); then Net 30 again, and a click on the first row: one message.
         Assert.Equal({" You entered a duplicate Term Name."}, Answering("OK", Sub()
                                                                                    v.EditingControl.Text = "Net 30"
                                                                                    v.CurrentCell = v.CurrentRow.Cells("GraceDays")
@@ -180,7 +180,7 @@ Public Class GridRowsTests
                                                                                    v.BeginEdit(True)
                                                                                    v.EditingControl.Text = "Net 30"
                                                                                    Leave(t.gridTerms, 0, "Name")
-                                                                               End Sub).Distinct())
+                                                                               End Sub))
         Assert.Equal("Net 30|30", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM TermsTable")))
     End Sub
 
