@@ -1222,6 +1222,13 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            ' + and - show and hide the child rows of the active row, as in the real grid (whose row selectors may be off).
+            Dim row As UltraGridRow = If(IsCurrentCellInEditMode, Nothing, ActiveRow)
+            If row IsNot Nothing AndAlso row.ParentRow Is Nothing AndAlso _layout.Bands.Count > 1 AndAlso row.HasChild() AndAlso {Keys.Add, Keys.Oemplus, Keys.Subtract, Keys.OemMinus}.Contains(e.KeyCode) Then
+                row.Expanded = (e.KeyCode = Keys.Add OrElse e.KeyCode = Keys.Oemplus)
+                e.SuppressKeyPress = True
+                Return
+            End If
             If e.KeyCode = Keys.Delete AndAlso Not IsCurrentCellInEditMode AndAlso Not MyBase.ReadOnly Then
                 Dim allow As DefaultableBoolean = _layout.Resolve(Band0, Function(o) o.AllowDelete, DefaultableBoolean.Default)
                 If allow <> DefaultableBoolean.False Then

@@ -1995,7 +1995,7 @@ Namespace Infragistics.Win.UltraWinGrid
             For Each b As UltraGridBand In band0.Layout.Bands.Where(Function(x) x.ParentBand Is band0 AndAlso x.Relation IsNot Nothing)
                 children(b.Relation.ChildTable) = b.VisibleColumns().Select(Function(c) c.Key).ToList()
             Next
-            Dim dv As DataView = TryCast(rows.List, DataView)
+            Dim dv As DataView = TryCast(band0.Layout.Data.List, DataView)
             Dim shown As List(Of UltraGridColumn) = band0.VisibleColumns()
             Dim list As New List(Of PropertyDescriptor)
             For Each col As UltraGridColumn In band0.Columns

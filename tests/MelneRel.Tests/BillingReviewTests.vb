@@ -235,4 +235,21 @@ Public Class BillingReviewTests
         Assert.Equal("C1 P1 300", Text("SELECT ClientID & ' ' & ProjectID & ' ' & TransactionInvBillAmt FROM RetainerHistory"))
     End Sub
 
+    <Fact>
+    Public Sub RetainerInvoiceIsMadeFromAProjectRowOpenedUnderItsClient()
+        Menu("mnuBilling", "mnuRetainerH")
+        Dim h As frmRetainerHistory = Application.OpenForms.OfType(Of frmRetainerHistory)().Single()
+        Dim v As DataGridView = h.gridClient
+        ' The user presses + on Acme's row, then clicks the project row P1 shown under it.
+        GetType(DataGridView).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v, {New KeyEventArgs(Keys.Add)})
+        Dim a As New MouseEventArgs(MouseButtons.Left, 1, 5, v.GetRowDisplayRectangle(1, False).Top + 5, 0)
+        For Each m As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(DataGridView).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v, {a})
+        Next
+        Assert.Equal("C1", v.Rows(0).Cells("ClientID").FormattedValue)
+        Assert.Equal("P1", h.txtProjID.Text)
+        h.btnRetInvoice.PerformClick()
+        Assert.Equal("P1", frmRetainerBilling.DefInstance.cmbProject.Text)
+    End Sub
+
 End Class
