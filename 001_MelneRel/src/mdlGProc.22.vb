@@ -95,8 +95,8 @@ Partial Module mdlGProc
     End Function
 
     ''' <summary>
-    ''' Index of the first row whose displayed text (the display member, else the first column)
-    ''' starts with Typed, ignoring case; -1 when none does.
+    ''' Index of the first row whose displayed text (the display member, else the value member,
+    ''' else the first column) starts with Typed, ignoring case; -1 when none does.
     ''' </summary>
     Private Function gf_FindComboRow(ByVal pCombo As Object, ByVal Typed As String) As Integer
         Dim li_Row As Integer
@@ -105,6 +105,8 @@ Partial Module mdlGProc
         For li_Row = 0 To pCombo.Rows.Count - 1
             If (pCombo.DisplayMember & "") <> "" Then
                 ls_Text = pCombo.Rows(li_Row).Cells(pCombo.DisplayMember).Text & ""
+            ElseIf (pCombo.ValueMember & "") <> "" Then
+                ls_Text = pCombo.Rows(li_Row).Cells(pCombo.ValueMember).Text & ""
             Else
                 ls_Text = pCombo.Rows(li_Row).Cells(0).Text & ""
             End If

@@ -165,4 +165,17 @@ Public Class PaymentTests
         Assert.Equal("500", f.mskPayAmt.Text)
     End Sub
 
+    <Fact>
+    Public Sub ClientIDTypedInTheClientBoxIsFoundInItsList()
+        Menu("mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        Dim lo_WndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        ' The key "C" goes down in the empty client box: the list opens on the client C1, and the letter is typed.
+        lo_WndProc.Invoke(f.cmbClient, {Message.Create(f.cmbClient.Handle, &H100, New IntPtr(Keys.C), IntPtr.Zero)})
+        Assert.True(f.cmbClient.IsDroppedDown)
+        Assert.Equal("C1", f.cmbClient.ActiveRow.Cells("ClientID").Text)
+        lo_WndProc.Invoke(f.cmbClient, {Message.Create(f.cmbClient.Handle, &H102, New IntPtr(AscW("C"c)), IntPtr.Zero)})
+        Assert.Equal("C", f.cmbClient.Text)
+    End Sub
+
 End Class
