@@ -5,6 +5,13 @@ Partial Public Class frmClient
 
 #End Region
 
+    ' Mono validates every box when a form closes, and each bound box then writes its text to the client row, changed
+    ' or not, so a close always found changes: as on Windows, a close takes the focused box only.
+    Public Overrides Function ValidateChildren() As Boolean
+        gp_WriteFocused(Me)
+        Return True
+    End Function
+
     Private Sub frmClient_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' 'Event Name: frmClient_Closing
         ' 'Event Type: Close

@@ -357,9 +357,9 @@ Partial Public Class frmCompany
             ' LastUpdated is stored in UTC.
             ldr_CoRow.Item("LastUpdated") = TimeZone.CurrentTimeZone.ToUniversalTime(Now)
 
-            ' DateTimePicker.Text is the date as the picker formats it, not a DateTime value.
-            ldr_CoRow.Item("CoFYBeginDate") = txtCoFYBeginDate.Text
-            ldr_CoRow.Item("CoFYEndDate") = txtCoFYEndDate.Text
+            ' The pickers' dates; their text ("15 December") is read on Mono as a year and a month (1 December 2015).
+            ldr_CoRow.Item("CoFYBeginDate") = txtCoFYBeginDate.Value
+            ldr_CoRow.Item("CoFYEndDate") = txtCoFYEndDate.Value
 
             ldr_CoRow.EndEdit()
 

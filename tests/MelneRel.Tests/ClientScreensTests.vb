@@ -122,6 +122,23 @@ Public Class ClientScreensTests
     End Sub
 
     <Fact>
+    Public Sub CompanyFiscalYearIsSaved()
+        Assert.Empty(Menu("mnuView", "mnuSettingsCompany"))
+        Dim f As frmCompany = CType(frmMain.DefInstance.ActiveMdiChild, frmCompany)
+        f.txtCoName.Focus()
+        f.txtCoName.Text = "Acme Testing"
+        f.txtCoFYBeginDate.Value = New Date(2026, 12, 15)
+        Click(f.TB, "kSave")
+        Assert.Equal("15 December", CDate(Scalar("SELECT CoFYBeginDate FROM Company")).ToString("dd MMMM"))
+    End Sub
+
+    <Fact>
+    Public Sub ClientClosesUntouchedWithoutAskingToSave()
+        Dim f As frmClient = ClientScreen()
+        Assert.Empty(Click(f.TB, "kClose", "No"))
+    End Sub
+
+    <Fact>
     Public Sub ExpenseFeeScheduleMadeAfterNoToTheWizardHasItsDeleteTools()
         ' A file with none: the wizard declined, EX1 is made in the New ID panel.
         Menu("mnuView", "mnuViewFeeExp", "No", Sub(d)
