@@ -398,8 +398,8 @@ Partial Public Class frmCompany
                 mskCoFax.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoFax")
                 mskCoPhone.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoPhone")
                 mskCoTaxID.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoTaxID")
-                txtCoFYBeginDate.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoFYBeginDate", True, DataSourceUpdateMode.OnValidation, "", txtCoFYBeginDate.CustomFormat)
-                txtCoFYEndDate.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoFYEndDate", True, DataSourceUpdateMode.OnValidation, "", txtCoFYEndDate.CustomFormat)
+                AddHandler txtCoFYBeginDate.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoFYBeginDate", True, DataSourceUpdateMode.OnValidation, "", txtCoFYBeginDate.CustomFormat).Parse, AddressOf fp_ParsePicker
+                AddHandler txtCoFYEndDate.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoFYEndDate", True, DataSourceUpdateMode.OnValidation, "", txtCoFYEndDate.CustomFormat).Parse, AddressOf fp_ParsePicker
                 txtCoCountry.DataBindings.Add("Text", dsCompany.Tables("Comp"), "CoCountry")
                 txtOther1.DataBindings.Add("Text", dsCompany.Tables("Comp"), "Other1")
                 txtOther2.DataBindings.Add("Text", dsCompany.Tables("Comp"), "Other2")
@@ -434,6 +434,11 @@ Partial Public Class frmCompany
 
         End Try
 
+    End Sub
+
+    ' Mono reads a picker's text ("31 March") as a year and a month (1 March 1931): the binding takes the picker's date.
+    Private Sub fp_ParsePicker(ByVal sender As Object, ByVal e As ConvertEventArgs)
+        e.Value = CType(CType(sender, Binding).Control, DateTimePicker).Value
     End Sub
 
     ''' <summary>

@@ -127,9 +127,12 @@ Public Class ClientScreensTests
         Dim f As frmCompany = CType(frmMain.DefInstance.ActiveMdiChild, frmCompany)
         f.txtCoName.Focus()
         f.txtCoName.Text = "Acme Testing"
-        f.txtCoFYBeginDate.Value = New Date(2026, 12, 15)
+        f.txtCoFYBeginDate.Focus()
+        f.txtCoFYBeginDate.Value = New Date(2026, 4, 1)
+        ' Entering the end date fills in the day before the begin date's anniversary; the save stores both.
+        f.txtCoFYEndDate.Focus()
         Click(f.TB, "kSave")
-        Assert.Equal("15 December", CDate(Scalar("SELECT CoFYBeginDate FROM Company")).ToString("dd MMMM"))
+        Assert.Equal("01 April - 31 March", CDate(Scalar("SELECT CoFYBeginDate FROM Company")).ToString("dd MMMM") & " - " & CDate(Scalar("SELECT CoFYEndDate FROM Company")).ToString("dd MMMM"))
     End Sub
 
     <Fact>
