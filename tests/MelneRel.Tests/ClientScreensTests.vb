@@ -122,6 +122,26 @@ Public Class ClientScreensTests
     End Sub
 
     <Fact>
+    Public Sub CompanyFiscalYearIsSaved()
+        Assert.Empty(Menu("mnuView", "mnuSettingsCompany"))
+        Dim f As frmCompany = CType(frmMain.DefInstance.ActiveMdiChild, frmCompany)
+        f.txtCoName.Focus()
+        f.txtCoName.Text = "Acme Testing"
+        f.txtCoFYBeginDate.Focus()
+        f.txtCoFYBeginDate.Value = New Date(2026, 4, 1)
+        ' Entering the end date fills in the day before the begin date's anniversary; the save stores both.
+        f.txtCoFYEndDate.Focus()
+        Click(f.TB, "kSave")
+        Assert.Equal("01 April - 31 March", CDate(Scalar("SELECT CoFYBeginDate FROM Company")).ToString("dd MMMM") & " - " & CDate(Scalar("SELECT CoFYEndDate FROM Company")).ToString("dd MMMM"))
+    End Sub
+
+    <Fact>
+    Public Sub ClientClosesUntouchedWithoutAskingToSave()
+        Dim f As frmClient = ClientScreen()
+        Assert.Empty(Click(f.TB, "kClose", "No"))
+    End Sub
+
+    <Fact>
     Public Sub ExpenseFeeScheduleMadeAfterNoToTheWizardHasItsDeleteTools()
         ' A file with none: the wizard declined, EX1 is made in the New ID panel.
         Menu("mnuView", "mnuViewFeeExp", "No", Sub(d)
