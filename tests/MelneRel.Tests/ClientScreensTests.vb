@@ -141,20 +141,4 @@ Public Class ClientScreensTests
         Assert.Empty(Click(f.TB, "kClose", "No"))
     End Sub
 
-    <Fact>
-    Public Sub ExpenseFeeScheduleMadeAfterNoToTheWizardHasItsDeleteTools()
-        ' A file with none: the wizard declined, EX1 is made in the New ID panel.
-        Menu("mnuView", "mnuViewFeeExp", "No", Sub(d)
-                                                   Dim p As frmPanSEB = TryCast(d, frmPanSEB)
-                                                   If p Is Nothing Then d.Close() : Return
-                                                   If p.txtNewID.Text <> "" Then Return
-                                                   p.txtNewID.Text = "EX1"
-                                                   p.BeginInvoke(Sub() p.cmdOK.PerformClick())
-                                               End Sub)
-        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
-        ' Delete (an entry) and Delete EFS are not greyed.
-        Assert.True(f.TB.Tools("kDelete").SharedProps.Enabled)
-        Assert.True(f.TB.Tools("kDeleteEFS").SharedProps.Enabled)
-    End Sub
-
 End Class

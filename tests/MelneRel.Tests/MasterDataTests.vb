@@ -101,7 +101,11 @@ Public Class MasterDataTests
                                                    p.txtNewID.Text = "EX1"
                                                    p.BeginInvoke(Sub() p.cmdOK.PerformClick())
                                                End Sub)
-        Dim g As DataGridView = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single().gridFSExp
+        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        Dim g As DataGridView = f.gridFSExp
+        ' Delete (an entry) and Delete EFS are not greyed.
+        Assert.True(f.TB.Tools("kDelete").SharedProps.Enabled)
+        Assert.True(f.TB.Tools("kDeleteEFS").SharedProps.Enabled)
         ' E1 and X1 typed in the entry row; going to the next row leaves (saves) it.
         Assert.Empty(Answering("OK", Sub()
                                          g.Focus()
