@@ -1273,11 +1273,18 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private Sub CommitRow(row As UltraGridRow)
             If row Is Nothing OrElse Not row.DataChanged Then Return
-            If Fire(GridEventIds.BeforeRowUpdate) Then
-                Dim x As New CancelableRowEventArgs(row)
-                RaiseEvent BeforeRowUpdate(Me, x)
-                If x.Cancel Then Return
+            ' A blank entry row (still being added) is in its table while a row is checked, as in the real grid (the expense fee
+            ' schedule's check deletes the row above it); then it is being added again.
+            Dim blank As DataRowView = If(row.ParentRow Is Nothing, _data.Rows.Current().Where(Function(r) r IsNot row AndAlso r.BlankNew).Select(Function(r) CType(r.Item, DataRowView)).FirstOrDefault(), Nothing)
+            Dim x As New CancelableRowEventArgs(row)
+            If blank IsNot Nothing Then blank.EndEdit()
+            If Fire(GridEventIds.BeforeRowUpdate) Then RaiseEvent BeforeRowUpdate(Me, x)
+            If blank IsNot Nothing AndAlso blank.Row.RowState = DataRowState.Added Then
+                Dim values() As Object = blank.Row.ItemArray
+                blank.Row.Table.Rows.Remove(blank.Row)
+                blank.DataView.AddNew().Row.ItemArray = values
             End If
+            If x.Cancel Then Return
             If row Is ModelRow(If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)) Then
                 Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
                 If cm IsNot Nothing AndAlso MyBase.DataSource IsNot Nothing Then cm.EndCurrentEdit()

@@ -129,4 +129,25 @@ Public Class FeeScheduleLinesTests
         Assert.Equal("ALL X1", CStr(Scalar("SELECT group_concat(EGID || ' ' || ExpID) FROM FeeScheduleDetailExp WHERE FSExpID = 'EX1'")))
     End Sub
 
+    <Fact>
+    Public Sub AnIncompleteLineLeftWithReturnIsDropped()
+        Exec("INSERT INTO FeeScheduleExp (FSExpID, FSName, Status) VALUES ('EX1', 'Expenses', 'Active')")
+        Menu("mnuView", "mnuViewFeeExp")
+        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        Dim v As DataGridView = f.gridFSExp
+        f.WindowState = FormWindowState.Maximized
+        ' A line saved, then only a cost typed into the entry row under it and left with Return (the key as the message
+        ' loop hands it on): the line is dropped, the saved one stays as it was.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(f.gridFSExp, "EmployeeID", "E1", True)
+                                         Type(f.gridFSExp, "ExpID", "X1")
+                                         Type(f.gridFSExp, "ExpCost", Nothing, True)
+                                         Keyboard("5") : Keyboard("5")
+                                         v.EditingControl.PreProcessMessage(Message.Create(v.EditingControl.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero))
+                                         Application.DoEvents()
+                                     End Sub))
+        Assert.Equal("E1 X1 40", CStr(Scalar("SELECT group_concat(EmployeeID || ' ' || ExpID || printf(' %g', ExpCost), '|') FROM FeeScheduleDetailExp")))
+        Assert.Equal("E1 X1|", String.Join("|", f.gridFSExp.Rows.Cast(Of UltraGridRow).Select(Function(r) (r.Cells("EmployeeID").Text & " " & r.Cells("ExpID").Text).Trim())))
+    End Sub
+
 End Class
