@@ -1273,9 +1273,9 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private Sub CommitRow(row As UltraGridRow)
             If row Is Nothing OrElse Not row.DataChanged Then Return
-            ' A blank entry row (still being added) is in its table while a row is checked, as in the real grid (the expense fee
-            ' schedule's check deletes the row above it); then it is being added again.
-            Dim blank As DataRowView = If(row.ParentRow Is Nothing, _data.Rows.Current().Where(Function(r) r IsNot row AndAlso r.BlankNew).Select(Function(r) CType(r.Item, DataRowView)).FirstOrDefault(), Nothing)
+            ' A blank entry row (still being added) is in its table while a handler checks a row, as in the real grid (the expense
+            ' fee schedule's check deletes the row above it); then it is being added again.
+            Dim blank As DataRowView = If(row.ParentRow Is Nothing AndAlso BeforeRowUpdateEvent IsNot Nothing AndAlso Fire(GridEventIds.BeforeRowUpdate), _data.Rows.Current().Where(Function(r) r IsNot row AndAlso r.BlankNew).Select(Function(r) CType(r.Item, DataRowView)).FirstOrDefault(), Nothing)
             Dim x As New CancelableRowEventArgs(row)
             If blank IsNot Nothing Then blank.EndEdit()
             If Fire(GridEventIds.BeforeRowUpdate) Then RaiseEvent BeforeRowUpdate(Me, x)
