@@ -437,6 +437,13 @@ Namespace Infragistics.Win.UltraWinGrid
             If row IsNot Nothing AndAlso row.ParentRow Is Nothing AndAlso _layout.Bands.Count > 1 AndAlso row.HasChild() Then row.Expanded = Not row.IsExpanded
         End Sub
 
+        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+            MyBase.OnMouseClick(e)
+            ' Mono's grid raises no click of a row selector: it is taken here.
+            Dim hit As HitTestInfo = HitTest(e.X, e.Y)
+            If hit.Type = DataGridViewHitTestType.RowHeader Then OnRowHeaderMouseClick(New DataGridViewCellMouseEventArgs(-1, hit.RowIndex, e.X, e.Y, e))
+        End Sub
+
         Private Sub DataChanged(sender As Object, e As EventArgs)
             ' Child rows shown under their row follow their list at once.
             If _childRows IsNot Nothing AndAlso sender IsNot _data.Rows Then ShowChildRows(Nothing, EventArgs.Empty)
@@ -650,6 +657,8 @@ Namespace Infragistics.Win.UltraWinGrid
             For Each r As UltraGridRow In _data.Rows.Current()
                 Dim gr As DataGridViewRow = ViewRow(r)
                 If gr IsNot Nothing AndAlso gr.Visible = r.Hidden Then SetRowVisible(gr, Not r.Hidden)
+                ' The grid's rows made anew (Mono binds again once shown) lose their + or - mark.
+                If gr IsNot Nothing AndAlso _layout.Bands.Count > 1 AndAlso r.HasChild() Then gr.HeaderCell.Value = If(r.IsExpanded, "-", "+")
             Next
         End Sub
 

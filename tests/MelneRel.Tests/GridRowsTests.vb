@@ -58,9 +58,12 @@ Public Class GridRowsTests
         v.EndEdit()
     End Sub
 
-    ''' <summary>Clicks the row selector of row pRow (a row with child rows shows or hides them).</summary>
+    ''' <summary>Clicks the row selector of row pRow as Mono delivers it, down, up and click at its place (a row with child rows shows or hides them).</summary>
     Private Shared Sub ClickRowSelector(ByVal g As UltraGrid, ByVal pRow As Integer)
-        g.GetType().GetMethod("OnRowHeaderMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellMouseEventArgs(-1, pRow, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
+        Dim r As Drawing.Rectangle = g.GetRowDisplayRectangle(pRow, False)
+        For Each ls_On As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(Control).GetMethod(ls_On, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + r.Height \ 2, 0)})
+        Next
     End Sub
 
     ''' <summary>Clicks the cell pColumn of row pRow (-1: the template add row): the row left is saved.</summary>
@@ -202,7 +205,8 @@ Public Class GridRowsTests
         Menu("mnuReports", "mnuMoreReports")
         Dim f As frmReports = Application.OpenForms.OfType(Of frmReports)().Single()
         Dim g As UltraGrid = f.gridFileList
-        ' The Aging group's row selector shows its reports under it; a click on one picks it, and Preview shows it.
+        ' The Aging group's row selector, marked +, shows its reports under it; a click on one picks it, and Preview shows it.
+        Assert.Equal("+", CType(g, DataGridView).Rows(Find(g, "Group", "Aging")).HeaderCell.Value)
         ClickRowSelector(g, Find(g, "Group", "Aging"))
         Leave(g, Find(g, "Group", "Aging Report.rpt"), "Group")
         Click(f.TB, "kPreview")
