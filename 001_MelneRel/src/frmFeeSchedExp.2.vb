@@ -165,6 +165,7 @@ Partial Public Class frmFeeSchedExp
 
             ' The header row is inserted before any detail rows that refer to its FSExpID.
             gf_ExecuteQueryScalar(ls_Sql, Nothing)
+            dRow.AcceptChanges()
             WriteToEventLogFile(gs_UserID + "~" + Chr(246) + "~Expense Fee Schedule~" _
             + Chr(246) + "~New~" + Chr(246) + "~EFS ID:" + frmPanSEB.DefInstance.txtNewID.Text.Trim)
 

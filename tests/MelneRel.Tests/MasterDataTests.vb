@@ -120,6 +120,9 @@ Public Class MasterDataTests
                                          g.CurrentCell = g.Rows(g.Rows.Count - 1).Cells("ExpID")
                                      End Sub))
         Assert.Equal("EX1", Scalar("SELECT FSExpID FROM FeeScheduleDetailExp WHERE ExpID = 'X1'"))
+        ' Delete EFS, Yes to "Are you sure": EX1 is deleted without reopening the screen.
+        Assert.Equal({"Are you sure you want to Delete this Fee Schedule?"}, Click(CType(g.FindForm(), frmFeeSchedExp).TB, "kDeleteEFS", "Yes"))
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM FeeScheduleExp")))
     End Sub
 
     ''' <summary>The controls within c, at every depth.</summary>
