@@ -292,6 +292,7 @@ Partial Public Class frmCliCon
 
 			'set fields to disabled...
 			txtCliConID.ReadOnly = True
+			txtCliConID.DataBindings(0).DataSourceUpdateMode = DataSourceUpdateMode.Never
 			txtCliConID.BackColor = Color.WhiteSmoke
 			txtCliConID.BorderStyle = BorderStyle.None
 			chkMainCon.Enabled = True
@@ -396,6 +397,7 @@ Partial Public Class frmCliCon
 
 			'set fields to enabled...
 			txtCliConID.ReadOnly = False
+			txtCliConID.DataBindings(0).DataSourceUpdateMode = DataSourceUpdateMode.OnValidation
 			txtCliConID.BackColor = SystemColors.Window
 			txtCliConID.BorderStyle = BorderStyle.FixedSingle
 			chkMainCon.Enabled = False

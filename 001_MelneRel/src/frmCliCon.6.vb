@@ -21,6 +21,13 @@ Partial Public Class frmCliCon
 
 #Region "Form_Closing"
 
+    ' Mono validates every box when a form closes, and each bound box then writes its text to the contact row, changed
+    ' or not, so a close always found changes: as on Windows, a close takes the focused box only.
+    Public Overrides Function ValidateChildren() As Boolean
+        gp_WriteFocused(Me)
+        Return True
+    End Function
+
     Private Sub frmCliCon_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim rowTemp() As DataRow
@@ -196,7 +203,9 @@ Partial Public Class frmCliCon
 
             'Main Data Frame
 
-            Me.txtCliConID.DataBindings.Add("Text", .Tables("tblCliCon"), "CliConID")
+            ' The ID box is read-only but on a new contact: Windows writes no box the user left unchanged, Mono each one the
+            ' focus leaves (as the screen opens too), which marked a shown contact changed; so it writes only while editable.
+            Me.txtCliConID.DataBindings.Add("Text", .Tables("tblCliCon"), "CliConID", False, DataSourceUpdateMode.Never)
 
             Me.cboSalt.DataBindings.Add("Text", .Tables("tblCliCon"), "CliConSalt")
 

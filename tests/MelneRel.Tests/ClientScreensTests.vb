@@ -141,4 +141,13 @@ Public Class ClientScreensTests
         Assert.Empty(Click(f.TB, "kClose", "No"))
     End Sub
 
+    <Fact>
+    Public Sub ContactOpenedUntouchedClosesWithoutAskingToSave()
+        Scalar("INSERT INTO ClientContact (ClientID, CliConID, CliConFName, CliConLName) VALUES ('ACME', 'JDOE', 'John', 'Doe')")
+        Dim f As frmClient = ClientScreen()
+        Assert.Empty(Click(f.TB, "kContacts"))
+        Assert.Equal("JDOE", frmCliCon.DefInstance.txtCliConID.Text)
+        Assert.Empty(Click(frmCliCon.DefInstance.TB, "kClose", "No"))
+    End Sub
+
 End Class
