@@ -105,6 +105,8 @@ Partial Public Class frmSecurity
                         .Rows.Add(ls_Emp, li_Module, gf_getDefaultSecuritySettings(ls_Emp, IIf(ls_Emp.ToUpper = "SUPERVISOR", "S", "H"), li_Module))
                     End If
                 Next
+                ' Defaults are no change of the user's: the save writes every row, stored or not.
+                .AcceptChanges()
             End With
             fs_LoadedEmp = ls_Emp
 

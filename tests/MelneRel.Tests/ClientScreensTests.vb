@@ -150,4 +150,10 @@ Public Class ClientScreensTests
         Assert.Empty(Click(frmCliCon.DefInstance.TB, "kClose", "No"))
     End Sub
 
+    <Fact>
+    Public Sub SecurityOpenedUntouchedClosesWithoutAskingToSave()
+        Assert.Empty(Menu("mnuFile", "mnuSecurity"))
+        Assert.Empty(Click(frmSecurity.DefInstance.TB, "kClose", "No"))
+    End Sub
+
 End Class
