@@ -1239,6 +1239,12 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnKeyDown(e)
         End Sub
 
+        Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            ' An add row on top (FixedAddRowOnTop, TemplateOnTopWithTabRepeat) is not under the last row: Return there ends the edit only.
+            If e.KeyCode = Keys.Enter AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex + 1 = NewRowIndex AndAlso _layout.Resolve(Band0, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnTopWithTabRepeat Then Return EndEdit() OrElse True
+            Return MyBase.ProcessDataGridViewKey(e)
+        End Function
+
         ' Mono gives the focus to the editing control and back to the grid at each edit, raising Enter (and, as the editing
         ' control goes, Leave) on the grid: the user neither enters nor leaves the grid then. Focus gone to another window
         ' (a message box shown while the row is updated) leaves no control of the grid's form: no Leave either.

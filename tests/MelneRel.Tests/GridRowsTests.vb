@@ -170,7 +170,7 @@ Public Class GridRowsTests
         Dim t As frmTerms = frmTerms.DefInstance
         Dim v As DataGridView = t.gridTerms
         Assert.Empty(Click(t.TB, "kAddNew"))
-        ' In the new row's name cell: Net 30, Tab, 30, Return (to the row below); then Net 30 again, and a click on the first row: one message.
+        ' In the new row's name cell: Net 30, Tab, 30, a click on the add row; then Net 30 again, and a click on the first row: one message.
         Assert.Equal({" You entered a duplicate Term Name."}, Answering("OK", Sub()
                                                                                    v.EditingControl.Text = "Net 30"
                                                                                    v.CurrentCell = v.CurrentRow.Cells("GraceDays")
@@ -225,6 +225,22 @@ Public Class GridRowsTests
         Leave(g, Find(g, "ReminderGroupDesc", ls_Due), "ReminderGroupDesc")
         Click(f.TB, "kRemove")
         Assert.Throws(Of InvalidOperationException)(Sub() Find(g, "ReminderGroupDesc", ls_Due))
+    End Sub
+
+    <Fact>
+    Public Sub ReturnOnATermStartsNoNewRow()
+        Menu("mnuView", "kTerms")
+        Dim t As frmTerms = frmTerms.DefInstance
+        Dim v As DataGridView = t.gridTerms
+        Assert.Empty(Click(t.TB, "kAddNew"))
+        ' Net 30 in the new term's name, Return (the add row is on top, not under it), then Close: it is saved, with no empty term.
+        Assert.Empty(Answering("OK", Sub()
+                                         v.EditingControl.Text = "Net 30"
+                                         v.EditingControl.PreProcessMessage(Message.Create(v.EditingControl.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero))
+                                         Application.DoEvents()
+                                         ToolClick(t.TB, "kClose")
+                                     End Sub))
+        Assert.Equal("Net 30|1", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM TermsTable")))
     End Sub
 
 End Class
