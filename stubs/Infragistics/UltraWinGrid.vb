@@ -1046,6 +1046,8 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ''' <summary>Updates a row being left, if changed: False when its BeforeRowUpdate keeps it out of its source.</summary>
         Private Function CommitLeft(previous As UltraGridRow) As Boolean
+            ' A row left unchanged raises no update; only the edit the binding began on it ends.
+            If previous IsNot Nothing AndAlso Not previous.DataChanged Then previous.Update()
             ' A row no longer in its list (reloaded under it) is not updated.
             If previous Is Nothing OrElse Not previous.DataChanged OrElse previous.BlankNew OrElse previous.Index < 0 OrElse UpdateMode = UpdateMode.OnUpdate Then Return True
             ' The row being left is still the active row while it is updated, before the next one is activated.

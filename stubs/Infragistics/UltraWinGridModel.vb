@@ -1610,7 +1610,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Get
                 If _original.Count > 0 OrElse Pending Then Return True
                 Dim drv As DataRowView = TryCast(Item, DataRowView)
-                Return drv IsNot Nothing AndAlso (drv.IsEdit OrElse drv.IsNew)
+                ' A row only begun for edit (the binding does so on the current row) holds no change until a value is written.
+                Return drv IsNot Nothing AndAlso ((drv.IsEdit AndAlso drv.Row.HasVersion(DataRowVersion.Proposed)) OrElse drv.IsNew)
             End Get
         End Property
 

@@ -247,4 +247,16 @@ Public Class GridRowsTests
         Assert.Equal("Net 30|1", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM TermsTable")))
     End Sub
 
+    <Fact>
+    Public Sub TermsOpenedAgainKeepTheSavedTermUntouched()
+        Exec("INSERT INTO TermsTable (TermID, Name, GraceDays) VALUES (?, 'Net 30', 30)", Guid.NewGuid())
+        ' Terms opened, closed and opened again (View › Terms): no message, the saved term's name still shown.
+        Assert.Empty(Menu("mnuView", "kTerms"))
+        Assert.Empty(Click(frmTerms.DefInstance.TB, "kClose"))
+        Assert.Empty(Menu("mnuView", "kTerms"))
+        Application.DoEvents()
+        Assert.Equal("Net 30", CStr(CType(frmTerms.DefInstance.gridTerms, DataGridView).Rows(0).Cells("Name").FormattedValue))
+        Assert.Empty(Click(frmTerms.DefInstance.TB, "kClose"))
+    End Sub
+
 End Class
