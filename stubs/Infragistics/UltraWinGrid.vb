@@ -997,6 +997,10 @@ Namespace Infragistics.Win.UltraWinGrid
             Public Overrides Sub DetachEditingControl()
                 If Not DirectCast(DataGridView, UltraGrid)._typing Then MyBase.DetachEditingControl()
             End Sub
+            ' An edit ended with the value the cell holds changes nothing (Mono's grid writes it back all the same).
+            Protected Overrides Function SetValue(rowIndex As Integer, value As Object) As Boolean
+                Return (DataGridView IsNot Nothing AndAlso DataGridView.IsCurrentCellInEditMode AndAlso Object.Equals(value, GetValue(rowIndex))) OrElse MyBase.SetValue(rowIndex, value)
+            End Function
         End Class
 
         Protected Overrides Sub OnColumnAdded(e As DataGridViewColumnEventArgs)

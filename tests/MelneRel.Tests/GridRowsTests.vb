@@ -250,12 +250,18 @@ Public Class GridRowsTests
     <Fact>
     Public Sub TermsOpenedAgainKeepTheSavedTermUntouched()
         Exec("INSERT INTO TermsTable (TermID, Name, GraceDays) VALUES (?, 'Net 30', 30)", Guid.NewGuid())
-        ' Terms opened, closed and opened again (View › Terms): no message, the saved term's name still shown.
+        Exec("INSERT INTO TermsTable (TermID, Name, GraceDays) VALUES (?, 'Net 60', 60)", Guid.NewGuid())
+        ' Terms opened, closed and opened again (View › Terms), a name clicked into and left untyped for the next term: no message, the name still shown.
         Assert.Empty(Menu("mnuView", "kTerms"))
         Assert.Empty(Click(frmTerms.DefInstance.TB, "kClose"))
         Assert.Empty(Menu("mnuView", "kTerms"))
-        Application.DoEvents()
-        Assert.Equal("Net 30", CStr(CType(frmTerms.DefInstance.gridTerms, DataGridView).Rows(0).Cells("Name").FormattedValue))
+        Dim v As DataGridView = frmTerms.DefInstance.gridTerms
+        Assert.Empty(Answering("OK", Sub()
+                                         Leave(frmTerms.DefInstance.gridTerms, 0, "Name")
+                                         v.BeginEdit(True)
+                                         Leave(frmTerms.DefInstance.gridTerms, 1, "Name")
+                                     End Sub))
+        Assert.Equal("Net 30", CStr(v.Rows(0).Cells("Name").FormattedValue))
         Assert.Empty(Click(frmTerms.DefInstance.TB, "kClose"))
     End Sub
 
