@@ -1255,8 +1255,9 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
-            ' An add row on top (FixedAddRowOnTop, TemplateOnTopWithTabRepeat) is not under the last row: Return there ends the edit only.
-            If e.KeyCode = Keys.Enter AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex + 1 = NewRowIndex AndAlso _layout.Resolve(Band0, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnTopWithTabRepeat Then Return EndEdit() OrElse True
+            ' An add row on top (FixedAddRowOnTop, TemplateOnTopWithTabRepeat) is not under the last row: Return there ends the edit
+            ' and updates the row, staying on it.
+            If e.KeyCode = Keys.Enter AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex + 1 = NewRowIndex AndAlso _layout.Resolve(Band0, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnTopWithTabRepeat Then Return EndEdit() AndAlso CommitLeft(ActiveRow) OrElse True
             Return MyBase.ProcessDataGridViewKey(e)
         End Function
 

@@ -237,14 +237,14 @@ Public Class GridRowsTests
         Dim t As frmTerms = frmTerms.DefInstance
         Dim v As DataGridView = t.gridTerms
         Assert.Empty(Click(t.TB, "kAddNew"))
-        ' Net 30 in the new term's name, Return (the add row is on top, not under it), then Close: it is saved, with no empty term.
+        ' Net 30 in the new term's name, Return (the add row is on top, not under it): it is saved; Close then finds no empty term.
         Assert.Empty(Answering("OK", Sub()
                                          v.EditingControl.Text = "Net 30"
                                          v.EditingControl.PreProcessMessage(Message.Create(v.EditingControl.Handle, &H100, New IntPtr(Keys.Return), IntPtr.Zero))
                                          Application.DoEvents()
-                                         ToolClick(t.TB, "kClose")
                                      End Sub))
         Assert.Equal("Net 30|1", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM TermsTable")))
+        Assert.Empty(Click(t.TB, "kClose"))
     End Sub
 
     <Fact>
