@@ -187,38 +187,37 @@ L0:
                     EFSWiz = Nothing
 
                     fp_RefreshData()
-                    ' Controls are re-enabled only if the wizard actually created a schedule.
-                    ' Otherwise the form stays disabled.
-                    If dsEFS.Tables("EFS").Rows.Count > 0 Then
-
-                        ' Element 4 of the permission array controls deleting a single entry
-                        ' (kDelete), and element 2 controls deleting a whole schedule
-                        ' (kDeleteEFS).
-                        If gi_FeeScheduleExpSec(4) = 1 Then
-                            TB.Tools("kDelete").SharedProps.Enabled = True
-                        Else
-                            TB.Tools("kDelete").SharedProps.Enabled = False
-                        End If
-
-                        If gi_FeeScheduleExpSec(2) = 1 Then
-                            TB.Tools("kDeleteEFS").SharedProps.Enabled = True
-                        Else
-                            TB.Tools("kDeleteEFS").SharedProps.Enabled = False
-                        End If
-                        cmbExpFS.Enabled = True
-
-                        gridFSExp.Enabled = True
-                        cmbStatus.Enabled = True
-                        ' Calling the close-up handler directly loads the entries, status and
-                        ' description of whatever schedule the combo now holds.
-                        cmbExpFS_AfterCloseUp(cmbExpFS, New System.EventArgs())
-                    End If
                 ElseIf ansFSEXP = MsgBoxResult.No Then
                     'Show, UserControl - New Expense Fee Schedule screen
                     frmPanSEB.DefInstance.txtNewID.Focus()
                     cmdNewFS_Click()
-                    If dsEFS.Tables("EFS").Rows.Count > 0 Then cmbExpFS.Enabled = True : gridFSExp.Enabled = True : cmbStatus.Enabled = True : TB.Tools("kDelete").SharedProps.Enabled = (gi_FeeScheduleExpSec(4) = 1) : TB.Tools("kDeleteEFS").SharedProps.Enabled = (gi_FeeScheduleExpSec(2) = 1) : cmbExpFS_AfterCloseUp(cmbExpFS, New System.EventArgs())
                 ElseIf ansFSEXP = MsgBoxResult.Cancel Then
+                End If
+                ' Controls are re-enabled only if the wizard or the New ID panel actually created a schedule.
+                ' Otherwise the form stays disabled.
+                If dsEFS.Tables("EFS").Rows.Count > 0 Then
+
+                    ' Element 4 of the permission array controls deleting a single entry
+                    ' (kDelete), and element 2 controls deleting a whole schedule
+                    ' (kDeleteEFS).
+                    If gi_FeeScheduleExpSec(4) = 1 Then
+                        TB.Tools("kDelete").SharedProps.Enabled = True
+                    Else
+                        TB.Tools("kDelete").SharedProps.Enabled = False
+                    End If
+
+                    If gi_FeeScheduleExpSec(2) = 1 Then
+                        TB.Tools("kDeleteEFS").SharedProps.Enabled = True
+                    Else
+                        TB.Tools("kDeleteEFS").SharedProps.Enabled = False
+                    End If
+                    cmbExpFS.Enabled = True
+
+                    gridFSExp.Enabled = True
+                    cmbStatus.Enabled = True
+                    ' Calling the close-up handler directly loads the entries, status and
+                    ' description of whatever schedule the combo now holds.
+                    cmbExpFS_AfterCloseUp(cmbExpFS, New System.EventArgs())
                 End If
 
             Else
