@@ -518,12 +518,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     End If
                     ApplyColumn(col, gc)
                 Next
-                Dim order As List(Of UltraGridColumn) = band.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
-                ' Mono shifts no other column for a DisplayIndex; a tie keeps the earlier column first. Each goes last, in order.
-                For Each col As UltraGridColumn In order
-                    Dim gc As DataGridViewColumn = GridColumn(col)
-                    If gc IsNot Nothing Then gc.DisplayIndex = Columns.Count
-                Next
+                OrderColumns(band)
                 ApplyGridSettings()
             Finally
                 _applying -= 1
@@ -583,6 +578,15 @@ Namespace Infragistics.Win.UltraWinGrid
             If tb IsNot Nothing AndAlso col.MaxLength > 0 Then tb.MaxInputLength = col.MaxLength
         End Sub
 
+        ''' <summary>Shows the band's columns in the order of their VisiblePosition.</summary>
+        Private Sub OrderColumns(band As UltraGridBand)
+            ' Mono shifts no other column for a DisplayIndex; a tie keeps the earlier column first. Each goes last, in order.
+            For Each col As UltraGridColumn In band.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
+                Dim gc As DataGridViewColumn = GridColumn(col)
+                If gc IsNot Nothing Then gc.DisplayIndex = Columns.Count
+            Next
+        End Sub
+
         Private Sub OnColumnChanged(column As UltraGridColumn) Implements IGridHost.OnColumnChanged
             If _applying > 0 Then Return
             Dim gc As DataGridViewColumn = GridColumn(column)
@@ -593,11 +597,7 @@ Namespace Infragistics.Win.UltraWinGrid
             _applying += 1
             Try
                 ApplyColumn(column, gc)
-                Dim order As List(Of UltraGridColumn) = Band0.Columns.OrderBy(Function(c) c.Header.VisiblePosition).ThenBy(Function(c) c.Index).ToList()
-                For Each c As UltraGridColumn In order
-                    Dim g As DataGridViewColumn = GridColumn(c)
-                    If g IsNot Nothing Then g.DisplayIndex = Columns.Count
-                Next
+                OrderColumns(Band0)
             Finally
                 _applying -= 1
             End Try
