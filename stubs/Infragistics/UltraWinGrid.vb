@@ -323,6 +323,7 @@ Namespace Infragistics.Win.UltraWinGrid
             RowHeadersWidth = 24
             BackgroundColor = SystemColors.Window
             EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+            AddHandler HorizontalScrollBar.ValueChanged, AddressOf ScrollHome
         End Sub
 
         Public ReadOnly Property DisplayLayout As UltraGridLayout
@@ -1085,6 +1086,19 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim x As New CancelEventArgs()
             RaiseEvent BeforeRowDeactivate(Me, x)
             If x.Cancel Then e.Cancel = True
+        End Sub
+
+        ''' <summary>
+        ''' Columns that all fit are shown from the first. Mono's grid keeps its sideways scroll when it grows to fit them (made at
+        ''' its first small size, to show the current cell) and scrolls to a cell further right counting the hidden columns' widths.
+        ''' </summary>
+        Private Sub ScrollHome(sender As Object, e As EventArgs)
+            If HorizontalScrollBar.Value > 0 AndAlso If(RowHeadersVisible, RowHeadersWidth, 0) + Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Sum(Function(c) c.Width) <= ClientSize.Width - If(VerticalScrollBar.Visible, VerticalScrollBar.Width, 0) Then HorizontalScrollBar.Value = 0
+        End Sub
+
+        Protected Overrides Sub OnResize(e As EventArgs)
+            ScrollHome(Me, e)
+            MyBase.OnResize(e)
         End Sub
 
         ''' <summary>Making the window rebinds the rows and clears their selection: no selection change is raised for that.</summary>
