@@ -1650,6 +1650,12 @@ Namespace Infragistics.Win.UltraWinGrid
             If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf EnsureFresh))
         End Sub
 
+        ''' <summary>A change made before the combo had its window is listed once it has one.</summary>
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            If _refreshQueued Then BeginInvoke(New MethodInvoker(AddressOf EnsureFresh))
+        End Sub
+
         ''' <summary>Lists the rows again if the data changed since they were listed.</summary>
         Private Sub EnsureFresh()
             If Not _refreshQueued Then Return

@@ -178,4 +178,17 @@ Public Class PaymentTests
         Assert.Equal("C", f.cmbClient.Text)
     End Sub
 
+    <Fact>
+    Public Sub ClientPickedAgainAfterASaveListsItsPayment()
+        Menu("mnuBillingApply")
+        Dim f As frmPayment = frmPayment.DefInstance
+        Pick(f.cmbClient, "C1")
+        f.chkRetainer.Checked = True
+        Type(f.mskPayAmt, "100")
+        Assert.Empty(Click(f.TB, "kSave"))
+        ' The client shown is picked again: the payment list's drop-down shows payment 1.
+        Assert.Empty(Pick(f.cmbClient, "C1"))
+        Assert.Equal({"1"}, f.cmbPay.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+    End Sub
+
 End Class
