@@ -46,9 +46,11 @@ Friend Module mdlScreenTools
     ''' <summary>Shows only the named columns of a band, in that order.</summary>
     Friend Sub gp_ShowColumns(ByVal pBand As Infragistics.Win.UltraWinGrid.UltraGridBand, ByVal ParamArray pKeys() As String)
         For Each loCol As Infragistics.Win.UltraWinGrid.UltraGridColumn In pBand.Columns
-            Dim liPos As Integer = Array.IndexOf(pKeys, loCol.Key)
-            loCol.Hidden = (liPos < 0)
-            If liPos >= 0 Then loCol.Header.VisiblePosition = liPos
+            loCol.Hidden = (Array.IndexOf(pKeys, loCol.Key) < 0)
+        Next
+        ' A header set to a place moves there and shifts the others on: the places are set 0, 1, 2... in turn.
+        For liPos As Integer = 0 To pKeys.Length - 1
+            pBand.Columns(pKeys(liPos)).Header.VisiblePosition = liPos
         Next
     End Sub
 
