@@ -1255,6 +1255,9 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+            ' Tab and Shift+Tab go to the next or previous visible cell in the order shown, then on to the next or previous row
+            ' (Mono's grid steps into hidden columns and out of that order).
+            If (e.KeyData And Not Keys.Shift) = Keys.Tab AndAlso CurrentCell IsNot Nothing Then MoveCell(If(e.Shift, -1, 1), 0) : Return True
             ' An add row on top (FixedAddRowOnTop, TemplateOnTopWithTabRepeat) is not under the last row: Return there ends the edit
             ' and updates the row, staying on it.
             If e.KeyCode = Keys.Enter AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex + 1 = NewRowIndex AndAlso _layout.Resolve(Band0, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnTopWithTabRepeat Then Return EndEdit() AndAlso CommitLeft(ActiveRow) OrElse True
@@ -1397,8 +1400,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 ci = cols.Count - 1
             ElseIf dx <> 0 Then
                 ci += dx
-                If ci >= cols.Count Then ci = 0 : ri += 1
-                If ci < 0 Then ci = cols.Count - 1 : ri -= 1
+                If ci >= cols.Count Then ci = 0 : ri = MyBase.Rows.GetNextRow(ri, DataGridViewElementStates.Visible)
+                If ci < 0 Then ci = cols.Count - 1 : ri = MyBase.Rows.GetPreviousRow(ri, DataGridViewElementStates.Visible)
             End If
             If dy = Integer.MaxValue Then ri = MyBase.Rows.GetLastRow(DataGridViewElementStates.Visible) Else ri += dy
             ' The last row in the grid is its last data row, not the template add row.

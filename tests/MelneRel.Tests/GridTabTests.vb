@@ -1,0 +1,74 @@
+Imports System.IO
+Imports Infragistics.Win.UltraWinGrid
+Imports MelneRel
+
+''' <summary>
+''' Lines typed into grids with Tab between the cells, as the keyboard hands Tab to the grid, on a data file with an
+''' employee, an activity and a project.
+''' </summary>
+Public Class GridTabTests
+    Inherits DataFileTest
+
+    Public Sub New()
+        MyBase.New()
+        AppPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        gp_GetProjectCustomLabel() : gp_GetEmployeeCustomLabel() : gp_GetClientCustomLabel() : gp_GetActivityCodeCustomLabel()
+        gp_GetExpenseCodeCustomLabel() : gp_GetBudgetCustomLabel()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('HARBOR', 'Harbor', 'Active')")
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, EmpFName, Status, IsSub, EmpBillRate) VALUES ('JDOE', 'Doe', 'John', 'Active', 0, 80)")
+        Exec("INSERT INTO Activity (ActivityID, ActivityDescription, ActivityBillable) VALUES ('DES:PLAN', 'Planning', -1)")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('HARBOR:001', 'Dock', 'HARBOR', 'Active')")
+    End Sub
+
+    ''' <summary>From the cell pColumn of row pRow, types each of pKeys into the current cell, or, for "{TAB}", presses Tab in it (the key as the message loop hands it on).</summary>
+    Private Shared Sub Typing(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal ParamArray pKeys() As String)
+        Dim v As DataGridView = g
+        v.FindForm().Activate()
+        v.Focus()
+        v.CurrentCell = v.Rows(pRow).Cells(pColumn)
+        For Each ls_Key As String In pKeys
+            If ls_Key = "{TAB}" Then
+                Dim c As Control = If(v.EditingControl, v)
+                c.PreProcessMessage(Message.Create(c.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero))
+            Else
+                v.BeginEdit(True)
+                v.EditingControl.Text = ls_Key
+                v.NotifyCurrentCellDirty(True)
+            End If
+            Application.DoEvents()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TabFromTheActivityGroupGoesOnToTheBillRate()
+        ' A file with none: the wizard declined, schedule STD is made in the New ID panel.
+        Menu("mnuView", "mnuViewFee", "No", Sub(p)
+                                                 Dim panel As frmPanSEB = TryCast(p, frmPanSEB)
+                                                 If panel Is Nothing Then p.Close() : Return
+                                                 If Not panel.Visible OrElse panel.Tag IsNot Nothing Then Return
+                                                 panel.txtNewID.Text = "STD"
+                                                 panel.Tag = "confirmed"
+                                                 panel.BeginInvoke(Sub()
+                                                                       panel.cmdOK.PerformClick()
+                                                                       panel.Tag = Nothing
+                                                                   End Sub)
+                                             End Sub)
+        Dim f As frmFeeShed = Application.OpenForms.OfType(Of frmFeeShed)().Single()
+        f.WindowState = FormWindowState.Maximized
+        ' Employee, Tab past E Group, Activity, Tab to A Group, Tab past the hidden multipliers to Bill Rate; Tab on to the next line.
+        Assert.Empty(Answering("OK", Sub() Typing(f.gridFS, 0, "EmployeeID", "JDOE", "{TAB}", "{TAB}", "DES:PLAN", "{TAB}", "{TAB}", "130", "{TAB}", "{TAB}")))
+        Assert.Equal("JDOE DES:PLAN 130 ", Scalar("SELECT group_concat(EmployeeID || ' ' || ActivityID || ' ' || FSBillRate || ' ' || IfNull(EGID, ''), '|') FROM FeeScheduleDetail").ToString())
+    End Sub
+
+    <Fact>
+    Public Sub TabInTheAllocateAddRowReachesTheItem()
+        Menu("mnuProjects", "mnuProjectControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        ' On the Allocate tab (the screen not maximized), the add row: employee, Tab past the hidden project to Item, Units, Tab on.
+        f.TBProjCtrl.Tabs(1).Selected = True
+        Dim g As UltraGrid = CType(f.Controls.Find("grdEmployeeProjectData", True).Single(), UltraGrid)
+        Assert.Empty(Answering("OK", Sub() Typing(g, CType(g, DataGridView).NewRowIndex, "EmployeeID", "JDOE", "{TAB}", "DES:PLAN", "{TAB}", "40", "{TAB}")).Where(Function(m) Not m.Contains("Successfully")))
+        Assert.Equal("JDOE|HARBOR:001|DES:PLAN|40.0", CStr(Scalar("SELECT EmployeeID || '|' || ProjectID || '|' || ID || '|' || Units FROM EmployeeProjectData")))
+    End Sub
+
+End Class
