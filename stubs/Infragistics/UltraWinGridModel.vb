@@ -2476,6 +2476,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             RowsChanged(rows)
             Dim row As UltraGridRow = rows.RowOf(item)
+            ' The filters judge the row on its default values (an empty list's grid made the row, still blank, while it was added).
+            If row IsNot Nothing Then row.FilteredOut = Not band.ColumnFilters.Passes(row)
             If row IsNot Nothing AndAlso Layout.Host IsNot Nothing Then Layout.Host.Activate(row, Nothing)
             If row IsNot Nothing AndAlso grid IsNot Nothing Then grid.OnAfterRowInsert(row)
             Return row

@@ -21,7 +21,7 @@ Public Class GridTabTests
     End Sub
 
     ''' <summary>From the cell pColumn of row pRow, types each of pKeys into the current cell, or, for "{TAB}", presses Tab in it (the key as the message loop hands it on).</summary>
-    Private Shared Sub Typing(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal ParamArray pKeys() As String)
+    Friend Shared Sub Typing(ByVal g As UltraGrid, ByVal pRow As Integer, ByVal pColumn As String, ByVal ParamArray pKeys() As String)
         Dim v As DataGridView = g
         v.FindForm().Activate()
         v.Focus()
