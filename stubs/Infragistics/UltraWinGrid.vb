@@ -1271,7 +1271,10 @@ Namespace Infragistics.Win.UltraWinGrid
         Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
             ' Tab and Shift+Tab go to the next or previous visible cell in the order shown, then on to the next or previous row
             ' (Mono's grid steps into hidden columns and out of that order).
-            If (e.KeyData And Not Keys.Shift) = Keys.Tab AndAlso CurrentCell IsNot Nothing Then MoveCell(If(e.Shift, -1, 1), 0) : Return True
+            ' With TabNavigation NextControl, Tab goes to the next or previous control in the form's tab order (the edit ended
+            ' first: the editing control is the grid's own child, the next control from the grid).
+            If (e.KeyData And Not Keys.Shift) = Keys.Tab AndAlso _layout.TabNavigation = TabNavigation.NextControl Then EndEdit() : Return FindForm().SelectNextControl(Me, Not e.Shift, True, True, True)
+            If (e.KeyData And Not Keys.Shift) = Keys.Tab AndAlso CurrentCell IsNot Nothing Then MoveCell(If(e.Shift, -1, 1), 0, True) : Return True
             ' An add row on top (FixedAddRowOnTop, TemplateOnTopWithTabRepeat) is not under the last row: Return there ends the edit
             ' and updates the row, staying on it.
             If e.KeyCode = Keys.Enter AndAlso CurrentCell IsNot Nothing AndAlso CurrentCell.RowIndex + 1 = NewRowIndex AndAlso _layout.Resolve(Band0, Function(o) o.AllowAddNew, AllowAddNew.Default) >= AllowAddNew.TemplateOnTopWithTabRepeat Then Return EndEdit() AndAlso CommitLeft(ActiveRow) OrElse True
@@ -1405,7 +1408,8 @@ Namespace Infragistics.Win.UltraWinGrid
             End Try
         End Function
 
-        Private Sub MoveCell(dx As Integer, dy As Integer)
+        ''' <summary>Moves dx cells along the row (on to the next or previous row) and dy rows; by Tab, past columns that are no tab stop, and off the grid's ends to the next or previous control.</summary>
+        Private Sub MoveCell(dx As Integer, dy As Integer, Optional tab As Boolean = False)
             If CurrentCell Is Nothing Then Return
             Dim cols As List(Of DataGridViewColumn) = Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
             Dim ci As Integer = cols.IndexOf(Columns(CurrentCell.ColumnIndex))
@@ -1413,13 +1417,16 @@ Namespace Infragistics.Win.UltraWinGrid
             If dx = Integer.MaxValue Then
                 ci = cols.Count - 1
             ElseIf dx <> 0 Then
-                ci += dx
-                If ci >= cols.Count Then ci = 0 : ri = MyBase.Rows.GetNextRow(ri, DataGridViewElementStates.Visible)
-                If ci < 0 Then ci = cols.Count - 1 : ri = MyBase.Rows.GetPreviousRow(ri, DataGridViewElementStates.Visible)
+                Do
+                    ci += dx
+                    If ci >= cols.Count Then ci = 0 : ri = MyBase.Rows.GetNextRow(ri, DataGridViewElementStates.Visible)
+                    If ci < 0 Then ci = cols.Count - 1 : ri = MyBase.Rows.GetPreviousRow(ri, DataGridViewElementStates.Visible)
+                Loop While tab AndAlso ri >= 0 AndAlso ModelColumn(cols(ci))?.TabStop = False
             End If
             If dy = Integer.MaxValue Then ri = MyBase.Rows.GetLastRow(DataGridViewElementStates.Visible) Else ri += dy
             ' The last row in the grid is its last data row, not the template add row.
             If dy = Integer.MaxValue AndAlso ri = NewRowIndex Then ri = MyBase.Rows.GetPreviousRow(ri, DataGridViewElementStates.Visible)
+            If tab AndAlso ri < 0 AndAlso EndEdit() Then FindForm().SelectNextControl(Me, dx > 0, True, True, True)
             If ri < 0 OrElse ri >= MyBase.Rows.Count OrElse ci < 0 Then Return
             CurrentCell = MyBase.Rows(ri).Cells(cols(ci).Index)
         End Sub

@@ -71,4 +71,32 @@ Public Class GridTabTests
         Assert.Equal("JDOE|HARBOR:001|DES:PLAN|40.0", CStr(Scalar("SELECT EmployeeID || '|' || ProjectID || '|' || ID || '|' || Units FROM EmployeeProjectData")))
     End Sub
 
+    <Fact>
+    Public Sub TabInTheManualInvoiceTimeDetailPassesTheMemoCell()
+        Dim ls_TE As String = "INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDescription, TEDate, TEHours, TEBillRate, TEBill, WUD, TETax1, TETax2, TETax3, TEPosted, TEBillStatus) VALUES (?, 'JDOE', 'HARBOR:001', 'DES:PLAN', ?, ?, 2, 50, -1, 1, 0, 0, 0, -1, 'N')"
+        Exec(ls_TE, Guid.NewGuid(), "Drawing", Today)
+        Exec(ls_TE, Guid.NewGuid(), "Meeting", Today)
+        Menu("mnuBilling", "mnuBillingManInv")
+        Dim f As frmManInv = Application.OpenForms.OfType(Of frmManInv)().Single()
+        f.cmbProj.Value = "HARBOR:001"
+        Answering("Yes", Sub() GetType(UltraCombo).GetMethod("OnDropDownClosed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbProj, {EventArgs.Empty}))
+        Click(f.TB, "kTD")
+        Dim td As frmMITD = Application.OpenForms.OfType(Of frmMITD)().Single()
+        td.gridTD.Rows(0).Selected = True : td.gridTD.Rows(1).Selected = True
+        Click(td.TB, "kEdit")
+        ' The bill rate typed, Tab passes the memo cell M (no tab stop) on to the next entry.
+        Typing(td.gridChgTD, 0, "TEBillRate", "60", "{TAB}")
+        Dim c As DataGridViewCell = CType(td.gridChgTD, DataGridView).CurrentCell
+        Assert.Equal("1 TEDate", c.RowIndex & " " & c.OwningColumn.Name)
+    End Sub
+
+    <Fact>
+    Public Sub TabInTheClientListGoesOnToTheNextControl()
+        Assert.Empty(Menu("mnuView", "mnuViewClient"))
+        Dim f As frmClient = frmClient.DefInstance
+        ' The list's TabNavigation is NextControl: Tab leaves the list for the next control in the tab order.
+        Typing(f.gridClient, 0, "ClientID", "{TAB}")
+        Assert.False(f.gridClient.ContainsFocus)
+    End Sub
+
 End Class
