@@ -1331,11 +1331,18 @@ Namespace Infragistics.Win.UltraWinGrid
                 blank.DataView.AddNew().Row.ItemArray = values
             End If
             If x.Cancel Then Return
-            If row Is ModelRow(If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)) Then
-                Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
-                If cm IsNot Nothing AndAlso MyBase.DataSource IsNot Nothing Then cm.EndCurrentEdit()
-            End If
-            row.Update()
+            Try
+                If row Is ModelRow(If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)) Then
+                    Dim cm As CurrencyManager = TryCast(BindingContext(MyBase.DataSource), CurrencyManager)
+                    If cm IsNot Nothing AndAlso MyBase.DataSource IsNot Nothing Then cm.EndCurrentEdit()
+                End If
+                row.Update()
+            Catch ex As Exception
+                ' A row its source refuses (a column that allows no nulls left empty) raises the Error event, as in the real grid,
+                ' and stays being edited.
+                OnDataError(False, New DataGridViewDataErrorEventArgs(ex, -1, -1, DataGridViewDataErrorContexts.Commit))
+                Return
+            End Try
             If Fire(GridEventIds.AfterRowUpdate) Then RaiseEvent AfterRowUpdate(Me, New RowEventArgs(row))
         End Sub
 
