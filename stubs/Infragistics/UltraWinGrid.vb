@@ -1101,11 +1101,15 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnResize(e)
         End Sub
 
-        ''' <summary>Making the window rebinds the rows and clears their selection: no selection change is raised for that.</summary>
+        ''' <summary>
+        ''' Making the window rebinds the rows and clears their selection: no selection change is raised for that. The rows are shown
+        ''' from the first column (Mono's grid scrolls sideways to its current cell, counting the hidden columns' widths).
+        ''' </summary>
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             _data.Resetting = True
             Try
                 MyBase.OnHandleCreated(e)
+                HorizontalScrollBar.Value = 0
             Finally
                 _data.Resetting = False
             End Try

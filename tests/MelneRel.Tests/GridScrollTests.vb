@@ -46,4 +46,22 @@ Public Class GridScrollTests
         v.CurrentCell = v.CurrentRow.Cells("FSCostRate")
         AllInView(v)
     End Sub
+
+    <Fact>
+    Public Sub ManualInvoiceTimeDetailsOpenShowingTheFirstColumn()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('HARBOR', 'Harbor', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ClientID, ProjectStatus) VALUES ('HARBOR:001', 'Dock', 'HARBOR', 'Active')")
+        Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDescription, TEDate, TEHours, TEBillRate, TEBill, WUD, TETax1, TETax2, TETax3, TEPosted, TEBillStatus) VALUES (?, 'E1', 'HARBOR:001', 'A1', 'Drawing', ?, 2, 50, -1, 1, 0, 0, 0, -1, 'N')", Guid.NewGuid(), Today)
+        Menu("mnuBilling", "mnuBillingManInv")
+        Dim f As frmManInv = Application.OpenForms.OfType(Of frmManInv)().Single()
+        f.cmbProj.Value = "HARBOR:001"
+        Answering("Yes", Sub() GetType(Infragistics.Win.UltraWinGrid.UltraCombo).GetMethod("OnDropDownClosed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.cmbProj, {EventArgs.Empty}))
+        ' Time...: the entries' list, then the entry selected and Edit: its edit grid; each from its first column.
+        Click(f.TB, "kTD")
+        Dim td As frmMITD = Application.OpenForms.OfType(Of frmMITD)().Single()
+        AllInView(td.gridTD)
+        td.gridTD.Rows(0).Selected = True
+        Click(td.TB, "kEdit")
+        AllInView(td.gridChgTD)
+    End Sub
 End Class
