@@ -1342,11 +1342,11 @@ Namespace Infragistics.Win.UltraWinGrid
             If Fire(GridEventIds.AfterRowUpdate) Then RaiseEvent AfterRowUpdate(Me, New RowEventArgs(row))
         End Sub
 
-        ''' <summary>Commits the edit in progress and every changed row to the data source.</summary>
+        ''' <summary>Commits the edit in progress and every changed row to the data source (an add row nobody typed in stays one).</summary>
         Public Sub UpdateData()
             If IsCurrentCellInEditMode Then EndEdit()
             If _data.Rows Is Nothing Then Return
-            For Each r As UltraGridRow In _data.AllLoadedRows().Where(Function(x) x.DataChanged).ToList()
+            For Each r As UltraGridRow In _data.AllLoadedRows().Where(Function(x) x.DataChanged AndAlso Not x.BlankNew).ToList()
                 CommitRow(r)
             Next
         End Sub

@@ -265,4 +265,14 @@ Public Class GridRowsTests
         Assert.Empty(Click(frmTerms.DefInstance.TB, "kClose"))
     End Sub
 
+    <Fact>
+    Public Sub TermsTypedWithTabCloseAskingNothing()
+        Menu("mnuView", "kTerms")
+        Dim t As frmTerms = frmTerms.DefInstance
+        ' Two terms typed with Tab on to the add row, then Close: both saved, no message for the add row nobody typed in.
+        Assert.Empty(Answering("OK", Sub() GridTabTests.Typing(t.gridTerms, CType(t.gridTerms, DataGridView).NewRowIndex, "Name", "Net 30", "{TAB}", "30", "{TAB}", "Net 60", "{TAB}", "60", "{TAB}")))
+        Assert.Empty(Click(t.TB, "kClose"))
+        Assert.Equal("Net 30|30,Net 60|60", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM (SELECT * FROM TermsTable ORDER BY Name)")))
+    End Sub
+
 End Class
