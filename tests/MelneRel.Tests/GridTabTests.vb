@@ -69,6 +69,8 @@ Public Class GridTabTests
         Dim g As UltraGrid = CType(f.Controls.Find("grdEmployeeProjectData", True).Single(), UltraGrid)
         Assert.Empty(Answering("OK", Sub() Typing(g, CType(g, DataGridView).NewRowIndex, "EmployeeID", "JDOE", "{TAB}", "DES:PLAN", "{TAB}", "40", "{TAB}")).Where(Function(m) Not m.Contains("Successfully")))
         Assert.Equal("JDOE|HARBOR:001|DES:PLAN|40.0", CStr(Scalar("SELECT EmployeeID || '|' || ProjectID || '|' || ID || '|' || Units FROM EmployeeProjectData")))
+        ' The first allocation of the empty grid stays shown above the new add row.
+        Assert.True(CType(g, DataGridView).Rows.Cast(Of DataGridViewRow)().Single(Function(r) Convert.ToString(r.Cells("EmployeeID").Value) = "JDOE").Visible)
     End Sub
 
     <Fact>
