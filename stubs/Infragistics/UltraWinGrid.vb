@@ -1117,6 +1117,9 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Protected Overrides Sub OnCellMouseDown(e As DataGridViewCellMouseEventArgs)
+            ' A click gives the grid the keyboard, as on Windows: after a message box Mono leaves the focus nowhere, and its click
+            ' does not focus the grid that is still its form's active control (typing then reached no cell).
+            If Not ContainsFocus Then Focus()
             If e.RowIndex >= 0 AndAlso Fire(GridEventIds.BeforeSelectChange) Then
                 Dim x As New BeforeSelectChangeEventArgs()
                 RaiseEvent BeforeSelectChange(Me, x)
