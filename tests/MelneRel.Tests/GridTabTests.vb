@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports Infragistics.Win.UltraWinGrid
 Imports MelneRel
 
@@ -99,6 +100,34 @@ Public Class GridTabTests
         ' The list's TabNavigation is NextControl: Tab leaves the list for the next control in the tab order.
         Typing(f.gridClient, 0, "ClientID", "{TAB}")
         Assert.False(f.gridClient.ContainsFocus)
+    End Sub
+
+    <Fact>
+    Public Sub AllocationLeftWithoutItemShowsTheScreensMessageAndIsCompletedByAClick()
+        Menu("mnuProjects", "mnuProjectControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        f.TBProjCtrl.Tabs(1).Selected = True
+        Dim g As UltraGrid = CType(f.Controls.Find("grdEmployeeProjectData", True).Single(), UltraGrid)
+        Dim v As DataGridView = g
+        Dim bf As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim x As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Assert.Equal({"Activity ID  or Expense ID are required field"}, Answering("OK", Sub()
+                                          ' The add row: employee, Tab past Item, Units, Tab past the last cell: the row has no Item, the screen's message.
+                                          Typing(g, v.NewRowIndex, "EmployeeID", "JDOE", "{TAB}", "{TAB}", "40", "{TAB}")
+                                          ' After the screen's message: one click on Item as the mouse gives it (down, up), keys to the focus, Tab, Tab.
+                                          Dim r As Drawing.Rectangle = v.GetCellDisplayRectangle(v.Columns("ID").Index, 0, False)
+                                          For Each li_Msg As Integer In {&H201, &H202}
+                                              GetType(Control).GetMethod("WndProc", bf).Invoke(v, {Message.Create(v.Handle, li_Msg, New IntPtr(If(li_Msg = &H201, 1, 0)), New IntPtr(((r.Y + 5) << 16) Or (r.X + 5)))})
+                                          Next
+                                          For Each ls_Key As String In {"D", "E", "S", "+;", "P", "L", "A", "N", "{TAB}", "{TAB}"}
+                                              Dim c As Control = If(v.EditingControl, v)
+                                              If ls_Key = "{TAB}" Then c.PreProcessMessage(Message.Create(c.Handle, &H100, New IntPtr(Keys.Tab), IntPtr.Zero)) : Application.DoEvents() : Continue For
+                                              GetType(SendKeys).GetMethod("Parse", bf).Invoke(Nothing, {ls_Key})
+                                              x.GetMethod("SendInput", bf).Invoke(Nothing, {x.GetMethod("GetFocus", bf).Invoke(Nothing, Nothing), GetType(SendKeys).GetField("keys", bf).GetValue(Nothing)})
+                                              Application.DoEvents()
+                                          Next
+                                      End Sub))
+        Assert.Equal("JDOE|DES:PLAN|40.0", CStr(Scalar("SELECT EmployeeID || '|' || ID || '|' || Units FROM EmployeeProjectData")))
     End Sub
 
 End Class
