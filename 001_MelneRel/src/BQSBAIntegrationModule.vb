@@ -279,8 +279,9 @@ Exit_Line:
             System.Windows.Forms.Application.DoEvents()
         End If
 
-        ' The Get calls have no Try. An exception propagates to the caller before the progress
+        ' The Get calls have no Catch. An exception propagates to the caller after the progress
         ' form and the connections below are closed.
+        Try
         Select Case pDataType.ToUpper
             Case "ACTIVITY"
 
@@ -491,6 +492,7 @@ Exit_Line:
                 lo_SyncSettings = Nothing
 
         End Select
+        Finally
 
         If pDataType.ToUpper = "SYNC" Or pDataType.ToUpper = "SUBSCRIBE" Or pDataType.ToUpper = "UNSUBSCRIBE" Then
         Else
@@ -499,9 +501,10 @@ Exit_Line:
         End If
 
         ' Runs in every mode, including when cnSBA was set to Nothing. Unlike in SendData, these
-        ' closes have no Try, so an exception from the first skips the second.
+        ' closes have no Try of their own, so an exception from the first skips the second.
         lo_Connection.CloseBQConnection()
         lo_Connection.CloseSBAConnection()
+        End Try
 
         lo_BQSBAIntegration = Nothing
         lo_Connection = Nothing
