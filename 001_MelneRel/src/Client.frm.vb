@@ -155,19 +155,19 @@ Partial Public Class frmClient
         With rdo
             Do While .Read
                 '0 = regular work. This part will get the total Labor Cost for Net Labor
-                If rdo.Item("TEXtraWork") = 0 Then
+                If Not IsDBNull(rdo.Item("TEXtraWork")) AndAlso rdo.Item("TEXtraWork") = 0 Then
                     tmpCostNetLabor = tmpCostNetLabor + _
                         (rdo.Item("TECostRate") * rdo.Item("TEHours"))
                 End If
 
                 '-1 = extra work. This part will get the total Labor Cost for Extra Labor
-                If rdo.Item("TEXtraWork") = -1 Then
+                If Not IsDBNull(rdo.Item("TEXtraWork")) AndAlso rdo.Item("TEXtraWork") = -1 Then
                     tmpCostExtraLabor = tmpCostExtraLabor + _
                         (rdo.Item("TECostRate") * rdo.Item("TEHours"))
                 End If
 
                 'Regular work. This part will get the total Billable amount for net labor.
-                If rdo.Item("TEXtraWork") = 0 Then
+                If Not IsDBNull(rdo.Item("TEXtraWork")) AndAlso rdo.Item("TEXtraWork") = 0 Then
                     ' Billable labor is rate × hours × (1 + sum of the three tax percents / 100).
                     ' For example, 100 × 2 hours with taxes of 5, 3 and 0 gives 200 × 1.08 = 216.
                     tmpBillLabor = tmpBillLabor + _
@@ -175,7 +175,7 @@ Partial Public Class frmClient
                 End If
 
                 'Extra work. This part will get the total Billable amount for extra work.
-                If rdo.Item("TEXtraWork") = -1 Then
+                If Not IsDBNull(rdo.Item("TEXtraWork")) AndAlso rdo.Item("TEXtraWork") = -1 Then
                     tmpBillExtraLabor = tmpBillExtraLabor + _
                         ((rdo.Item("TEBillRate") * rdo.Item("TEHours")) * (1 + ((rdo.Item("TETax1") + rdo.Item("TETax2") + rdo.Item("TETax3")) / 100)))
                 End If
@@ -233,7 +233,7 @@ Partial Public Class frmClient
 
                 ' A blank or null ELUnits counts as one unit, so a cost of 12.50 adds 12.50. Four
                 ' units add 50. A stored 0 is not blank and adds nothing.
-                If rdo.Item("ELBillable") = 0 Then
+                If Not IsDBNull(rdo.Item("ELBillable")) AndAlso rdo.Item("ELBillable") = 0 Then
 
                     tmpTranQty = rdo.Item("ELUnits") & ""
 
@@ -251,7 +251,7 @@ Partial Public Class frmClient
                 tmpTranQty = ""
                 TmpCostCharged = 0
 
-                If rdo.Item("ELBillable") = -1 Then
+                If Not IsDBNull(rdo.Item("ELBillable")) AndAlso rdo.Item("ELBillable") = -1 Then
 
                     tmpTranQty = rdo.Item("ELUnits") & ""
 
@@ -273,7 +273,7 @@ Partial Public Class frmClient
 
                 ' The billable expense total uses the charge amount, not cost × units, so it can
                 ' differ from the reimbursable cost.
-                If rdo.Item("ELBillable") = -1 Then
+                If Not IsDBNull(rdo.Item("ELBillable")) AndAlso rdo.Item("ELBillable") = -1 Then
                     tmpTotalExpense = tmpTotalExpense + rdo.Item("ELChgAmt")
                 End If
 
@@ -350,9 +350,9 @@ Partial Public Class frmClient
                     End If
                 End If
 
-                ' This test does not trim, so an invoice number made only of spaces counts here
-                ' for payments but not above as billed.
-                If tmpTranQty <> "" And tmpTranQty <> "0" Then
+                ' This test trims like the one above, so an invoice number made only of spaces
+                ' counts neither for payments nor as billed.
+                If tmpTranQty.Trim <> "" And tmpTranQty <> "0" Then
 
                     If Not IsDBNull(rdo.Item("TransactionPayAmtApplied")) Then
 
