@@ -177,6 +177,9 @@ Partial Public Class frmArchiveRestore
                         daArchive.Update(dsArchiveRestore.Tables("ClientArk"))
 
                      Catch ex As Exception
+                        If Chck_overwrite.Checked = False Then
+                           If drNew.RowState <> DataRowState.Detached Then dsArchiveRestore.Tables("ClientArk").Rows.Remove(drNew)
+                        End If
                         If Chck_overwrite.Checked = True Then
 
                            System.Windows.Forms.Application.DoEvents()
@@ -185,15 +188,18 @@ Partial Public Class frmArchiveRestore
                            ' ExecuteNonQuery needs an open connection, unlike the adapter. The
                            ' connection is closed again before Update so the adapter can open it
                            ' itself.
-                           cnAR3.Open()
                            delCmnd = New OleDbCommand(sqlstring2, cnAR3)
-                           ' The value is the ID taken from the grid cell. Because binding is
-                           ' positional, the parameter name has no effect.
-                           delCmnd.Parameters.AddWithValue("ClientID", str_Inv)
+                           cnAR3.Open()
+                           Try
+                              ' The value is the ID taken from the grid cell. Because binding is
+                              ' positional, the parameter name has no effect.
+                              delCmnd.Parameters.AddWithValue("ClientID", str_Inv)
 
-                           delCount = delCmnd.ExecuteNonQuery()
-                           delCmnd.Dispose()
-                           cnAR3.Close()
+                              delCount = delCmnd.ExecuteNonQuery()
+                           Finally
+                              delCmnd.Dispose()
+                              cnAR3.Close()
+                           End Try
                            ' Retries the row still in the Added state, now that the old archive
                            ' copy is gone. A second failure leaves this Catch and is handled by
                            ' the outer one.
@@ -209,19 +215,20 @@ Partial Public Class frmArchiveRestore
             daArchive.Dispose()
 
             InsertCmd.Dispose()
-            ' Clears the shared dataset so that later Fills into Client1 and ClientArk start
-            ' empty.
-            If Not dsArchiveRestore.Tables("Client1") Is Nothing Then
-                    dsArchiveRestore.Tables("Client1").Clear()
-                End If
-                If Not dsArchiveRestore.Tables("ClientArk") Is Nothing Then
-                    dsArchiveRestore.Tables("ClientArk").Clear()
-                End If
-                System.Windows.Forms.Cursor.Current = Cursors.Default
             Catch Exc As Exception
           ' Handles connection, Fill, column-copy and repeated-insert errors, ending the run at
           ' the first of them.
           mdlGProc.gp_ExceptionHandler(Exc, False, True)
+        Finally
+            ' Clears the shared dataset so that later Fills into Client1 and ClientArk start
+            ' empty.
+            If Not dsArchiveRestore.Tables("Client1") Is Nothing Then
+                dsArchiveRestore.Tables("Client1").Clear()
+            End If
+            If Not dsArchiveRestore.Tables("ClientArk") Is Nothing Then
+                dsArchiveRestore.Tables("ClientArk").Clear()
+            End If
+            System.Windows.Forms.Cursor.Current = Cursors.Default
         End Try
    End Sub
 #End Region
