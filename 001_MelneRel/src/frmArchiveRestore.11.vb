@@ -533,8 +533,9 @@ Partial Public Class frmArchiveRestore
     ''' </summary>
     Private Function ff_RestoreClients() As Boolean
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        Dim msgFormObj As msgForm = Nothing
         Try
-            Dim msgFormObj As New msgForm
+            msgFormObj = New msgForm
             Dim PmtVbIDs() As System.Guid
             Dim ClTrIDs() As System.Guid
             Dim TrIDs() As System.Guid
@@ -572,7 +573,7 @@ Partial Public Class frmArchiveRestore
             If Not gb_CancelPressed Then ff_RestorePayment(msgFormObj, PmtVbIDs, VbIDs)
 
             msgFormObj.Text1.Text = "Restoring Time Entry Records..."
-            Call ff_RestoreClient(msgFormObj)
+            If Not gb_CancelPressed Then Call ff_RestoreClient(msgFormObj)
 
             If Not gb_CancelPressed Then ff_RestoreClientGroupDetail(msgFormObj)
             If Not gb_CancelPressed Then ff_RestoreClientContact(msgFormObj)
@@ -615,6 +616,7 @@ Partial Public Class frmArchiveRestore
             Windows.Forms.Cursor.Current = Cursors.Default
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+            If msgFormObj IsNot Nothing Then msgFormObj.Dispose()
         End Try
     End Function
 #End Region
