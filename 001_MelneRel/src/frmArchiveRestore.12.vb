@@ -150,7 +150,7 @@ Partial Public Class frmArchiveRestore
         Dim ls_ProjectID As String
         Dim columnName As String
         Dim li_GridRowIdx As Short
-        Dim li_RowIDX As Short
+        Dim li_RowIDX As Integer
         Dim ldrItemsaAc() As System.Data.DataRow
         Dim ldr_PTRestore As DataRow
         Dim li_ColumnIdx As Integer
@@ -394,7 +394,7 @@ Partial Public Class frmArchiveRestore
                         ldrItemsaAc = dsArchiveRestore.Tables("TimeEntryProject").Select("ProjectID = '" + Replace(ls_ProjectID, "'", "''") + "'")
                     End If
 
-                    For li_RowIDX = CType(0, Short) To CType(ldrItemsaAc.Length - 1, Short)
+                    For li_RowIDX = 0 To ldrItemsaAc.Length - 1
                         ' Checked before each row. Rows already inserted stay in the live table,
                         ' and the caller's rollback removes them.
                         If gb_CancelPressed = True Then GoTo FinishHim
@@ -443,6 +443,7 @@ FinishHim:
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 End Class
