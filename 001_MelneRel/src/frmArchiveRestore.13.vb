@@ -24,7 +24,7 @@ Partial Public Class frmArchiveRestore
         Dim adapter As OleDbDataAdapter
         Dim sSql As String
         Dim adViewArchive As OleDbDataAdapter
-        Dim n As Short, liRows As Short
+        Dim n As Integer, liRows As Short
         Dim drArchiveRestore As DataRow
         Dim guidConv As System.Guid
 
@@ -199,8 +199,8 @@ Partial Public Class frmArchiveRestore
                 Next j
             End If
 RestoreDone:
-            ' Reached on normal completion and on cancel. An exception goes to the Catch instead
-            ' and does not pass through these steps or the cursor reset.
+            ' Reached on normal completion and on cancel. An exception goes to the Catch instead,
+            ' which clears both tables but skips the disposal and the cursor reset.
             If Not dsArchiveRestore.Tables.Item("ExpenceLogClient") Is Nothing Then dsArchiveRestore.Tables.Item("ExpenceLogClient").Clear()
             If Not dsArchiveRestore.Tables.Item("ExpenseLogRestore") Is Nothing Then dsArchiveRestore.Tables.Item("ExpenseLogRestore").Clear()
             adViewArchive.Dispose()
@@ -210,6 +210,8 @@ RestoreDone:
 
         Catch ex As Exception
 
+            If Not dsArchiveRestore.Tables.Item("ExpenceLogClient") Is Nothing Then dsArchiveRestore.Tables.Item("ExpenceLogClient").Clear()
+            If Not dsArchiveRestore.Tables.Item("ExpenseLogRestore") Is Nothing Then dsArchiveRestore.Tables.Item("ExpenseLogRestore").Clear()
             gp_ExceptionHandler(ex, False, True)
 
         End Try
