@@ -293,7 +293,7 @@ Partial Public Class frmArchiveRestore
                                 Case "PayId"
                                     If Not IsDBNull(ls_RestoreRows(i_recCtr)("PayID")) Then drowRstTrans("PayID") = ls_RestoreRows(i_recCtr)("PayID")
                                 Case "TRANSACTIONMEMO"
-                                    If IsDBNull(ls_RestoreRows(i_recCtr)("TransactionMemo")) Then drowRstTrans("TransactionMemo") = DBNull.Value
+                                    drowRstTrans("TransactionMemo") = ls_RestoreRows(i_recCtr)("TransactionMemo")
                                 Case Else
                                     ' The column name was upper-cased above, but a DataRow lookup
                                     ' by name ignores case when only one column matches, so it
@@ -338,6 +338,10 @@ err_Cancelled:
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
         Catch excep As Exception
+            If Not dsArchiveRestore.Tables("TransactionTable") Is Nothing Then _
+                dsArchiveRestore.Tables("TransactionTable").Clear()
+            If Not dsArchiveRestore.Tables("TransactionTableArk") Is Nothing Then _
+                dsArchiveRestore.Tables("TransactionTableArk").Clear()
             gp_ExceptionHandler(excep, False, True)
         End Try
 
