@@ -24,7 +24,7 @@ Partial Public Class frmArchiveRestore
         Dim gl_NewManInvDetailRow As DataRow
         Dim columnChecked As Object
 
-        System.Windows.Forms.Cursor.Current = Cursors.Default
+        System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         Dim cmdInsertManInvDetail As New OleDbCommand
 
