@@ -133,13 +133,14 @@ RestoreEnd:
             lc_DataAdapter.Dispose()
             lc_DadPayment.Dispose()
             lc_OleCmdPay.Dispose()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        Finally
             ' Fill appends to an existing table, so both tables are emptied here. Otherwise a
             ' later call would see stale rows.
             If Not dsArchiveRestore.Tables("Payment") Is Nothing Then dsArchiveRestore.Tables("Payment").Clear()
             If Not dsArchiveRestore.Tables("PaymentArk") Is Nothing Then dsArchiveRestore.Tables("PaymentArk").Clear()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception
-            gp_ExceptionHandler(ex, False, True)
         End Try
 
     End Sub
@@ -220,12 +221,13 @@ RestoreEnd:
 RestoreEnd:
             lc_DaLoopClientGroupDetail.Dispose()
             lc_DaClientGroupDetail.Dispose()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, True, True)
+        Finally
             ' Cleared so the next Fill into these tables starts empty rather than appending.
             If Not dsArchiveRestore.Tables("ClientGroupDetail") Is Nothing Then dsArchiveRestore.Tables("ClientGroupDetail").Clear()
             If Not dsArchiveRestore.Tables("ClientGroupDetailArk") Is Nothing Then dsArchiveRestore.Tables("ClientGroupDetailArk").Clear()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception
-            gp_ExceptionHandler(ex, True, True)
         End Try
     End Sub
 #End Region
