@@ -239,11 +239,14 @@ Partial Public Class frmArchiveRestore
 
                                 'clean up
                                 cmdRestore.Dispose()
-                                ' The row added before the failed Update is still pending, so this
-                                ' call inserts it again after the delete. If it fails, the outer
-                                ' handler ends the restore.
+                                ' The row is marked pending again if its insert had already been
+                                ' accepted, so this call inserts it again after the delete. If it
+                                ' fails, the outer handler ends the restore.
+                                If drClientArch.RowState = System.Data.DataRowState.Unchanged Then drClientArch.SetAdded()
                                 updClient.Update(dsArchiveRestore.Tables("ClientArk"))
                                 gp_UpdateGroupTables(istrID, "Client", "", False)
+                            ElseIf drClientArch.RowState = System.Data.DataRowState.Added Then
+                                dsArchiveRestore.Tables("ClientArk").Rows.Remove(drClientArch)
                             End If
 
                         End Try
@@ -269,6 +272,11 @@ CleanUp:
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
         Catch exArch As Exception
+            If Not (dsArchiveRestore.Tables("Client1") Is Nothing) Then _
+                dsArchiveRestore.Tables("Client1").Clear()
+            If Not (dsArchiveRestore.Tables("ClientArk") Is Nothing) Then _
+                dsArchiveRestore.Tables("ClientArk").Clear()
+            System.Windows.Forms.Cursor.Current = Cursors.Default
             gp_ExceptionHandler(exArch, False, True)
         End Try
 
