@@ -78,13 +78,13 @@ Partial Public Class frmArchiveRestore
                 fs_connectstring2 = gs_ConnectString.Replace(".mdb", ".ar9")
                 fs_connectstring2 = fs_connectstring2.Replace("Password=" & gs_DBPwd, "Password=admin")
             Else
-                fs_connectstring2 = gs_ConnectString.Replace(gs_InitialCatalog, gs_InitialCatalog & "ARK")
+                fs_connectstring2 = gs_ConnectString.Replace("Initial Catalog=" & gs_InitialCatalog, "Initial Catalog=" & gs_InitialCatalog & "ARK")
             End If
             cnAR3 = New OleDbConnection(fs_connectstring2)
 
             ' If the archive cannot be opened, the exception lands in the Catch below. Only a JET
             ' provider whose Err.Number is 5 gets the offer to create a new archive. Any other
-            ' failure leaves the method without a message and without the archive tables.
+            ' failure is reported and leaves the method without the archive tables.
             If cnAR3.State = ConnectionState.Closed Then
                 cnAR3.Open()
             End If
@@ -112,6 +112,7 @@ Partial Public Class frmArchiveRestore
             ' connections keeps the nested ExecuteReader from meeting an open reader on the same
             ' connection.
             rs_Data = cmd.ExecuteReader
+            Try
             Do While rs_Data.Read
                 Dim dr As DataRow = dsArchiveRestore.Tables("ProjectArchive").NewRow()
                 '------------------------------------------------------------------------------'
@@ -128,7 +129,11 @@ Partial Public Class frmArchiveRestore
                 re.Close()
                 cmd1.Dispose()
             Loop
-            rs_Data.Close()
+            Finally
+                If re IsNot Nothing Then re.Close()
+                rs_Data.Close()
+                If cnAR3.State = ConnectionState.Open Then cnAR3.Close()
+            End Try
             'Select all records from the Client table
             adapterRestore = New OleDbDataAdapter("SELECT ClientID, ClientFName, ClientLName, ClientCompany FROM Client", cnAR3)
             adapterRestore.Fill(dsArchiveRestore, "ClientArchive")
@@ -195,6 +200,9 @@ Partial Public Class frmArchiveRestore
                     NoArchive = True
                     Exit Sub
                 End If
+            Else
+                gp_ExceptionHandler(ex, False, True)
+                NoArchive = True
             End If
 
         End Try
@@ -369,6 +377,9 @@ Partial Public Class frmArchiveRestore
             End Select
 
         Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+            optRestore.Checked = False
+            If gi_ArchiveRestoreSec(1) <> 0 Then optArchive.Checked = True
         End Try
     End Sub
 
