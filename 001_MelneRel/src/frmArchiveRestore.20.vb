@@ -154,6 +154,9 @@ Partial Public Class frmArchiveRestore
                                 checkRowsAffected = checkCmd.ExecuteNonQuery
                                 checkCmd.Dispose()
                                 l_OleDbDataAdapterArk.Update(dsArchiveRestore.Tables("ClientContactArk"))
+                            Else
+                                ' Drop the contact that failed to insert so later updates do not send it again.
+                                dsArchiveRestore.Tables("ClientContactArk").RejectChanges()
                             End If
                         End Try
                     Next
