@@ -10,13 +10,13 @@ Partial Public Class frmArchiveRestore
     Private Sub GridProjCli_InitializeLayout(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles GridProjCli.InitializeLayout
         Dim cmAT5 As OleDbCommand
         Dim rsAT5 As OleDbDataReader = Nothing
-        Dim rsAT2 As OleDbDataReader
+        Dim rsAT2 As OleDbDataReader = Nothing
         Dim cmAT2 As OleDbCommand
         Dim li_Index As Integer
         Dim ls_Select As String
         Dim ls_sql As String
         Dim drRestore As DataRow
-        Dim cmAT6 As OleDbCommand
+        Dim cmAT6 As OleDbCommand = Nothing
         Try
             If optClient.Checked = True Then
                 GridProjCli.DisplayLayout.Bands(0).HeaderVisible = True
@@ -126,6 +126,9 @@ Partial Public Class frmArchiveRestore
             gp_ExceptionHandler(ex, False, True)
             ' Closes the outer reader if an error broke out of the loop.
             If rsAT5 IsNot Nothing Then rsAT5.Close() : rsAT5 = Nothing
+            If rsAT2 IsNot Nothing Then rsAT2.Close() : rsAT2 = Nothing
+            If cmAT6 IsNot Nothing Then cmAT6.Dispose() : cmAT6 = Nothing
+            If cnAR3.State = ConnectionState.Open Then cnAR3.Close()
         End Try
     End Sub
     Private Sub cmdHelp_Click()
