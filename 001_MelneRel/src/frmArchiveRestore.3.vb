@@ -189,20 +189,9 @@ Partial Public Class frmArchiveRestore
                 ls_sql = "SELECT TimeEntry.*, Project.ClientID "
                 ls_sql = ls_sql & "FROM Project RIGHT JOIN TimeEntry ON Project.ProjectID = TimeEntry.ProjectID;"
             Else
-                Dim lo_val As Object
-                lo_val = GridProjCli.Selected.Rows(li_Loop).Cells("colCheck").Value
-                If lo_val IsNot Nothing Then
-                    ' Compared as upper-case text, so a Boolean True ("True") also matches and
-                    ' limits the source to entries with TEBillStatus 'P'.
-                    If CType(lo_val, String).ToUpper = "TRUE" Then
-                        ls_sql = "Select * from TimeEntry WHERE TEBillStatus='P' "
-                    Else
-                        ls_sql = "Select * From TimeEntry"
-                    End If
-                Else
-                    ls_sql = "Select * From TimeEntry  "
-                End If
-                lo_val = Nothing
+                ' Each selected row's check box decides its own TEBillStatus filter, applied
+                ' per row below.
+                ls_sql = "Select * From TimeEntry"
             End If
             ' The source rows come from the live file (cnGlobal); the inserts go to the archive
             ' (cnAR3).
@@ -239,12 +228,16 @@ Partial Public Class frmArchiveRestore
                         ' filter expression.
                         drPTime = dsArchiveRestore.Tables("TimeEntryProject").Select("ClientID = '" & ls_ProjCliID.Replace("'", "''") & "' AND VendorBillID IS NULL")
                     Else
-                        drPTime = dsArchiveRestore.Tables("TimeEntryProject").Select("ProjectID = '" & ls_ProjCliID.Replace("'", "''") & "' AND VendorBillID IS NULL")
+                        ' Compared as upper-case text, so a Boolean True ("True") also matches and
+                        ' limits this row to entries with TEBillStatus 'P'.
+                        Dim lo_val As Object = GridProjCli.Selected.Rows(li_Loop).Cells("colCheck").Value
+                        Dim ls_filter As String = "ProjectID = '" & ls_ProjCliID.Replace("'", "''") & "' AND VendorBillID IS NULL"
+                        If lo_val IsNot Nothing AndAlso CType(lo_val, String).ToUpper = "TRUE" Then ls_filter = ls_filter & " AND TEBillStatus='P'"
+                        drPTime = dsArchiveRestore.Tables("TimeEntryProject").Select(ls_filter)
                     End If
 
-                    ' The counter is Short, so more than 32,767 matched entries for one selection
-                    ' raise an overflow, which is caught below.
-                    For lsPTime As Short = 0 To drPTime.Length - 1
+                    ' The counter is Integer, so it covers every matched entry for one selection.
+                    For lsPTime As Integer = 0 To drPTime.Length - 1
                         System.Windows.Forms.Application.DoEvents()
                         ' Checked for each entry. Rows already inserted stay in the archive; the
                         ' caller removes them when cancel was pressed.
@@ -291,9 +284,10 @@ Partial Public Class frmArchiveRestore
             lo_Command.Dispose()
             System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
         Catch ex As System.Exception
-            ' The exception is handled here and not rethrown, so the caller goes on to its next
-            ' archive step and later to the removal from the live file.
+            ' The exception is handled here and not rethrown; the cancel flag is set so the caller
+            ' skips its remaining steps and the removal from the live file.
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
 
         End Try
 
