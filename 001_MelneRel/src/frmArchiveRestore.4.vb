@@ -110,20 +110,9 @@ Partial Public Class frmArchiveRestore
                 lsSQL = "SELECT ExpenseLog.*, Project.ClientID "
                 lsSQL = lsSQL & "FROM Project RIGHT JOIN ExpenseLog ON Project.ProjectID = ExpenseLog.ProjectID;"
             Else
-                ' llCount is still 0 here, so the check box of the first selected row picks the
-                ' filter for every selected row.
-                lvChkBoxVal = GridProjCli.Selected.Rows(llCount).Cells("colCheck").Value()
-                If lvChkBoxVal IsNot Nothing Then
-                    If CType(lvChkBoxVal, String).ToUpper = "TRUE" Then
-                        ' A ticked or empty check box copies only rows with ELBilled 'P'. An
-                        ' unticked one copies every expense row.
-                        lsSQL = "Select * From ExpenseLog WHERE ELBilled='P' "
-                    Else
-                        lsSQL = "Select * From ExpenseLog"
-                    End If
-                Else
-                    lsSQL = "Select * From ExpenseLog WHERE ELBilled='P' "
-                End If
+                ' Every expense row is loaded here. The check box of each selected row picks
+                ' its own ELBilled filter in the loop below.
+                lsSQL = "Select * From ExpenseLog"
             End If
             lvChkBoxVal = Nothing
             Dim daHandholdSource As OleDbDataAdapter = New OleDbDataAdapter(lsSQL, cnGlobal)
@@ -161,6 +150,13 @@ Partial Public Class frmArchiveRestore
                         lsSelText = "ClientID = '" & Replace(lsClientName, "'", "''") & "' AND VendorBillID IS NULL"
                     Else
                         lsSelText = "ProjectID = '" & Replace(lsProjName, "'", "''") & "' AND VendorBillID IS NULL"
+                        lvChkBoxVal = GridProjCli.Selected.Rows(llCount).Cells("colCheck").Value()
+                        If lvChkBoxVal IsNot Nothing AndAlso CType(lvChkBoxVal, String).ToUpper = "TRUE" Then
+                            ' A ticked check box copies only rows with ELBilled 'P'. An unticked or
+                            ' empty one copies every expense row, as the live file loses them all.
+                            lsSelText = lsSelText & " AND ELBilled = 'P'"
+                        End If
+                        lvChkBoxVal = Nothing
                     End If
 
 
@@ -168,10 +164,8 @@ Partial Public Class frmArchiveRestore
                     dr = _
                         dsArchiveRestore.Tables("ExpenceLogClient").Select(lsSelText)
 
-                    Dim liDRCount As Short
-                    ' The bound is converted to Short. More than 32,768 matches for one selected
-                    ' row overflow it, and the exception handler runs before any of that row's
-                    ' entries are copied.
+                    Dim liDRCount As Integer
+                    ' The loop runs over every match for this selected row.
                     For liDRCount = 0 To dr.Length - 1
                         ' Cancel is checked before each entry. Entries already written by Update
                         ' stay in the archive.
@@ -211,11 +205,13 @@ Partial Public Class frmArchiveRestore
                 Next llCount
             End If
 ' This point is reached after cancel and after a normal finish. An exception goes straight to the
-' handler and skips this cleanup and the cursor reset.
+' handler; the Finally block clears the tables, disposes the command and resets the cursor either way.
 ExitArchive:
             daHandholdSource.Dispose()
             daExpenseLog.Dispose()
-            cmdInsExObj.Dispose()
+        Catch ex As System.Exception
+            gp_ExceptionHandler(ex, False, True)
+        Finally
             ' Clear keeps both tables and their schemas in the DataSet. The next call's Fill adds
             ' to them, so they must be empty before it runs.
             If dsArchiveRestore.Tables("ExpenceLogClient") IsNot Nothing Then
@@ -224,10 +220,8 @@ ExitArchive:
             If dsArchiveRestore.Tables("ExpenseLogArk") IsNot Nothing Then
                 dsArchiveRestore.Tables("ExpenseLogArk").Clear()
             End If
-
+            cmdInsExObj.Dispose()
             Cursor.Current = Cursors.Default
-        Catch ex As System.Exception
-            gp_ExceptionHandler(ex, False, True)
         End Try
         '*** End Expense Archive
 
