@@ -248,6 +248,9 @@ Cleanup:
             adapterArkTransTable.Dispose()
             lv_empty = Nothing
             cmdInsert.Dispose()
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        Finally
             ' Clear empties the in-memory copies. Fill adds to a table that already exists, so
             ' without this the next run would start with this run's rows. Only dataset tables are
             ' cleared here, not database rows.
@@ -257,9 +260,7 @@ Cleanup:
             If Not dsArchiveRestore.Tables("TransactionTableArk") Is Nothing Then
                 dsArchiveRestore.Tables("TransactionTableArk").Clear()
             End If
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        Catch ex As Exception
-            gp_ExceptionHandler(ex, False, True)
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try
     End Sub
 End Class
