@@ -97,7 +97,7 @@ Partial Public Class frmArchiveRestore
                         ls_ProjectID = GridProjCli.Selected.Rows(li_Cnt).Cells(0).Text
                         lobj_Field = GridProjCli.Selected.Rows(li_Cnt).Cells("colCheck").Value
                         ' Projects whose colCheck cell is True are skipped.
-                        If CStr(lobj_Field).ToUpper = "TRUE" Then
+                        If Not lobj_Field Is Nothing AndAlso CStr(lobj_Field).ToUpper = "TRUE" Then
                             GoTo Continue_Loop
                         End If
 
@@ -158,9 +158,11 @@ Exit_Loops:
             ' left here.
             If dsArchiveRestore.Tables("ManInvDetail") IsNot Nothing Then dsArchiveRestore.Tables("ManInvDetail").Clear()
             If dsArchiveRestore.Tables("ManInvDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ManInvDetailArk").Clear()
-            System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+            System.Windows.Forms.Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            If dsArchiveRestore.Tables("ManInvDetail") IsNot Nothing Then dsArchiveRestore.Tables("ManInvDetail").Clear()
+            If dsArchiveRestore.Tables("ManInvDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ManInvDetailArk").Clear()
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub
@@ -293,6 +295,8 @@ Exit_Loops:
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            If dsArchiveRestore.Tables("ProjectGroupDetail") IsNot Nothing Then dsArchiveRestore.Tables("ProjectGroupDetail").Clear()
+            If dsArchiveRestore.Tables("ProjectGroupDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ProjectGroupDetailArk").Clear()
             gp_ExceptionHandler(ex, True, True)
         End Try
 
