@@ -134,6 +134,9 @@ Public Class frmAssign
         If Not objBQInstrumentGlobal Is Nothing Then
             objBQInstrumentGlobal.StartUsageTrack(Me.Name)
         End If
+        If gb_SecurityOn And (gi_ProjectSec(0) = 0 Or gi_MainSec(16) = 0) Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+        End If
     End Sub
 
 #Region " Procedure Name : fp_GetRegistrySettings                         "
@@ -654,6 +657,10 @@ Public Class frmAssign
         Dim ctlCell As Infragistics.Win.UltraWinGrid.UltraGridCell = e.Cell
         ' assign/unassign mark is clicked so assign the project 
         If ctlCell.Column.Key = "AssignStatus" Then
+            If gb_SecurityOn And gi_ProjectSec(10) <> 1 Then
+                ctlCell.CancelUpdate()
+                Exit Sub
+            End If
             ' While the edit is still pending in CellChange, Value holds the state from before the
             ' click. So 0 means the box is being checked and the project is assigned. The action
             ' applies to every selected row, not only the clicked one.
@@ -888,7 +895,6 @@ Public Class frmAssign
             If gb_SecurityOn And (gi_ProjectSec(0) = 0 Or gi_MainSec(16) = 0) Then
                 MessageBox.Show("You need a higher level of permissions to access this screen.", "Security Message", _
                     MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Me.Close()
                 Exit Sub
             End If
 
