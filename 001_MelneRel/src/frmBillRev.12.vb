@@ -330,7 +330,7 @@ Partial Public Class frmBillRev
         Try
 
             ' Tool keys must match the keys set in the tbrBR designer exactly. A key with no Case
-            ' does nothing, and the outer Catch discards every exception from these commands.
+            ' does nothing, and the outer Catch reports every exception from these commands.
             Select Case e.Tool.Key
                 Case "Add"
                     cmdAdd_Click()
@@ -396,7 +396,8 @@ Partial Public Class frmBillRev
 
             End Select
 
-        Catch
+        Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
         End Try
 
 
