@@ -37,7 +37,7 @@ Partial Public Class frmBillRev
             ' This conversion runs outside the Try, so non-numeric text or a value outside Short
             ' range ends the whole loop with an exception.
             i = CShort(row.Cells("row").Text)
-            ' A failure inside the Try is swallowed. Cells and arrays already written for that row
+            ' A failure inside the Try is reported. Cells and arrays already written for that row
             ' keep their new values, and the loop moves on to the next row.
             Try
                 ' The factor works out to 100 / 100 = 1, so this is the contract amount as a
@@ -179,6 +179,7 @@ Partial Public Class frmBillRev
                     End If
                 End If
             Catch ex As Exception
+                gp_ExceptionHandler(ex, False, True)
             End Try
         Next
     End Sub
@@ -344,12 +345,14 @@ Partial Public Class frmBillRev
             Cursor.Current = Cursors.Default
         End Try
 
-        ' The result becomes the template for the next call, so repeated calls keep counting
-        ' upward.
-        If blnFromChg Then
-            strInvNumFromChg = fp_GetNextInvNo
-        Else
-            strTempInvNum = fp_GetNextInvNo
+        ' A result, when there is one, becomes the template for the next call, so repeated calls
+        ' keep counting upward.
+        If fp_GetNextInvNo IsNot Nothing Then
+            If blnFromChg Then
+                strInvNumFromChg = fp_GetNextInvNo
+            Else
+                strTempInvNum = fp_GetNextInvNo
+            End If
         End If
     End Function
 
