@@ -164,11 +164,11 @@ Partial Public Class frmBillRev
 
                     'when the retainer is changed for one row in a client we need to change all the other rows in that client
                     For intCtr = 0 To fi_Rows - 1
-                        ' The same counter indexes the grid rows and fs_ClientRetAvail, so grid
-                        ' position is taken to match the array slot.
+                        ' The counter walks the grid rows, and each row's "row" cell indexes
+                        ' fs_ClientRetAvail.
                         If .Rows(intCtr).Cells("ClientID").Text.Trim = fs_ClientID(iRowIDUpd) And .Rows(intCtr).Index <> .ActiveRow.Index Then
                             .Rows(intCtr).Cells("ClientRetAvail").Value = dblDifference
-                            fs_ClientRetAvail(intCtr) = dblDifference.ToString
+                            fs_ClientRetAvail(.Rows(intCtr).Cells("Row").Text) = dblDifference.ToString
                         End If
                     Next
 
@@ -265,9 +265,9 @@ Partial Public Class frmBillRev
                 Case "EXPAMT"
                     fs_ExpAmt(iRowIDUpd) = .ActiveRow.Cells("ExpAmt").Text & ""
                 Case "SERVICETAXAMT"
-                    fs_ServiceTaxAmt(iRowIDUpd) = .ActiveRow.Cells("MainServiceTaxAmt").Text & ""
+                    fs_ServiceTaxAmt(iRowIDUpd) = .ActiveRow.Cells("ServiceTaxAmt").Text & ""
                 Case "EXPTAXAMT"
-                    fs_ExpTaxAmt(iRowIDUpd) = .ActiveRow.Cells("MainExpenseTaxAmt").Text & ""
+                    fs_ExpTaxAmt(iRowIDUpd) = .ActiveRow.Cells("ExpTaxAmt").Text & ""
                 Case "INVDATE"
                     ' A null date leaves the stored date unchanged.
                     If Not IsDBNull(.ActiveRow.Cells("InvDate").Value) Then
