@@ -76,8 +76,8 @@ Partial Public Class frmBillRev
         ' skips the edit.
         If fi_SortinProgress = True Then Exit Sub
 
-        ' Any error jumps to PROC_ERR, which only restores the cursor. The lines after the failing
-        ' one do not run, including re-enabling events and the copy into the fs_ arrays.
+        ' Any error jumps to PROC_ERR, which restores the cursor and re-enables grid events. The
+        ' lines after the failing one do not run, including the copy into the fs_ arrays.
         On Error GoTo PROC_ERR
         Dim li_row As Integer
         Dim uGrid_Description As Infragistics.Win.UltraWinGrid.UltraGridCell
@@ -175,9 +175,9 @@ Partial Public Class frmBillRev
 
                     lc_ChangedChar = ls_NewStr.Substring(lb_II, 1)
 
-                    ' Only digits, letters, "/", "\" and "-" are allowed. The first other
+                    ' Only digits, letters, "/", "\", "-", "." and "," are allowed. The first other
                     ' character clears the whole number.
-                    If Not IsNumeric(lc_ChangedChar) And Not lc_ChangedChar Like "[A-Za-z]" And lc_ChangedChar <> "/" And lc_ChangedChar <> "\" And lc_ChangedChar <> "-" Then
+                    If Not IsNumeric(lc_ChangedChar) And Not lc_ChangedChar Like "[A-Za-z]" And lc_ChangedChar <> "/" And lc_ChangedChar <> "\" And lc_ChangedChar <> "-" And lc_ChangedChar <> "." And lc_ChangedChar <> "," Then
                         With gridBR.EventManager
                             ' BeforeCellUpdate and CellChange are switched off so that clearing
                             ' the cell is not validated again and does not re-enter this handler.
@@ -219,6 +219,7 @@ Partial Public Class frmBillRev
 
         Exit Sub
 PROC_ERR:
+        gridBR.EventManager.AllEventsEnabled = True
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
 
