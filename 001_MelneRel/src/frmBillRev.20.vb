@@ -80,8 +80,8 @@ Partial Public Class frmBillRev
 
 			'This section of code takes the select value that is always displayed, and checks to see if it has been modified
 			If strName = "cmbClient" Or strName = "cmbClient2" Or strName = "cmbEmp" Or strName = "cmbEmp2" Or strName = "cmbProject" Or strName = "cmbProject2" Then
-				' This stores cmbClient's trimmed text, whichever of the six lists was closed.
-				fs_GotFocusText = Trim(cmbClient.Text)
+				' This stores the trimmed text of whichever of the six lists was closed.
+				fs_GotFocusText = Trim(cb.Text)
 			End If
 
 		Catch ex As Exception
@@ -177,14 +177,15 @@ Partial Public Class frmBillRev
 				blnIsLoading = False
 			End If
 		Catch ex As Exception
-			' Any error while reloading closes the form without a message.
+			' Any error while reloading is reported, and then the form closes.
+			gp_ExceptionHandler(ex)
 			Me.Close()
 		End Try
 	End Sub
 
 	Private Sub txtminBillAmt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtminBillAmt.KeyPress
 		'only numbers allowed in TextBox
-		If Char.IsNumber(e.KeyChar) = False And e.KeyChar <> "." And Char.GetNumericValue(e.KeyChar) <> -1 Or Char.IsLetter(e.KeyChar) Then
+		If Char.IsNumber(e.KeyChar) = False And e.KeyChar <> "." And e.KeyChar <> "," And Not Char.IsControl(e.KeyChar) Or Char.IsLetter(e.KeyChar) Then
 			e.Handled = True
 		End If
 
