@@ -30,6 +30,7 @@ Partial Public Class frmBillRev
         Dim da As New OleDb.OleDbDataAdapter
         Dim cm As New OleDb.OleDbCommand
         Dim s_Message, s_SQL, strViewBy As String
+        Dim lo_Values As Object() = {}
         Dim rsEmployee, rsProject, rsClient As DataTable
         Dim rsProjectList As DataTable
         Dim rsEG As DataTable
@@ -132,7 +133,7 @@ Partial Public Class frmBillRev
                 fs_Where(2) = "WHERE IsSub=0 "
 
                 If CType(Me.TB.Tools("kShowVendors"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
-                    fs_Where(2) = fs_Where(2) & " OR IsSub=-1 "
+                    fs_Where(2) = "WHERE (IsSub=0 OR IsSub=-1) "
                 End If
                 ' A zero in gi_BillReviewSec(4) narrows every list to the user's own scope: their
                 ' own employee row, projects they manage, clients and groups reached through those
@@ -300,14 +301,18 @@ Partial Public Class frmBillRev
 
                     s_SQL = s_SQL & " ORDER BY ProjectID;"
                 Else
-                    s_SQL = "SELECT SelectionFlag, ProjectID, ProjectName, ClientID FROM Project "
+                    s_SQL = "SELECT SelectionFlag, ProjectID, ProjectName, ClientID FROM Project WHERE 1=1 "
                     If CType(Me.TB.Tools("kShowActiveOnly"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = True Then
-                        s_SQL = s_SQL & " WHERE ProjectStatus = 'Active' "
+                        s_SQL = s_SQL & " AND ProjectStatus = 'Active' "
+                    End If
+                    If CDbl(gi_BillReviewSec(4)) = 0 Then
+                        s_SQL = s_SQL & " AND Project.EmployeeID = ? "
+                        lo_Values = New Object() {gs_UserID}
                     End If
                     s_SQL = s_SQL & "ORDER BY ProjectID;"
                 End If
 
-                rsProjectList = gf_GetDataTable(s_SQL, cnGlobal)
+                rsProjectList = gf_GetDataTable(s_SQL, cnGlobal, lo_Values)
 
                 Me.gridProjectList.DataSource = rsProjectList
 

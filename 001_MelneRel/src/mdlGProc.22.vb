@@ -6,9 +6,9 @@ Partial Module mdlGProc
 
     ''' <summary>
     ''' Fills a new DataTable from SQL on the given connection (the global connection when it is
-    ''' Nothing). Errors go to gp_ExceptionHandler and give an empty table.
+    ''' Nothing), with the values for its ? marks in order. Errors go to gp_ExceptionHandler and give an empty table.
     ''' </summary>
-    Public Function gf_GetDataTable(ByVal SQL As String, ByVal pConn As OleDbConnection) As DataTable
+    Public Function gf_GetDataTable(ByVal SQL As String, ByVal pConn As OleDbConnection, ByVal ParamArray pValues() As Object) As DataTable
         Dim dt As New DataTable
         Dim adp As OleDbDataAdapter
 
@@ -18,6 +18,9 @@ Partial Module mdlGProc
                 pConn = cnGlobal
             End If
             adp = New OleDbDataAdapter(SQL, pConn)
+            For Each lo_Value As Object In pValues
+                adp.SelectCommand.Parameters.AddWithValue("?", lo_Value)
+            Next
             adp.Fill(dt)
             adp.Dispose()
         Catch ex As Exception
