@@ -114,11 +114,11 @@ Partial Public Class frmBillRev
                     lblPercentComplete.Visible = True
                 End If
             Case "kShowActiveOnly"
-                ' Any failure while refilling the combos closes the form, and the exception is not
-                ' shown.
+                ' Any failure while refilling the combos is reported, and then the form closes.
                 Try
                     subFillCombos(True)
                 Catch ex As Exception
+                    gp_ExceptionHandler(ex)
                     Me.Close()
                 End Try
             Case "kShowVendors"
@@ -352,8 +352,8 @@ Partial Public Class frmBillRev
         ' Row 0 is styled as the "All Contracts" choice.
         Call gp_SetFirstRowStyle(CType(sender, UltraWinGrid.UltraCombo), 0, "All Contracts")
 
-        ' This always applies to cboContractType, even when cboContractType2 raised the event.
-        cboContractType.DisplayLayout.Override.ColumnAutoSizeMode = ColumnAutoSizeMode.AllRowsInBand
+        ' This applies to whichever combo raised the event.
+        e.Layout.Override.ColumnAutoSizeMode = ColumnAutoSizeMode.AllRowsInBand
     End Sub
     Private Sub subSetColorPreferences()
         Dim intCol As Int16
