@@ -137,7 +137,7 @@ Partial Public Class frmBillRev : Inherits System.Windows.Forms.Form
 
             gridProjectList.DataSource = gf_GetDataTable(strSQL, cnGlobal)
         Catch exc As Exception
-
+            gp_ExceptionHandler(exc, False, True)
         End Try
 
     End Sub
@@ -260,6 +260,7 @@ Partial Public Class frmBillRev : Inherits System.Windows.Forms.Form
             .SetEnabled(UltraWinGrid.GridEventIds.InitializeRow, False)
         End With
 
+        Try
         'Loop through selected rows performing imput changes
         For intCounter = 0 To CType(Me.gridBR.Selected.Rows.Count - 1, Integer)
             Me.gridBR.Selected.Rows(intCounter).Activated = True
@@ -288,6 +289,7 @@ Partial Public Class frmBillRev : Inherits System.Windows.Forms.Form
             End With
         Next
 
+        Finally
         'Enable changes
         With gridBR.EventManager
             .SetEnabled(UltraWinGrid.GridEventIds.AfterSelectChange, True)
@@ -299,6 +301,7 @@ Partial Public Class frmBillRev : Inherits System.Windows.Forms.Form
 
         'Set Global variable so that Inv# doesn't get locked out on CheckMaxLastInvNum
         blnFromChg = False
+        End Try
     End Sub
 
     Private Sub frmBillRev_Load(ByVal Sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -511,6 +514,8 @@ Partial Public Class frmBillRev : Inherits System.Windows.Forms.Form
             .ShowDialog()
 
         End With
+
+        lfrmProjectJournal.Dispose()
 
         ' Set once the dialog closes, whether or not a journal entry was saved.
         fb_DeleteJournalEntries = True
