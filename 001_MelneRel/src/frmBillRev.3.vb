@@ -245,8 +245,7 @@ Partial Public Class frmBillRev
 				fs_PercentComplete(intRowCount) = drData("PercentComplete") & ""
 				If fs_PercentComplete(intRowCount) = "" Then fs_PercentComplete(intRowCount) = "0"
 
-				' If ProjectConAmt is null, this stays "". The cap check below converts it with
-				' CDec.
+				' If ProjectConAmt is null, this stays "". The cap check below is skipped then.
 				If Not IsDBNull(drData("ProjectConAmt")) Then fs_ConAmt(intRowCount) = CDbl(drData("ProjectConAmt") & "")
 
 				fs_MainServiceTax(intRowCount) = drData("MainServiceTax") & ""
@@ -402,7 +401,7 @@ Partial Public Class frmBillRev
 									blnNoMonth = True
 									GoTo NextRecord
 								End If
-								If intOffset > 14 Then
+								If intOffset >= 14 Then
 									fs_AmtNextDue(intRowCount) = Int((intOffset / 7)) * CDec(fs_AmtNextDue(intRowCount))
 								End If
 
@@ -411,7 +410,7 @@ Partial Public Class frmBillRev
 									blnNoMonth = True
 									GoTo NextRecord
 								End If
-								If intOffset > 28 Then
+								If intOffset >= 28 Then
 									fs_AmtNextDue(intRowCount) = Int((intOffset / 14)) * CDec(fs_AmtNextDue(intRowCount))
 								End If
 
@@ -546,7 +545,7 @@ NoMonth:
 
 				' The cap limits the total billed to the contract amount. For example, ConAmt
 				' 10000, billed 9500 and due 1000 give due 500.
-				If fs_ConType(intRowCount) = "Recurring With Cap" AndAlso CDec(fs_AmtNextDue(intRowCount)) + CDec(fs_AmtBilled(intRowCount)) > CDec(fs_ConAmt(intRowCount)) Then
+				If fs_ConType(intRowCount) = "Recurring With Cap" AndAlso fs_ConAmt(intRowCount) <> "" AndAlso CDec(fs_AmtNextDue(intRowCount)) + CDec(fs_AmtBilled(intRowCount)) > CDec(fs_ConAmt(intRowCount)) Then
 					fs_AmtNextDue(intRowCount) = CDec(fs_ConAmt(intRowCount)) - CDec(fs_AmtBilled(intRowCount))
 				End If
 
