@@ -528,15 +528,18 @@ Skip_Loop:
         End While
 
         '* Update actual Bills as read (FIRST) or Printed (NOT FIRST Bill)
-        On Error Resume Next
         If ls_InvFilterString <> "" Then
 
             ls_Sql = "UPDATE TransactionTable SET TransactionInvSendBillFlag = 'B' WHERE " & ls_InvFilterString & ";"
 
-            With lc_Con
-                .CommandText = ls_Sql
-                .ExecuteNonQuery()
-            End With
+            Try
+                With lc_Con
+                    .CommandText = ls_Sql
+                    .ExecuteNonQuery()
+                End With
+            Catch ex As Exception
+                gp_ExceptionHandler(ex, False, True)
+            End Try
 
         End If
 
@@ -627,9 +630,9 @@ Skip_Loop:
                 row = rowEnum.Current
 
                 If sl_MW <> "" Then
-                    sl_MW = sl_MW + (" or ({Project.ProjectID}='" & row.Cells("ProjectID").Value & "')")
+                    sl_MW = sl_MW + (" or ({Project.ProjectID}='" & Replace(row.Cells("ProjectID").Value & "", "'", "''") & "')")
                 Else
-                    sl_MW = "({Project.ProjectID}='" & row.Cells("ProjectID").Value & "')"
+                    sl_MW = "({Project.ProjectID}='" & Replace(row.Cells("ProjectID").Value & "", "'", "''") & "')"
                 End If
             End While
 
@@ -664,8 +667,10 @@ Skip_Loop:
 
         Exit Sub
 
-' Any error jumps here and the routine ends without a message.
+' Any error jumps here; the cursor is reset and the error is reported.
 Err_Handler:
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+        gp_ExceptionHandler(Err.GetException(), False, True)
 
     End Sub
 
