@@ -159,7 +159,7 @@ Partial Public Class frmBillRev
 							If CDate(db_LastPayDate) <= CDate(ls_PayDate) Then
 								db_LastPayDate = ls_PayDate
 								db_LastPayID = CType(.Rows(TransCnt).Item("PayID"), System.Guid)
-								db_LastBillPayAmt = .Rows(TransCnt).Item("TransactionPayAmtApplied")
+								db_LastBillPayAmt = If(IsDBNull(.Rows(TransCnt).Item("TransactionPayAmtApplied")), 0, .Rows(TransCnt).Item("TransactionPayAmtApplied"))
 							End If
 							ls_Amt = CStr(.Rows(TransCnt).Item("TransactionPayAmtApplied") & "")
 							If ls_Amt = "" Then
@@ -229,6 +229,7 @@ Partial Public Class frmBillRev
 			tmpSQL = tmpSQL & "From ExpenseLog "
 			tmpSQL = tmpSQL & "WHERE (((ExpenseLog.TransactionID)= '" & transaction.ToString & "') AND "
 			tmpSQL = tmpSQL & "((ExpenseLog.ElBilled)='P'));"
+			cmdTemp.CommandText = tmpSQL
 			If Not IsDBNull(cmdTemp.ExecuteScalar) Then
 				dbLHrsWorked = cmdTemp.ExecuteScalar
 				dbLAmtBilledtoDate = dbLAmtBilledtoDate + dbLHrsWorked
@@ -263,7 +264,7 @@ Partial Public Class frmBillRev
 			drPa = Nothing
 			drTr = Nothing
 			dsPy.Dispose()
-			daPy.Dispose()
+			If daPy IsNot Nothing Then daPy.Dispose()
 		End Try
 		
 	End Sub
