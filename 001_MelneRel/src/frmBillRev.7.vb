@@ -727,7 +727,7 @@ Partial Public Class frmBillRev
                     End If
                     'Time Entries
                     If DS.Tables("PTE").Rows.Count > 0 Then
-                        PTE = DS.Tables("PTE").Select("ProjectID = '" & ProjID & "'")
+                        PTE = DS.Tables("PTE").Select("ProjectID = '" & ProjID.Replace("'", "''") & "'")
                         If PTE.Length > 0 Then
                             OK = True
                             k = k + 1
@@ -774,7 +774,7 @@ Partial Public Class frmBillRev
                     End If
                     'Expense
                     If DS.Tables("PEL").Rows.Count <> 0 Then
-                        PTE = DS.Tables("PEL").Select("ProjectID = '" & ProjID & "'")
+                        PTE = DS.Tables("PEL").Select("ProjectID = '" & ProjID.Replace("'", "''") & "'")
                         If PTE.Length > 0 Then
                             If OK = False Then
                                 k = k + 1
@@ -797,7 +797,7 @@ Partial Public Class frmBillRev
                     End If
                     'Vendor Time Entries
                     If DS.Tables("VTE").Rows.Count > 0 Then
-                        PTE = DS.Tables("VTE").Select("ProjectID = '" & ProjID & "'")
+                        PTE = DS.Tables("VTE").Select("ProjectID = '" & ProjID.Replace("'", "''") & "'")
                         If PTE.Length > 0 Then
                             If Not IsDBNull(PTE(0).Item("VenAmtBillable")) Then
                                 If Not IsDBNull(PTE(0).Item("VenServiceAmt")) Then
@@ -819,7 +819,7 @@ Partial Public Class frmBillRev
                     End If
                     'Vendor Expense
                     If DS.Tables("VEL").Rows.Count <> 0 Then
-                        PTE = DS.Tables("VEL").Select("ProjectID = '" & ProjID & "'")
+                        PTE = DS.Tables("VEL").Select("ProjectID = '" & ProjID.Replace("'", "''") & "'")
                         If PTE.Length > 0 Then
                             If Not IsDBNull(PTE(0).Item("VenExp")) Then
                                 If Not IsDBNull(PTE(0).Item("VenExpAmt")) Then
@@ -915,7 +915,7 @@ Partial Public Class frmBillRev
 
                         'Payments
                         If DS.Tables("Pay").Rows.Count <> 0 Then
-                            PTE = DS.Tables("Pay").Select("ProjectID = '" & ProjID & "'")
+                            PTE = DS.Tables("Pay").Select("ProjectID = '" & ProjID.Replace("'", "''") & "'")
                             If PTE.Length > 0 Then
                                 If Not IsDBNull(PTE(0).Item("RetPayAmt")) Then
                                     fs_RetPaid(k) = PTE(0).Item("RetPayAmt")
@@ -928,7 +928,7 @@ Partial Public Class frmBillRev
                         End If
                         '*** Project Retainers Applied ***
                         If DS.Tables("Transac").Rows.Count <> 0 Then
-                            PTE = DS.Tables("Transac").Select("ProjectID = '" & ProjID & "'")
+                            PTE = DS.Tables("Transac").Select("ProjectID = '" & ProjID.Replace("'", "''") & "'")
                             If PTE.Length > 0 Then
                                 If Not IsDBNull(PTE(0).Item("RetAmtApplied")) Then
                                     fs_RetApply(k) = PTE(0).Item("RetAmtApplied")
@@ -941,7 +941,7 @@ Partial Public Class frmBillRev
                         End If
                         '**** Total Client Retainers Applied ****
                         If DS.Tables("Transac2").Rows.Count <> 0 Then
-                            PTE = DS.Tables("Transac2").Select("ClientID = '" & ClientID & "'")
+                            PTE = DS.Tables("Transac2").Select("ClientID = '" & ClientID.Replace("'", "''") & "'")
                             If PTE.Length > 0 Then
                                 If Not IsDBNull(PTE(0).Item("ClientRetAmtApplied")) Then
                                     fs_ClientRetApplied(k) = PTE(0).Item("ClientRetAmtApplied")
@@ -954,7 +954,7 @@ Partial Public Class frmBillRev
                         End If
                         '***=== GETTING the client retainer payments ===***
                         If DS.Tables("ClientRetPaid").Rows.Count <> 0 Then
-                            PTE = DS.Tables("ClientRetPaid").Select("MaxOfClientID = '" & ClientID & "'")
+                            PTE = DS.Tables("ClientRetPaid").Select("MaxOfClientID = '" & ClientID.Replace("'", "''") & "'")
                             If PTE.Length > 0 Then
                                 If Not IsDBNull(PTE(0).Item("ClientRetPayAmt")) Then
                                     ' Client retainer available is the client's retainer payments
@@ -1387,7 +1387,9 @@ SkipRecurring:
                             fs_RetPaid(k) = ""
                             fs_RetApply(k) = ""
                             fs_RetAvail(k) = ""
-                            fs_ClientRetAvail(k) = ""
+                            fs_ClientRetAvail(k) = Nothing
+                            fs_TermID(k) = Nothing
+                            fs_CurID(k) = Nothing
                             fs_ExtraAmount(k) = ""
                             fs_ExtraAmountBilledToDate(k) = ""
                             fs_ServiceAmt(k) = ""
@@ -1420,7 +1422,6 @@ SkipRecurring:
                     End If
                 End With
             Next j
-            msgForm.DefInstance.Close()
             'show the grid
             gridBR.BringToFront()
 
@@ -1434,6 +1435,7 @@ SkipRecurring:
             cm.Dispose()
             da.Dispose()
             DS.Dispose()
+            msgForm.DefInstance.Close()
         End Try
     End Sub
 
