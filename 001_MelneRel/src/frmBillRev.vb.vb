@@ -17,6 +17,7 @@ Partial Public Class frmBillRev
         Dim cramt As String
         Dim ls_TripDir As String
         Dim ls_sql As String
+        Dim lb_GridUpdating As Boolean = False
         'Disable the toolbar icons until this subroutine is complete
         With TB
             ' Refresh, percent and close stay off while bills are generated, so they cannot run
@@ -66,8 +67,10 @@ Partial Public Class frmBillRev
             ' Painting is suspended while fp_GenerateBills fills the grid, and resumed once it
             ' returns.
             .BeginUpdate()
+            lb_GridUpdating = True
             fp_GenerateBills()
             .EndUpdate()
+            lb_GridUpdating = False
         End With
 
 
@@ -174,7 +177,13 @@ Partial Public Class frmBillRev
         Exit Sub
 bye:
         Me.Enabled = True
+        If lb_GridUpdating Then
+            lb_GridUpdating = False
+            gridBR.EndUpdate()
+        End If
         TB.Tools("kPercent").SharedProps.Enabled = True
+        TB.Tools("kRefresh").SharedProps.Enabled = True
+        TB.Tools("kClose").SharedProps.Enabled = True
         gp_ErrHandler(Err.Number, ErrorToString(), "frmBillRev_cmdBegin_Click", False, True)
         Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
