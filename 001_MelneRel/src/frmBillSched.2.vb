@@ -99,7 +99,7 @@ Partial Public Class frmBillSched
             sBillingRetainerApplPerc = "0"
 
         Else
-            If (CDbl(Val(lblProjectConRetainer.Text)) = 0) Then
+            If (CDbl(lblProjectConRetainer.Text) = 0) Then
             Else
                 ' apply the received retainer to the total retainer 
                 sBillingRetainerApplPerc = CStr(CDbl(sBillingRetainerApplAmt) / CDbl(lblProjectConRetainer.Text))
