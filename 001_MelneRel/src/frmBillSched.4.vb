@@ -54,7 +54,11 @@ Partial Public Class frmBillSched
 		' does not send it as an insert.
 		f_dsBillSched.Tables("BillingSchedule").Rows(Me.f_dsBillSched.Tables("BillingSchedule").Rows.Count - 1).Delete()
 
-		If gridProgPay.ActiveRow Is Nothing Then Exit Sub
+		If gridProgPay.ActiveRow Is Nothing Then
+			gridProgPay.EndUpdate()
+			gridProgPay.EventManager.AllEventsEnabled = True
+			Exit Sub
+		End If
 
 		ls_TempID = gridProgPay.ActiveRow.Cells("ProjectID").Text.Trim & ""
 		ls_ProjectId = ls_TempID
@@ -159,7 +163,7 @@ errHandler:
 						' The bill number is always reset to the row count minus one. For example,
 						' with 4 rows it becomes 3.
 						e.Cell.Value = li_Rows - 1
-					ElseIf e.Cell.Value <> li_Rows Then
+					ElseIf e.Cell.Value <> li_Rows - 1 Then
 						e.Cell.Value = li_Rows - 1
 					End If
 					Exit Try
