@@ -135,7 +135,8 @@ Partial Public Class frmBudg
 			gbAllowUpdate = True
 			gbAllowDeleteBudg = True
 			gbAllowAddNew = True
-			gbAllowAddNew = True
+			gbAllowDelete = True
+			gbAllowPrint = True
 		Else
 			fbAllowRead = True ''Default setting
 			' Index 0 is the read right. A value of 0 shows a message, clears the status bar text
