@@ -144,7 +144,7 @@ Partial Public Class frmBudg
                     If dsBudget.Tables("BjtActivity") Is Nothing = False Then dsBudget.Tables("BjtActivity").Clear()
                     XSMU = 0
                     If IsBudgetToEstimate = True Then
-                        If (frmPanSEB.DefInstance.txtSMU.Text & "".Trim.Length) > 0 Then
+                        If (frmPanSEB.DefInstance.txtSMU.Text & "").Trim.Length > 0 Then
                             XSMU = CDbl(frmPanSEB.DefInstance.txtSMU.Text)
                         End If
 
@@ -235,7 +235,7 @@ Partial Public Class frmBudg
                     ' markers by position, and the activity query's value would otherwise stay
                     ' first.
                     cmdFromGen.Parameters.Clear()
-                    cmdFromGen.Parameters.AddWithValue("@BudgetID", cmbBudgetID.Text & "")
+                    cmdFromGen.Parameters.AddWithValue("@BudgetID", BudgetID & "")
                     dAdapterFromData = New OleDb.OleDbDataAdapter(cmdFromGen)
 
                     dAdapterFromData.Fill(dsData, "SourceExp")
@@ -243,7 +243,7 @@ Partial Public Class frmBudg
                     If dsBudget.Tables("BjtExpense") Is Nothing = False Then dsBudget.Tables("BjtExpense").Clear()
                     XEMU = 0
                     If IsBudgetToEstimate Then
-                        If (frmPanSEB.DefInstance.txtEMU.Text & "".Trim.Length) > 0 Then
+                        If (frmPanSEB.DefInstance.txtEMU.Text & "").Trim.Length > 0 Then
                             XEMU = CDbl(frmPanSEB.DefInstance.txtEMU.Text)
                         End If
                     End If
