@@ -363,6 +363,7 @@ Partial Public Class frmBudg
 ' Any error in the handler ends up here, skipping the rest of the updates for this edit.
 L1:
         gp_ErrHandler(Err.Number, ErrorToString(), "gridBudgetActivity_AfterCellUpdate", False, False)
+        gridBudgetActivity.EventManager.AllEventsEnabled = True
         gridBudgetActivity.EventManager.SetEnabled(CType(4, GridEventIds), True)
         Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
