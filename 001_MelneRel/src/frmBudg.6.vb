@@ -154,7 +154,8 @@ PROC_ERR:
             End With
 
         Catch ex As Exception
-
+            gridBudgetExpense.EventManager.AllEventsEnabled = True
+            MessageBox.Show(ex.Message, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -327,7 +328,8 @@ PROC_ERR:
         gp_WriteFocused(Me)
         cMgr.EndCurrentEdit()
 
-        ' Only modified rows are checked. Rows that were only added or deleted don't start a save.
+        ' Only modified rows start a save: a budget is written where it is added or deleted, and the
+        ' lines by their grids, so AcceptChanges below must not meet unsaved lines.
         If dsBudget.HasChanges(DataRowState.Modified) Then
 
             dAdapterGen.Update(dsBudget.Tables("Budg"))
