@@ -91,9 +91,9 @@ Partial Public Class frmBudg
                         Else
 
                             ' The current amount, markup and taxes are saved only on rows that
-                            ' have an expense. They are written back below for any field the fee
-                            ' schedule leaves blank.
-                            If gridBudgetExpense.ActiveRow.Cells("ExpID").Text <> "" Then 'This is a detailed row
+                            ' have an expense or an expense group. They are written back below for
+                            ' any field the fee schedule leaves blank.
+                            If gridBudgetExpense.ActiveRow.Cells("ExpID").Text <> "" Or gridBudgetExpense.ActiveRow.Cells("XGID").Text <> "" Then 'This is a detailed row
 
                                 'in case the cell was blank
                                 lsAMT = gridBudgetExpense.ActiveRow.Cells("BEAmt").Value
@@ -178,7 +178,7 @@ Partial Public Class frmBudg
                             eventArgs.Cell.Value = ""
                         Else
 
-                            If gridBudgetExpense.ActiveRow.Cells("ExpID").Text <> "" Then 'This is a detailed row
+                            If gridBudgetExpense.ActiveRow.Cells("ExpID").Text <> "" Or gridBudgetExpense.ActiveRow.Cells("XGID").Text <> "" Then 'This is a detailed row
 
                                 'in case the cell was blank
                                 lsAMT = gridBudgetExpense.ActiveRow.Cells("BEAmt").Value
@@ -487,9 +487,10 @@ Partial Public Class frmBudg
 
 GridErr:
 
-        ' On error only AfterCellUpdate is switched back on, so later edits still reach this
-        ' handler. The error is then reported.
+        ' On error all grid events are switched back on, so later edits still reach this
+        ' handler and the other grid handlers. The error is then reported.
         gridBudgetExpense.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterCellUpdate, True)
+        gridBudgetExpense.EventManager.AllEventsEnabled = True
         gp_ErrHandler(Err.Number, ErrorToString(), "frmBudg_gridBudgetExpense_AfterCellUpdate", False, True)
         ' Puts back the default cursor after the error report.
         Cursor.Current = System.Windows.Forms.Cursors.Default
