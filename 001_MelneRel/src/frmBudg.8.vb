@@ -190,17 +190,17 @@ ErrHand:
 
         ' Tax captions use the custom expense labels 1 to 3. When a label is empty they fall back
         ' to Tax1, Tax2 and Tax3.
-        If gs_ExpenseCode_CusLabels(1) & "".Trim = "" Then
+        If (gs_ExpenseCode_CusLabels(1) & "").Trim = "" Then
             vGridband.Columns("BETax1_Rate").Header.Caption = "Tax1"
         Else
             vGridband.Columns("BETax1_Rate").Header.Caption = gs_ExpenseCode_CusLabels(1)
         End If
-        If gs_ExpenseCode_CusLabels(2) & "".Trim = "" Then
+        If (gs_ExpenseCode_CusLabels(2) & "").Trim = "" Then
             vGridband.Columns("BETax2_Rate").Header.Caption = "Tax2"
         Else
             vGridband.Columns("BETax2_Rate").Header.Caption = gs_ExpenseCode_CusLabels(2)
         End If
-        If gs_ExpenseCode_CusLabels(3) & "".Trim = "" Then
+        If (gs_ExpenseCode_CusLabels(3) & "").Trim = "" Then
             vGridband.Columns("BETax3_Rate").Header.Caption = "Tax3"
         Else
             vGridband.Columns("BETax3_Rate").Header.Caption = gs_ExpenseCode_CusLabels(3)
