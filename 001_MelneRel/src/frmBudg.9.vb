@@ -51,7 +51,11 @@ Partial Public Class frmBudg
                 ans = MsgBox("Save Changes to previous record?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Question")
                 If ans = MsgBoxResult.Yes Then
                     ' Only the Budg table is written through this adapter.
+                    Err.Clear()
                     dAdapterGen.Update(dsBudget.Tables("Budg"))
+                    If Err.Number <> 0 Then
+                        MsgBox("Data Update failed: " & Err.Description, MsgBoxStyle.Exclamation, "Error")
+                    Else
                     gp_ShowConfirmMessage("Data Update was successful", True)
                     ' The audit line is the nine parts joined with no separator: user ID, "~",
                     ' Chr(246), "~Budget~", Chr(246), "~Modify~", Chr(246), "~", budget ID. For
@@ -67,6 +71,7 @@ Partial Public Class frmBudg
                     strarray(7) = "~"
                     strarray(8) = Me.cmbBudgetID.Text.Trim
                     WriteToEventLogFile(Join(strarray, ""))
+                    End If
                 End If
             End If
         End If
@@ -144,7 +149,7 @@ Partial Public Class frmBudg
                 End If
             End If
         End With
-        If (Asc(e.KeyCode) >= 48 And Asc(e.KeyCode) <= 122 And Not e.KeyCode = Keys.Tab And Not e.KeyCode = Keys.Delete) Then
+        If (CInt(e.KeyCode) >= 48 And CInt(e.KeyCode) <= 122 And Not e.KeyCode = Keys.Tab And Not e.KeyCode = Keys.Delete) Then
             If Not Me.gridBudgetActivity.ActiveCell Is Nothing Then
                 ' In these lookup columns a typed key opens the cell's dropdown so the user picks
                 ' from the list while typing. The DroppedDown test keeps an open list from being
@@ -192,7 +197,7 @@ Partial Public Class frmBudg
                 End If
             End If
         End With
-        If (Asc(e.KeyCode) >= 48 And Asc(e.KeyCode) <= 122 And Not e.KeyCode = Keys.Tab And Not e.KeyCode = Keys.Delete) Then
+        If (CInt(e.KeyCode) >= 48 And CInt(e.KeyCode) <= 122 And Not e.KeyCode = Keys.Tab And Not e.KeyCode = Keys.Delete) Then
             If Not Me.gridBudgetExpense.ActiveCell Is Nothing Then
                 ' Expense grid counterpart of the activity grid's dropdown columns.
                 Select Case Me.gridBudgetExpense.ActiveCell.Column.Key.ToUpper
