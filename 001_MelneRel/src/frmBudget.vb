@@ -77,20 +77,21 @@ Partial Public Class frmBudg
         Dim dBudgetTotal As Double
         Try
             gp_cnGlobal(True)
-            ' This is the same formula as fp_TotExpAmt, summed in SQL. A row with a NULL in any of
-            ' these columns gives a NULL term, and SUM skips that term.
-            lsBudgetTotal = "SELECT Sum((((BudgetExpense.BEAmt*BudgetExpense.BEUnits)+"
-            lsBudgetTotal = lsBudgetTotal & " (0.01*BudgetExpense.BEMarkup*BudgetExpense.BEAmt*"
-            lsBudgetTotal = lsBudgetTotal & " BudgetExpense.BEUnits))*(1+(BudgetExpense.BETax1_Rate*0.01)+"
-            lsBudgetTotal = lsBudgetTotal & " (BudgetExpense.BETax2_Rate*0.01)+(BudgetExpense.BETax3_Rate*0.01)))) "
+            ' This is the same formula as fp_TotExpAmt, summed in SQL. A NULL column takes the same
+            ' default as a blank cell in fp_TotExpAmt: 1 for units, 0 for the others. The SQL provider
+            ' uses ISNULL(x, d), the other provider IIf and IsNull.
+            Dim lsNz As String = IIf(gs_DataProvider.ToUpper = "SQL", "ISNULL(BudgetExpense.{0},{1})", "IIf(IsNull(BudgetExpense.{0}),{1},BudgetExpense.{0})")
+            lsBudgetTotal = String.Format("SELECT Sum(((({0}*{1})+ (0.01*{2}*{0}*{1}))*(1+({3}*0.01)+({4}*0.01)+({5}*0.01)))) ", String.Format(lsNz, "BEAmt", 0), String.Format(lsNz, "BEUnits", 1), _
+                String.Format(lsNz, "BEMarkup", 0), String.Format(lsNz, "BETax1_Rate", 0), String.Format(lsNz, "BETax2_Rate", 0), String.Format(lsNz, "BETax3_Rate", 0))
             lsBudgetTotal = lsBudgetTotal & " AS ExpenseTotal From BudgetExpense"
             lsBudgetTotal = lsBudgetTotal & " GROUP BY BudgetExpense.BudgetID"
             lsBudgetTotal = lsBudgetTotal & " HAVING (((BudgetExpense.BudgetID)=?));"
             cmdBudgetTotal = New OleDbCommand(lsBudgetTotal, cnGlobal)
             cmdBudgetTotal.Parameters.AddWithValue("?", Me.cmbBudgetID.Value & "")
-            ' With no rows for this budget the result is Nothing, which becomes 0 here. Any error
-            ' is swallowed, so the label keeps its previous value.
-            dBudgetTotal = cmdBudgetTotal.ExecuteScalar()
+            ' With no rows for this budget the result is Nothing, which becomes 0 here, as does a
+            ' database null. Any error is reported through gp_ErrHandler.
+            Dim loBudgetTotal As Object = cmdBudgetTotal.ExecuteScalar()
+            If Not IsDBNull(loBudgetTotal) Then dBudgetTotal = loBudgetTotal
             ' Totals of zero or below are shown as zero.
             If dBudgetTotal > 0 Then
                 lblExpenseTot.Text = FormatCurrency(dBudgetTotal, DecimalPlaces)
@@ -99,6 +100,7 @@ Partial Public Class frmBudg
             End If
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
+            gp_ErrHandler(Err.Number, ex.Message, "frmBudg_fp_BudgetExpenseTotal()", False, False)
         End Try
 
         cmdBudgetTotal = Nothing
