@@ -2344,6 +2344,7 @@ Public Class frmChange
                     ' after each close so the form that moved into this slot is looked at next.
                     ' The end value of this For loop is fixed when the loop starts.
                     For iCnt = 0 To Application.OpenForms.Count - 1
+                        If iCnt >= Application.OpenForms.Count Then Exit For
                         frm = Application.OpenForms(iCnt)
                         ' ls_FormName holds the last form closed. Meeting that name again at this
                         ' index means the form did not leave the collection, and the loop stops
@@ -2416,6 +2417,7 @@ Public Class frmChange
                 fp_UpdateEmployeeID()
 
                 optEmp_CheckedChanged(optEmp, System.EventArgs.Empty)
+                optVendor_CheckedChanged(optVendor, System.EventArgs.Empty)
             End If
 
             If optBudgetID.Checked = True Or optEstimateID.Checked = True Then
@@ -2759,6 +2761,7 @@ ErrHandler:
             If f_dsCommon.Tables("SFS").Rows.Count <= 0 Then
                 'display a message, then clean up and get out.
                 MessageBox.Show("There is no Service Fee Schedule on file", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                GroupBox1.Enabled = False
                 Exit Sub
             End If
             GroupBox1.Enabled = True
