@@ -488,13 +488,13 @@ Public Class frmChangeAE
 
                 ' A rate above 999,999,999,999 stops the whole apply before this row is edited.
                 ' Nothing is saved, and the dialog stays open so the value can be corrected.
-                If Val(txtCostRate.Text.Trim) > 999999999999 Then
+                If txtCostRate.Text.Trim <> "" AndAlso CDbl(txtCostRate.Text.Trim) > 999999999999 Then
                     MessageBox.Show("Value is too large to fit", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     txtCostRate.Text = Format(0, "Currency")
                     Exit Sub
                 End If
 
-                If Val(txtBillRate.Text.Trim) > 999999999999 Then
+                If txtBillRate.Text.Trim <> "" AndAlso CDbl(txtBillRate.Text.Trim) > 999999999999 Then
                     MessageBox.Show("Value is too large to fit", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     txtBillRate.Text = Format(0, "Currency")
                     Exit Sub
