@@ -67,7 +67,7 @@ Public Class frmChangeUserPassword
                 ' written back unchanged.
                 intPos = strPassword.IndexOf("|")
 
-                If strPassword.Trim.Length > (intPos + 1) Then
+                If intPos <> -1 AndAlso strPassword.Trim.Length > (intPos + 1) Then
                     RestSettings = strPassword.Substring(intPos + 1)
                 End If
 
@@ -79,6 +79,7 @@ Public Class frmChangeUserPassword
             End If
 
         Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
         End Try
 
         ' Paired with EndUsageTrack when the form closes.
@@ -142,7 +143,7 @@ Public Class frmChangeUserPassword
             WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Security~" & Chr(246) & "~Modify~" & Chr(246) & "~ Password Changed for" & gs_UserID)
             Me.Close()
         Catch ex As Exception
-
+            gp_ExceptionHandler(ex, False, True)
         End Try
 
     End Sub
