@@ -146,9 +146,9 @@ Public Class frmChartOfAccounts
                 'store current node ID
                 Dim selCriteria(0) As Object
                 selCriteria(0) = pId
-                rows = pDataTable.Select("AccountID ='" & pId.ToString & "'")
-                If rows Is Nothing Then
-                    pId = CStr(0)
+                rows = pDataTable.Select("AccountID ='" & pId.ToString.Replace("'", "''") & "'")
+                If rows.Length = 0 Then
+                    pId = ""
                 Else
                     pId = CType(IIf(rows(0)("ParentAccountID").Equals(DBNull.Value), "", rows(0)("ParentAccountID")), String)
 
@@ -560,6 +560,9 @@ Public Class frmChartOfAccounts
                 lsAccountID = "''"
             Else
                 lsAccountID = ff_GetAllChildNodes(txtAccountNo.Text.Trim)
+                If lsAccountID = "" Then
+                    lsAccountID = "''"
+                End If
 
             End If
 
@@ -574,7 +577,7 @@ Public Class frmChartOfAccounts
                 lsAccType = CType(cmbAccountType.ActiveRow.Cells("AccountTypeName").Value, String)
 
                 Dim lsFilter As String
-                lsFilter = "(AccountID <> '" & txtAccountNo.Text.Trim & "'"
+                lsFilter = "(AccountID <> '" & txtAccountNo.Text.Trim.Replace("'", "''") & "'"
                 lsFilter = lsFilter & " AND   AccountID NOT IN (" & lsAccountID & ")"
                 ' Only accounts of the same type are offered, so a parent and its sub-accounts
                 ' share one type, which the save cascade keeps when the type changes.
@@ -719,6 +722,7 @@ Public Class frmChartOfAccounts
                 TB.Tools("kBack").SharedProps.Enabled = True
                 'Fix #2299
                 curMgr.CancelCurrentEdit()
+                fb_IsNewMode = False
                 'Fix 3862
                 TabChartOfAccounts.Tabs(0).Selected = True
                 Me.Text = "Chart of Accounts"
@@ -835,7 +839,7 @@ Public Class frmChartOfAccounts
             Dim lsAccType As String
             lsAccType = CType(cmbAccountType.ActiveRow.Cells("AccountTypeName").Value, String)
             Dim lsFilter As String
-            lsFilter = lsFilter & " (AccountID <> '" & txtAccountNo.Text.Trim & "'"
+            lsFilter = lsFilter & " (AccountID <> '" & txtAccountNo.Text.Trim.Replace("'", "''") & "'"
             lsFilter = lsFilter & " AND   AccountID NOT IN (" & lsAccountID & ")"
             lsFilter = lsFilter & " AND AccountTypeName ='" & lsAccType & "')"
             dvCmbSubAccount.RowFilter = lsFilter
@@ -1048,7 +1052,7 @@ Public Class frmChartOfAccounts
 
         'Fix 3433
         cmbAccountType.PerformAction(UltraComboAction.FirstRowActive) 'Activate first row in combo
-        cmbAccountType.SelectedRow = cmbAccountType.Rows(1)
+        cmbAccountType.SelectedRow = cmbAccountType.Rows(0)
 
         fp_SetControlsReadOnly(False)
     End Sub
@@ -1124,7 +1128,7 @@ Public Class frmChartOfAccounts
         If dsAccList.HasChanges(DataRowState.Added) Then
             Dim dr() As DataRow
             Try
-                dr = dsAccList.Tables("AccountList").Select("AccountID ='" & txtAccountNo.Text.Trim & "'")
+                dr = dsAccList.Tables("AccountList").Select("AccountID ='" & txtAccountNo.Text.Trim.Replace("'", "''") & "'")
                 ' IsInActive and LastUpdated are set on the row directly. IsInActive is stored as
                 ' -1 or 0, the form fp_DisplayRecord reads back, and LastUpdated is in UTC.
                 If dsAccList.HasChanges() And dr.Length <> 0 Then
@@ -1167,10 +1171,12 @@ Public Class frmChartOfAccounts
 
                 'following condition check current account as parent of existing accounts and
                 'same account change AccountTypeId
-                If dsAccList.Tables("AccountList").Select("ParentAccountID = '" & gridChartOfAccounts.ActiveRow.Cells("AccountID").Text.Trim & "'").Length > 0 Then
-                    ' The grid still holds the type loaded before this edit, so a difference means
-                    ' the type changed in this edit. Only then are sub-accounts updated.
-                    If dsAccList.Tables("AccountList").GetChanges(DataRowState.Modified).Rows(0).Item("AccountTypeID") <> gridChartOfAccounts.ActiveRow.Cells("AccountTypeID").Text.Trim Then
+                ' The stored row, not the grid's active row, gives the type and MYOB link before this edit.
+                Dim ldt_stored As DataTable = gf_GetDataTable("SELECT AccountTypeID, MYOBLinkID FROM AccountList WHERE AccountID = ?;", cnGlobal, txtAccountNo.Text.Trim)
+                If dsAccList.Tables("AccountList").Select("ParentAccountID = '" & txtAccountNo.Text.Trim.Replace("'", "''") & "'").Length > 0 Then
+                    ' A difference from the stored type means the type changed in this edit. Only
+                    ' then are sub-accounts updated.
+                    If dsAccList.Tables("AccountList").GetChanges(DataRowState.Modified).Rows(0).Item("AccountTypeID") <> CStr(ldt_stored.Rows(0)("AccountTypeID") & "").Trim Then
                         '!!!!!!!!!!!!!!!!!![Important]!!!!!!!!!!!!!!!!!!!!
                         'Warn user for cascade update
                         If MessageBox.Show("By changing the account type of this record," & vbCrLf & _
@@ -1220,8 +1226,8 @@ Public Class frmChartOfAccounts
                 ' CheckState.Checked (1) becomes -1 and Unchecked (0) stays 0, the same encoding
                 ' used for inserts.
                 lsSQLText = lsSQLText + ", IsInActive =" + CType(CType(chkIsActive.CheckState, Integer) * -1, String) & ""
-                ' MYOBLinkID is carried over from the grid row, with null written as 0.
-                lsSQLText += ", MYOBLinkID = " & IIf(gridChartOfAccounts.ActiveRow.Cells("MYOBLinkID").Value Is DBNull.Value, 0, gridChartOfAccounts.ActiveRow.Cells("MYOBLinkID").Value & "")
+                ' MYOBLinkID is carried over from the stored row, with null written as 0.
+                lsSQLText += ", MYOBLinkID = " & IIf(ldt_stored.Rows(0)("MYOBLinkID") Is DBNull.Value, 0, ldt_stored.Rows(0)("MYOBLinkID") & "")
                 ' Date literals are quoted for the SQL provider and wrapped in # for any other
                 ' provider.
                 If UCase(gs_DataProvider) = "SQL" Then
