@@ -310,7 +310,7 @@ Partial Public Class frmCliCon
             End If
             'Added for Set Input Mask on Screen Custom Label Company.
             If Not gs_Company_CusLabels(0) Is Nothing Then
-                If gs_Company_CusLabels(0) & "".Trim <> "" Then
+                If gs_Company_CusLabels(0).Trim <> "" Then
                     Label23.Text = gs_Company_CusLabels(0)
                 End If
             End If
