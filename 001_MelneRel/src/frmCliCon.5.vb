@@ -107,6 +107,7 @@ Partial Public Class frmCliCon
 			End If
 		Catch ex As System.Exception
 			gp_ExceptionHandler(ex, False, True)
+			grdCliCon.Enabled = True
 		End Try
 	End Sub
 
@@ -170,9 +171,9 @@ Partial Public Class frmCliCon
 		Catch ex As Exception
 			gp_ExceptionHandler(ex, False, True)
 		Finally
-			dtrCliConState.Close()
+			If Not dtrCliConState Is Nothing Then dtrCliConState.Close()
 			dtrCliConState = Nothing
-			cmdCliConState.Dispose()
+			If Not cmdCliConState Is Nothing Then cmdCliConState.Dispose()
 			cmdCliConState = Nothing
 		End Try
 	End Sub
@@ -209,10 +210,10 @@ Partial Public Class frmCliCon
 			gp_ExceptionHandler(ex, False, True)
 			MessageBox.Show(ex.StackTrace)
 		Finally
-			If dtr_SQL.IsClosed = False Then
+			If Not dtr_SQL Is Nothing AndAlso dtr_SQL.IsClosed = False Then
 				dtr_SQL.Close()
 			End If
-			cmd_SQL.Dispose()
+			If Not cmd_SQL Is Nothing Then cmd_SQL.Dispose()
 		End Try
 	End Sub
 
@@ -456,7 +457,7 @@ Partial Public Class frmCliCon
 		Catch ex As System.Exception
 			gp_ExceptionHandler(ex, False, True)
 		Finally
-			lcmd_client.Dispose()
+			If Not lcmd_client Is Nothing Then lcmd_client.Dispose()
 			lcmd_client = Nothing
 			Cursor.Current = Cursors.Default
 		End Try
