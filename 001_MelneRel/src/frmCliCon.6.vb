@@ -94,11 +94,11 @@ Partial Public Class frmCliCon
                     ' the table stay unsaved. An empty match writes nothing.
                     adCliCon.Update(rowTemp)
 
+                    If rowTemp.Length > 0 Then
                     rowInsert = New DataRow(0) {}
-                    ' Rows(0) needs at least one row. On an empty table this raises an error,
-                    ' which the Catch reports, and the layout and client-screen steps below are
-                    ' skipped.
-                    rowInsert(0) = dsCliCon.Tables("tblCliCon").Rows(0)
+                    ' The timestamp goes on the saved contact. When no row matched, nothing is
+                    ' stamped.
+                    rowInsert(0) = rowTemp(0)
 
                     With rowInsert(0)
                         .BeginEdit()
@@ -107,6 +107,7 @@ Partial Public Class frmCliCon
                         .EndEdit()
                     End With
                     adCliCon.Update(rowInsert)
+                    End If
 
                 Else
                     ' Answering No discards every pending change in the data set, including
@@ -384,10 +385,10 @@ Partial Public Class frmCliCon
             Exit Sub
 
         Finally
-            adTemp.Dispose()
+            If adTemp IsNot Nothing Then adTemp.Dispose()
             adTemp = Nothing
 
-            objClone.Dispose()
+            If objClone IsNot Nothing Then objClone.Dispose()
             objClone = Nothing
 
             Cursor.Current = Cursors.Default
