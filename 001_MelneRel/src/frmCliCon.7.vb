@@ -30,7 +30,7 @@ Partial Public Class frmCliCon
             cb = New System.Data.OleDb.OleDbCommandBuilder(adoClone)
             adoClone.Fill(dataCloneset, "tblClone")
             'find the rows to be cloned
-            rowsToClone = dataCloneset.Tables("tblClone").Select("CliConID='" & CloneFrom & "'")
+            rowsToClone = dataCloneset.Tables("tblClone").Select("CliConID='" & Replace(CloneFrom, "'", "''") & "'")
             rowClone = dataCloneset.Tables("tblClone").NewRow
             If rowsToClone Is Nothing = False Then
                 'copy the information from the original project to the clone project
@@ -61,7 +61,7 @@ Partial Public Class frmCliCon
                 .Activated = True
                 .Selected = True
             End With
-            grdCliCon.ActiveRowScrollRegion.ScrollRowIntoView(grdCliCon.Rows(0))
+            grdCliCon.ActiveRowScrollRegion.ScrollRowIntoView(grdCliCon.ActiveRow)
             System.Windows.Forms.Application.DoEvents()
         Catch ex As Exception
             gp_ErrHandler(Err.Number, ErrorToString, "frmCliCon_subCloneContact", False, True)
@@ -81,6 +81,7 @@ Partial Public Class frmCliCon
     Private Sub frmCliCon_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         'determine whether we are instantiating the class itself
         If f_blnFormLoad = True Then f_blnFormLoad = False : Exit Sub
+        Dim blnClientChanged As Boolean = f_dtLastRefreshed < g_dtClient
         'if the form has been changed since it was last
         'refreshed, then refresh it
         If f_dtLastRefreshed < g_dtProject Or f_dtLastRefreshed < g_dtCliContact Then
@@ -88,7 +89,7 @@ Partial Public Class frmCliCon
             subFillStateCombo()
             f_dtLastRefreshed = Now
         End If
-        If f_dtLastRefreshed < g_dtClient Then
+        If blnClientChanged Then
             funFillClientCbo()
             f_dtLastRefreshed = Now
         End If
@@ -205,7 +206,7 @@ Partial Public Class frmCliCon
                 subSetDatatoClient()
 
                 'UPDATE
-                rowsMainContact = dsCliCon.Tables("tblCliCon").Select("CliConID='" & strCliConID & "'")
+                rowsMainContact = dsCliCon.Tables("tblCliCon").Select("CliConID='" & Replace(strCliConID, "'", "''") & "'")
 
                 'insert code to set the values in the table here
                 With rowsMainContact(0)
