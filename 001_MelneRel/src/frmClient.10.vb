@@ -316,7 +316,8 @@ Partial Public Class frmClient
                             p_Cmd.ExecuteNonQuery()
                             p_Cmd = Nothing
 
-                        Catch
+                        Catch ex As Exception
+                            Call gp_ExceptionHandler(ex)
                         End Try
 
                     End If
@@ -480,7 +481,7 @@ Partial Public Class frmClient
                     Case "cboTerms"
                         If gb_SecurityOn And (gi_MainSec(38) = 0 Or gi_TermsSec(0) = 0 Or gi_TermsSec(3) = 0) Then
                             MessageBox.Show("You need a higher level of permissions for this feature.", "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                            Exit Sub
+                            Exit Select
                         End If
                         Dim frmTerms As frmTerms = frmTerms.DefInstance()
                         frmTerms.MdiParent = MelneRel.frmMain.DefInstance
@@ -494,7 +495,7 @@ Partial Public Class frmClient
                     Case "cboCurrency"
                         If gb_SecurityOn And (gi_MainSec(36) = 0 Or gi_CurrencyMultiplierSec(0) = 0 Or gi_CurrencyMultiplierSec(3) = 0) Then
                             MessageBox.Show("You need a higher level of permissions for this feature.", "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                            Exit Sub
+                            Exit Select
                         End If
                         ' This form is created with New rather than DefInstance, so the IsLoaded
                         ' check is what stops a second copy from opening. The selection is still
@@ -548,7 +549,7 @@ Partial Public Class frmClient
             Dim strCR As String = gs_ReportDir & "Client\Client Account Tab.rpt"
             ' Limits the report to the client currently shown. The formula arrays are single empty
             ' entries.
-            Dim strFilter As String = "({Client.ClientID} = '" & txtCliID.Text.Trim & "')"
+            Dim strFilter As String = "({Client.ClientID} = '" & txtCliID.Text.Trim.Replace("'", "''") & "')"
             gp_PrintReport("PV", strCR, strFilter, 0, strFormula, strFX, "", False)
         Catch ex As Exception
         Finally
@@ -571,10 +572,10 @@ Partial Public Class frmClient
             If cmbDate1a.Value = Nothing Or cmbDate1b.Value = Nothing Then
                 strFirstDate = "01/01/1900"
                 strSecondDate = "01/01/2099"
+            Else
+                strFirstDate = cmbDate1a.Value
+                strSecondDate = cmbDate1b.Value
             End If
-
-            strFirstDate = cmbDate1a.Value
-            strSecondDate = cmbDate1b.Value
 
         End If
 
