@@ -74,7 +74,7 @@ Partial Public Class frmClient
                 End If
 
                 Dim m_foundRows() As DataRow
-                m_foundRows = dsClient.Tables("Clients").Select("ClientID='" & txtCliID.Text.Trim & "'")
+                m_foundRows = dsClient.Tables("Clients").Select("ClientID='" & txtCliID.Text.Trim.Replace("'", "''") & "'")
                 ' If no row matches the trimmed ID, indexing the empty array raises an error and
                 ' control jumps to the error handler without saving.
                 m_foundRows(0).BeginEdit()
