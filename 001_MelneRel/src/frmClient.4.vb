@@ -209,7 +209,7 @@ ErrorHandler:
             tmpInt = gridClient.ActiveRow.VisibleIndex ' 06 Dec 10
             ' Read before the row is removed, since the cell is gone afterwards.
             strGroup = gridClient.ActiveRow.Cells("QBLinkID").Text.Trim ' 04 Jan 11
-            gridClient.DeleteSelectedRows()
+            gridClient.ActiveRow.Delete()
             OleDbDataAdapter1.Update(dsClient.Tables("Clients"))
             ' Only clients linked to QuickBooks are removed there.
             If strGroup.Length > 0 Then
