@@ -50,7 +50,7 @@ Partial Public Class frmClient
     Private Sub UpdateRealtedData(ByVal pClientID As String, ByVal pDataRow As DataRow)
         Dim lsSQL, lsRetVal As String
         ' Currency and term are pushed in separate Try blocks, so a failure in one still lets the
-        ' other run. Both swallow errors, and the client save goes on.
+        ' other run. Both report errors, and the client save goes on.
         Try
             If blnCurChanged = True Then
                 ' Counts the client's projects first so the prompt appears only when there is
@@ -76,6 +76,7 @@ Partial Public Class frmClient
                 End If
             End If
         Catch exc As Exception
+            gp_ErrHandler(Err.Number, ErrorToString(), "frmClient_UpdateRealtedData", False, True)
         End Try
         Try
             If blnTermChanged = True Then
@@ -96,6 +97,7 @@ Partial Public Class frmClient
                 End If
             End If
         Catch exc As Exception
+            gp_ErrHandler(Err.Number, ErrorToString(), "frmClient_UpdateRealtedData", False, True)
         End Try
     End Sub
 #End Region
@@ -203,7 +205,7 @@ Partial Public Class frmClient
         If dsClient.HasChanges(DataRowState.Modified) = True Or dsClient.HasChanges(DataRowState.Added) = True Then
             ' Assumes exactly one row has this ID. If none matches, dr(0) throws and the error
             ' handler below takes over.
-            dr = dsClient.Tables("Clients").Select("ClientID=" & "'" & txtCliID.Text.Trim & "'")
+            dr = dsClient.Tables("Clients").Select("ClientID=" & "'" & Replace(txtCliID.Text.Trim, "'", "''") & "'")
             dr(0).BeginEdit()
 
             ' LastUpdated is kept in UTC.
