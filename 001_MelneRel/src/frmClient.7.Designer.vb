@@ -327,7 +327,7 @@ Partial Class frmClient
         Me.grdTransactionHistory.DisplayLayout.Appearance = Appearance61
         Me.grdTransactionHistory.Location = New System.Drawing.Point(5, 3)
         Me.grdTransactionHistory.Name = "grdTransactionHistory"
-        Me.grdTransactionHistory.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.grdTransactionHistory.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.grdTransactionHistory.Size = New System.Drawing.Size(477, 508)
         Me.grdTransactionHistory.TabIndex = 1
         lblShowMemo.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
