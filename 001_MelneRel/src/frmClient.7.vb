@@ -102,6 +102,7 @@ Partial Public Class frmClient
 
 L0:
         Cursor.Current = Cursors.Default
+        gp_ErrHandler(Err.Number, ErrorToString(), "frmClient_fp_PopulateGrid", False, True)
     End Sub
 
 
@@ -381,10 +382,10 @@ L0:
         Dim i_Client As Integer
         Const kcls_InActive As String = "INACTIVE"
         ls_SQL = "SELECT Count(*)FROM Client;"
-        li_ClientCount = CInt(gf_ExecuteQueryScalar(ls_SQL, Nothing))
+        li_ClientCount = gridClient.Rows.Count
         For i_Client = 0 To li_ClientCount - 1 Step 1
             ' The status check is case-insensitive, so "Inactive" also matches.
-            If UCase(dsClient.Tables("Clients").Rows(i_Client).Item("Status")) = kcls_InActive Then
+            If UCase(gridClient.Rows(i_Client).Cells("Status").Value) = kcls_InActive Then
                 gridClient.Rows(i_Client).Appearance.ForeColor = System.Drawing.Color.FromArgb(67, 67, 67)
             End If
         Next i_Client
