@@ -389,7 +389,7 @@ DbErrorHandler:
             sbRowData = sbRowData.Remove(sbRowData.Length - 1, 1)
             op.WriteLine(sbRowData)
         Catch e As Exception
-
+            MessageBox.Show(e.Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             op.Close()
         End Try
@@ -439,7 +439,7 @@ DbErrorHandler:
             ' Search is only ever disabled here, never re-enabled.
             If gvi_NumOfPaidUsers = 0 OrElse gi_SearchSec(0) = 0 Then .Tools.Item("Search").SharedProps.Enabled = False
             ' Open is available only on a child (project) row.
-            If Not gridClient.ActiveRow.ParentRow Is Nothing Then
+            If Not gridClient.ActiveRow Is Nothing AndAlso Not gridClient.ActiveRow.ParentRow Is Nothing Then
                 .Tools.Item("Open").SharedProps.Enabled = True
             Else
                 .Tools.Item("Open").SharedProps.Enabled = False
