@@ -497,7 +497,7 @@ Partial Public Class frmClient
                     fv_ClientID = txtCliID.Text.Trim
                     ' History is filled only when the active row is a top-level row, not a child
                     ' band row.
-                    If gridClient.ActiveRow.ParentRow Is Nothing Then
+                    If Not gridClient.ActiveRow Is Nothing AndAlso gridClient.ActiveRow.ParentRow Is Nothing Then
                         fp_FillHistoryGrid(fv_ClientID, "")
                     End If
                 End If
@@ -535,7 +535,7 @@ Partial Public Class frmClient
             End While
         Catch ex As Exception
         Finally
-            oAdapt.Close()
+            If Not oAdapt Is Nothing Then oAdapt.Close()
             oAdapt = Nothing
             oCommand.Dispose()
             oCommand = Nothing
