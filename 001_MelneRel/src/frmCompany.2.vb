@@ -87,7 +87,7 @@ Partial Public Class frmCompany
 #Region "Upgrade Support "
     ''' <summary>
     ''' Builds a new form when none exists or the old one is disposed. Unless fbAllowRead is True,
-    ''' the getter drops that instance and returns Nothing.
+    ''' the getter disposes and drops that instance and returns Nothing.
     ''' </summary>
     Public Shared Property DefInstance() As frmCompany
         Get
@@ -97,6 +97,7 @@ Partial Public Class frmCompany
                 m_InitializingDefInstance = False
             End If
             If fbAllowRead = False Then
+                If Not m_vb6FormDefInstance Is Nothing Then m_vb6FormDefInstance.Dispose()
                 m_vb6FormDefInstance = Nothing
                 DefInstance = m_vb6FormDefInstance
                 Exit Property
@@ -253,7 +254,7 @@ Partial Public Class frmCompany
     ''' Copies the form fields into the single company row, creating that row if the table is empty.
     ''' A blank trimmed field is stored as DBNull, not as an empty string. Other1 to Other5 and
     ''' MessageOnInvoice are not set here; they reach the row only through their bindings. Errors
-    ''' are swallowed, and the caller goes on to Update.
+    ''' are passed on to the caller, which then does not Update.
     ''' </summary>
     Private Sub fp_AsssignFieldValues()
         Try
@@ -370,7 +371,7 @@ Partial Public Class frmCompany
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
