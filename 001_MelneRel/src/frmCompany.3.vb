@@ -177,7 +177,7 @@ Partial Public Class frmCompany
         Try
             ' Pushes the pending value of the focused bound control into the dataset, so that
             ' HasChanges below sees an edit the user has not yet committed.
-            If Me.ActiveControl.DataBindings.Count > 0 Then
+            If Not Me.ActiveControl Is Nothing AndAlso Me.ActiveControl.DataBindings.Count > 0 Then
                 Me.ActiveControl.DataBindings(0).BindingManagerBase.EndCurrentEdit()
             End If
             ' And binds tighter than Or here, so added rows always prompt, while modified rows
@@ -189,6 +189,7 @@ Partial Public Class frmCompany
                 End If
             End If
         Catch p_Exception As System.Exception
+            gp_ExceptionHandler(p_Exception, False, True)
         End Try
     End Sub
 
@@ -329,6 +330,7 @@ Partial Public Class frmCompany
                 .ShowDialog()
             End With
             'kill the form
+            lobjForm.Dispose()
             lobjForm = Nothing
             'if a valid report was not selectred, then exit sub
             If gs_SelectedRptPath <> "" Then
@@ -369,7 +371,9 @@ Partial Public Class frmCompany
                 ' logos keep their size.
                 If lintImgHeight > 96 Or lintImgWidth > 96 Then
                     'changed 60 x 60 to 96 x 96
-                    limgTemp = ff_ShrinkLogoImage(limgTemp, 96, 96)
+                    Dim limgSource As System.Drawing.Image = limgTemp
+                    limgTemp = ff_ShrinkLogoImage(limgSource, 96, 96)
+                    limgSource.Dispose()
                 End If
                 Dim lImgFinal As System.IO.MemoryStream = New System.IO.MemoryStream
                 LogoPic.Image = limgTemp
@@ -390,6 +394,7 @@ Partial Public Class frmCompany
                     'everything is valid.  add row if row not present
                     If f_dTable.Rows.Count < 1 Then
                         ldRow = f_dTable.NewRow()
+                        f_dTable.Rows.Add(ldRow)
                     Else
                         'if row is present, edit original values
                         ldRow = f_dTable.Rows(0)
