@@ -52,6 +52,7 @@ Partial Public Class frmCreditMemo
 
         Catch excep As Exception
             Cursor.Current = Cursors.Default
+            MessageBox.Show(excep.Message, "Delete Payment", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -251,6 +252,7 @@ Partial Public Class frmCreditMemo
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Credit Memo", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
         End Try
 
@@ -311,6 +313,7 @@ Partial Public Class frmCreditMemo
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Applied To", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' EndUpdate sits in Finally so the grid resumes painting even when the query throws.
             Me.grdAppliedTo.EndUpdate()
@@ -409,6 +412,7 @@ Partial Public Class frmCreditMemo
             ' CStr uses the current culture.
             fp_setCurrencyMulti = CStr(nMF) & sSym
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Currency", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
