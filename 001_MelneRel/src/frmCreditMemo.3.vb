@@ -311,7 +311,7 @@ Do_IF_Retainer_or_Not:
             ' the zero check above.
             cmbMemo.Text = "" : cmbRef.Text = "" : txtDesc.Text = "" : mskAmount.Text = "0.00" ' bug # 239
 
-            If CDbl(mskAmount.Text) <> 0 Then
+            If ldsPayTransaction IsNot Nothing Then
 
                 lcb_Commandbuilder.Dispose()
                 lcmd_Command.Dispose()
