@@ -61,7 +61,7 @@ Partial Public Class frmCreditMemo
             txtDesc.ReadOnly = False
 
 
-            fbAllowUpdate = False
+            fbAllowUpdate = True
         Else
             Me.TB.Tools("kSave").SharedProps.Enabled = False
             cmbRef.ReadOnly = True
@@ -191,7 +191,7 @@ Err_Printing_Report:
                         ' Amounts are only checked against the balance and the total while a new
                         ' memo is being entered.
                         If Me.fbInNewMode Then
-                            If Me.gridP.ActiveRow.Cells("AmtApplied").Value > Me.gridP.ActiveRow.Cells("Bal").Value Then
+                            If Me.gridP.ActiveRow.Cells("AmtApplied").Value <= Me.gridP.ActiveRow.Cells("Bal").Value Then
                                 ' ff_calTotalAmt also overwrites fliTotAmount, so the subtraction
                                 ' below works on the freshly summed total.
                                 If Me.ff_calTotalAmt >= Me.gridP.ActiveRow.Cells("AmtApplied").Value Then
