@@ -168,7 +168,7 @@ Public Class frmCurrencyMultiplier
             Next
 
             'Set maximum length of columns so that the user will not be allowed to view data if we exceed that length in Access database
-            .Columns("Country").MaxLength = 65
+            .Columns("Country").MaxLength = 64
             .Columns("CurrencySymbol").MaxLength = 4
             .Columns("DecimalChar").MaxLength = 1
             .Columns("SeparatorChar").MaxLength = 1
@@ -363,21 +363,25 @@ Public Class frmCurrencyMultiplier
 
         ' A row with no CurrencyID was never saved, so no client or project can reference it and
         ' the usage check is skipped.
-        If Me.grdCurrencyType.ActiveRow.Cells("CurrencyID").Text.ToString.Trim = "" Then
-            Exit Sub
-        End If
-
         ' lf_CanBeDeleted also returns False when its queries fail, so a failed check refuses the
         ' delete.
-        If lf_CanBeDeleted(Me.grdCurrencyType.ActiveRow.Cells("CurrencyID").Text.ToString.Trim) Then
-            ' Log fields are joined with "~", Chr(246), "~". The New and Modify entries use the
-            ' same layout.
-            WriteToEventLogFile(gs_UserID + "~" + Chr(246) + "~Currency Manager~" + Chr(246) + "~" + "Delete" + "~" + Chr(246) + "~" + Me.grdCurrencyType.ActiveRow.Cells("Country").Text.ToString.Trim)
-        Else
-            MessageBox.Show("You cannot delete this currency type, because it has been used in some transaction...", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            CType(e, System.ComponentModel.CancelEventArgs).Cancel = True
-            Exit Sub
-        End If
+        For Each delRow As UltraGridRow In e.Rows
+            If delRow.Cells("CurrencyID").Text.ToString.Trim <> "" Then
+                If Not lf_CanBeDeleted(delRow.Cells("CurrencyID").Text.ToString.Trim) Then
+                    MessageBox.Show("You cannot delete this currency type, because it has been used in some transaction...", "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    CType(e, System.ComponentModel.CancelEventArgs).Cancel = True
+                    Exit Sub
+                End If
+            End If
+        Next
+
+        For Each delRow As UltraGridRow In e.Rows
+            If delRow.Cells("CurrencyID").Text.ToString.Trim <> "" Then
+                ' Log fields are joined with "~", Chr(246), "~". The New and Modify entries use the
+                ' same layout.
+                WriteToEventLogFile(gs_UserID + "~" + Chr(246) + "~Currency Manager~" + Chr(246) + "~" + "Delete" + "~" + Chr(246) + "~" + delRow.Cells("Country").Text.ToString.Trim)
+            End If
+        Next
     End Sub
 
     ''' <summary>
@@ -385,6 +389,12 @@ Public Class frmCurrencyMultiplier
     ''' existing row gets a fresh LastUpdated.
     ''' </summary>
     Private Sub grdCurrencyType_BeforeRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CancelableRowEventArgs) Handles grdCurrencyType.BeforeRowUpdate
+
+        ' A blank Country cancels the commit, and the row stays pending in the grid.
+        If Me.grdCurrencyType.ActiveRow.Cells("Country").Text.ToString.Trim = "" Then
+            CType(e, System.ComponentModel.CancelEventArgs).Cancel = True
+            Exit Sub
+        End If
 
         If Me.grdCurrencyType.ActiveRow.Cells("CurrencyID").Text.ToString.Trim = "" Then
             e.Row.Cells("CurrencyID").Value = System.Guid.NewGuid
@@ -407,11 +417,6 @@ Public Class frmCurrencyMultiplier
                 e.Row.Cells("CurrentMultiplier").Value = 1
             End If
             WriteToEventLogFile(gs_UserID + "~" + Chr(246) + "~Currency Manager~" + Chr(246) + "~" + "Modify" + "~" + Chr(246) + "~" & e.Row.Cells("Country").Value & "")
-        End If
-
-        ' A blank Country cancels the commit, and the row stays pending in the grid.
-        If Me.grdCurrencyType.ActiveRow.Cells("Country").Text.ToString.Trim = "" Then
-            CType(e, System.ComponentModel.CancelEventArgs).Cancel = True
         End If
 
     End Sub
@@ -484,7 +489,8 @@ Public Class frmCurrencyMultiplier
             objCommand.CommandTimeout = CInt(gf_GetRegSetting("BQ90", "GENERAL", "CommandTimeOut", "90"))
             strSQL = "SELECT Count(*) FROM CLIENT WHERE CurrencyID=?"
 
-            objCommand = New OleDbCommand(strSQL, cnGlobal)
+            objCommand.CommandText = strSQL
+            objCommand.Connection = cnGlobal
             ' Text that is not a GUID makes New Guid throw, which ends in the False result.
             objCommand.Parameters.Add("CurrencyID", OleDbType.Guid).Value = New Guid(strCurID)
             ' Appending "" turns a null scalar into text, and Val turns that into 0.
@@ -497,7 +503,8 @@ Public Class frmCurrencyMultiplier
 
             strSQL = "SELECT Count(*) FROM PROJECT WHERE CurrencyID=?"
 
-            objCommand = New OleDbCommand(strSQL, cnGlobal)
+            objCommand.CommandText = strSQL
+            objCommand.Parameters.Clear()
             objCommand.Parameters.Add("CurrencyID", OleDbType.Guid).Value = New Guid(strCurID)
             curRowData = Val(objCommand.ExecuteScalar & "")
 
