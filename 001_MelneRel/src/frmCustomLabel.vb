@@ -161,6 +161,7 @@ Public Class frmCustomLabel
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub
     Public Function getPreDefinedMasks() As String()
@@ -551,6 +552,9 @@ Public Class frmCustomLabel
                 ' commits that node's edits into the dataset before the new node loads.
                 If LabelTree.SelectedNodes(0).GetNodeCount(True) = 0 Then
                     If recHasChanged = True Then
+                        Dim strCaption As String = txtCaption.Text.Trim
+                        Dim strMask As String = cmbMask.Text.Trim
+                        Dim strDataType As String = cmbDataType.Text.Trim
                         If isRecordExisting(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text) = True Then
                             Call saveChanges()
                             recHasChanged = False
@@ -573,10 +577,12 @@ Public Class frmCustomLabel
                             recHasChanged = False
                         End If
 
-                        ' The node being left is bolded. For State, Zip, Phone, Fax and their
+                        ' The node being left is bolded while it has a row. For State, Zip, Phone, Fax and their
                         ' labels, this may bring up the apply-to-all question.
-                        setBold(LabelTree.SelectedNodes(0), True)
-                        subCheckIsGlobal(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text, txtCaption.Text.Trim, cmbMask.Text.Trim, cmbDataType.Text.Trim)
+                        If isRecordExisting(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text) = True Then
+                            setBold(LabelTree.SelectedNodes(0), True)
+                            subCheckIsGlobal(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text, strCaption, strMask, strDataType)
+                        End If
                     End If
                 Else
                     recHasChanged = False
@@ -594,14 +600,19 @@ Public Class frmCustomLabel
             gp_cnGlobal(True) 'Establishes the connection
 
             If recHasChanged = True Then
+                Dim strCaption As String = txtCaption.Text.Trim
+                Dim strMask As String = cmbMask.Text.Trim
+                Dim strDataType As String = cmbDataType.Text.Trim
                 If isRecordExisting(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text) = True Then
                     Call saveChanges()
                 Else
                     Call insertRecord()
                 End If
 
-                setBold(LabelTree.SelectedNodes(0), True)
-                subCheckIsGlobal(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text, txtCaption.Text.Trim, cmbMask.Text.Trim, cmbDataType.Text.Trim)
+                If isRecordExisting(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text) = True Then
+                    setBold(LabelTree.SelectedNodes(0), True)
+                    subCheckIsGlobal(LabelTree.SelectedNodes(0).Parent.Text, LabelTree.SelectedNodes(0).Text, strCaption, strMask, strDataType)
+                End If
             End If
 
             ' flagReset starts True and is only ever set True again. saveChanges and insertRecord
@@ -664,7 +675,7 @@ Public Class frmCustomLabel
                             flagReset = True
 
                             'reset bold font if all the custom labels are deleted from database
-                            If dsCustLab.Tables("CustomLabel").Rows.Count = 0 Then
+                            If dsCustLab.Tables("CustomLabel").Select().Length = 0 Then
                                 LabelTree.TopNode.Override.NodeAppearance.FontData.Bold = Infragistics.Win.DefaultableBoolean.False
                             End If
                             setBold(LabelTree.SelectedNodes(0), False)
@@ -833,12 +844,11 @@ Public Class frmCustomLabel
             'I have to focus off some control for the last control
             llblHowDoI.Focus()
 
-            ' Yes sets recHasChanged, so cmdUpdate_Click also commits the node still being edited
-            ' before writing.
+            ' On Yes, cmdUpdate_Click also commits the node still being edited, when recHasChanged
+            ' is set, before writing.
             If dsCustLab.HasChanges() Then
                 r = MessageBox.Show("Would you Like to Save Changes?", "BillQuick", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 If r = DialogResult.Yes Then
-                    recHasChanged = True
                     Call cmdUpdate_Click()
                 End If
             End If
