@@ -120,12 +120,14 @@ Partial Public Class frmDocManagement
         Exit Sub
 Err_Renamed:
         ' If an error occurred, display it and exit.
+        Dim errNumber As Integer = Err.Number
+        Dim errDescription As String = Err.Description
         On Error Resume Next
         dsClient = Nothing
         OleDbDataAdapter1 = Nothing
         OleDbSelectCommand1 = Nothing
-        If Err.Number = 0 Then Exit Sub
-        Call gp_ErrHandler(Err.Number, Err.Description, "frmDocManagement_Closed", False, True)
+        If errNumber = 0 Then Exit Sub
+        Call gp_ErrHandler(errNumber, errDescription, "frmDocManagement_Closed", False, True)
     End Sub
     ''' <summary>
     ''' MouseUp fires only for mouse clicks, so a CheckState set from code does not regroup. A
@@ -184,9 +186,9 @@ Err_Renamed:
                     If Clients.Length > 0 Then
                         For ClientCtr = 0 To Clients.Length - 1
                             If strFilter = "" Then
-                                strFilter = "[SenderEmailAddress] = '" & Clients(ClientCtr) & "'"
+                                strFilter = "[SenderEmailAddress] = '" & Clients(ClientCtr).Trim & "'"
                             Else
-                                strFilter = strFilter & " Or " & "[SenderEmailAddress] = '" & Clients(ClientCtr) & "'"
+                                strFilter = strFilter & " Or " & "[SenderEmailAddress] = '" & Clients(ClientCtr).Trim & "'"
                             End If
                         Next
                     Else
@@ -425,6 +427,7 @@ Err_Renamed:
         Dim strDest As String
         Dim strStr As String
         Dim mayCreate As Integer = 0
+        Dim createFailed As Boolean = False
         ' From here on, a failed folder creation does not stop the loop. Err.Number is checked per
         ' row to decide whether to refresh the current directory.
         On Error Resume Next
@@ -432,6 +435,7 @@ Err_Renamed:
         Dim ivPrjCtr As Short
         Dim slStr As String
         For Each rowsSelected In gridDoc.Selected.Rows
+            Err.Clear()
             If rowsSelected.ParentRow Is Nothing Then ''If ClientRow
                 Call fp_FillDataVariablesForFolderCreation()
                 strDest = txtAutoFolder.Text
@@ -502,14 +506,19 @@ Err_Renamed:
             End If
             If Err.Number = 0 Then
                 Call lp_ChangeDir()
+            Else
+                createFailed = True
+                Err.Clear()
             End If
         Next
         ' The templates are saved even when no folder was created.
         Call ff_WriteSettings(Me.Name, "ClientAutoFolder", txtAutoFolder.Text.Trim)
         Call ff_WriteSettings(Me.Name, "ProjectAutoFolder", txtAutoFolder2.Text.Trim)
-        ' The success message appears unless the user answered No. Creation errors are swallowed
-        ' by Resume Next, so it does not prove every folder exists.
-        If mayCreate = 1 Or mayCreate = 0 Then
+        ' The success message appears unless the user answered No or an error occurred for a
+        ' selected row.
+        If createFailed Then
+            MsgBox("One or more folder(s) could not be created.", MsgBoxStyle.Exclamation, "Message")
+        ElseIf mayCreate = 1 Or mayCreate = 0 Then
             MsgBox("Folder(s) created successfully!", MsgBoxStyle.Information, "Message")
         End If
     End Sub
