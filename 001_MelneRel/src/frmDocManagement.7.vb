@@ -122,7 +122,7 @@ Partial Public Class frmDocManagement
             Dim strNewFileName As String = "New "
             Dim strOldFileName As String
             'Allow three letter extension
-            For i As Integer = 0 To 255
+            For i As Integer = 0 To strFileType.Length - 1
                 If strFileType(i) > 0 Then
                     strNewFileName += Chr(strFileType(i))
                 End If
@@ -177,7 +177,7 @@ Partial Public Class frmDocManagement
                 End If
             Loop
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         ' After creating in an empty folder, the override is cleared and the view moves into that
         ' folder.
@@ -374,7 +374,7 @@ Partial Public Class frmDocManagement
         Dim intColCount As Integer = Mailtable.Columns.Count
         cellValue = System.DBNull.Value
 
-        Dim SR As New StreamWriter(Application.StartupPath + "\OutLookIn.txt", True)
+        Dim SR As New StreamWriter(Application.StartupPath + "\OutLookIn.txt", True, System.Text.Encoding.Default)
         ' gridDoc must have an active row here; its ClientID tags every cached line.
         Dim strClientID As String = gridDoc.ActiveRow.Cells("ClientID").Value
         '==========================
@@ -482,7 +482,7 @@ jumpHere:
         '==========================
         intColCount = MailTableO.Columns.Count
 
-        Dim ST As New StreamWriter(Application.StartupPath + "\OutLookOut.txt", True)
+        Dim ST As New StreamWriter(Application.StartupPath + "\OutLookOut.txt", True, System.Text.Encoding.Default)
         Dim objMailCollectionOUT As Outlook._Items
         Try
             Dim strFilterMailFolderCollectionAllOUT As String
@@ -535,10 +535,13 @@ jumpHere:
                                     Dim roF1() As DataRow
 
                                     ' The lookup runs before the new row is added, so roF1 holds
-                                    ' only earlier rows with this EntryID. The row is added either
-                                    ' way, but the file line is written only when there was no
-                                    ' earlier match.
+                                    ' only earlier rows with this EntryID. A mail with an earlier
+                                    ' match is skipped, so neither the row nor the file line is
+                                    ' added again.
                                     roF1 = OutMailTable.Select("EntryID = '" & oMail.EntryID & "'")
+                                    If roF1.GetUpperBound(0) >= 0 Then
+                                        GoTo jumpHerefirstOUT
+                                    End If
 
                                     row = OutMailTable.NewRow
                                     row.Item("SerialNo") = iCount
@@ -559,9 +562,6 @@ jumpHere:
                                     row.Item("Address") = oMail.Recipients.Item(1).Address
                                     row.Item("EntryID") = oMail.EntryID
                                     OutMailTable.Rows.Add(row)
-                                    If roF1.GetUpperBound(0) >= 0 Then
-                                        GoTo jumpHerefirstOUT
-                                    End If
                                     ST.Write(strClientID & "~" & Keys.Attn & "~")
                                     For column As Integer = 0 To intColCount - 1
                                         If Not Convert.IsDBNull(row(column)) Then
@@ -618,7 +618,7 @@ jumpHereToCheck:
                 Try
                     aFolder = objNS.GetFolderFromID(objFolder.Folders.Item(i).EntryID)
                     If aFolder.DefaultItemType = Outlook.OlItemType.olMailItem Then
-                        If Array.BinarySearch(FolderIDArray, aFolder.EntryID) < 0 Then
+                        If FolderIDArray IsNot Nothing AndAlso Array.BinarySearch(FolderIDArray, aFolder.EntryID) < 0 Then
                             Continue For
                         End If
                         Call fp_FillTableRow(aFolder, Mailtable, OutMailTable, objNS, FilterString, FilterStringOut, ClientEmailAddress)
