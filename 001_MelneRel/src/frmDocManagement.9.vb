@@ -88,7 +88,10 @@ Partial Public Class frmDocManagement
         If MailGridO.Rows.Count = 0 OrElse e.KeyCode <> Keys.Delete OrElse MailGridO.ActiveRow Is Nothing Then Exit Sub
         e.Handled = True
         If MessageBox.Show("Are you sure to Delete the email from BillQuick's local Cache?", "Message", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.OK Then Exit Sub
-        Dim ls_EntryId As String = MailGridO.ActiveRow.Cells("EntryID").Text.Trim
+        Dim lo_EntryIds As New List(Of String) From {MailGridO.ActiveRow.Cells("EntryID").Text.Trim}
+        For Each lo_Row As UltraGridRow In MailGridO.Selected.Rows
+            lo_EntryIds.Add(lo_Row.Cells("EntryID").Text.Trim)
+        Next
         MailGridO.DeleteSelectedRows()
         Dim ls_File As String = Application.StartupPath & "\OutLookOut.txt"
         If Not IO.File.Exists(ls_File) Then Exit Sub
@@ -97,7 +100,7 @@ Partial Public Class frmDocManagement
         Dim ls_Data() As String = Split(IO.File.ReadAllText(ls_File, System.Text.Encoding.Default), ls_Split)
         Dim lo_Kept As New System.Text.StringBuilder
         For li_I As Integer = 0 To UBound(ls_Data) - 1 Step 10
-            If li_I + 9 > UBound(ls_Data) OrElse ls_Data(li_I + 8).Trim = ls_EntryId Then Continue For
+            If li_I + 9 > UBound(ls_Data) OrElse lo_EntryIds.Contains(ls_Data(li_I + 8).Trim) Then Continue For
             For li_F As Integer = 0 To 9
                 lo_Kept.Append(ls_Data(li_I + li_F).Trim).Append(ls_Split)
             Next
