@@ -252,7 +252,10 @@ Partial Public Class frmDocManagement
             MailGrid.DataSource = Nothing
             MailGrid.DataSource = MailTable
             MailGrid.Enabled = True
+        Catch ex As System.IO.FileNotFoundException
+            ' No cache file until the first mail read writes one; the list stays empty.
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -337,7 +340,9 @@ Partial Public Class frmDocManagement
             MailGridO.DataSource = Nothing
             MailGridO.DataSource = MailTableO
             MailGridO.Enabled = True
+        Catch ex As System.IO.FileNotFoundException
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub MailGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MailGrid.KeyDown
@@ -350,6 +355,7 @@ Partial Public Class frmDocManagement
         Dim ls_SplitString As String
         Dim LI_I As Int32
         Dim ls_EntryId As String
+        Dim lo_EntryIds As New System.Collections.Generic.List(Of String)
 
         If MailGrid.Rows.Count > 0 Then
             If e.KeyCode = Keys.Delete Then
@@ -359,6 +365,10 @@ Partial Public Class frmDocManagement
                     ' Read before DeleteSelectedRows, because the active row is gone once the rows
                     ' are deleted.
                     ls_EntryId = MailGrid.ActiveRow.Cells("EntryID").Text.Trim
+                    lo_EntryIds.Add(ls_EntryId)
+                    For Each lo_SelRow As UltraGridRow In MailGrid.Selected.Rows
+                        lo_EntryIds.Add(lo_SelRow.Cells("EntryID").Text.Trim)
+                    Next
                     MailGrid.DeleteSelectedRows()
                     Try
                         lo_File1 = New System.IO.StreamReader(Application.StartupPath & "\OutLookIn.txt", System.Text.Encoding.Default)
@@ -373,8 +383,8 @@ Partial Public Class frmDocManagement
                             End With
 
                             For LI_I = 0 To UBound(larray_Data) - 1 Step 10
-                                If ls_EntryId <> larray_Data(LI_I + 8) Then
-                                    ' The file is rebuilt from every record whose EntryID differs.
+                                If Not lo_EntryIds.Contains(larray_Data(LI_I + 8)) Then
+                                    ' The file is rebuilt from every record whose EntryID is not among the deleted ones.
                                     ' This removes the matching record for any client, and every
                                     ' field is written trimmed.
                                     ls_Type = ls_Type & larray_Data(LI_I + 0).Trim & ("~") & Keys.Attn & ("~")
@@ -394,11 +404,12 @@ Partial Public Class frmDocManagement
                             Next
                             ' Append is False, so the file is overwritten. If every record
                             ' matched, ls_Type is still Nothing and the file ends up empty.
-                            lo_File = New System.IO.StreamWriter(Application.StartupPath & "\OutLookIn.txt", False)
+                            lo_File = New System.IO.StreamWriter(Application.StartupPath & "\OutLookIn.txt", False, System.Text.Encoding.Default)
                             lo_File.Write(ls_Type)
                             lo_File.Close()
                         End If
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End Try
                 End If
             End If
