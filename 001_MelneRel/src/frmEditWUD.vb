@@ -330,13 +330,18 @@ Public Class frmEditWUD
             If sId.Length > 0 Then
                 sId = sId.Remove(sId.Length - 1, 1)
                 Dim sql As String
+                gp_cnGlobal(True)
+                Dim cmdTax As New OleDbCommand("SELECT (tetax1+tetax2+tetax3) FROM TimeEntry WHERE TEID=?", cnGlobal)
+                cmdTax.Parameters.AddWithValue("TEID", e.Cell.Row.Cells("TEID").Value)
+                Dim sTax As String = cmdTax.ExecuteScalar() & ""
+                If sTax <> "" Then dQty = dQty / (1 + Convert.ToDouble(sTax) / 100)
                 If gs_DataProvider.ToUpper = "SQL" Then
-                    strNow = "'" & FormatDateTime(TimeZone.CurrentTimeZone.ToUniversalTime(Now), DateFormat.GeneralDate) & "'"
+                    strNow = "'" & MakeUSDATE(TimeZone.CurrentTimeZone.ToUniversalTime(Now)) & "'"
                 Else
                     strNow = "#" & MakeUSDATE(TimeZone.CurrentTimeZone.ToUniversalTime(Now)) & "#"
                 End If
 
-                sql = "UPDATE TimeEntry SET WUD=" & dQty & ", LastUpdated=" & strNow & " WHERE TEID IN (" & sId.ToString & ")"
+                sql = "UPDATE TimeEntry SET WUD=" & dQty.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", LastUpdated=" & strNow & " WHERE TEID IN (" & sId.ToString & ")"
                 gf_ExecuteQuery(sql, Nothing)
                 WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & _
                                                     "Time Entry " & "~" & Chr(246) & "~" & _
@@ -651,6 +656,7 @@ Public Class frmEditWUD
             'Copy to the grid
 
             frmBillRev.DefInstance.gridBR.EventManager.AllEventsEnabled = False
+            Try
 
             ''''''''''''''''''''''''''
             ' Write to the grid
@@ -705,7 +711,9 @@ Public Class frmEditWUD
 
             End With
 
-            frmBillRev.DefInstance.gridBR.EventManager.AllEventsEnabled = True
+            Finally
+                frmBillRev.DefInstance.gridBR.EventManager.AllEventsEnabled = True
+            End Try
         End If
 
     End Sub
@@ -759,7 +767,8 @@ Public Class frmEditWUD
             End If
 
 
-        Catch
+        Catch exp As Exception
+            gp_ExceptionHandler(exp, False, True)
             Exit Sub
         End Try
 
@@ -805,7 +814,7 @@ Public Class frmEditWUD
                 NewWUD = 0
             End If
 
-            strSQL = "UPDATE TimeEntry SET WUD=" & NewWUD & ", LastUpdated=" & strNow & " WHERE TEID IN (" & WriteDowns.ToString & ")"
+            strSQL = "UPDATE TimeEntry SET WUD=" & NewWUD.ToString(System.Globalization.CultureInfo.InvariantCulture) & ", LastUpdated=" & strNow & " WHERE TEID IN (" & WriteDowns.ToString & ")"
             gf_ExecuteQuery(strSQL, Nothing)
             For ll_Count = 0 To TeDesc_arr.GetUpperBound(0)
                 WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & _
