@@ -17,6 +17,7 @@ Partial Public Class frmEstimate
             ' fbAllowRead is set by fp_SetEstimateSecurity during load. Once read access is
             ' refused, the cached form is dropped and every later read returns Nothing.
             If Not fbAllowRead Then
+                m_vb6FormDefInstance.Dispose()
                 m_vb6FormDefInstance = Nothing
                 DefInstance = m_vb6FormDefInstance
             Else
@@ -505,7 +506,7 @@ err_handler:
         Call fp_BudgetTotal()
 
         ' Approval lock: without the index-7 right, a checked chkApprove makes the estimate
-        ' read-only. An unchecked one re-enables editing, and Save still follows gbAllowUpdate.
+        ' read-only. An unchecked one re-enables editing and Save as far as gbAllowUpdate allows.
         If gbAllowUpdPostedBudg = False Then
             If Me.chkApprove.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Me.gridBudgetActivity.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.False
@@ -516,21 +517,26 @@ err_handler:
                 Me.TB.Tools("kDeleteBudget").SharedProps.Enabled = False
                 Me.mskMisc.Enabled = False
             Else
-                Me.gridBudgetActivity.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
-                Me.gridBudgetExpense.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
+                If gbAllowUpdate Then
+                    Me.gridBudgetActivity.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
+                    Me.gridBudgetExpense.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
+                End If
                 Me.TB.Tools("kSave").SharedProps.Enabled = gbAllowUpdate
                 Me.chkApprove.Enabled = True
 
-                ' Delete tools come back only with the index-4 right. Otherwise they keep their
+                ' The activity delete tool comes back only with the index-4 right, and the
+                ' estimate delete tool only with the index-2 right. Otherwise they keep their
                 ' current state.
                 If gi_EstimateSec(4) = 1 Then
                     ''''''NOT DEPENDENT ON LOCK STATUS
                     Me.TB.Tools("kDelete").SharedProps.Enabled = True
+                End If
+                If gi_EstimateSec(2) = 1 Then
                     Me.TB.Tools("kDeleteBudget").SharedProps.Enabled = True
                 End If
 
 
-                Me.mskMisc.Enabled = True
+                Me.mskMisc.Enabled = gbAllowUpdate
             End If
         End If
         ' True only on the first call from fp_FormLoad.
