@@ -150,6 +150,7 @@ L0:
 L0:
         gp_ErrHandler(Err.Number, ErrorToString(), "gridBudgetActivity_InitializeRow", False, True)
         gridBudgetActivity.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterColPosChanged, True)
+        gridBudgetActivity.EventManager.AllEventsEnabled = True
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Exit Sub
     End Sub
@@ -251,11 +252,11 @@ L0:
             Dim ExpTot As Double
             ' This expression must match the row calculation in fp_TotExpAmt: (amount × units)
             ' plus markup, times (1 + the three tax rates). If one changes and the other doesn't,
-            ' the label and the grid disagree.
-            Dim sSQL As String = "SELECT Sum((((BudgetExpense.BEAmt*BudgetExpense.BEUnits)+"
-            sSQL += " (0.01*BudgetExpense.BEMarkup*BudgetExpense.BEAmt*"
-            sSQL += " BudgetExpense.BEUnits))*(1+(BudgetExpense.BETax1_Rate*0.01)+"
-            sSQL += " (BudgetExpense.BETax2_Rate*0.01)+(BudgetExpense.BETax3_Rate*0.01)))) "
+            ' the label and the grid disagree. A NULL column takes the default of a blank cell: 1
+            ' for units, 0 for the others (ISNULL(x, d) for the SQL provider, IIf and IsNull else).
+            Dim sNz As String = IIf(gs_DataProvider.ToUpper = "SQL", "ISNULL(BudgetExpense.{0},{1})", "IIf(IsNull(BudgetExpense.{0}),{1},BudgetExpense.{0})")
+            Dim sSQL As String = String.Format("SELECT Sum(((({0}*{1})+ (0.01*{2}*{0}*{1}))*(1+({3}*0.01)+({4}*0.01)+({5}*0.01)))) ", String.Format(sNz, "BEAmt", 0), String.Format(sNz, "BEUnits", 1), _
+                String.Format(sNz, "BEMarkup", 0), String.Format(sNz, "BETax1_Rate", 0), String.Format(sNz, "BETax2_Rate", 0), String.Format(sNz, "BETax3_Rate", 0))
             sSQL += " AS ExpenseTotal From BudgetExpense"
             sSQL += " GROUP BY BudgetExpense.BudgetID"
             ' The ? placeholder is positional under OLE DB, so only the order of the parameters
@@ -268,7 +269,8 @@ L0:
             ' With no expense rows for this estimate the grouped query returns no row.
             ' ExecuteScalar then yields Nothing, which converts to 0, so the zero branch below
             ' shows the total.
-            ExpTot = myCMD.ExecuteScalar()
+            Dim oTot As Object = myCMD.ExecuteScalar()
+            If Not IsDBNull(oTot) Then ExpTot = oTot
 
             If ExpTot > 0 Then
                 lblExpenseTot.Text = FormatCurrency(ExpTot, DecimalPlaces)
@@ -276,6 +278,8 @@ L0:
                 lblExpenseTot.Text = FormatCurrency("0", DecimalPlaces)
             End If
         Catch ex As Exception
+            lblExpenseTot.Text = FormatCurrency("0", DecimalPlaces)
+            gp_ErrHandler(Err.Number, ex.Message, "frmEstimate_fp_BudgetExpenseTotal", False, True)
         End Try
         myCMD = Nothing
     End Sub
@@ -424,7 +428,7 @@ L0:
             Dim drFound() As DataRow
             sBudgetID = cmbBudgetID.Value
 
-            drFound = dsBudget.Tables("Budg").Select("BudgetID='" & sBudgetID & "'")
+            drFound = dsBudget.Tables("Budg").Select("BudgetID='" & Replace(sBudgetID, "'", "''") & "'")
             If drFound.Length > 0 Then
                 ' Only the first matching row is deleted.
                 drFound(0).Delete()
