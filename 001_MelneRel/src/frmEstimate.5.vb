@@ -213,7 +213,7 @@ Partial Public Class frmEstimate
                     ' The command is reused. OleDb binds "?" by position, so the old parameter
                     ' must go or the query would get two values.
                     command1.Parameters.Clear()
-                    command1.Parameters.AddWithValue("BudgetID", cmbBudgetID.Text & "")
+                    command1.Parameters.AddWithValue("BudgetID", BudgetID & "")
                     dadapter1 = New OleDbDataAdapter(command1)
                     dadapter1.Fill(dsTemp, "SourceExp")
 
@@ -260,9 +260,16 @@ Partial Public Class frmEstimate
         End With
 
         ' Rows.Add appends, so the new estimate is expected as the last row of the list.
-        cmbBudgetID.SelectedRow = cmbBudgetID.Rows(cmbBudgetID.Rows.Count - 1)
+        If IsEstimateToBudget = False Then
+            cmbBudgetID.SelectedRow = cmbBudgetID.Rows(cmbBudgetID.Rows.Count - 1)
 
-        cMgr.Position = cMgr.Count - 1
+            cMgr.Position = cMgr.Count - 1
+        Else
+            ' The budget is not in the estimate list, so the estimate it was made from is shown again.
+            cmbBudgetID.Value = BudgetID
+            If Not cmbBudgetID.SelectedRow Is Nothing Then cMgr.Position = cmbBudgetID.SelectedRow.Index
+            fp_GetEstimateDetails()
+        End If
 
 
         Exit Sub
@@ -405,7 +412,7 @@ L0:
                         If xyz.Trim = "" Then
                             xyz = "0"
                         End If
-                        row1.Cells("total").Value = CLng(xyz) * row1.Cells("BARATE").Value
+                        row1.Cells("total").Value = CDbl(xyz) * row1.Cells("BARATE").Value
 
                     End If
                 End If
@@ -427,7 +434,7 @@ L1:
         With Err
             gp_ErrHandler(.Number, ErrorToString(), "gridBudgetActivity_AfterCellUpdate", False, True)
         End With
-        gridBudgetActivity.EventManager.SetEnabled(GridEventIds.AfterCellUpdate, True)
+        gridBudgetActivity.EventManager.AllEventsEnabled = True
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
 
