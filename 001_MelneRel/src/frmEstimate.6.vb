@@ -19,6 +19,7 @@ Partial Public Class frmEstimate
                 ' below from dividing by zero.
                 If ls_budamt = "" Then ls_budamt = "0" : Exit Sub
                 If CDec(ls_budamt) = 0 Then Exit Sub
+                If CDec(ls_unit) = 0 Then Exit Sub
 
                 ls_tax1 = Trim(.Cells("betax1_rate").Text) & ""
                 If ls_tax1 = "" Then ls_tax1 = "0"
@@ -155,7 +156,7 @@ errHand:
         If (dsBudget.HasChanges(DataRowState.Modified)) Then
             dAdapterGen.Update(dsBudget.Tables("Budg"))
             ' AcceptChanges after the update stops the same changes from being sent again.
-            dsBudget.AcceptChanges()
+            dsBudget.Tables("Budg").AcceptChanges()
 
             fbIsInAddNewEstimateMode = False
 
@@ -304,7 +305,6 @@ errHand:
                                 gridBudgetExpense.ActiveRow.Cells("BETax1_Rate").Value = ls_tax1
                                 gridBudgetExpense.ActiveRow.Cells("BETax2_Rate").Value = ls_tax2
                                 gridBudgetExpense.ActiveRow.Cells("BETax3_Rate").Value = ls_tax3
-                                Call fp_TotExpAmt(gridBudgetExpense.ActiveRow)
                             End If
 
                             ls_exp_desc = dvEC.Item(ll_index).Item("ExpDescription") & ""
@@ -312,6 +312,7 @@ errHand:
 
                             ' Choosing an expense resets units to one.
                             .Cells("BEUnits").Value = "1"
+                            Call fp_TotExpAmt(gridBudgetExpense.ActiveRow)
 
                         End If
 
@@ -330,7 +331,7 @@ errHand:
         gridBudgetExpense.EventManager.AllEventsEnabled = True
         Exit Sub
 errHand:
-        gridBudgetExpense.EventManager.SetEnabled(Infragistics.Win.UltraWinGrid.GridEventIds.AfterCellUpdate, True)
+        gridBudgetExpense.EventManager.AllEventsEnabled = True
         gp_ErrHandler(Err.Number, ErrorToString(), "frmEstimate_gridBudgetExpense_AfterCellUpdate", False, True)
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
