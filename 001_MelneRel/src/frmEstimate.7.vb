@@ -148,19 +148,19 @@ ERROR_gridBudgetExpense_BeforeRowUpdate:
             .Columns("BEMarkup").FormatInfo = [Global].BQNumberFormatInfo
 
             ' A missing or empty custom label falls back to the default Tax caption.
-            If gs_ExpenseCode_CusLabels(1) & "".Trim = "" Then
+            If (gs_ExpenseCode_CusLabels(1) & "").Trim = "" Then
                 .Columns("BETax1_Rate").Header.Caption = "Tax1"
             Else
                 .Columns("BETax1_Rate").Header.Caption = gs_ExpenseCode_CusLabels(1)
             End If
 
-            If gs_ExpenseCode_CusLabels(2) & "".Trim = "" Then
+            If (gs_ExpenseCode_CusLabels(2) & "").Trim = "" Then
                 .Columns("BETax2_Rate").Header.Caption = "Tax2"
             Else
                 .Columns("BETax2_Rate").Header.Caption = gs_ExpenseCode_CusLabels(2)
             End If
 
-            If gs_ExpenseCode_CusLabels(3) & "".Trim = "" Then
+            If (gs_ExpenseCode_CusLabels(3) & "").Trim = "" Then
                 .Columns("BETax3_Rate").Header.Caption = "Tax3"
             Else
                 .Columns("BETax3_Rate").Header.Caption = gs_ExpenseCode_CusLabels(3)
@@ -434,7 +434,7 @@ ERROR_gridBudgetExpense_BeforeRowUpdate:
         Dim ls_ColID As String
         ' Typing a character in a lookup column opens its list, so the keystroke searches it. Tab
         ' and Delete are left out so they still move focus and delete.
-        If Asc(e.KeyCode) >= 48 And Asc(e.KeyCode) <= 122 And (e.KeyCode <> Windows.Forms.Keys.Tab And e.KeyCode <> Windows.Forms.Keys.Delete) Then
+        If CInt(e.KeyCode) >= 48 And CInt(e.KeyCode) <= 122 And (e.KeyCode <> Windows.Forms.Keys.Tab And e.KeyCode <> Windows.Forms.Keys.Delete) Then
             If gridBudgetActivity.ActiveCell Is Nothing Then Exit Sub
 
             ls_ColID = gridBudgetActivity.ActiveCell.Column.Key.ToUpper
@@ -468,7 +468,7 @@ ERROR_gridBudgetExpense_BeforeRowUpdate:
         Dim ls_ColID As String
         ' This is the same drop-open rule as the activity grid, applied to the expense lookup
         ' columns.
-        If Asc(e.KeyCode) >= 48 And Asc(e.KeyCode) <= 122 And (e.KeyCode <> Windows.Forms.Keys.Tab And e.KeyCode <> Windows.Forms.Keys.Delete) Then
+        If CInt(e.KeyCode) >= 48 And CInt(e.KeyCode) <= 122 And (e.KeyCode <> Windows.Forms.Keys.Tab And e.KeyCode <> Windows.Forms.Keys.Delete) Then
             If Me.gridBudgetExpense.ActiveCell Is Nothing Then Exit Sub
 
             ls_ColID = gridBudgetExpense.ActiveCell.Column.Key.ToUpper
