@@ -16,9 +16,15 @@ Partial Public Class frmEstimate
 			' Only modified rows raise the prompt. Added or deleted rows alone do not.
 			If dsBudget.HasChanges(DataRowState.Modified) Then
 				If MsgBox("Save Changes to previous record?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Question") = MsgBoxResult.Yes Then
+					Err.Clear()
 					dAdapterGen.Update(dsBudget.Tables("Budg"))
-					gp_ShowConfirmMessage("Data Update was successful", True)
-					WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Estimate~" & Chr(246) & "~Modify~" & Chr(246) & "~" & Me.cmbBudgetID.Text.Trim)
+					If Err.Number = 0 Then
+						gp_ShowConfirmMessage("Data Update was successful", True)
+						WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Estimate~" & Chr(246) & "~Modify~" & Chr(246) & "~" & Me.cmbBudgetID.Text.Trim)
+					Else
+						MsgBox("Data Update failed: " & Err.Description, MsgBoxStyle.Critical, "Error")
+						Err.Clear()
+					End If
 				End If
 			End If
 		End If
@@ -113,12 +119,14 @@ Partial Public Class frmEstimate
 				chkApprove.Enabled = False
 				mskMisc.Enabled = False
 			Else
-				gridBudgetActivity.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
-				gridBudgetExpense.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
+				If gbAllowUpdate Then
+					gridBudgetActivity.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
+					gridBudgetExpense.DisplayLayout.Override.AllowUpdate = Infragistics.Win.DefaultableBoolean.True
+				End If
 				' For an unapproved estimate, Save follows the user's general update right.
 				TB.Tools("kSave").SharedProps.Enabled = gbAllowUpdate
 				chkApprove.Enabled = True
-				mskMisc.Enabled = True
+				mskMisc.Enabled = gbAllowUpdate
 			End If
 		End If
 
@@ -127,7 +135,7 @@ Partial Public Class frmEstimate
 		CType(TB.Tools("kBestFit"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = CBool(gf_GetRegSetting("BQ90", Me.Name, "BF", "0"))
 		CType(TB.Tools("kAutoFit"), Infragistics.Win.UltraWinToolbars.StateButtonTool).Checked = CBool(gf_GetRegSetting("BQ90", Me.Name, "AFC", "1"))
 
-		If (dsBudget.Tables("Budg") Is Nothing) Or dsBudget.Tables("Budg").Rows.Count < 1 Then 'If no budget is present for the project, then display a message
+		If (dsBudget.Tables("Budg") Is Nothing) OrElse dsBudget.Tables("Budg").Rows.Count < 1 Then 'If no budget is present for the project, then display a message
 			System.Windows.Forms.Application.DoEvents()
 			gridBudgetActivity.Enabled = False
 			gridBudgetExpense.Enabled = False
@@ -246,8 +254,12 @@ Partial Public Class frmEstimate
 			' The report at list index 1 needs a client. An empty client ID ends without printing.
 			If frmSelectReport.gridReportList.ActiveRow.Index = 1 Then
 				strClientID = gf_GetClientID() & ""
-				If strClientID.Trim.Length = 0 Then Exit Sub
+				If strClientID.Trim.Length = 0 Then
+					frmSelectReport.Dispose()
+					Exit Sub
+				End If
 			End If
+			frmSelectReport.Dispose()
 			frmSelectReport = Nothing
 			Dim strReportPath As String
 			' An empty selected path means no report was chosen, so nothing is printed.
