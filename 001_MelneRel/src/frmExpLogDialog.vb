@@ -609,9 +609,9 @@ ErrHand:
         If KeyAscii = 0 Then
             e.Handled = True
         End If
-        ' KeyPress runs before the key is added to Text, so this check reflects the box as it was
-        ' before this keystroke.
-        If txtIncrDay.Text.Trim.Length > 0 Then
+        ' KeyPress runs before the key is added to Text, so an accepted printable key is counted
+        ' along with the text already in the box.
+        If txtIncrDay.Text.Trim.Length > 0 OrElse (KeyAscii <> 0 AndAlso Not Char.IsControl(e.KeyChar)) Then
             chkIncrTE.Checked = True
         Else
             chkIncrTE.Checked = False
@@ -621,11 +621,11 @@ ErrHand:
     Private Sub txtDecr_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDecr.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
 
-        gp_DoNumKeyPress(txtIncrDay, KeyAscii)
+        gp_DoNumKeyPress(txtDecr, KeyAscii)
         If KeyAscii = 0 Then
             e.Handled = True
         End If
-        If txtDecr.Text.Trim.Length > 0 Then
+        If txtDecr.Text.Trim.Length > 0 OrElse (KeyAscii <> 0 AndAlso Not Char.IsControl(e.KeyChar)) Then
             chkDecr.Checked = True
         Else
             chkDecr.Checked = False
@@ -785,7 +785,7 @@ ErrHand:
     Private Sub txtUnits_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtUnits.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
 
-        gp_DoNumKeyPress(txtchgAmt, KeyAscii)
+        gp_DoNumKeyPress(txtUnits, KeyAscii)
 
         If KeyAscii = 0 Then
             e.Handled = True
@@ -801,7 +801,7 @@ ErrHand:
     Private Sub txtMU_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMU.KeyPress
         Dim KeyAscii As Short = Asc(e.KeyChar)
 
-        gp_DoNumKeyPress(txtchgAmt, KeyAscii)
+        gp_DoNumKeyPress(txtMU, KeyAscii)
 
         If KeyAscii = 0 Then
             e.Handled = True
