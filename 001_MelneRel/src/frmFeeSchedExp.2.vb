@@ -100,11 +100,16 @@ Partial Public Class frmFeeSchedExp
 
         ' The table is cleared first so that Fill replaces the old schedule's rows instead of
         ' adding to them.
+        Err.Clear()
         If dsEFS.Tables.Item("EFSDetails") IsNot Nothing Then
             dsEFS.Tables.Item("EFSDetails").Clear()
         End If
         OleDbDataAdapter1.SelectCommand.CommandText = s_Sql
         OleDbDataAdapter1.Fill(dsEFS, "EFSDetails")
+        If Err.Number <> 0 Then
+            gp_ErrHandler(Err.Number, ErrorToString(), "frmFeeSchedExp_fp_GetFSDetails", False, True)
+            Err.Clear()
+        End If
 
 
         gridFSExp.DisplayLayout.Bands(0).AddNew()
