@@ -29,13 +29,12 @@ Partial Public Class frmFeeSchedExp
 			Try
 				fp_AssignToolTips()
 
-				' Each custom label must be at least three characters long for the Substring
-				' calls. A shorter label throws an exception that is not a CustomException, so it
-				' goes to the outer handler and the rest of the load is skipped.
+				' Up to the first three characters of each custom label are used. A shorter label
+				' is used whole.
 				cmdExpenseIDShow.Text = gs_ExpenseCode_CusLabels(0) & "s..."
-				cmdExpGrpIDShow.Text = gs_ExpenseCode_CusLabels(0).Substring(0, 3) & " Groups"
+				cmdExpGrpIDShow.Text = gs_ExpenseCode_CusLabels(0).Substring(0, Math.Min(3, gs_ExpenseCode_CusLabels(0).Length)) & " Groups"
 				cmdExpEmpIDShow.Text = gs_Employee_CusLabels(0) & "s..."
-				cmdExpEmpGrpIDShow.Text = gs_Employee_CusLabels(0).Substring(0, 3) & " Groups"
+				cmdExpEmpGrpIDShow.Text = gs_Employee_CusLabels(0).Substring(0, Math.Min(3, gs_Employee_CusLabels(0).Length)) & " Groups"
 				chkShowVendors.Text = "Show " & gs_Vendor_CusLabels(0) & "s"
 				' This must run before fp_populateCombos, because it sets fb_SkipEmployeeControl,
 				' which decides whether the expense-code list is limited to the user's own codes.
@@ -204,9 +203,10 @@ Partial Public Class frmFeeSchedExp
 
 
 		Catch ex As Exception
-			' Any failure in the load lands here. Only the cursor is reset, and the form stays
-			' open with whatever was loaded up to that point.
+			' Any failure in the load lands here. The cursor is reset and the error is shown; the
+			' form stays open with whatever was loaded up to that point.
 			Cursor.Current = Cursors.Default
+			gp_ExceptionHandler(ex, False, True)
 
 		Finally
 		End Try
