@@ -213,6 +213,8 @@ Err_Handler:
                         Case "EXPID"
                             If Trim(e.cell.Text) <> "" Then
                                 .Cells("XGID").Value = "" 'disallow Expense Code Group when person is selected
+                            Else
+                                Exit Select
                             End If
 
                             ' Quotes are doubled so that an ID containing an apostrophe does not
@@ -284,9 +286,9 @@ Err_Handler:
                             End Try
 
                             '   most common changes -  - goes to default
-                        Case 9
-                        Case 10
-                        Case 11
+                        Case "9"
+                        Case "10"
+                        Case "11"
 
                     End Select
 
