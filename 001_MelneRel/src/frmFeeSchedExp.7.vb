@@ -104,7 +104,7 @@ L0:
 
         ' Typing a character in one of the four lookup columns opens that column's dropdown. KeyUp
         ' then moves the dropdown to the typed text.
-        If Asc(CStr(e.KeyCode)) >= Asc("0") And Asc(CStr(e.KeyCode)) <= Asc("z") And e.KeyCode <> System.Windows.Forms.Keys.Tab And e.KeyCode <> System.Windows.Forms.Keys.Delete Then
+        If e.KeyCode >= System.Windows.Forms.Keys.D0 And e.KeyCode <= System.Windows.Forms.Keys.Z And e.KeyCode <> System.Windows.Forms.Keys.Tab And e.KeyCode <> System.Windows.Forms.Keys.Delete Then
             'Open dropdown on typing letter in Combo
             Select Case gridFSExp.ActiveCell.Column.Key.ToUpper
                 Case "EMPLOYEEID"
@@ -391,6 +391,13 @@ L0:
             End If
         End If
     End Sub
+    Private Sub OleDbDataAdapter1_RowUpdating(ByVal sender As Object, ByVal e As System.Data.OleDb.OleDbRowUpdatingEventArgs) Handles OleDbDataAdapter1.RowUpdating
+        If e.StatementType = StatementType.Insert Or e.StatementType = StatementType.Update Then
+            If e.Row.Item("FSCounter").ToString = "" Then
+                e.Status = UpdateStatus.SkipCurrentRow
+            End If
+        End If
+    End Sub
     Private Sub gridFSExp_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles gridFSExp.KeyUp
         On Error Resume Next
         'Open dropdown on typing letter in Combo
@@ -425,7 +432,7 @@ L0:
         On Error Resume Next
 
         Dim rwSelectedRowUpdate() As DataRow = Nothing
-        rwSelectedRowUpdate = dsEFS.Tables("EFS").Select("FSExpID='" & cmbExpFS.Value & "'")
+        rwSelectedRowUpdate = dsEFS.Tables("EFS").Select("FSExpID='" & CStr(cmbExpFS.Value & "").Replace("'", "''") & "'")
 
         If (rwSelectedRowUpdate.Length > 0) Then
             rwSelectedRowUpdate(0).BeginEdit()
@@ -449,7 +456,7 @@ L0:
         On Error Resume Next
 
         Dim rwSelectedRowUpdate() As DataRow = Nothing
-        rwSelectedRowUpdate = dsEFS.Tables("EFS").Select("FSExpID='" & cmbExpFS.Value & "'")
+        rwSelectedRowUpdate = dsEFS.Tables("EFS").Select("FSExpID='" & CStr(cmbExpFS.Value & "").Replace("'", "''") & "'")
 
         If rwSelectedRowUpdate.Length > 0 Then
             ' Appending "" turns a DBNull status or name into an empty string before it is shown.
@@ -478,7 +485,7 @@ L0:
         ' and the table are updated together.
         If fbe_CheckDesc = True Then
             Dim rwSelectedRowUpdate() As DataRow = Nothing
-            rwSelectedRowUpdate = dsEFS.Tables("EFS").Select("FSExpID='" & cmbExpFS.Value & "'")
+            rwSelectedRowUpdate = dsEFS.Tables("EFS").Select("FSExpID='" & CStr(cmbExpFS.Value & "").Replace("'", "''") & "'")
             If rwSelectedRowUpdate.Length > 0 Then
                 rwSelectedRowUpdate(0).BeginEdit()
                 rwSelectedRowUpdate(0)("FSName") = txtDesc.Text & ""
