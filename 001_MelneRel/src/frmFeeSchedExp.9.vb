@@ -434,7 +434,7 @@ Partial Public Class frmFeeSchedExp
                 gridFSExp.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
 
                 If gridFSExp.ActiveRow IsNot Nothing Then
-                    ' Only this handler discards the active row's pending edits after leaving edit
+                    ' Each AfterCloseUp handler discards the active row's pending edits after leaving edit
                     ' mode, so the add-new text is not committed to the row.
                     gridFSExp.ActiveRow.CancelUpdate()
                 End If
@@ -454,6 +454,10 @@ Partial Public Class frmFeeSchedExp
                 fp_ShowAddNewForm(sender, True)
                 gridFSExp.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
 
+                If gridFSExp.ActiveRow IsNot Nothing Then
+                    gridFSExp.ActiveRow.CancelUpdate()
+                End If
+
                 gridFSExp.EventManager.AllEventsEnabled = True
             End If
         End If
@@ -469,6 +473,10 @@ Partial Public Class frmFeeSchedExp
                 fp_ShowAddNewForm(sender, True)
                 gridFSExp.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
 
+                If gridFSExp.ActiveRow IsNot Nothing Then
+                    gridFSExp.ActiveRow.CancelUpdate()
+                End If
+
                 gridFSExp.EventManager.AllEventsEnabled = True
             End If
         End If
@@ -482,6 +490,10 @@ Partial Public Class frmFeeSchedExp
                 gridFSExp.EventManager.AllEventsEnabled = False
                 fp_ShowAddNewForm(sender, True)
                 gridFSExp.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.ExitEditMode)
+
+                If gridFSExp.ActiveRow IsNot Nothing Then
+                    gridFSExp.ActiveRow.CancelUpdate()
+                End If
 
                 gridFSExp.EventManager.AllEventsEnabled = True
             End If
