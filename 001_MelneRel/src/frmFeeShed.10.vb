@@ -194,12 +194,12 @@ Partial Public Class frmFeeShed
                     .Enabled = True
                 End With
                 GridActFilter.DataSource = gf_GetDataTable(strSQLCommand, cnGlobal)
-                ' Reached only on success. Any exception here is swallowed without a report, and
-                ' the function returns False.
+                ' Reached only on success. After an exception is reported, the function returns
+                ' the default False.
                 Return True
             Catch ex As Exception
                 'Trap if error
-
+                gp_ExceptionHandler(ex, False, True)
             End Try
         Finally
             dadActivitySnap.Dispose()
@@ -231,6 +231,7 @@ Partial Public Class frmFeeShed
                 Return True
             Catch ex As Exception
                 'Trap if error
+                gp_ExceptionHandler(ex, False, True)
             End Try
         Finally
             dadAGrp.Dispose()
@@ -332,7 +333,7 @@ Partial Public Class frmFeeShed
         ' grid's change handlers. If there is no ActiveRow this throws, and fp_AutoRefreshData
         ' catches it.
         gridFS.EventManager.AllEventsEnabled = False
-
+        Try
         Select Case CURRENT_ADDNEW_COMBO
             Case ADDNEW_DROPDOWN.EMP_DD
                 gridFS.ActiveRow.Cells("EmployeeID").Value = gs_NewlyAddedRecord.Trim
@@ -344,10 +345,12 @@ Partial Public Class frmFeeShed
                 gridFS.ActiveRow.Cells("AGID").Value = gs_NewlyAddedRecord.Trim
         End Select
 
+        Finally
         gridFS.EventManager.AllEventsEnabled = True
         ' Both values are reset so the new ID is written into the grid only once.
         CURRENT_ADDNEW_COMBO = ADDNEW_DROPDOWN.NONE
         gs_NewlyAddedRecord = ""
+        End Try
     End Sub
 #End Region
 
