@@ -269,10 +269,10 @@ Partial Public Class frmFeeShed
 
             cmdShowAct.Text = gs_ActivityCode_CusLabels(0)
             cmdShowEmp.Text = gs_Employee_CusLabels(0) & "s..."
-            ' The custom labels need at least three characters. A shorter one makes Substring
-            ' throw, and the outer Catch then skips all remaining setup.
-            cmdShowActGrp.Text = gs_ActivityCode_CusLabels(0).Substring(0, 3) & " Groups"
-            cmdShowEmpGrp.Text = gs_Employee_CusLabels(0).Substring(0, 3) & " Groups"
+            ' Up to the first three characters of each custom label are used. A shorter label
+            ' is used whole.
+            cmdShowActGrp.Text = gs_ActivityCode_CusLabels(0).Substring(0, Math.Min(3, gs_ActivityCode_CusLabels(0).Length)) & " Groups"
+            cmdShowEmpGrp.Text = gs_Employee_CusLabels(0).Substring(0, Math.Min(3, gs_Employee_CusLabels(0).Length)) & " Groups"
             chkShowVendors.Text = "Show " & gs_Vendor_CusLabels(0) & "s"
 
             ' FromFile throws if the image is missing. Like any failure in this Try, that stops
