@@ -175,6 +175,7 @@ Partial Public Class frmFeeShed
 
             Exit Sub
         Catch ex As Exception
+            If Me.gridFS.IsUpdating Then Me.gridFS.EndUpdate()
             gp_ExceptionHandler(ex, False, True)
             Exit Sub
         Finally
@@ -373,8 +374,8 @@ L_ERROR:
         Me.tabFS.TabIndex = 0
 
         With frmPanSEB.DefInstance
+            .ActiveControl = .txtNewID
             .ShowDialog(Me)
-            .txtNewID.Focus()
         End With
 
         TB.Tools("kNew").SharedProps.Enabled = True
@@ -385,6 +386,7 @@ L_ERROR:
 L_ERROR:
         ' The guard is cleared on error, so New can be used again.
         blnIsInAddNew = False
+        TB.Tools("kNew").SharedProps.Enabled = True
         gp_ErrHandler(Err.Number, ErrorToString(), "frmFeeSched_cmdNewFs_Click", False, True)
         Cursor.Current = Cursors.Default
 

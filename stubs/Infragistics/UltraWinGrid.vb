@@ -796,12 +796,16 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Sub BeginUpdate()
             SuspendLayout()
+            _IsUpdating = True
         End Sub
 
         Public Sub EndUpdate()
+            _IsUpdating = False
             ResumeLayout()
             Invalidate()
         End Sub
+
+        Public ReadOnly Property IsUpdating As Boolean
 
         ' ---- cell updates
 
