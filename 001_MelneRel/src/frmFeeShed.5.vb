@@ -425,9 +425,9 @@ Partial Public Class frmFeeShed
                 If ((String.Concat(.Cells("EmployeeID").Text.Trim & "", "") = "") Or IsDBNull(.Cells("EmployeeID").Text.Trim)) And ((String.Concat(.Cells("EGID").Text.Trim & "", "") = "") Or IsDBNull(.Cells("EGID").Text.Trim)) Then
 
                     MsgBox("Entry ignored: Employee ID or Employee Group ID was blank", MsgBoxStyle.Exclamation, "Change Cancelled")
-                    ' Deletes the table row at Count - 2, e.g. index 3 of 5 rows. With a single
-                    ' row the index is -1, and the exception goes to gp_ExceptionHandler.
-                    f_dsFeeSchedule.Tables("FeeScheduleDetail").Rows(f_dsFeeSchedule.Tables("FeeScheduleDetail").Rows.Count - 2).Delete()
+                    ' A new line is dropped: the table row behind the grid row being updated is
+                    ' deleted. A change to a saved line is only cancelled.
+                    If fb_AddNewMode Then CType(e.Row.ListObject, DataRowView).Delete()
                     e.Cancel = True
                     Exit Sub
 
@@ -436,7 +436,7 @@ Partial Public Class frmFeeShed
                 If ((String.Concat(.Cells("ActivityID").Text.Trim & "", "") = "") Or IsDBNull(.Cells("ActivityID").Text.Trim)) And ((String.Concat(.Cells("AGID").Text.Trim & "", "") = "") Or IsDBNull(.Cells("AGID").Text.Trim)) Then
 
                     MsgBox("Entry ignored: Activity ID or Activity Group ID was blank.", MsgBoxStyle.Exclamation, "Change Cancelled")
-                    f_dsFeeSchedule.Tables("FeeScheduleDetail").Rows(f_dsFeeSchedule.Tables("FeeScheduleDetail").Rows.Count - 2).Delete()
+                    If fb_AddNewMode Then CType(e.Row.ListObject, DataRowView).Delete()
                     e.Cancel = True
                     Exit Sub
 

@@ -1488,6 +1488,13 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
+        ''' <summary>The bound item (a DataRowView for a table).</summary>
+        Public ReadOnly Property ListObject As Object
+            Get
+                Return Item
+            End Get
+        End Property
+
         ''' <summary>Position in the bound list.</summary>
         Public ReadOnly Property ListIndex As Integer
             Get
