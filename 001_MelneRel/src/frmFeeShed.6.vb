@@ -16,7 +16,7 @@ Partial Public Class frmFeeShed
 
         With gridFS
             If (.ActiveRow Is .GetRow(ChildRow.First)) And ((e.KeyCode = 9) Or (e.KeyCode = 13)) Then
-                If .ActiveCell.Column.Index = .ActiveCell.Column.GetRelatedVisibleColumn(VisibleRelation.Last).Index Then
+                If .ActiveCell IsNot Nothing AndAlso .ActiveCell.Column.Index = .ActiveCell.Column.GetRelatedVisibleColumn(VisibleRelation.Last).Index Then
                 End If
             End If
         End With
@@ -378,7 +378,7 @@ PROC_ERR:
         Try
             With frmPanSEB.DefInstance
                 lrowNewRow = f_dsFeeSchedule.Tables("FeeSchedule").NewRow
-                lrowNewRow.Item("FSID") = .txtNewID.Text & ""
+                lrowNewRow.Item("FSID") = .txtNewID.Text.Trim
                 If .txtNewDesc.Text.Trim <> "" Then
                     lrowNewRow.Item("FSName") = .txtNewDesc.Text.Trim
                 End If
