@@ -241,7 +241,7 @@ Partial Public Class frmFeeShed
     Private Sub fp_SetStatus()
         Dim FSDR As DataRow()
         'Get the Schedule ID for changing the description
-        FSDR = f_dsFeeSchedule.Tables("FeeSchedule").Select("FSID='" & cmbFS.Value & "'")
+        FSDR = f_dsFeeSchedule.Tables("FeeSchedule").Select("FSID='" & CStr(cmbFS.Value & "").Replace("'", "''") & "'")
         If FSDR.Length > 0 Then
             FSDR(0).BeginEdit()
             FSDR(0)("Status") = cmbStatus.Text.Trim
@@ -296,6 +296,12 @@ ErrorHandler:
             Exit Sub
         End If
     End Sub
+    Private Sub f_daFeeSheDetails_RowUpdating(ByVal sender As Object, ByVal e As System.Data.OleDb.OleDbRowUpdatingEventArgs) Handles f_daFeeSheDetails.RowUpdating
+        'Skip the insert/update of rows with no input before the statement runs
+        If e.StatementType = StatementType.Insert Or e.StatementType = StatementType.Update Then
+            If e.Row("FSCounter").ToString = "" Then e.Status = UpdateStatus.SkipCurrentRow
+        End If
+    End Sub
 
     Private Sub gridFS_AfterCellListCloseUp(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridFS.AfterCellListCloseUp
         ' An empty cell after the list closes leaves the row unchanged.
@@ -315,7 +321,7 @@ ErrorHandler:
         'ActivityGroup,EmployeeGroup
         'And also we are catching EntryCode and Act Desc in the dropdown, repective functions will get called while exitingthe dropdown and particular values will be
         'updated into the table, this is taken care by controls cell ValueChanged() event
-        If Asc(e.KeyCode) >= 48 And Asc(e.KeyCode) <= 122 And e.KeyCode <> Keys.Tab And e.KeyCode <> Keys.Enter Then
+        If e.KeyCode >= Keys.D0 And e.KeyCode <= Keys.Z And e.KeyCode <> Keys.Tab And e.KeyCode <> Keys.Enter Then
             ' Typing in one of the four lookup columns opens its dropdown, and other columns are
             ' ignored. With no active cell the error is passed over by On Error Resume Next.
             With gridFS.ActiveCell
@@ -336,7 +342,7 @@ ErrorHandler:
         Dim ScheduleID() As DataRow
         On Error Resume Next
         'Get the Schedule ID for changing the description
-        ScheduleID = f_dsFeeSchedule.Tables("FeeSchedule").Select("FSID='" & cmbFS.Value & "'")
+        ScheduleID = f_dsFeeSchedule.Tables("FeeSchedule").Select("FSID='" & CStr(cmbFS.Value & "").Replace("'", "''") & "'")
         If ScheduleID.Length > 0 Then
             cmbStatus.Text = ScheduleID(0)("Status") & ""
             txtDesc.Text = ScheduleID(0)("FSName") & ""
@@ -373,7 +379,7 @@ ErrorHandler:
             ' The description is saved only after a key has been pressed in txtDesc.
             If fb_CheckDesc Then
                 'Get the Schedule ID for changing the description
-                FSDesc = f_dsFeeSchedule.Tables("FeeSchedule").Select("FSID='" & cmbFS.Text.Trim & "'")
+                FSDesc = f_dsFeeSchedule.Tables("FeeSchedule").Select("FSID='" & cmbFS.Text.Trim.Replace("'", "''") & "'")
                 If FSDesc.Length > 0 Then
                     FSDesc(0).BeginEdit()
                     If cmbFS.Text.Trim = "" Then
@@ -391,7 +397,8 @@ ErrorHandler:
                 End If
             End If
         Catch ex As Exception
-            'Suppress message box
+            'Send the control on the screen where error messages can be seen
+            gp_ExceptionHandler(ex)
         End Try
     End Sub
     Private Sub fp_AssignToolTips()
