@@ -267,13 +267,13 @@ Partial Public Class frmFilter
 
             End If
 
+            ' The stamp advances only when every load above succeeds, so a failed pass is
+            ' retried on the next activation.
+            _DateTimeLastRefreshed = Now
+
         Catch ex As Exception
 
         Finally
-
-            ' The stamp advances even when a load above throws. The remaining loads in that pass
-            ' are skipped and are only retried after a global stamp moves again.
-            _DateTimeLastRefreshed = Now
 
         End Try
 
@@ -281,7 +281,8 @@ Partial Public Class frmFilter
 
     ''' <summary>
     ''' Loads the query into the named table of _DataSet and binds the grid to it. Errors are
-    ''' swallowed, so the caller never learns a load failed.
+    ''' passed on to the caller once the form has loaded; while it loads, a failed grid stays empty
+    ''' and the others still load.
     ''' </summary>
     Private Sub lp_FillData(ByVal _SQL As String, ByVal _TableName As String, ByVal _UltraGrid As UltraGrid)
 
@@ -307,8 +308,10 @@ Partial Public Class frmFilter
             cmd.Dispose()
 
         Catch ex As Exception
+            If _blnFormLoadComplete Then Throw
 
         Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
             dpt1.Dispose()
         End Try
 
