@@ -261,36 +261,45 @@ Partial Public Class frmFilter
                     Next
                     ctrlSelected.EndUpdate()
                 End If
-            Case "kAutofit"
+            Case "kAutoFit"
                 ' The layout is saved before AutoFitStyle changes, so the stream holds the widths
                 ' from before auto-fit. Swapping the two lines would store the auto-fitted layout
                 ' and make unchecking a no-op.
                 If CType(TBFilter.Tools("kAutoFit"), StateButtonTool).Checked = True Then
+                    oldLayoutStreamClientUltraGrid.Position = 0
                     ClientUltraGrid.DisplayLayout.Save(oldLayoutStreamClientUltraGrid)
                     ClientUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamManagerUltraGrid.Position = 0
                     ManagerUltraGrid.DisplayLayout.Save(oldLayoutStreamManagerUltraGrid)
                     ManagerUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamEmployeeUltraGrid.Position = 0
                     EmployeeUltraGrid.DisplayLayout.Save(oldLayoutStreamEmployeeUltraGrid)
                     EmployeeUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamEmployeeGroupUltraGrid.Position = 0
                     EmployeeGroupUltraGrid.DisplayLayout.Save(oldLayoutStreamEmployeeGroupUltraGrid)
                     EmployeeGroupUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
 
+                    oldLayoutStreamVendorUltraGrid.Position = 0
                     VendorUltraGrid.DisplayLayout.Save(oldLayoutStreamVendorUltraGrid)
                     VendorUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamVendorGroupUltraGrid.Position = 0
                     VendorGroupUltraGrid.DisplayLayout.Save(oldLayoutStreamVendorGroupUltraGrid)
                     VendorGroupUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamProjectUltraGrid.Position = 0
                     ProjectUltraGrid.DisplayLayout.Save(oldLayoutStreamProjectUltraGrid)
                     ProjectUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamClientGroupUltraGrid.Position = 0
                     ClientGroupUltraGrid.DisplayLayout.Save(oldLayoutStreamClientGroupUltraGrid)
                     ClientGroupUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
+                    oldLayoutStreamProjectGroupUltraGrid.Position = 0
                     ProjectGroupUltraGrid.DisplayLayout.Save(oldLayoutStreamProjectGroupUltraGrid)
                     ProjectGroupUltraGrid.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ResizeAllColumns
 
