@@ -578,6 +578,8 @@ CmdMemoEL_Err:
 
             fb_formIsLoading = True
 
+            fb_SkipEmployeeControl = gvi_NumOfPaidUsers < 5 OrElse CDbl(gi_InvRevSec(11)) = 1
+
             'Fill and position Time Entry Grid.
             fp_PopulateGrid()
 
@@ -951,7 +953,7 @@ frmIRTD_Form_Unload_Err:
                 If Not gridTD.ActiveRow.Cells("ActivityID").Text.Trim = "" Then
 
                     Dim ActivityRow() As DataRow
-                    ActivityRow = f_dsTimeEntry.Tables("AC").Select("ActivityID='" & gridTD.ActiveRow.Cells("ActivityID").Text & "'")
+                    ActivityRow = f_dsTimeEntry.Tables("AC").Select("ActivityID='" & gridTD.ActiveRow.Cells("ActivityID").Text.Replace("'", "''") & "'")
 
                     If ActivityRow.Length > 0 Then
                     Else
@@ -996,7 +998,7 @@ frmIRTD_Form_Unload_Err:
             If gridED.ActiveCell.Column.Key.ToUpper = "EXPID" Then
                 If Not gridED.ActiveRow.Cells("ExpID").Text.Trim = "" Then
                     Dim ActivityRow() As DataRow
-                    ActivityRow = f_dsExpLog.Tables("EC").Select("ExpID='" & gridED.ActiveRow.Cells("ExpID").Text & "'")
+                    ActivityRow = f_dsExpLog.Tables("EC").Select("ExpID='" & gridED.ActiveRow.Cells("ExpID").Text.Replace("'", "''") & "'")
                     If ActivityRow.Length > 0 Then
                     Else
                         e.Cancel = True
@@ -1011,14 +1013,14 @@ frmIRTD_Form_Unload_Err:
         gridED.EventManager.SetEnabled(GridEventIds.Error, True)
         gridED.EventManager.SetEnabled(GridEventIds.CellDataError, True)
 
-        fi_datachange = -1
+        fi_datachangeEL = -1
     End Sub
 
     Private Sub gridED_AfterCellUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridED.AfterCellUpdate
 
         gridED.ActiveRow.Cells("LastUpdated").Value = System.TimeZone.CurrentTimeZone.ToUniversalTime(Now)
 
-        fi_datachange = -1
+        fi_datachangeEL = -1
 
     End Sub
 #End Region
