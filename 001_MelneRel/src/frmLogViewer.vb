@@ -335,8 +335,8 @@ Public Class frmLogViewer
 
                 ' The file name is the database name, then "_Log_BQ2008_", then the month with no
                 ' leading zero, then the year. For a database file C:\Data\Firm.mdb in March 2008
-                ' this gives C:\Data\Firm.mdb_Log_BQ2008_32008.txt. Month, Week and Day read only
-                ' the file for dateFrom's month.
+                ' this gives C:\Data\Firm.mdb_Log_BQ2008_32008.txt. Month and Day read only the
+                ' file for dateFrom's month; Week also reads the other month its days fall in.
                 sPath = gs_NetLogPath & "\" & devname & "_Log" & "_BQ2008_" & Month(dateFrom.Value) & Year(dateFrom.Value) & ".txt"
                 If File.Exists(sPath) = False Then
                     gp_ShowConfirmMessage("None of the logs found...", False)
@@ -344,21 +344,36 @@ Public Class frmLogViewer
                 End If
                 lstreader = New StreamReader(sPath, System.Text.Encoding.Default)
                 lstring = lstreader.ReadToEnd
+                If cmbTimeFrame.Text.Trim = "Week" Then
+                    lp_weekSettings()
+                    For Each ldWeekDay As Date In New Date() {weekdayStart, weekdayEnd}
+                        If Month(ldWeekDay) <> Month(dateFrom.Value) Then
+                            sPath = gs_NetLogPath & "\" & devname & "_Log" & "_BQ2008_" & Month(ldWeekDay) & Year(ldWeekDay) & ".txt"
+                            If File.Exists(sPath) = True Then
+                                lstreader.Close()
+                                lstreader = New StreamReader(sPath, System.Text.Encoding.Default)
+                                lstring = lstring & lstreader.ReadToEnd
+                            End If
+                        End If
+                    Next
+                End If
 
 
             ElseIf cmbTimeFrame.Text.Trim = "Custom" Then
 
-                ' Custom reads one file per month, from dateFrom's month to dateTo's month, always
-                ' in dateFrom's year, and joins them. Rows outside the range are dropped later in
+                ' Custom reads one file per month, from dateFrom's month to dateTo's month, crossing
+                ' year ends as needed, and joins them. Rows outside the range are dropped later in
                 ' lp_AddToLogView. From 02/10 to 04/05 reads the files for months 2, 3 and 4.
-                For I = Month(dateFrom.Value) To Month(dateTo.Value)
-                    sPath = gs_NetLogPath & "\" & devname & "_Log" & "_BQ2008_" & I.ToString & Year(dateFrom.Value) & ".txt"
+                Dim ldMonth As Date = DateSerial(Year(dateFrom.Value), Month(dateFrom.Value), 1)
+                Do While ldMonth <= CDate(dateTo.Value)
+                    sPath = gs_NetLogPath & "\" & devname & "_Log" & "_BQ2008_" & Month(ldMonth) & Year(ldMonth) & ".txt"
                     If File.Exists(sPath) = True Then
                         lstreader = New StreamReader(sPath, System.Text.Encoding.Default)
                         lstring = lstring & lstreader.ReadToEnd
                         lstreader.Close()
                     End If
-                Next
+                    ldMonth = DateAdd(DateInterval.Month, 1, ldMonth)
+                Loop
                 If lstring.Trim = "" Then
                     gp_ShowConfirmMessage("None of the logs found...", False)
                     Exit Sub
@@ -708,12 +723,12 @@ Public Class frmLogViewer
 
 
         ElseIf lstr = "Day" Then
-            If CDate(MyDataArray(I + 0).Trim.Substring(0, 9)) = dateFrom.Value Then
+            If CDate(MyDataArray(I + 0).Trim).Date = CDate(dateFrom.Value).Date Then
                 lp_AddToLogViewNext(dtRow, MyDataArray, I)
             End If
 
         ElseIf lstr = "Custom" Then
-            If MyDataArray(I + 0) >= dateFrom.Value And MyDataArray(I + 0) <= dateTo.Value Then
+            If MyDataArray(I + 0) >= dateFrom.Value And MyDataArray(I + 0) < DateAdd(DateInterval.Day, 1, CDate(dateTo.Value)) Then
                 lp_AddToLogViewNext(dtRow, MyDataArray, I)
             End If
 
@@ -732,21 +747,10 @@ Public Class frmLogViewer
         dtRow = LogTable.NewRow
         dtRow("DateTime") = MyDataArray(I + 0)
         dtRow("User") = MyDataArray(I + 1)
-        ' The replacements run in sequence on already-changed text. By the time "Client Contact"
-        ' and "Expense" are tried, "Client" and "Expense Log" have already been swapped for their
-        ' labels. The translated text is also written back into MyDataArray.
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Employee", gs_Employee_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Vendor", gs_Vendor_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Project", gs_Project_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Client", gs_Client_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Time Entry", gs_TimeEntry_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Expense Log", gs_ExpenseLog_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Budget", gs_Budget_Cuslabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Estimate", gs_Estimate_Cuslabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Activity", gs_ActivityCode_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Expense", gs_ExpenseCode_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Client Contact", gs_ClientContact_CusLabels(0))
-        MyDataArray(I + 2) = Replace(MyDataArray(I + 2), "Company", gs_Company_CusLabels(0))
+        ' Each internal name is swapped for its label in a single pass, longer names first, so a
+        ' swapped label is never matched again. The translated text is also written back into
+        ' MyDataArray.
+        MyDataArray(I + 2) = System.Text.RegularExpressions.Regex.Replace(CStr(MyDataArray(I + 2)), "Client Contact|Expense Log|Time Entry|Employee|Vendor|Project|Client|Budget|Estimate|Activity|Expense|Company", AddressOf fp_ModuleLabel)
         dtRow("ModuleType") = MyDataArray(I + 2)
         dtRow("Action") = MyDataArray(I + 3)
         dtRow("EntryID") = MyDataArray(I + 4)
@@ -769,6 +773,24 @@ Public Class frmLogViewer
         LogTable.Rows.Add(dtRow)
 
     End Sub
+
+    Private Function fp_ModuleLabel(ByVal aoMatch As System.Text.RegularExpressions.Match) As String
+        Select Case aoMatch.Value
+            Case "Employee" : Return gs_Employee_CusLabels(0)
+            Case "Vendor" : Return gs_Vendor_CusLabels(0)
+            Case "Project" : Return gs_Project_CusLabels(0)
+            Case "Client" : Return gs_Client_CusLabels(0)
+            Case "Time Entry" : Return gs_TimeEntry_CusLabels(0)
+            Case "Expense Log" : Return gs_ExpenseLog_CusLabels(0)
+            Case "Budget" : Return gs_Budget_Cuslabels(0)
+            Case "Estimate" : Return gs_Estimate_Cuslabels(0)
+            Case "Activity" : Return gs_ActivityCode_CusLabels(0)
+            Case "Expense" : Return gs_ExpenseCode_CusLabels(0)
+            Case "Client Contact" : Return gs_ClientContact_CusLabels(0)
+            Case "Company" : Return gs_Company_CusLabels(0)
+        End Select
+        Return aoMatch.Value
+    End Function
 
     Private Sub lp_weekSettings()
         Dim lifirstday As Integer
@@ -798,18 +820,7 @@ Public Class frmLogViewer
         ' lands on the week's first day. For a Wednesday (4) with a Sunday start, the start is
         ' three days earlier.
         weekdayStart = DateAdd("d", -Weekday(dateFrom.Value) + lifirstday, CDate(dateFrom.Value))
-
-        Select Case lsfirstday
-            Case "MONDAY"
-                lifirstday = 0
-
-
-            Case Else
-                lifirstday = 1
-
-
-        End Select
-        weekdayEnd = DateAdd(DateInterval.Day, Weekday(dateFrom.Value) - lifirstday, CDate(dateFrom.Value))
+        weekdayEnd = DateAdd(DateInterval.Second, -1, DateAdd(DateInterval.Day, 7, weekdayStart))
 
     End Sub
 
