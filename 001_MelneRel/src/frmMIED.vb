@@ -134,7 +134,7 @@ Error_Renamed:
                 End If
             Next
         Catch ex As Exception
-
+            Call gp_ExceptionHandler(ex)
         Finally
             Me.TB.Tools("kXAll").SharedProps.Enabled = True
             System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -264,7 +264,7 @@ L1:
         Dim d_MainExpenseTaxAmount, d_ExpMarkup, d_ExpMarkupTax As Double
         Dim d_MainTax, d_OrigUnitCost, d_OrigUnitMarkup, d_OrigChgAmt As Double
         Dim s_SQL, s_MainExpenseTax As String
-        Dim i_UnitsPrec As Short
+        Dim i_UnitsPrec As Double
         Dim o_Temp As Object
 
 
@@ -678,7 +678,7 @@ Error_Renamed:
     ''' <summary>
     ''' Writes every pending ExpLog change to the database after a grid row is committed. The
     ''' command builder supplies insert, update and delete statements from the adapter's current
-    ''' select. Failures are dropped without a message.
+    ''' select. Failures are reported through gp_ExceptionHandler.
     ''' </summary>
     Private Sub gridED_AfterRowUpdate(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.RowEventArgs) Handles gridED.AfterRowUpdate
         Dim cbExpLog As System.Data.OleDb.OleDbCommandBuilder
@@ -689,6 +689,7 @@ Error_Renamed:
                 f_daExpLog.Update(f_dsExpLog, "ExpLog")
             End If
         Catch ex As Exception
+            Call gp_ExceptionHandler(ex)
         Finally
             cbExpLog.Dispose()
         End Try
