@@ -158,10 +158,15 @@ ErrHandler:
 
                         fi_datachange = -1
                     Else
-                        gridTD.ActiveRow.Cells("TEBillStatus").Value = "L"
+                        If gridTD.ActiveRow.Cells("MarkPaid").Value = True Then
+                            gridTD.ActiveRow.Cells("TEBillStatus").Value = "P"
+                        Else
+                            gridTD.ActiveRow.Cells("TEBillStatus").Value = "L"
+                        End If
 
                         If gs_DetailType = "FRMBILLREV" Then
-                            If gridTD.ActiveRow.Cells("TEBill").Value = True Then
+                            If gridTD.ActiveRow.Cells("TEBill").Value = True And _
+                               gridTD.ActiveRow.Cells("MarkPaid").Value = False Then
                                 fp_BillRevModTot(True, Nothing, True)
                             End If
                         End If
@@ -201,7 +206,8 @@ ErrHandler:
                     gridTD.ActiveRow.Cells("TEBill").Value = Math.Abs(gridTD.ActiveRow.Cells("TEBill").Value) * -1
 
                     If gs_DetailType = "FRMBILLREV" Then
-                        If gridTD.ActiveRow.Cells("MarkPaid").Value = False Then
+                        If gridTD.ActiveRow.Cells("MarkPaid").Value = False And _
+                           gridTD.ActiveRow.Cells("Exclude").Value = False Then
                             fp_BillRevModTot(gridTD.ActiveRow.Cells("TEBill").Value, Nothing, True)
                         End If
                     End If
@@ -356,6 +362,7 @@ ErrHandler:
                 f_daTimeEntry.Update(f_dsTimeEntry, "TimeEntry")
             End If
         Catch Exc As Exception
+            gp_ExceptionHandler(Exc, False, True)
         Finally
             lts_CB.Dispose()
         End Try
@@ -459,6 +466,7 @@ ErrHandler:
 
         Catch Exc As Exception
             gp_ExceptionHandler(Exc, False, True)
+            Exit Sub
         End Try
 
         ''Set the new toolbar mode 
@@ -508,7 +516,7 @@ ErrHandler:
                 lst_SQL = lst_SQL & " AND TEPosted=-1;"
             Else
                 lst_SQL = "SELECT TEID, TEDate, TEMemo, ProjectID, EmployeeID, ActivityID, TEHours, TEDescription, "
-                lst_SQL = lst_SQL & "ProjectName,TEMemo, TECostRate, TEBillRate, TEOT, TEXtraWork, TEBill, TEBillStatus, TEPosted, "
+                lst_SQL = lst_SQL & "ProjectName, TECostRate, TEBillRate, TEOT, TEXtraWork, TEBill, TEBillStatus, TEPosted, "
                 lst_SQL = lst_SQL & "TETax1, TETax2, TETax3,TEMemoExists, WUD "
                 lst_SQL = lst_SQL & ",((TEBillRate*TEHours*WUD )+"
                 lst_SQL = lst_SQL & "(TimeEntry.WUD*TimeEntry.TEHours*TimeEntry.TEBillRate*((((TimeEntry.tetax1)+ "
