@@ -26,6 +26,7 @@ Partial Public Class frmMITD
             'Proceed only if there some changes in data
             If Not (f_dsTimeEntry.Tables("TEChange").GetChanges() Is Nothing) Or fi_datachange = -1 Then
                 ldtTEChanges = f_dsTimeEntry.Tables("TEChange").GetChanges()
+                If ldtTEChanges Is Nothing Then ldtTEChanges = f_dsTimeEntry.Tables("TEChange").Clone()
 
                 For liIndx = 0 To ldtTEChanges.Rows.Count - 1
                     If gs_DetailType = "FRMBILLREV" Then
