@@ -69,7 +69,8 @@ L0:
                 End If
             Next
         Catch excep As Exception
-
+            gridTD.EventManager.SetEnabled(GridEventIds.AfterCellUpdate, True)
+            gp_ExceptionHandler(excep, False, True)
         Finally
             ' This runs even after an exception, so the button is never left disabled.
             TB.Tools.Item("kXAll").SharedProps.Enabled = True
@@ -296,16 +297,15 @@ L0:
 
             ldblNetServiceTaxAmt = (CDbl(dtRow("TEBillRate")) * li_WUD) * (1 + ((ldblTax1 + ldblTax2 + ldblTax3) / 100))
             ldblBaseAmount = CDbl(dtRow("TEBillRate")) * li_WUD
-            ' In this branch the extra amount is taken before WUD scaling. In the grid branch it
-            ' is taken after.
+            ' As in the grid branch, the extra amount is taken after WUD scaling.
+            If Not IsDBNull(dtRow("WUD")) Then
+                ldblNetServiceTaxAmt = (ldblNetServiceTaxAmt * dtRow("WUD"))
+                ldblBaseAmount = ldblBaseAmount * dtRow("WUD")
+            End If
             If dtRow("TEXtraWork") = -1 Then
                 ldecExtraAmount = ldblBaseAmount
             Else
                 ldecExtraAmount = 0
-            End If
-            If Not IsDBNull(dtRow("WUD")) Then
-                ldblNetServiceTaxAmt = (ldblNetServiceTaxAmt * dtRow("WUD"))
-                ldblBaseAmount = ldblBaseAmount * dtRow("WUD")
             End If
         End If
 		
