@@ -660,14 +660,15 @@ Partial Public Class frmMain
                     .filterVisible3 = False
 
                 Case "mnuTR"
-                    ' blnOTVisible is not assigned for this report. The overtime option keeps the
-                    ' visibility left by the report opened before it.
+                    ' The overtime option is hidden for this report, whatever the report opened
+                    ' before it left.
                     .fs_ReportName = gs_ReportDir & "Payment\Tax Registry.rpt"
                     .blnClientsVisible = True
                     .blnProjectsVisible = True
                     .blnBillableVisible = False
                     .blnBilledVisible = False
                     .blnApprovedVisible = False 'This is default, no need to set it here.
+                    .blnOTVisible = False
                     .dateVisible1 = True
                     .dateField1 = "TransactionTable.InvoiceDate"
                     .dateCaption1 = "All Dates"
