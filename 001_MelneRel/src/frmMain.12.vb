@@ -175,6 +175,7 @@ Partial Public Class frmMain
                 myfrm.comboField2 = "EmployeeID"
                 rsSQL = "SELECT EmployeeID, EmpFName, EmpLname FROM Employee ORDER BY EmployeeID;"
                 myfrm.rsSQL2 = rsSQL
+                myfrm.filterVisible3 = False
 
 
             Case "MnuQbTE"
