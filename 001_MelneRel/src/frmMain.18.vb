@@ -541,7 +541,9 @@ Partial Public Class frmMain
                     MsgBox("Expense Entry table was repaired successfully", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Message")
 
                 Catch ex As Exception
-
+                    System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    Me.sbFrmMain.Items(0).Text = ""
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Message")
                 End Try
 
             Case "mnuImportAC"
@@ -642,10 +644,10 @@ Partial Public Class frmMain
                     .optClient.Enabled = gi_ClientSec(1)
                     .optVendor.Enabled = gi_VendorSec(1)
 
-                    ' The standard fee schedule option follows client permission, and the expense
-                    ' fee schedule option follows vendor permission.
-                    .optSFS.Enabled = gi_ClientSec(1)
-                    .optEFS.Enabled = gi_VendorSec(1)
+                    ' The standard fee schedule option follows fee schedule permission, and the
+                    ' expense fee schedule option follows expense fee schedule permission.
+                    .optSFS.Enabled = gi_FeeScheduleSec(1)
+                    .optEFS.Enabled = gi_FeeScheduleExpSec(1)
 
                     Select Case e.Tool.Key
                         Case "mnuChangeEmployeeID"
