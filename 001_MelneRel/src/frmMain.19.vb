@@ -127,6 +127,7 @@ Partial Public Class frmMain
                     fclsClient.ShowSyncSetting()
 
                 Catch ex As Exception
+                    MessageBox.Show("Unable to open the sync settings." & vbCrLf & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
                     ' Finally runs on success or error, so the wait cursor is always reset.
                     ' DoEvents lets the cursor change show.
@@ -172,6 +173,7 @@ Partial Public Class frmMain
                         End If
 
                     Catch e_QBBQQB As Exception
+                        MessageBox.Show("Unable to change real-time synchronization." & vbCrLf & e_QBBQQB.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
                         ' The temporary bridge is released whether or not subscribing succeeded.
                         ' Only g_objBQQB outlives this call.
@@ -203,7 +205,7 @@ Partial Public Class frmMain
                 Catch
                     MessageBox.Show("Error in BQQB Wizard", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
-                    fclsQBBQQB.Dispose()
+                    If fclsQBBQQB IsNot Nothing Then fclsQBBQQB.Dispose()
                     fclsQBBQQB = Nothing
                 End Try
 
