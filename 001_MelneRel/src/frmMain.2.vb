@@ -10,7 +10,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Runs once the main window has closed. Any exception in the Try is swallowed by the bare
+    ''' Runs once the main window has closed. Any exception in the Try is shown to the user by the
     ''' Catch and skips every later step, but the Finally always closes the connection and disposes
     ''' DefInstance.
     ''' </summary>
@@ -622,11 +622,12 @@ Partial Public Class frmMain
             'BQ_1228
             WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Login~" & Chr(246) & "~Logged Out~" & Chr(246) & "~" & Trim(gs_CoName) & " -- " & gs_DBDir.Trim & " (" & gs_UserID & ")")
             'BQ_1228
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation, "Message")
         Finally
 
             ' This comes last so that every prompt and handler above runs before the global
-            ' connection is closed. Being in the Finally, it also runs after a swallowed
+            ' connection is closed. Being in the Finally, it also runs after a reported
             ' exception.
             cnGlobal.Close()
             DefInstance.Dispose()
