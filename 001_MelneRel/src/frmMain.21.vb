@@ -68,6 +68,10 @@ Partial Public Class frmMain
 		' deleted. Reversing these two steps would lose the compacted data.
 		lngReturn = CopyFile(gs_DBDir & "2.mdb", gs_DBDir, 0)
 		Kill(gs_DBDir & "2.mdb")
+		If lngReturn = 0 Then
+			sErrMsg = " An error occured while attempting to repair the data file " & vbCrLf
+			GoTo ShowError
+		End If
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		MsgBox("Database Repair Successfully Completed", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Contoso BillQuick")
