@@ -384,7 +384,7 @@ PROC_ERR:
                 Catch
                     MessageBox.Show("Error in BQSBA Wizard", "Error", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Finally
-                    o_Newform.Dispose()
+                    If o_Newform IsNot Nothing Then o_Newform.Dispose()
                     o_Newform = Nothing
                 End Try
             Case "mnuAboutMG"
