@@ -58,8 +58,8 @@ Partial Public Class frmMain
                 Case "Project"
                     ' The item stays disabled while the single form instance is fetched and shown.
                     ' It is re-enabled once Show returns, also when DefInstance gave Nothing. If
-                    ' an exception is thrown in between, the outer Catch exits and the item stays
-                    ' disabled.
+                    ' an exception is thrown in between, the outer Catch re-enables the item and
+                    ' reports the error.
                     MainExpBar.Groups(0).Items("Project").Settings.Enabled = Infragistics.Win.DefaultableBoolean.False
                     FrmCP = frmProject.DefInstance
                     If Not FrmCP Is Nothing Then
@@ -207,13 +207,18 @@ Partial Public Class frmMain
                                 End If
                                 FrmTmr.Show()
                                 FrmTmr.BringToFront()
+                            Else
+                                FrmTmr.Dispose()
                             End If
+                        Else
+                            FrmTmr.Dispose()
                         End If
-                        ' Resets the cursor only when the timer steps above finish without an
-                        ' exception. The empty Catch drops any error from creating or showing the
-                        ' timer.
+                        ' Resets the cursor when the timer steps above finish. The Catch also
+                        ' resets it and reports any error from creating or showing the timer.
                         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                    Catch
+                    Catch eTm As Exception
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                        gp_ExceptionHandler(eTm, False, True)
                     End Try
 
                 Case "Billing Review"
@@ -547,6 +552,10 @@ Partial Public Class frmMain
                     lp_CallInvoiceWizard()
             End Select
         Catch eX As Exception
+            If e.Item.Settings.Enabled = Infragistics.Win.DefaultableBoolean.False Then
+                e.Item.Settings.Enabled = Infragistics.Win.DefaultableBoolean.True
+            End If
+            gp_ExceptionHandler(eX, False, True)
             Exit Sub
         End Try
     End Sub
