@@ -102,11 +102,16 @@ Partial Public Class frmMain
     '*******************
 
     Private Sub MainMenu_BeforeToolDropdown(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinToolbars.BeforeToolDropdownEventArgs) Handles MainMenu.BeforeToolDropdown
-        ' Sets the Edit menu's tools each time it drops down. If no MDI child is active, reading
-        ' ActiveMdiChild.Name throws, and the empty Catch leaves both tools as they were.
+        ' Sets the Edit menu's tools each time it drops down. If no MDI child is active, both
+        ' tools are disabled.
         Try
             Select Case e.Tool.Key
                 Case "mnuEdit"
+                    If Me.ActiveMdiChild Is Nothing Then
+                        MainMenu.Tools("mnuEditPasteSpecial").SharedProps.Enabled = False
+                        MainMenu.Tools("kFieldChooser").SharedProps.Enabled = False
+                        Exit Select
+                    End If
                     ' Paste Special is enabled only when frmTimeCard is the active child and
                     ' fbTEsCoppied is set. "And" evaluates both sides.
                     If Me.ActiveMdiChild.Name = "frmTimeCard" And fbTEsCoppied Then
