@@ -121,6 +121,7 @@ Partial Public Class frmMain
                         End If
                         Refresh()
                     Catch excp As Exception
+                        MessageBox.Show(excp.Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Finally
                         MainMenu.Tools("kChartOfAccount").SharedProps.Enabled = True
                     End Try
