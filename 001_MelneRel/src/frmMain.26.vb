@@ -14,7 +14,7 @@ Partial Public Class frmMain
 
 	Friend Sub fp_AddMemorizedReports()
 
-		On Error Resume Next
+		On Error GoTo ErrHandler
 
 		Dim rs As DataTable
 		Dim ls_Sql As String
@@ -30,7 +30,8 @@ Partial Public Class frmMain
 
 			lbtn_Tool = CType(MainMenu.Tools("mnuMemorizedReports"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools.Item(0)
 
-			MainMenu.Tools.Remove(lbtn_Tool)
+			CType(MainMenu.Tools("mnuMemorizedReports"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools.Remove(lbtn_Tool)
+			MainMenu.Tools.Remove(MainMenu.Tools(lbtn_Tool.Key))
 		Loop
 
 		ls_Sql = "SELECT QueryID, QueryName FROM Query ORDER BY QueryName;"
@@ -52,6 +53,11 @@ Partial Public Class frmMain
 			Next
 
 		End If
+
+		Exit Sub
+
+ErrHandler:
+		MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 
 	End Sub
 
