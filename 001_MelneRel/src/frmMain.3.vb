@@ -255,18 +255,20 @@ Partial Public Class frmMain
     Dim l_Form As Form
     Dim l_FormArray() As Form
     Dim l_strFormName As String
+    Dim l_LastForm As Form
 
     If gb_NonMdi Then
 
       For l_intI = 0 To System.Windows.Forms.Application.OpenForms.Count - 1
         l_Form = System.Windows.Forms.Application.OpenForms.Item(l_intI)
 
-        ' Closing removes a form from OpenForms, so its index is reused. If the name just closed
+        ' Closing removes a form from OpenForms, so its index is reused. If the form just closed
         ' shows up again, that form did not close, and the loop stops.
-        If l_Form.Name = l_strFormName Then Exit For
+        If l_Form Is l_LastForm Then Exit For
 
         If l_Form.Name <> "frmMain" Then
           l_strFormName = l_Form.Name
+          l_LastForm = l_Form
           l_Form.Close()
           l_Form.Dispose()
           ' The next form has shifted into this index, so it is visited again.
