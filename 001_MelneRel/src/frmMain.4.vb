@@ -93,14 +93,22 @@ Partial Public Class frmMain
                     ' 968
                     .MainMenu.Tools("MnuEmpComTime").SharedProps.Caption = Replace(.MainMenu.Tools("MnuEmpComTime").SharedProps.Caption, l_expBarGrp_Employee, gs_Employee_CusLabels(0))
                     .MainMenu.Tools("mnuChangeEmployeeID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeEmployeeID").SharedProps.Caption, l_expBarGrp_Employee, gs_Employee_CusLabels(0))
-                    .MainMenu.Tools("mnuProjectsBudget").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProjectsBudget").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
-                    .MainMenu.Tools("mnuProject2").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProject2").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
-                    .MainMenu.Tools("mnuProject3").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProject3").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
-                    .MainMenu.Tools("mnuProject4").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProject4").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
-                    .MainMenu.Tools("mnuChangeBudgetID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeBudgetID").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
-                    .MainMenu.Tools("mnuChangeVendorID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeVendorID").SharedProps.Caption, l_expBarGrp_Vendor, gs_Vendor_CusLabels(0))
-                    .MainMenu.Tools("mnuChangeExpenseID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeExpenseID").SharedProps.Caption, l_expBarGrp_Vendor, gs_ExpenseCode_CusLabels(0))
-                    .MainMenu.Tools("mnuChangeActivityID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeActivityID").SharedProps.Caption, l_expBarGrp_Activity, gs_ActivityCode_CusLabels(0))
+                    If gs_Budget_Cuslabels(0) IsNot Nothing AndAlso gs_Budget_Cuslabels(0).Trim <> "" Then
+                        .MainMenu.Tools("mnuProjectsBudget").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProjectsBudget").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
+                        .MainMenu.Tools("mnuProject2").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProject2").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
+                        .MainMenu.Tools("mnuProject3").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProject3").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
+                        .MainMenu.Tools("mnuProject4").SharedProps.Caption = Replace(.MainMenu.Tools("mnuProject4").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
+                        .MainMenu.Tools("mnuChangeBudgetID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeBudgetID").SharedProps.Caption, l_expBarGrp_Estimate, gs_Budget_Cuslabels(0))
+                    End If
+                    If gs_Vendor_CusLabels(0) IsNot Nothing AndAlso gs_Vendor_CusLabels(0).Trim <> "" Then
+                        .MainMenu.Tools("mnuChangeVendorID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeVendorID").SharedProps.Caption, l_expBarGrp_Vendor, gs_Vendor_CusLabels(0))
+                    End If
+                    If gs_ExpenseCode_CusLabels(0) IsNot Nothing AndAlso gs_ExpenseCode_CusLabels(0).Trim <> "" Then
+                        .MainMenu.Tools("mnuChangeExpenseID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeExpenseID").SharedProps.Caption, l_expBarGrp_Expense, gs_ExpenseCode_CusLabels(0))
+                    End If
+                    If gs_ActivityCode_CusLabels(0) IsNot Nothing AndAlso gs_ActivityCode_CusLabels(0).Trim <> "" Then
+                        .MainMenu.Tools("mnuChangeActivityID").SharedProps.Caption = Replace(.MainMenu.Tools("mnuChangeActivityID").SharedProps.Caption, l_expBarGrp_Activity, gs_ActivityCode_CusLabels(0))
+                    End If
                     .MainMenu.Tools("mnuQBSendEmployee").SharedProps.Caption = gs_Employee_CusLabels(0)
                     .MainMenu.Tools("mnuQBGetFEmployee").SharedProps.Caption = gs_Employee_CusLabels(0)
                     .MainMenu.Tools("mnuQBSendEmployee").SharedProps.Caption = gs_Employee_CusLabels(0)
@@ -201,8 +209,8 @@ Partial Public Class frmMain
                 End If
 
                 'Vendor
-                If gs_Vendor_CusLabels(0) IsNot Nothing Then
-                    ' Trim is applied only to this comparison, so " Vendor " still gets the
+                If gs_Vendor_CusLabels(0) IsNot Nothing AndAlso gs_Vendor_CusLabels(0).Trim <> "" Then
+                    ' Trim is applied only to these comparisons, so " Vendor " still gets the
                     ' default caption. The "&" in "8. &Vendor" makes V the access key. A
                     ' custom label has an access key only if it contains its own "&".
                     If gs_Vendor_CusLabels(0).Trim = "Vendor" Then
