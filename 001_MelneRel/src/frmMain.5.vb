@@ -56,7 +56,7 @@ TryAgain:
 
         ' gb_UserPrinter changes only when the user confirms and the settings are valid.
         If answer = Windows.Forms.DialogResult.OK Then
-            If BillQuickPrinter.PrinterSettings.IsValid Then
+            If PrtDialog.Document.PrinterSettings.IsValid Then
                 BillQuickPrinter = PrtDialog.Document
                 mdlGDecl.gb_UserPrinter = True
             End If
