@@ -201,12 +201,14 @@ Partial Public Class frmMain
                     If gb_LoginFailed Then
                         DefInstance.sbFrmMain.Items(0).Text = " Login failed ..."
                         If ls_DataProvider = "SQL" Then
-                            sbFrmMain.Items(0).Text = frmCaption
+                            sbFrmMain.Items(1).Text = frmCaption
+                            sbFrmMain.Items(1).ToolTipText = frmCaption
                             gs_ConnectString = s_connectlocal
                             gs_DBDir = s_tmpDBDir
                             gs_DataProvider = ls_DataProvider
                         Else
-                            sbFrmMain.Items(0).Text = frmCaption
+                            sbFrmMain.Items(1).Text = frmCaption
+                            sbFrmMain.Items(1).ToolTipText = frmCaption
                             gs_ConnectString = s_connectlocal
                             gs_DBDir = s_tmpDBDir
                             gs_DataProvider = ls_DataProvider
@@ -265,7 +267,9 @@ Partial Public Class frmMain
                 Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                 Dim frmLogin As New frmLogin
                 frmLogin.ShowDialog()
-                If Not frmLogin.LoginSucess Then
+                Dim b_LoginOk As Boolean = frmLogin.LoginSucess
+                frmLogin.Dispose()
+                If Not b_LoginOk Then
                     If IsLoaded("frmNavCompany", False) Then mnuView(MainMenu, New Infragistics.Win.UltraWinToolbars.ToolClickEventArgs(MainMenu.Tools("mnuViewNavigator"), Nothing))
                     Exit Sub
                 End If
