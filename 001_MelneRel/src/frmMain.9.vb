@@ -127,12 +127,18 @@ Partial Public Class frmMain
                                 End If
                                 refTimer.Show()
                                 refTimer.BringToFront()
+                            Else
+                                refTimer.Dispose()
                             End If
 
+                        Else
+                            refTimer.Dispose()
                         End If
-                        ' The Catch below discards any error from creating or showing the timer.
+                        ' The Catch below reports any error from creating or showing the timer.
                         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                    Catch
+                    Catch ex As Exception
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
                     End Try
                 End If
 
@@ -166,6 +172,7 @@ Partial Public Class frmMain
                         Me.Refresh()
 
                     Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
                     End Try
                     ' This is outside the Try, so the tool is re-enabled even when opening the
                     ' reviewer throws.
@@ -560,7 +567,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' Every error in this handler is swallowed without a message.
+        ' Every error in this handler is shown in a message.
         Try
             Dim rsTmp As DataTable
             Dim ls_SQL As String
@@ -619,15 +626,16 @@ Partial Public Class frmMain
 
                     gp_PrintReport("PV", ls_FN, ls_Criteria, 0, ls_FieldName, ls_FieldValue, "", lb_Append, "", False)
 
-                    ' If gp_PrintReport throws, the Catch below swallows it and this reset is
-                    ' skipped, leaving the wait cursor on.
+                    ' If gp_PrintReport throws, this reset is skipped and the Catch below
+                    ' resets the wait cursor instead.
                     System.Windows.Forms.Cursor.Current = Cursors.Default
 
                 End If
             End If
 
         Catch ex As Exception
-
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 
