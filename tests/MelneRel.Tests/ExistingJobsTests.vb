@@ -29,6 +29,20 @@ Public Class ExistingJobsTests
         Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM Client")))
     End Sub
 
+    <Fact>
+    Public Sub ClientDeletedIsTheActiveOneNotTheRowSelectedBefore()
+        Scalar("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('ACME', 'Acme Corp', 'Active')")
+        Scalar("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('ZETA', 'Zeta Widgets', 'Active')")
+        Assert.Empty(Menu("mnuView", "mnuViewClient"))
+        Dim f As frmClient = frmClient.DefInstance
+        ' The user clicks a cell of ZETA: its row is the active one, while ACME's row stays selected.
+        f.gridClient.Rows(1).Activated = True
+        f.gridClient.Rows(0).Selected = True
+        Assert.Equal("ZETA", f.txtCliID.Text)
+        Assert.Single(Click(f.tbrClient, "Delete", "Yes"))
+        Assert.Equal("ACME|1", Scalar("SELECT MIN(ClientID) & '|' & COUNT(*) FROM Client"))
+    End Sub
+
     <Theory>
     <InlineData("mnuProjectsBudget", 0)>
     <InlineData("mnuProjectsEstimate", -1)>
