@@ -151,6 +151,19 @@ Public Class ClientScreensTests
     End Sub
 
     <Fact>
+    Public Sub NewContactSavedOnCloseTakesTheTimestamp()
+        Scalar("INSERT INTO ClientContact (ClientID, CliConID, CliConFName, CliConLName) VALUES ('ACME', 'JDOE', 'John', 'Doe')")
+        Dim f As frmClient = ClientScreen()
+        Assert.Empty(Click(f.TB, "kContacts"))
+        Dim c As frmCliCon = frmCliCon.DefInstance
+        Click(c.TB, "kNew")
+        Type(c.txtCliConID, "ASMITH")
+        Type(c.txtLName, "Smith")
+        Assert.Single(Click(c.TB, "kClose", "Yes"))
+        Assert.Equal("ASMITH", Scalar("SELECT CliConID FROM ClientContact WHERE LastUpdated IS NOT NULL"))
+    End Sub
+
+    <Fact>
     Public Sub SecurityOpenedUntouchedClosesWithoutAskingToSave()
         Assert.Empty(Menu("mnuFile", "mnuSecurity"))
         Assert.Empty(Click(frmSecurity.DefInstance.TB, "kClose", "No"))
