@@ -154,6 +154,17 @@ Public Class BillingReviewTests
     End Sub
 
     <Fact>
+    Public Sub BillableClearedOnExcludedTimeLeavesTheBill()
+        Refresh("P1", "P1")
+        Click(_f.TB, "kTime")
+        Dim d As frmMITD = frmMITD.DefInstance
+        Answering("OK", Sub() d.gridTD.Rows(0).Cells("Exclude").Value = True)
+        Assert.Empty(Answering("OK", Sub() d.gridTD.Rows(0).Cells("TEBill").Value = False))
+        Answering("OK", Sub() d.Close())
+        Assert.Equal(50D, Due(0))
+    End Sub
+
+    <Fact>
     Public Sub WriteDownAndChangedRowsShapeTheInvoice()
         Refresh("P1", "P1")
         InDialog(Of frmEditWUD)("kWUD", Function(w) CStr(w.Tag) = "Write Up",
