@@ -187,6 +187,35 @@ Public Class ProjectScreensTests
         Assert.Contains("~" & Chr(246) & "~P1:~" & Chr(246) & "~", ls_Log)
     End Sub
 
+    ''' <summary>Writes one log entry a time in pTimes into the log file of its month, as the program writes them.</summary>
+    Private Sub WriteLog(ByVal ParamArray pTimes() As Date)
+        For Each ld As Date In pTimes
+            File.AppendAllText(Path.Combine(_dir, "Co.mdb_Log_BQ2008_" & ld.Month & ld.Year & ".txt"), ld & "~" & Chr(246) & "~SUPERVISOR~" & Chr(246) & "~Client~" & Chr(246) & "~New~" & Chr(246) & "~C" & ld.Day & "~" & Chr(246) & "~" & vbCrLf, Text.Encoding.Default)
+        Next
+    End Sub
+
+    ''' <summary>Opens the log viewer on the time frame pFrame from pFrom (to pTo) and reads the actions and entries it lists.</summary>
+    Private Function Viewed(ByVal pFrame As String, ByVal pFrom As Date, ByVal pTo As Date) As List(Of String)
+        gs_NetLogPath = "" : gs_directory = _dir
+        Open("mnuFile", "kLogViewer")
+        Dim f As frmLogViewer = Application.OpenForms.OfType(Of frmLogViewer)().Single()
+        f.dateFrom.Value = pFrom : f.dateTo.Value = pTo : f.cmbTimeFrame.Text = pFrame
+        Run(f, "lp_ReadFromFile")
+        Return f.grdLog.Rows.Cast(Of UltraGridRow).Select(Function(r) r.Cells("Action").Text & " " & r.Cells("EntryID").Text).ToList()
+    End Function
+
+    <Fact>
+    Public Sub LogViewerDayListsTheEntriesOfADateWithTwoDigitMonthAndDay()
+        WriteLog(#12/14/2025 9:00:00 AM#, #12/15/2025 10:30:00 AM#)
+        Assert.Equal({"New C15"}, Viewed("Day", #12/15/2025#, #12/15/2025#))
+    End Sub
+
+    <Fact>
+    Public Sub LogViewerCustomRangeOverTheYearEndListsItsLastDay()
+        WriteLog(#12/20/2025 9:00:00 AM#, #1/10/2026 2:00:00 PM#, #1/11/2026 9:00:00 AM#)
+        Assert.Equal({"New C20", "New C10"}, Viewed("Custom", #12/1/2025#, #1/10/2026#))
+    End Sub
+
     <Fact>
     Public Sub ProjectPickedInPaymentsByTheKeyboardIsInTheList()
         Open("mnuBilling", "mnuBillingApply")
