@@ -125,6 +125,56 @@ Public Class SessionTests
         gs_ConnectString = live
     End Sub
 
+    ''' <summary>Selects the projects pIDs in the archive screen's grid and clicks Begin, answering Yes.</summary>
+    Private Sub BeginWithProjects(ByVal f As frmArchiveRestore, ByVal ParamArray pIDs() As String)
+        For Each r As Infragistics.Win.UltraWinGrid.UltraGridRow In f.GridProjCli.Rows
+            r.Selected = pIDs.Contains(r.Cells(0).Text)
+        Next
+        AnswerOnce("Yes", Sub() GetType(frmArchiveRestore).GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.TB, New ToolClickEventArgs(f.TB.Tools("kBegin"), Nothing)}))
+    End Sub
+
+    <Fact>
+    Public Sub ArchivedProjectsKeepTheEntriesEachOwnBoxTakesFromTheFile()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P2', 'C1', 'Bridge', 'Active')")
+        Exec("INSERT INTO TimeEntry (TEID, ProjectID, EmployeeID, ActivityID, TEDate, TEHours, TEBillStatus) VALUES (?, 'C1:P2', 'E1', 'A1', ?, 3, 'U')", Guid.NewGuid(), Today)
+        Exec("INSERT INTO ExpenseLog (ELID, ProjectID, EmployeeID, ExpID, ELDate, ELUnits, ELCost, ELBilled) VALUES (?, 'C1:P2', 'E1', 'X1', ?, 1, 40, 'U')", Guid.NewGuid(), Today)
+        Dim tr As Guid = Guid.NewGuid()
+        Exec("INSERT INTO TransactionTable (TransactionID, ProjectID, ClientID, TransactionInvNum) VALUES (?, 'C1:P2', 'C1', '1001')", tr)
+        Exec("INSERT INTO ManInvDetail (ManInvDetailID, TransactionID, ManInvDetailDesc, ManInvDetailAmt) VALUES (?, ?, 'Site visit', 250)", Guid.NewGuid(), tr)
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        f.optArchive.PerformClick()
+        f.optProject.PerformClick()
+        ' Tower keeps only its billed entries in the file; Bridge's box is left alone, so all of Bridge goes.
+        f.GridProjCli.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) r.Cells(0).Text = "C1:P1").Cells("colCheck").Value = True
+        BeginWithProjects(f, "C1:P1", "C1:P2")
+        Assert.Contains("Data Archiving was Successful ", _shown)
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TimeEntry")) + CInt(Scalar("SELECT COUNT(*) FROM ExpenseLog")) + CInt(Scalar("SELECT COUNT(*) FROM ManInvDetail")))
+        Dim live As String = gs_ConnectString
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Assert.Equal("3|40|Site visit", Scalar("SELECT TEHours FROM TimeEntry WHERE ProjectID = 'C1:P2'") & "|" & Scalar("SELECT ELCost FROM ExpenseLog WHERE ProjectID = 'C1:P2'") & "|" & Scalar("SELECT ManInvDetailDesc FROM ManInvDetail WHERE TransactionID = ?", tr))
+        gs_ConnectString = live
+    End Sub
+
+    <Fact>
+    Public Sub RestoredProjectKeepsItsInvoiceMemo()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        Exec("INSERT INTO TransactionTable (TransactionID, ProjectID, ClientID, TransactionInvNum, TransactionMemo) VALUES (?, 'C1:P1', 'C1', '1001', 'Net 30 agreed')", Guid.NewGuid())
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        f.optArchive.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1")
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM TransactionTable")))
+        f.optRestore.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1")
+        Assert.Equal("Net 30 agreed", Scalar("SELECT TransactionMemo FROM TransactionTable WHERE TransactionInvNum = '1001'"))
+    End Sub
+
     <Fact>
     Public Sub ExitLogsOffAndRemindsOfTheBackupOnItsSchedule()
         gf_UserLog(gs_UserID, "LOGON")
