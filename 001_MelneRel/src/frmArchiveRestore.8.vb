@@ -278,6 +278,7 @@ Partial Public Class frmArchiveRestore
                                     GridProjCli.Refresh()
                                 End If
                             End If
+                            If drCopy.RowState = DataRowState.Added Then dsArchiveRestore.Tables("ProjectArk").Rows.Remove(drCopy)
                         End Try
                     Next idx_row
                 Next irow
