@@ -353,15 +353,18 @@ Partial Public Class frmArchiveRestore
                                     cmdProjectsDelete.Parameters.AddWithValue("ProjectID", strProjectID & "")
                                     recordsAffected = cmdProjectsDelete.ExecuteNonQuery
                                     cmdProjectsDelete.Dispose()
-                                    ' The row that failed is still in Added state in ProjectArk,
-                                    ' so this Update sends the same insert again. If it fails
-                                    ' again, the exception leaves this catch and the outer handler
-                                    ' ends the restore.
+                                    ' The row is marked pending again if its insert had already
+                                    ' been accepted, so this Update sends the insert again. If it
+                                    ' fails again, the exception leaves this catch and the outer
+                                    ' handler ends the restore.
+                                    If newrowProj.RowState = DataRowState.Unchanged Then newrowProj.SetAdded()
                                     adp2.Update(dsArchiveRestore.Tables("ProjectArk"))
 
 
                                     Call gp_UpdateGroupTables(strProjectID, "Project", "", False)
                                     GridProjCli.Refresh()
+                                ElseIf newrowProj.RowState = DataRowState.Added Then
+                                    dsArchiveRestore.Tables("ProjectArk").Rows.Remove(newrowProj)
                                 End If
                             End Try
                         End If
