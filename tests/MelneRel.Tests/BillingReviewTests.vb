@@ -137,6 +137,14 @@ Public Class BillingReviewTests
     End Sub
 
     <Fact>
+    Public Sub WeeklyRecurringBillTwoWeeksAfterTheLastInvoiceIsDueForTwoWeeks()
+        Exec("INSERT INTO Project (ProjectID, ClientID, EmployeeID, ProjectName, ProjectConType, ProjectStatus, Joint_Invoice, ProjectBillSchedRecurrAmt, ProjectBillSchedFreq) VALUES ('P3', 'C1', 'E1', 'Cleaning', 'Recurring', 'Active', 0, 100, 'Weekly')")
+        Exec("INSERT INTO TransactionTable (TransactionID, TransactionDate, InvoiceDate, ClientID, ProjectID, TransactionInvNum, TransactionInvBillAmt) VALUES (?, ?, ?, 'C1', 'P3', '900', 100)", Guid.NewGuid(), Today.AddDays(-14), Today.AddDays(-14))
+        Refresh("P3", "P3")
+        Assert.Equal(200D, Due(0))
+    End Sub
+
+    <Fact>
     Public Sub TimeExcludedInTheDetailLeavesTheBill()
         Refresh("P1", "P1")
         Click(_f.TB, "kTime")
