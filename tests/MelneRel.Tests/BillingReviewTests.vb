@@ -145,6 +145,14 @@ Public Class BillingReviewTests
     End Sub
 
     <Fact>
+    Public Sub ProjectWithAnApostropheInItsIDIsBilled()
+        Exec("INSERT INTO Project (ProjectID, ClientID, CliConID, EmployeeID, ProjectName, ProjectConType, ProjectStatus, Joint_Invoice) VALUES ('O''Hara', 'C1', 'K1', 'E1', 'Porch', 'Hourly', 'Active', 0)")
+        Exec("INSERT INTO TimeEntry (TEID, EmployeeID, ProjectID, ActivityID, TEDate, TEHours, TEBillRate, TEBill, TEPosted, TETax1, TETax2, TETax3, TEXtraWork, WUD) VALUES (?, 'E1', 'O''Hara', 'A1', ?, 3, 100, -1, -1, 0, 0, 0, 0, 1)", Guid.NewGuid(), _day)
+        Assert.Empty(Refresh("A", "Z"))
+        Assert.Equal("O'Hara 300|P1 250", String.Join("|", _f.gridBR.Rows.Cast(Of UltraGridRow).Select(Function(r) r.Cells("ProjectID").Text & " " & CDec(r.Cells("AmtNextDue").Value))))
+    End Sub
+
+    <Fact>
     Public Sub TimeExcludedInTheDetailLeavesTheBill()
         Refresh("P1", "P1")
         Click(_f.TB, "kTime")
