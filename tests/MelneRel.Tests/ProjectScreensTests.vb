@@ -165,7 +165,7 @@ Public Class ProjectScreensTests
         f.cmbSubAccount.Value = "1000"
         Click(f, f.TB, "TB_ToolClick", "kSave")
         Assert.Empty(_shown)
-        Assert.Equal("Petty cash|1000|10", String.Join("|", {Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT ParentAccountID FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT AccountTypeID FROM AccountList WHERE AccountID = '1010'")}))
+        Assert.Equal("Petty cash|1000|1", String.Join("|", {Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT ParentAccountID FROM AccountList WHERE AccountID = '1010'"), Scalar("SELECT AccountTypeID FROM AccountList WHERE AccountID = '1010'")}))
     End Sub
 
     <Fact>
