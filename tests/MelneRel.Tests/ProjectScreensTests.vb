@@ -169,6 +169,23 @@ Public Class ProjectScreensTests
     End Sub
 
     <Fact>
+    Public Sub AccountEditedAndSavedTwiceKeepsItsOwnMYOBLink()
+        Exec("INSERT INTO AccountTypeList (AccountTypeID, AccountTypeName) VALUES (1, 'Bank')")
+        Exec("INSERT INTO AccountList (AccountID, AccountName, AccountTypeID, MYOBLinkID, OpenBalance) VALUES ('1000', 'Cash', 1, 7, 0), ('2000', 'Loan', 1, 9, 0)")
+        Open("KeyAccounts", "kChartOfAccount")
+        Dim f As frmChartOfAccounts = Application.OpenForms.OfType(Of frmChartOfAccounts)().Single()
+        f.gridChartOfAccounts.ActiveRow = f.gridChartOfAccounts.Rows.Cast(Of UltraGridRow).Single(Function(r) r.Cells("AccountID").Text = "2000")
+        Click(f, f.TB, "TB_ToolClick", "kEdit")
+        ' The account stays open after its first save and is changed and saved again.
+        For Each ls_Name As String In {"Loan A", "Loan B"}
+            f.txtAccountName.Text = ls_Name
+            Click(f, f.TB, "TB_ToolClick", "kSave")
+        Next
+        Assert.Empty(_shown)
+        Assert.Equal("Loan B|9|7", String.Join("|", {Scalar("SELECT AccountName FROM AccountList WHERE AccountID = '2000'"), Scalar("SELECT MYOBLinkID FROM AccountList WHERE AccountID = '2000'"), Scalar("SELECT MYOBLinkID FROM AccountList WHERE AccountID = '1000'")}))
+    End Sub
+
+    <Fact>
     Public Sub LogViewerShowsTheLogAndDeletingARowRewritesTheFile()
         gb_LogEvents = True : gs_NetLogPath = "" : gs_directory = _dir
         WriteToEventLogFile("SUPERVISOR~" & Chr(246) & "~Client~" & Chr(246) & "~Delete~" & Chr(246) & "~C9")
