@@ -133,6 +133,30 @@ Public Class BudgetTests
     End Sub
 
     <Fact>
+    Public Sub NewBudgetBasedOnAnotherTakesThatBudgetsExpenses()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('A0', 'Active', 0), ('B1', 'Active', 0)")
+        Exec("INSERT INTO BudgetExpense (BEID, BudgetID, EmployeeID, ExpID, BEUnits, BEAmt, BEMarkup, BETax1_Rate, BETax2_Rate, BETax3_Rate) VALUES (?, 'A0', 'E1', 'X1', 1, 5, 0, 0, 0, 0), (?, 'B1', 'E1', 'X1', 2, 40, 0, 0, 0, 0)", Guid.NewGuid(), Guid.NewGuid())
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        Assert.Equal("A0", f.cmbBudgetID.Text)
+        ' Made from B1 while A0 is shown.
+        _newID = "B2" : _basedOn = "B1"
+        Answering(Sub() f.GetType().GetMethod("TB_ToolClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.TB, New ToolClickEventArgs(f.TB.Tools("kNew"), Nothing)}))
+        Assert.Empty(_shown)
+        Assert.Equal(80.0, CDbl(Scalar("SELECT SUM(BEUnits * BEAmt) FROM BudgetExpense WHERE BudgetID = 'B2'")))
+    End Sub
+
+    <Fact>
+    Public Sub ExpenseTotalCountsALineWithNoMarkupOrTaxStored()
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
+        Exec("INSERT INTO BudgetExpense (BEID, BudgetID, EmployeeID, ExpID, BEUnits, BEAmt) VALUES (?, 'B1', 'E1', 'X1', 2, 40)", Guid.NewGuid())
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        f.fp_BudgetExpenseTotal()
+        Assert.Equal(FormatCurrency(80, DecimalPlaces), f.lblExpenseTot.Text)
+    End Sub
+
+    <Fact>
     Public Sub NewExpenseFeeScheduleIsMadeFromTheNewIDPanel()
         ' A new file has none: declining the wizard goes to the screen's own New.
         _newID = "EFS1"
