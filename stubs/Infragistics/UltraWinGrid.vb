@@ -1119,6 +1119,12 @@ Namespace Infragistics.Win.UltraWinGrid
             End Try
         End Sub
 
+        ''' <summary>Mono's grid clears its selection while it is disposed; no AfterSelectChange is raised then, as on Windows.</summary>
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            _applying += 1
+            MyBase.Dispose(disposing)
+        End Sub
+
         Protected Overrides Sub OnSelectionChanged(e As EventArgs)
             MyBase.OnSelectionChanged(e)
             If _applying = 0 AndAlso Not _data.Resetting AndAlso Fire(GridEventIds.AfterSelectChange) Then RaiseEvent AfterSelectChange(Me, New AfterSelectChangeEventArgs())
