@@ -210,6 +210,20 @@ Public Class BillingReviewTests
     End Sub
 
     <Fact>
+    Public Sub AmountTypedForTaxedTimeSetsTheWriteDownBeforeTax()
+        Exec("UPDATE TimeEntry SET TETax1 = 10")
+        Refresh("P1", "P1")
+        InDialog(Of frmEditWUD)("kWUD", Function(w) CStr(w.Tag) = "Write Up",
+                                Sub(w)
+                                    ' 2 h at 100 with 10% tax come to 220; half of that is typed.
+                                    w.gridTE.ActiveRow = w.gridTE.Rows(0)
+                                    w.gridTE.Rows(0).Cells("TEAmount").Value = 110
+                                    w.Close()
+                                End Sub)
+        Assert.Equal(0.5, CDbl(Text("SELECT WUD FROM TimeEntry")), 6)
+    End Sub
+
+    <Fact>
     Public Sub ScheduledBillIsInvoicedOnce()
         Exec("INSERT INTO Project (ProjectID, ClientID, EmployeeID, ProjectName, ProjectConType, ProjectStatus, Joint_Invoice) VALUES ('P4', 'C1', 'E1', 'Design', 'Fixed', 'Active', 0)")
         Exec("INSERT INTO BillingScheduleDetail (BSDCounter, ProjectID, BSDBillNum, BSDAmount, BSDDate, BSDInclExp, BSDInclExtra, calc_BSDNetBill) VALUES (?, 'P4', 1, 1000, ?, -1, -1, 1000)", Guid.NewGuid(), Today.AddDays(-3))
