@@ -121,8 +121,10 @@ Public Class BudgetTests
 
     <Fact>
     Public Sub EstimateConvertedToABudgetMakesTheBudgetWithItsLines()
-        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('EST1', 'Active', -1)")
+        ' Made from EST1 while EST0 is shown: the lines are EST1's.
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('EST0', 'Active', -1), ('EST1', 'Active', -1)")
         Exec("INSERT INTO BudgetActivity (BAID, BudgetID, EmployeeID, ActivityID, BAHours, BARate) VALUES (?, 'EST1', 'E1', 'A1', 4, 60)", Guid.NewGuid())
+        Exec("INSERT INTO BudgetExpense (BEID, BudgetID, ExpID, BEUnits, BEAmt) VALUES (?, 'EST1', 'X1', 2, 40)", Guid.NewGuid())
         Menu("mnuProjects", "mnuProjectsEstimate")
         Dim f As frmEstimate = Application.OpenForms.OfType(Of frmEstimate)().Single()
         _newID = "B2" : _basedOn = "EST1" : _convert = True
@@ -130,6 +132,7 @@ Public Class BudgetTests
         Assert.Empty(_shown)
         Assert.Equal(0, CInt(Scalar("SELECT IsEstimate FROM Budget WHERE BudgetID = 'B2'")))
         Assert.Equal(240.0, CDbl(Scalar("SELECT BAHours * BARate FROM BudgetActivity WHERE BudgetID = 'B2' AND ActivityID = 'A1'")))
+        Assert.Equal(80.0, CDbl(Scalar("SELECT BEUnits * BEAmt FROM BudgetExpense WHERE BudgetID = 'B2' AND ExpID = 'X1'")))
     End Sub
 
     <Fact>
