@@ -239,7 +239,7 @@ ErrHandler:
         On Error Resume Next
         ' Tab and Delete are excluded so they keep their normal grid behaviour. Only the item
         ' column starts a lookup.
-        If Asc(e.KeyCode) >= 48 And Asc(e.KeyCode) <= 122 And e.KeyCode <> Keys.Tab And e.KeyCode <> Keys.Delete Then
+        If CInt(e.KeyCode) >= 48 And CInt(e.KeyCode) <= 122 And e.KeyCode <> Keys.Tab And e.KeyCode <> Keys.Delete Then
             Select Case gridManInv.ActiveCell.Column.Key.ToUpper
                 Case "MANINVITEMID"
                     gp_ddkeyup2(e.KeyCode, ddItems, gridManInv, "")
