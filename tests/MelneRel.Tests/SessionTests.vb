@@ -77,6 +77,20 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub LoginClosesBothScreensOfOneKindOutsideMdi()
+        gb_NonMdi = True
+        Try
+            MenuOnce("mnuTimeExpense", "kSimpleTC")
+            MenuOnce("mnuTimeExpense", "kSimpleTC")
+            Assert.Equal(2, Application.OpenForms.OfType(Of frmSimpleTC)().Count())
+            MenuOnce("mnuFile", "mnuFileLogin")
+            Assert.Empty(Application.OpenForms.OfType(Of frmSimpleTC)())
+        Finally
+            gb_NonMdi = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RenamedClientLabelIsShownUntilCustomLabelsAreTurnedOff()
         MenuOnce("mnuSettings", "mnuCustomLabel")
         Dim f As frmCustomLabel = Application.OpenForms.OfType(Of frmCustomLabel)().Single()
