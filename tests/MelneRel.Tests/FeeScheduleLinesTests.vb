@@ -150,4 +150,24 @@ Public Class FeeScheduleLinesTests
         Assert.Equal("E1 X1|", String.Join("|", f.gridFSExp.Rows.Cast(Of UltraGridRow).Select(Function(r) (r.Cells("EmployeeID").Text & " " & r.Cells("ExpID").Text).Trim())))
     End Sub
 
+    <Fact>
+    Public Sub ASavedServiceLineLeftWithNoEmployeeKeepsEveryLine()
+        Exec("INSERT INTO FeeSchedule (FSID, FSName, Status) VALUES ('STD', 'Standard', 'Active')")
+        For Each a As String In {"A1", "A2"}
+            Exec("INSERT INTO FeeScheduleDetail (FSCounter, FSID, ActivityID, EmployeeID, FSBillRate) VALUES (?, 'STD', ?, 'E1', 100)", Guid.NewGuid(), a)
+        Next
+        Menu("mnuView", "mnuViewFee")
+        Dim f As frmFeeShed = Application.OpenForms.OfType(Of frmFeeShed)().Single()
+        Dim v As DataGridView = f.gridFS
+        f.WindowState = FormWindowState.Maximized
+        ' The first line's employee cleared, then the second line clicked: the change is refused and both lines stay.
+        Assert.Contains("Entry ignored: Employee ID or Employee Group ID was blank", Answering("OK", Sub()
+                                                                                                        v.CurrentCell = v.Rows(0).Cells("EmployeeID")
+                                                                                                        Type(f.gridFS, "EmployeeID", "")
+                                                                                                        v.CurrentCell = v.Rows(1).Cells("ActivityID")
+                                                                                                        Application.DoEvents()
+                                                                                                    End Sub))
+        Assert.Equal("A1|A2", Shown(f.gridFS, "ActivityID"))
+    End Sub
+
 End Class
