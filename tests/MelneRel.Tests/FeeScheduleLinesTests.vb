@@ -170,4 +170,19 @@ Public Class FeeScheduleLinesTests
         Assert.Equal("A1|A2", Shown(f.gridFS, "ActivityID"))
     End Sub
 
+    <Fact>
+    Public Sub AnExpenseCodeClearedOnASavedLineBringsNoErrorReport()
+        Exec("INSERT INTO FeeScheduleExp (FSExpID, FSName, Status) VALUES ('EX1', 'Expenses', 'Active')")
+        Exec("INSERT INTO FeeScheduleDetailExp (FSCounter, FSExpID, EmployeeID, ExpID, ExpCost) VALUES (?, 'EX1', 'E1', 'X1', 40)", Guid.NewGuid())
+        Menu("mnuView", "mnuViewFeeExp")
+        Dim f As frmFeeSchedExp = Application.OpenForms.OfType(Of frmFeeSchedExp)().Single()
+        Dim v As DataGridView = f.gridFSExp
+        f.WindowState = FormWindowState.Maximized
+        ' The saved line's expense code cleared: only the screen's own word on the blank line comes.
+        Assert.Equal({"Entry ignored: Expense ID or Expense Group ID was blank."}, Answering("OK", Sub()
+                                                                                                     v.CurrentCell = v.Rows(0).Cells("ExpID")
+                                                                                                     Type(f.gridFSExp, "ExpID", "")
+                                                                                                 End Sub))
+    End Sub
+
 End Class
