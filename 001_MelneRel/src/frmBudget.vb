@@ -77,12 +77,8 @@ Partial Public Class frmBudg
         Dim dBudgetTotal As Double
         Try
             gp_cnGlobal(True)
-            ' This is the same formula as fp_TotExpAmt, summed in SQL. A NULL column takes the same
-            ' default as a blank cell in fp_TotExpAmt: 1 for units, 0 for the others. The SQL provider
-            ' uses ISNULL(x, d), the other provider IIf and IsNull.
-            Dim lsNz As String = IIf(gs_DataProvider.ToUpper = "SQL", "ISNULL(BudgetExpense.{0},{1})", "IIf(IsNull(BudgetExpense.{0}),{1},BudgetExpense.{0})")
-            lsBudgetTotal = String.Format("SELECT Sum(((({0}*{1})+ (0.01*{2}*{0}*{1}))*(1+({3}*0.01)+({4}*0.01)+({5}*0.01)))) ", String.Format(lsNz, "BEAmt", 0), String.Format(lsNz, "BEUnits", 1), _
-                String.Format(lsNz, "BEMarkup", 0), String.Format(lsNz, "BETax1_Rate", 0), String.Format(lsNz, "BETax2_Rate", 0), String.Format(lsNz, "BETax3_Rate", 0))
+            ' This is the same formula as fp_TotExpAmt, summed in SQL.
+            lsBudgetTotal = "SELECT " & gf_BudgetExpenseSum() & " "
             lsBudgetTotal = lsBudgetTotal & " AS ExpenseTotal From BudgetExpense"
             lsBudgetTotal = lsBudgetTotal & " GROUP BY BudgetExpense.BudgetID"
             lsBudgetTotal = lsBudgetTotal & " HAVING (((BudgetExpense.BudgetID)=?));"

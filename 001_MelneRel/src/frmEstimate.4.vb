@@ -252,11 +252,8 @@ L0:
             Dim ExpTot As Double
             ' This expression must match the row calculation in fp_TotExpAmt: (amount × units)
             ' plus markup, times (1 + the three tax rates). If one changes and the other doesn't,
-            ' the label and the grid disagree. A NULL column takes the default of a blank cell: 1
-            ' for units, 0 for the others (ISNULL(x, d) for the SQL provider, IIf and IsNull else).
-            Dim sNz As String = IIf(gs_DataProvider.ToUpper = "SQL", "ISNULL(BudgetExpense.{0},{1})", "IIf(IsNull(BudgetExpense.{0}),{1},BudgetExpense.{0})")
-            Dim sSQL As String = String.Format("SELECT Sum(((({0}*{1})+ (0.01*{2}*{0}*{1}))*(1+({3}*0.01)+({4}*0.01)+({5}*0.01)))) ", String.Format(sNz, "BEAmt", 0), String.Format(sNz, "BEUnits", 1), _
-                String.Format(sNz, "BEMarkup", 0), String.Format(sNz, "BETax1_Rate", 0), String.Format(sNz, "BETax2_Rate", 0), String.Format(sNz, "BETax3_Rate", 0))
+            ' the label and the grid disagree.
+            Dim sSQL As String = "SELECT " & gf_BudgetExpenseSum() & " "
             sSQL += " AS ExpenseTotal From BudgetExpense"
             sSQL += " GROUP BY BudgetExpense.BudgetID"
             ' The ? placeholder is positional under OLE DB, so only the order of the parameters

@@ -30,6 +30,17 @@ Partial Module mdlGProc
     End Function
 
     ''' <summary>
+    ''' The SQL sum of BudgetExpense lines (budgets and estimates), as fp_TotExpAmt computes a line: (amount * units)
+    ''' plus markup, times (1 + the three tax rates). A NULL column takes a blank cell's default: 1 for units, 0 for the
+    ''' others (ISNULL(x, d) for the SQL provider, IIf and IsNull for the other).
+    ''' </summary>
+    Public Function gf_BudgetExpenseSum() As String
+        Dim ls_Nz As String = IIf(gs_DataProvider.ToUpper = "SQL", "ISNULL(BudgetExpense.{0},{1})", "IIf(IsNull(BudgetExpense.{0}),{1},BudgetExpense.{0})")
+        Return String.Format("Sum(((({0}*{1})+ (0.01*{2}*{0}*{1}))*(1+({3}*0.01)+({4}*0.01)+({5}*0.01))))", String.Format(ls_Nz, "BEAmt", 0), String.Format(ls_Nz, "BEUnits", 1), _
+            String.Format(ls_Nz, "BEMarkup", 0), String.Format(ls_Nz, "BETax1_Rate", 0), String.Format(ls_Nz, "BETax2_Rate", 0), String.Format(ls_Nz, "BETax3_Rate", 0))
+    End Function
+
+    ''' <summary>
     ''' Key handler of the drop-downs (UltraCombo). Up and Down move to the previous or next entry
     ''' (e.g. through the managers). A printable key searches the list as the user types: the first
     ''' entry whose displayed text starts with what the box will hold becomes the active entry, and
