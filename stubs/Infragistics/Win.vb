@@ -153,8 +153,20 @@ Namespace Infragistics.Win
             If Bold = DefaultableBoolean.False Then style = style And Not FontStyle.Bold
             If Italic = DefaultableBoolean.True Then style = style Or FontStyle.Italic
             If Italic = DefaultableBoolean.False Then style = style And Not FontStyle.Italic
-            Return New Font(If(String.IsNullOrEmpty(Name), baseFont.FontFamily.Name, Name), If(SizeInPoints > 0, SizeInPoints, baseFont.SizeInPoints), style)
+            Dim family As String = If(String.IsNullOrEmpty(Name), baseFont.FontFamily.Name, Name)
+            Dim size As Single = If(SizeInPoints > 0, SizeInPoints, baseFont.SizeInPoints)
+            If _made Is Nothing OrElse _madeFamily <> family OrElse _made.SizeInPoints <> size OrElse _made.Style <> style Then
+                _made = New Font(family, size, style)
+                _madeFamily = family
+            End If
+            Return _made
         End Function
+
+        ' The font last made, given again while the settings and base font ask for the same one: a grid formats its
+        ' cells at each paint, and fonts left to the finalizer are deleted by libgdiplus on another thread, which
+        ' can corrupt the heap (a "double free" abort).
+        Private _made As Font
+        Private _madeFamily As String
     End Class
 
     ''' <summary>Colours, font, alignment and image of an element.</summary>
