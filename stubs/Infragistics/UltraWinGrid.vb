@@ -809,10 +809,18 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ' ---- cell updates
 
+        ' A BeforeCellUpdate is in progress: a value its handler sets raises none (as the real grid's event manager).
+        Private _inBeforeCellUpdate As Boolean
+
         Private Function BeforeCellUpdateAsked(cell As UltraGridCell, newValue As Object) As Boolean Implements IGridHost.BeforeCellUpdate
-            If Not Fire(GridEventIds.BeforeCellUpdate) Then Return True
+            If Not Fire(GridEventIds.BeforeCellUpdate) OrElse _inBeforeCellUpdate Then Return True
             Dim e As New BeforeCellUpdateEventArgs(cell, newValue)
-            RaiseEvent BeforeCellUpdate(Me, e)
+            _inBeforeCellUpdate = True
+            Try
+                RaiseEvent BeforeCellUpdate(Me, e)
+            Finally
+                _inBeforeCellUpdate = False
+            End Try
             Return Not e.Cancel
         End Function
 

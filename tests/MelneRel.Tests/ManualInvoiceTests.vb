@@ -131,6 +131,14 @@ Public Class ManualInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub LineAmountOfNoughtIsTaken()
+        ' The screen sets a nought amount to "0" within the grid's BeforeCellUpdate; it raised the event again and again.
+        Dim f As frmManInv = NewInvoice("P1")
+        Line(f, 0, "Fee", 0, 0)
+        Assert.Equal(0D, CDec(f.gridManInv.Rows(0).Cells("Amount").Value))
+    End Sub
+
+    <Fact>
     Public Sub ProcessingIsRefusedWithoutAProjectOrUnderANumberTypedTwice()
         Dim f As frmManInv = NewInvoice(Nothing)
         Assert.Equal({"You must enter a Project ID before processing/Printing an invoice."}, Click(f, "kProcess", "Yes"))
