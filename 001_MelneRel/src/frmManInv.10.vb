@@ -174,15 +174,14 @@ Partial Public Class frmManInv
                 ' Pushed state is left as it was.
                 If txtMemo.SelectionFont Is Nothing = False Then
                     If txtMemo.SelectionFont.Bold = False Then
-                        ' Adding or subtracting the flag works as set or clear only while
-                        ' fntStyle's Bold bit matches the selection's. The new font always
-                        ' takes ls_fontName and li_fontsize, not the selection's own face or
-                        ' size.
-                        fntStyle = fntStyle + FontStyle.Bold
+                        ' The flag is set or cleared on the selection's current style. The
+                        ' new font always takes ls_fontName and li_fontsize, not the
+                        ' selection's own face or size.
+                        fntStyle = txtMemo.SelectionFont.Style Or FontStyle.Bold
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = True
                     Else
-                        fntStyle = fntStyle - FontStyle.Bold
+                        fntStyle = txtMemo.SelectionFont.Style And Not FontStyle.Bold
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = False
                     End If
@@ -193,11 +192,11 @@ Partial Public Class frmManInv
             Case "tItalics"
                 If txtMemo.SelectionFont Is Nothing = False Then
                     If txtMemo.SelectionFont.Italic = False Then
-                        fntStyle = fntStyle + FontStyle.Italic
+                        fntStyle = txtMemo.SelectionFont.Style Or FontStyle.Italic
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = True
                     Else
-                        fntStyle = fntStyle - FontStyle.Italic
+                        fntStyle = txtMemo.SelectionFont.Style And Not FontStyle.Italic
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = False
                     End If
@@ -208,11 +207,11 @@ Partial Public Class frmManInv
             Case "tUL"
                 If txtMemo.SelectionFont Is Nothing = False Then
                     If txtMemo.SelectionFont.Underline = False Then
-                        fntStyle = fntStyle + FontStyle.Underline
+                        fntStyle = txtMemo.SelectionFont.Style Or FontStyle.Underline
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = True
                     Else
-                        fntStyle = fntStyle - FontStyle.Underline
+                        fntStyle = txtMemo.SelectionFont.Style And Not FontStyle.Underline
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = False
                     End If
@@ -223,11 +222,11 @@ Partial Public Class frmManInv
             Case "tStrike"
                 If txtMemo.SelectionFont Is Nothing = False Then
                     If txtMemo.SelectionFont.Strikeout = False Then
-                        fntStyle = fntStyle + FontStyle.Strikeout
+                        fntStyle = txtMemo.SelectionFont.Style Or FontStyle.Strikeout
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = True
                     Else
-                        fntStyle = fntStyle - FontStyle.Strikeout
+                        fntStyle = txtMemo.SelectionFont.Style And Not FontStyle.Strikeout
                         txtMemo.SelectionFont = (New System.Drawing.Font(ls_fontName, li_fontsize, fntStyle))
                         e.Button.Pushed = False
                     End If
@@ -268,19 +267,22 @@ err_Renamed:
     Private Sub cmbFontSize_SelectedIndexChanged()
         ' Resume Next swallows failures: a mixed-font selection makes SelectionFont Nothing
         ' and the style checks are skipped. Non-numeric size text leaves li_fontsize at its
-        ' previous value. The Or calls only add style bits and never clear them here.
+        ' previous value. The style is rebuilt from the selection's own flags.
         On Error Resume Next
-        If txtMemo.SelectionFont.Bold = True Then
-            fntStyle = fntStyle Or FontStyle.Bold
-        End If
-        If txtMemo.SelectionFont.Italic = True Then
-            fntStyle = fntStyle Or FontStyle.Italic
-        End If
-        If txtMemo.SelectionFont.Underline = True Then
-            fntStyle = fntStyle Or FontStyle.Underline
-        End If
-        If txtMemo.SelectionFont.Strikeout = True Then
-            fntStyle = fntStyle Or FontStyle.Strikeout
+        fntStyle = FontStyle.Regular
+        If txtMemo.SelectionFont IsNot Nothing Then
+            If txtMemo.SelectionFont.Bold = True Then
+                fntStyle = fntStyle Or FontStyle.Bold
+            End If
+            If txtMemo.SelectionFont.Italic = True Then
+                fntStyle = fntStyle Or FontStyle.Italic
+            End If
+            If txtMemo.SelectionFont.Underline = True Then
+                fntStyle = fntStyle Or FontStyle.Underline
+            End If
+            If txtMemo.SelectionFont.Strikeout = True Then
+                fntStyle = fntStyle Or FontStyle.Strikeout
+            End If
         End If
         li_fontsize = CType(CType(TBSpell.Toolbars(0).Tools("kFontSize"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Text, Short)
 
@@ -416,20 +418,23 @@ err_Renamed:
     End Sub
 
     Private Sub cmbFontList_SelectedIndexChanged()
-        ' Same rules as cmbFontSize_SelectedIndexChanged. Errors are swallowed, style bits are
-        ' only added, and the font name is read only while the list is enabled.
+        ' Same rules as cmbFontSize_SelectedIndexChanged. Errors are swallowed, the style is
+        ' rebuilt from the selection, and the font name is read only while the list is enabled.
         On Error Resume Next
-        If txtMemo.SelectionFont.Bold = True Then
-            fntStyle = fntStyle Or FontStyle.Bold
-        End If
-        If txtMemo.SelectionFont.Italic = True Then
-            fntStyle = fntStyle Or FontStyle.Italic
-        End If
-        If txtMemo.SelectionFont.Underline = True Then
-            fntStyle = fntStyle Or FontStyle.Underline
-        End If
-        If txtMemo.SelectionFont.Strikeout = True Then
-            fntStyle = fntStyle Or FontStyle.Strikeout
+        fntStyle = FontStyle.Regular
+        If txtMemo.SelectionFont IsNot Nothing Then
+            If txtMemo.SelectionFont.Bold = True Then
+                fntStyle = fntStyle Or FontStyle.Bold
+            End If
+            If txtMemo.SelectionFont.Italic = True Then
+                fntStyle = fntStyle Or FontStyle.Italic
+            End If
+            If txtMemo.SelectionFont.Underline = True Then
+                fntStyle = fntStyle Or FontStyle.Underline
+            End If
+            If txtMemo.SelectionFont.Strikeout = True Then
+                fntStyle = fntStyle Or FontStyle.Strikeout
+            End If
         End If
         li_fontsize = CType(CType(TBSpell.Toolbars(0).Tools("kFontSize"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Text, Short)
 
