@@ -40,7 +40,7 @@ Partial Public Class frmManInv
         Dim s_PayMethod As String
         Dim LastPayID As Guid
         Dim dr As System.Data.DataRow()
-        Dim l_HoursWorkedtoDate As Long
+        Dim l_HoursWorkedtoDate As Double
 
         Try
 
@@ -261,7 +261,7 @@ Partial Public Class frmManInv
             'get the sum of TE's worked
             cmd.CommandText = ls_SQL
             If Not IsDBNull(cmd.ExecuteScalar) Then
-                l_HoursWorkedtoDate = CLng(cmd.ExecuteScalar)
+                l_HoursWorkedtoDate = CDbl(cmd.ExecuteScalar)
             End If
 
             l_HoursWorked = 0
@@ -289,6 +289,7 @@ Partial Public Class frmManInv
             ls_SQL = ls_SQL & "From ExpenseLog "
             ls_SQL = ls_SQL & "WHERE (((ExpenseLog.TransactionID)= '" & transaction.ToString & "') AND "
             ls_SQL = ls_SQL & "((ExpenseLog.ElBilled)='P'));"
+            cmd.CommandText = ls_SQL
 
             If Not IsDBNull(cmd.ExecuteScalar) Then
                 l_HoursWorkedtoDate = CLng(cmd.ExecuteScalar)
@@ -338,7 +339,9 @@ Partial Public Class frmManInv
             Row = Nothing
 
             ds.Dispose()
-            daPayment.Dispose()
+            If daPayment IsNot Nothing Then
+                daPayment.Dispose()
+            End If
         End Try
 
     End Sub
