@@ -268,7 +268,7 @@ Partial Public Class frmManInv
                     ls_sql = ls_sql & " AND (ELDate BETWEEN #" & ls_Date1 & "# AND #" & ls_Date2 & "#)"
                 End If
 
-                If chkNonBilllableItems.CheckState = CheckState.Checked Then
+                If chkNonBilllableItems.CheckState = CheckState.Unchecked Then
                     ls_sql = ls_sql & " AND (Elbillable=-1 or ElBillable = 1) "
                 End If
 
@@ -276,9 +276,9 @@ Partial Public Class frmManInv
 
             Else
                 ls_sql = "SELECT MAX(ELDate) as pELDate,MAX(ELDescription) as pELDescription, ExpID as pExpID,SUM(ELUnits) as pELUnits, "
-                ' Grouped cost is weighted by units with markup applied, markup is weighted by
+                ' Grouped cost is weighted by units, markup is weighted by
                 ' cost times units, and taxes are weighted by cost times units.
-                ls_sql = ls_sql & "(SUM(ELCost*ELUnits*(1+ELMarkup/100))/(SUM(ELUnits*(1+ELMarkup/100)))) as pELCost, "
+                ls_sql = ls_sql & "(SUM(ELCost*ELUnits)/SUM(ELUnits)) as pELCost, "
                 ls_sql = ls_sql & "(SUM(ELCost*ELUnits*ELMarkup)/SUM(ELCost*ELUnits)) as pELMarkup, SUM(ELChgAmt) as pELChgAmt, "
                 ls_sql = ls_sql & "ELBillable as pELBillable, "
                 ls_sql = ls_sql & "(SUM(ELCost*ELTax1*ELUnits)/SUM(ELCost*ELUnits)) as pELTax1, (SUM(ELCost*ELTax2*ELUnits)/SUM(ELCost*ELUnits)) as pELTax2, (SUM(ELCost*ELTax3*ELUnits)/SUM(ELCost*ELUnits)) as pELTax3, AVG(WUD) as pWUD "
@@ -294,7 +294,7 @@ Partial Public Class frmManInv
                     ls_sql = ls_sql & " AND (ELDate BETWEEN #" & ls_Date1 & "# AND #" & ls_Date2 & "#) "
                 End If
 
-                If chkNonBilllableItems.CheckState = CheckState.Checked Then
+                If chkNonBilllableItems.CheckState = CheckState.Unchecked Then
                     ls_sql = ls_sql & " AND (Elbillable=-1 or ElBillable = 1) "
                 End If
 
