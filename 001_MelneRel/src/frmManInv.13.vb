@@ -11,9 +11,8 @@ Partial Public Class frmManInv
 
 #Region "Mehtod(s)"
     Public Sub fp_CreateInvFromEstimate(ByVal pstrEstimateID As String)
-        ' Any statement that raises is skipped and execution carries on with the next line, so a
-        ' row can be added with some fields left at their earlier values.
-        On Error Resume Next
+        ' Any statement that raises jumps to EquipError, which reports the error.
+        On Error GoTo EquipError
         Dim adoEstimateRecordset As OleDb.OleDbDataReader
         Dim adoEstimateActivityRecordset As OleDb.OleDbDataReader
         Dim i As Integer
@@ -168,7 +167,8 @@ Partial Public Class frmManInv
 
             If IsDBNull(adoEstimateRecordset.Item("BEUnits")) = False And IsDBNull(adoEstimateRecordset.Item("BEAmt")) = False Then
                 If IsDBNull(adoEstimateRecordset.Item("PercentComplete")) = False Then
-                    d_MIAmt = CDbl(adoEstimateRecordset.Item("BEUnits")) * CDbl(adoEstimateRecordset.Item("BEAmt"))
+                    ' Without a markup the amount is the share done, as the total and tax are.
+                    d_MIAmt = CDbl(adoEstimateRecordset.Item("BEUnits")) * CDbl(adoEstimateRecordset.Item("BEAmt")) * (CDbl(adoEstimateRecordset.Item("PercentComplete")) / 100)
                     ' For example, 5 units at 20 give 100, and 50% complete gives a share of 50.
                     d_Percentcomplete = (CDbl(adoEstimateRecordset.Item("BEUnits")) * CDbl(adoEstimateRecordset.Item("BEAmt"))) * (CDbl(adoEstimateRecordset.Item("PercentComplete")) / 100)
                     If IsDBNull(adoEstimateRecordset.Item("BEMarkUp")) = False Then
@@ -265,6 +265,9 @@ Partial Public Class frmManInv
         adoEstimateRecordset = Nothing
 
         'load actired amt
+        ' A project without a billing keeps 0 and the blank tax cells stay empty: the failing
+        ' statement is skipped.
+        On Error Resume Next
         If cmbProj.Text <> "" Then
             '*** new Expense
             strMyString = "SELECT SUM(TransactionInvBillAmt) FROM TransactionTable WHERE ProjectID = '" & Replace(cmbProj.Text, "'", "''") & _
