@@ -16,7 +16,7 @@ Partial Public Class frmManInv
     ''' </summary>
     Public Sub fp_CreateInvFromBudget(ByVal pstrBudgetID As String)
 
-        ' With Resume Next a failing statement is skipped and execution goes on with the next one.
+        ' A project without a tax or billing keeps 0 here: the failing statement is skipped.
         On Error Resume Next
 
         If pstrBudgetID = "" Then
@@ -55,6 +55,8 @@ Partial Public Class frmManInv
         pstrSqlCStr = "SELECT MainServiceTax FROM Project WHERE ProjectID='" & Replace(cmbProj.Text, "'", "''") & "'"
 
         pdblMainServiceTax = gf_ExecuteQueryScalar(pstrSqlCStr, Nothing)
+        ' From here on a failing statement sends execution to the handler label at the end.
+        On Error GoTo cmbBudget_AfteCloseUp
 
         'Do a NEW command
         cmbInv.Text = ""
@@ -119,6 +121,8 @@ Partial Public Class frmManInv
         While prsActDetails.Read
             pdblAmt = 0
             pdblTotAmt = 0
+            pdblTaxAmt = 0
+            pdblPercentComplete = 0
 
             Dim newrow2 As DataRow = myTable.NewRow
 
@@ -130,17 +134,16 @@ Partial Public Class frmManInv
             ' Amount and TotalAmt stay blank because both remain 0.
             If Not IsDBNull(prsActDetails("BARate")) And Not IsDBNull(prsActDetails("BAHours")) Then 'BillQuick 2004 April 24: Skip creating inv lines if even one of them is null.
                 If Not IsDBNull(prsActDetails("PercentComplete")) Then
-                    ' Tax is taken on the full rate times hours, but the total adds it to the
-                    ' completed part only. Example: rate 100, 10 hours, 50 percent, service tax 8
-                    ' gives amount 1000, tax 80, total 500 + 80 = 580.
+                    ' Tax is taken on the completed part, and the total adds it to the
+                    ' completed part. Example: rate 100, 10 hours, 50 percent, service tax 8
+                    ' gives amount 1000, tax 40, total 500 + 40 = 540.
                     pdblAmt = prsActDetails("BARate") * prsActDetails("BAHours")
                     pdblTotAmt = prsActDetails("BARate") * prsActDetails("BAHours") * (prsActDetails("PercentComplete") / 100)
                     pdblTaxRate = pdblMainServiceTax
-                    pdblTaxAmt = pdblTaxRate * pdblAmt / 100
-                    ' pdblPercentComplete here holds tax over amount as a percent, which goes to
-                    ' fd_MITax and the Taxpercent column. With a zero amount the Double division
-                    ' yields NaN rather than raising an error.
-                    pdblPercentComplete = pdblTaxAmt / pdblAmt * 100
+                    pdblTaxAmt = pdblTaxRate * pdblTotAmt / 100
+                    ' pdblPercentComplete here holds the service tax rate as a percent, which goes to
+                    ' fd_MITax and the Taxpercent column.
+                    pdblPercentComplete = pdblTaxRate
                     pdblTotAmt = pdblTotAmt + pdblTaxAmt
 
                     'Update the MI(UP1,UP2 etc)
@@ -156,7 +159,7 @@ Partial Public Class frmManInv
                     fs_PercentComplete(plngCount) = ""
                     pdblTaxRate = pdblMainServiceTax
                     pdblTaxAmt = pdblTaxRate * pdblAmt / 100
-                    pdblPercentComplete = pdblTaxAmt / pdblAmt * 100
+                    pdblPercentComplete = pdblTaxRate
                     pdblTotAmt = pdblTotAmt + pdblTaxAmt
 
                     'Update the MI(UP1,UP2 etc)
@@ -241,8 +244,8 @@ Partial Public Class frmManInv
                 If Not IsDBNull(prsExpDetails("PercentComplete")) Then
                     ' With a percent complete, line tax is taken on the completed cost before
                     ' markup, while the amount carries the markup. Without a markup the amount
-                    ' stays the full cost, not the completed part.
-                    pdblAmt = prsExpDetails("BEUnits") * prsExpDetails("BEAmt") 'cost
+                    ' is the completed cost.
+                    pdblAmt = prsExpDetails("BEUnits") * prsExpDetails("BEAmt") * (prsExpDetails("PercentComplete") / 100) 'cost
                     pdblPercentComplete = prsExpDetails("BEUnits") * prsExpDetails("BEAmt") * (prsExpDetails("PercentComplete") / 100)
                     If Not IsDBNull(prsExpDetails("BEMarkUp")) Then
                         pdblAmt = pdblPercentComplete * (1 + (prsExpDetails("BEMarkUp") / 100))
@@ -373,6 +376,7 @@ Partial Public Class frmManInv
         prsExpDetails.Close()
         prsExpDetails = Nothing
 
+        On Error Resume Next
         If Me.cmbProj.Text <> "" Then
 
             ' Only invoiced transactions count here: PayID is null and the invoice number is not

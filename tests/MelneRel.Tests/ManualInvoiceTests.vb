@@ -190,6 +190,19 @@ Public Class ManualInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub BudgetPickedMakesItsLinesWithTheTaxOnTheDonePartAndTheBilledLine()
+        Scalar("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
+        Scalar("INSERT INTO BudgetActivity (BAID, BudgetID, ActivityID, BADescription, BAHours, BARate, PercentComplete) VALUES (?, 'B1', 'A1', 'Design', 10, 100, 50)", Guid.NewGuid())
+        Dim f As frmManInv = NewInvoice("P1")
+        Scalar("UPDATE Project SET MainServiceTax = 8 WHERE ProjectID = 'P1'")
+        Assert.Empty(CloseUp(f.cmbBudget, "B1"))
+        ' 10 h at 100, half done: 500 and 8% service tax on it.
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = f.gridManInv.Rows(0)
+        Assert.Equal({1000D, 8D, 40D, 540D}, {CDec(r.Cells("Amount").Value), CDec(r.Cells("Taxpercent").Value), CDec(r.Cells("TaxAmt").Value), CDec(r.Cells("TotalAmt").Value)})
+        Assert.Equal("Less Amount Billed", f.gridManInv.Rows(1).Cells("Description").Text)
+    End Sub
+
+    <Fact>
     Public Sub PrintPreviewsTheProcessedInvoiceOnTheDefaultManualInvoice()
         Dim f As frmManInv = NewInvoice("P1")
         Line(f, 0, "Fee", 300, 0)
