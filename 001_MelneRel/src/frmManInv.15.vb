@@ -96,7 +96,7 @@ Partial Public Class frmManInv
 
         Try
 
-            ls_Select = "SELECT BudgetID,BudgetGroupDesc FROM Budget WHERE (status IS NULL OR status = 'Active' and isEstimate = 0) ORDER BY BudgetID;"
+            ls_Select = "SELECT BudgetID,BudgetGroupDesc FROM Budget WHERE (status IS NULL OR status = 'Active') and isEstimate = 0 ORDER BY BudgetID;"
 
             f_daProject = New OleDb.OleDbDataAdapter(ls_Select, cnGlobal)
 
@@ -190,6 +190,7 @@ Partial Public Class frmManInv
                 End With
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
         End Try
 
@@ -205,7 +206,7 @@ Partial Public Class frmManInv
 
             ' Estimates are Budget rows with isEstimate = -1, while the budget list uses
             ' isEstimate = 0. Both lists fill separate tables in the same DataSet.
-            ls_Select = "SELECT BudgetID,BudgetGroupDesc FROM Budget WHERE (status IS NULL OR status = 'Active' AND isEstimate = -1) ORDER BY BudgetID;"
+            ls_Select = "SELECT BudgetID,BudgetGroupDesc FROM Budget WHERE (status IS NULL OR status = 'Active') AND isEstimate = -1 ORDER BY BudgetID;"
 
             f_daProject = New OleDb.OleDbDataAdapter(ls_Select, cnGlobal)
 
