@@ -381,7 +381,7 @@ ERROR_Renamed:
 
      
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        gp_ShowConfirmMessage("Invoice Processed Successfully!", True)
+        If lb_ProcStatus = True Then gp_ShowConfirmMessage("Invoice Processed Successfully!", True)
         Exit Sub
 
 ERROR_Renamed:
