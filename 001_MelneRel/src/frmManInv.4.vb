@@ -146,7 +146,7 @@ Partial Public Class frmManInv
             End If
 
             fp_CalcArrayTotsLoop()
-            MRows = f_dsProject.Tables("Project").Select("ProjectID = '" & Trim(cmbProj.Text) & "'")
+            MRows = f_dsProject.Tables("Project").Select("ProjectID = '" & Trim(cmbProj.Text).Replace("'", "''") & "'")
             If MRows.Length > 0 Then
                 fp_GetClientInfo(MRows(0)("ClientID") & "", MRows(0)("CliConID") & "")
                 fs_CurrClientID = MRows(0)("ClientID") & ""
