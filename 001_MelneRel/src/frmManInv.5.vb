@@ -192,7 +192,7 @@ Partial Public Class frmManInv
 			Call gp_ExceptionHandler(ex, False, True)
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		Finally
-			drClient.Close()
+			If drClient IsNot Nothing Then drClient.Close()
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		End Try
 	End Sub
