@@ -5,6 +5,8 @@ Imports System.Windows.Forms
 
 Partial Public Class frmManInv
 	Inherits System.Windows.Forms.Form
+
+	Private fb_MarkFailed As Boolean
 	
 
 	Private Sub cmbProj_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbProj.Leave
@@ -213,6 +215,7 @@ PROC_ERR:
 
 
         Catch ex As System.Exception
+            fb_MarkFailed = True
             gp_ExceptionHandler(ex, False, True)
         Finally
             lCmd.Dispose()
@@ -322,6 +325,7 @@ PROC_ERR:
             End With
 
         Catch ex As System.Exception
+            fb_MarkFailed = True
             gp_ExceptionHandler(ex, False, True)
         Finally
             lCmd.Dispose()
@@ -457,12 +461,22 @@ PROC_ERR:
                 Else
                     ' Entries are marked 'L' before fp_AddNewInv runs. On a project already
                     ' handled, each flag keeps its call from running a second time.
+                    fb_MarkFailed = False
                     fp_CurrTEProcessedForL()
+                    If fb_MarkFailed Then
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                        Exit Function
+                    End If
                     fi_CurrTEProcessed = True
                 End If
                 If fi_CurrExpProcessed = True Then
                 Else
+                    fb_MarkFailed = False
                     fp_CurrExpProcessedForL()
+                    If fb_MarkFailed Then
+                        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                        Exit Function
+                    End If
                     fi_CurrExpProcessed = True
                 End If
 
