@@ -50,12 +50,11 @@ Partial Public Class frmManInv
         lcm_TEBillProcUpdate.Dispose()
         Exit Sub
 
-' The command is disposed and a message shown, then execution resumes after the statement that
-' failed.
+' The command is disposed and a message shown, then the error is raised to the caller.
 ProcError:
         lcm_TEBillProcUpdate.Dispose()
         MsgBox("An error has occurred in frmManInv fp_TEProecessedForB. Error: " & ErrorToString() & ", Error #: " & Err.Number, MsgBoxStyle.Exclamation, "Warning")
-        Resume Next
+        Err.Raise(Err.Number, Err.Source, Err.Description)
 
     End Sub
 
@@ -412,7 +411,8 @@ ProcError:
             Cursor.Current = Cursors.Default
             Exit Sub
         Catch ex As Exception
-            MessageBox.Show(ex.StackTrace)
+            gp_ExceptionHandler(ex, False, True)
+            Cursor.Current = Cursors.Default
         Finally
 
         End Try
