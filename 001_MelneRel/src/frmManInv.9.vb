@@ -365,6 +365,7 @@ ErrHandler:
                 gridManInv.ActiveRow.Cells(0).Activated = True
                 gridManInv.PerformAction(Infragistics.Win.UltraWinGrid.UltraGridAction.EnterEditMode, False, False)
                 e.Handled = True
+                isKeyPress = False
             Else
                 Select Case gridManInv.ActiveCell.Column.Key
                     Case "Amount", "Taxpercent", "TotalAmt"
@@ -486,7 +487,7 @@ ErrHandler:
 
         If MessageBox.Show("Are you sure you want to delete the selected row(s)?", "Delete Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             e.Cancel = True 'Do not delete the row
-        Else
+        ElseIf Not e.Cancel Then
             ' The counters are reduced by the selected count here, while the selection still holds
             ' the rows being deleted.
             fi_LastRowNum = fi_LastRowNum - gridManInv.Selected.Rows.Count
