@@ -159,7 +159,24 @@ Public Class frmMessage
             TabMessaging.Tabs("kInBox").Visible = True
             TabMessaging.Tabs("kOutBox").Visible = True
             If isForLoading = False Then
+                Dim sSelIDs As New System.Collections.ArrayList
+                Dim sActiveID As String = ""
+                Dim gRow As UltraGridRow
+                For Each gRow In gridMessage.Selected.Rows
+                    sSelIDs.Add(gRow.Cells(0).Text)
+                Next
+                If Not gridMessage.ActiveRow Is Nothing Then
+                    sActiveID = gridMessage.ActiveRow.Cells(0).Text
+                End If
                 Call fp_Msgs()
+                For Each gRow In gridMessage.Rows
+                    If gRow.Cells(0).Text = sActiveID Then
+                        gRow.Activated = True
+                    End If
+                    If sSelIDs.Contains(gRow.Cells(0).Text) Then
+                        gRow.Selected = True
+                    End If
+                Next
             End If
         Catch ex As Exception
         End Try
@@ -223,38 +240,48 @@ Public Class frmMessage
     End Sub
 
     ''' <summary>
-    ''' Preselects the sender of the active inbox row as the reply recipient. It expects that sender
-    ''' to be present in gridEmployee.
+    ''' Preselects the sender of the active inbox row as the reply recipient. If that sender is not
+    ''' present in gridEmployee, no recipient is selected.
     ''' </summary>
     Private Sub fp_SelectEmpInDropDown()
         Dim stmp As String
         Dim i As Integer
-        If (gridMessage.Rows.Count > 0) Then
+        If (gridMessage.Rows.Count > 0) AndAlso Not gridMessage.ActiveRow Is Nothing Then
             If gridMessage.ActiveRow.Cells(2).text.ToUpper = "SUPERVISOR" Then
                 For i = 0 To gridEmployee.Rows.Count - 1
                     gridEmployee.Rows(i).Selected = False
+                    gridEmployee.Rows(i).Cells("Selected").Value = False
                 Next
                 ' Load appends the SUPERVISOR row after the ordered employee list, so it is taken
                 ' as the last row.
                 gridEmployee.GetRow(ChildRow.Last).Selected = True
+                gridEmployee.GetRow(ChildRow.Last).Cells("Selected").Value = True
                 gridEmployee.GetRow(ChildRow.Last).Activated = True
                 txtEmp.Text = "SUPERVISOR"
             Else
                 ' EmpFullName has the form "ID, First Last". The ID is the text before the first
                 ' comma: "E001, First Last" gives "E001".
-                stmp = gridMessage.ActiveRow.Cells(2).text.Substring(0, gridMessage.ActiveRow.Cells(2).text.IndexOf(",")).Trim
+                stmp = ""
+                If gridMessage.ActiveRow.Cells(2).text.IndexOf(",") >= 0 Then
+                    stmp = gridMessage.ActiveRow.Cells(2).text.Substring(0, gridMessage.ActiveRow.Cells(2).text.IndexOf(",")).Trim
+                End If
                 For i = 0 To gridEmployee.Rows.Count - 1
-                    If stmp = gridEmployee.Rows(i).Cells(0).Text.Trim Then
-                        ' This sets only the grid's row selection. ff_SendMessage counts the
-                        ' "Selected" checkbox cells, which fp_SetSelectedEmp copies from the row
-                        ' selection when cmdEmpShow is clicked.
+                    If stmp <> "" AndAlso stmp = gridEmployee.Rows(i).Cells(0).Text.Trim Then
+                        ' The row selection and the "Selected" checkbox are set together, because
+                        ' ff_SendMessage counts the checkbox cells.
                         gridEmployee.Rows(i).Selected = True
+                        gridEmployee.Rows(i).Cells("Selected").Value = True
                     Else
                         gridEmployee.Rows(i).Selected = False
+                        gridEmployee.Rows(i).Cells("Selected").Value = False
                     End If
                 Next
-                gridEmployee.Selected.Rows(0).Activated = True
-                txtEmp.Text = gridEmployee.Selected.Rows(0).Cells(0).Text.Trim
+                If gridEmployee.Selected.Rows.Count > 0 Then
+                    gridEmployee.Selected.Rows(0).Activated = True
+                    txtEmp.Text = gridEmployee.Selected.Rows(0).Cells(0).Text.Trim
+                Else
+                    txtEmp.Text = ""
+                End If
             End If
         End If
     End Sub
@@ -782,10 +809,9 @@ Public Class frmMessage
             End If
         End If
 
-        ' For a forward or reply, the blank check is made on txtViewMessage. The text saved is
-        ' still txtNewMsg.
+        ' For a forward or reply, the blank check is made on txtNewMsg, the text that is saved.
         If isForwardedOrReplyMsg = True Then
-            If txtViewMessage.Text.Trim = "" Then
+            If txtNewMsg.Text.Trim = "" Then
                 System.Windows.Forms.MessageBox.Show("Cannot send a blank message", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
@@ -916,6 +942,10 @@ Public Class frmMessage
                     System.Windows.Forms.Cursor.Current = Cursors.Default
                 End Try
             End If
+        Else
+            msgForm.DefInstance.Close()
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            System.Windows.Forms.MessageBox.Show("The selected group has no members to send the message to", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Function
 

@@ -126,6 +126,10 @@ Public Class ProjectScreensTests
         r.Activate()
         Assert.Equal("Bridge drawings are ready", m.txtViewMessage.Text)
         Assert.Equal({"0", "-1"}, {Scalar("SELECT MessageReaded FROM MessageTable WHERE Message = 'Older'").ToString(), Scalar("SELECT MessageReaded FROM MessageTable WHERE Message <> 'Older'").ToString()})
+        ' Their reply goes back to the sender.
+        Click(m, m.TB, "TB_ToolClick", "kReply")
+        Click(m, m.TB, "TB_ToolClick", "kSend")
+        Assert.Equal("SUPERVISOR", Scalar("SELECT MessageTo FROM MessageTable WHERE MessageFrom = 'E1'"))
     End Sub
 
     Private Shared Function Reminders(ByVal r As frmReminder) As String()
