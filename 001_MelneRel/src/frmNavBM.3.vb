@@ -193,8 +193,8 @@ Partial Public Class frmNavBM
 			ls_sql &= "ORDER BY Project.ProjectID;"
 
 			lo_Rst = gf_GetDataTable(ls_sql, cnGlobal)
-			' The table is used without a null check here.
-			If lo_Rst.Rows.Count > 0 Then
+			' A null table is treated the same as an empty one.
+			If lo_Rst IsNot Nothing AndAlso lo_Rst.Rows.Count > 0 Then
 				cmbYear.DataSource = lo_Rst
 				cmbYear.Rows(0).Selected = True
 				cmbYear.Text = cmbYear.Rows(0).Cells(0).Value
