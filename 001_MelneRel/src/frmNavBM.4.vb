@@ -216,7 +216,7 @@ Partial Public Class frmNavBM
 		lb = eventSender
 		lb.LinkColor = System.Drawing.Color.Blue
 		' A new font is built each time, keeping the family and style and changing only the size.
-		lb.Font = New System.Drawing.Font(lb.Font.FontFamily, 9, lb.Font.Style)
+		fp_SetLinkFont(lb, New System.Drawing.Font(lb.Font.FontFamily, 9, lb.Font.Style))
 		
 	End Sub
 	
@@ -225,7 +225,17 @@ Partial Public Class frmNavBM
 		
 		lb = eventSender
 		lb.LinkColor = System.Drawing.Color.MidnightBlue
-		lb.Font = New System.Drawing.Font(lb.Font.FontFamily, 8, lb.Font.Style)
+		fp_SetLinkFont(lb, New System.Drawing.Font(lb.Font.FontFamily, 8, lb.Font.Style))
 		
+	End Sub
+
+	Private Sub fp_SetLinkFont(ByVal lb As LinkLabel, ByVal newFont As System.Drawing.Font)
+		Dim oldFont As System.Drawing.Font = lb.Font
+		lb.Font = newFont
+		If Not lb.Font Is newFont Then
+			newFont.Dispose()
+		ElseIf Not lb.Parent Is Nothing AndAlso Not oldFont Is lb.Parent.Font Then
+			oldFont.Dispose()
+		End If
 	End Sub
 End Class
