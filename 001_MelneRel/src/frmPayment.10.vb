@@ -368,7 +368,7 @@ Partial Public Class frmPayment
 
                         lsSql = "INSERT INTO TransactionTable (TransactionID, PayID,TransactionInvNum,TransactionDate,ClientID,ProjectID,TransactionPayAmtApplied, CurrentMultiplier, CurrencyDataFormat ) "
                         lsSql = lsSql & "VALUES ('" & lcTransactionID.ToString() & "', '" & lcPayID.ToString() & "','" & ls_invNum & "'," & lsDate & ",'" & Replace(cmbClient.Text.Trim, "'", "''") & "','" & Replace(ls_ProjID, "'", "''") & "'," & gf_CleanNumber(Math.Abs(ldb_overPayment)) & "," & _
-                        pl_CurrentMultiplier & ",'" & ps_CurrencyDataFormat & "');"
+                        pl_CurrentMultiplier.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & ps_CurrencyDataFormat & "');"
 
                         lcmd_Insert = New OleDb.OleDbCommand(lsSql, cnGlobal)
                         lcmd_Insert.ExecuteNonQuery()
@@ -423,7 +423,7 @@ Partial Public Class frmPayment
                         ' A client retainer is stored with the literal ProjectID '{CLIENT
                         ' RETAINER}' instead of a real project.
                         lsSql = lsSql & "VALUES ('" & lcTransactionID.ToString() & "', '" & lcPayID.ToString() & "','" & ls_invNum & "'," & lsDate & ",'" & Replace(cmbClient.Text.Trim, "'", "''") & "','{CLIENT RETAINER}'," & gf_CleanNumber(Math.Abs(ldb_overPayment)) & "," & _
-                        pl_CurrentMultiplier1 & ",'" & ps_CurrencyDataFormat1 & "');"
+                        pl_CurrentMultiplier1.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",'" & ps_CurrencyDataFormat1 & "');"
 
                         lcmd_Insert = New OleDb.OleDbCommand(lsSql, cnGlobal)
                         lcmd_Insert.ExecuteNonQuery()
