@@ -419,7 +419,7 @@ Partial Public Class frmPayment
             cmdNew_Click()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message & Chr(13) & Chr(10) & "(" & ex.StackTrace & ")" & Chr(13) & Chr(10), "Message")
         End Try
     End Sub
 
