@@ -234,9 +234,8 @@ Partial Public Class frmPayment
         f_ObjCmd.CommandText = strSQLQBpull
         f_daPayment.SelectCommand = f_ObjCmd
         If Not f_dsCombos.Tables("Payment") Is Nothing Then f_dsCombos.Tables("Payment").Clear()
-        ' With startRecord 1 and maxRecords 1, Fill loads at most one row, the second row of the
-        ' result, because startRecord counts from zero.
-        f_daPayment.Fill(f_dsCombos, 1, 1, "Payment")
+        ' Fill loads every row of the result.
+        f_daPayment.Fill(f_dsCombos, "Payment")
 
         f_PayComboTable.Clear()
         With f_dsCombos.Tables("Payment")
@@ -366,8 +365,8 @@ Partial Public Class frmPayment
         End If
     End Sub
     ''' <summary>
-    ''' Reloads cmbPay's rows for the client typed in cmbClient. Unlike fp_FillDropDowns, it loads
-    ''' every matching row and leaves IsVoid unset.
+    ''' Reloads cmbPay's rows for the client typed in cmbClient. Like fp_FillDropDowns, it loads
+    ''' every matching row, but it leaves IsVoid unset.
     ''' </summary>
     Private Sub fp_FillPaymentCombo()
         Dim drDataRow As DataRow
