@@ -34,6 +34,7 @@ Partial Public Class frmPayment
         Dim rs As DataSet = New DataSet
         Dim da As OleDbDataAdapter
         Dim rowJobs As DataRow
+        Dim lb_GridUpdating As Boolean = False
 
         Try
 
@@ -158,6 +159,7 @@ Partial Public Class frmPayment
             fi_TotRows = 0
             f_PaymenTable.Clear()
             gridP.BeginUpdate()
+            lb_GridUpdating = True
             With rs.Tables("rs")
                 For i As Integer = 0 To .Rows.Count - 1
 
@@ -269,7 +271,7 @@ Partial Public Class frmPayment
 
                     ' Formats in the local currency, then swaps the local symbol, group and
                     ' decimal characters for the invoice's own.
-                    rowJobs.Item("Foreign") = FormatCurrency(fs_Foreign(fi_TotRows), DecimalPlaces, , , ).Replace(fl_CurrencySymbol, ls_Array(0)).Replace(fl_SeperatorSymbol, ls_Array(1)).Replace(fl_DecimalSymbol, ls_Array(2))
+                    rowJobs.Item("Foreign") = FormatCurrency(fs_Foreign(fi_TotRows), DecimalPlaces, , , ).Replace(fl_CurrencySymbol, ls_Array(0)).Replace(fl_DecimalSymbol, vbNullChar).Replace(fl_SeperatorSymbol, ls_Array(1)).Replace(vbNullChar, ls_Array(2))
                     rowJobs.Item("LateFeeCalc") = FormatCurrency(fs_LateFeeCalc(fi_TotRows), DecimalPlaces)
                     rowJobs.Item("AmtApplied") = FormatCurrency(fs_AmtApplied(fi_TotRows), DecimalPlaces)
                     rowJobs.Item("LateFeeRecd") = FormatCurrency(fs_LateFeeRecd(fi_TotRows), DecimalPlaces)
@@ -284,6 +286,7 @@ Partial Public Class frmPayment
             End With
             gridP.DataSource = f_PaymenTable
             gridP.EndUpdate()
+            lb_GridUpdating = False
 
             ' A net balance within one cent of zero is shown as exactly zero.
             If Math.Abs(fdbl_NetBal) >= 0 And Math.Abs(fdbl_NetBal) <= 0.01 Then fdbl_NetBal = 0
@@ -333,6 +336,7 @@ Partial Public Class frmPayment
             ' The local dataset and adapter are disposed whether or not loading failed.
             If rs IsNot Nothing Then rs.Dispose()
             If da IsNot Nothing Then da.Dispose()
+            If lb_GridUpdating Then gridP.EndUpdate()
             rowJobs = Nothing
 
         End Try
@@ -399,9 +403,9 @@ Partial Public Class frmPayment
             ' PayID is wrapped in braces inside the quotes to match how the report compares it.
             ls_Filter = " {PaymentArchive.PayID} = '{" & cmbPay.SelectedRow.Cells("PayID").Text & "}' "
         Else
-            ls_Filter = "{TransactionTable.ClientID} = '" & Trim(Me.cmbClient.Text) & "'"
+            ls_Filter = "{TransactionTable.ClientID} = '" & Trim(Me.cmbClient.Text).Replace("'", "''") & "'"
             If Trim(Me.cmbProj.Text) <> "" Then
-                ls_Filter &= " and {TransactionTable.ProjectID} = '" & Trim(Me.cmbProj.Text) & "'"
+                ls_Filter &= " and {TransactionTable.ProjectID} = '" & Trim(Me.cmbProj.Text).Replace("'", "''") & "'"
             End If
         End If
 
