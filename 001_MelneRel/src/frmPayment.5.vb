@@ -454,13 +454,14 @@ Partial Public Class frmPayment
             r.Item("WriteOff") = fs_Writeoff(fi_TotRows)
             r.Item("Paid") = FormatCurrency(fs_Paid(fi_TotRows), DecimalPlaces)
             r.Item("Bal") = FormatCurrency(fs_Bal(fi_TotRows), DecimalPlaces)
-            If fs_CurFormat(fi_TotRows) <> "" Then
+            ls_CurAry = New Object() {fl_CurrencySymbol, fl_SeperatorSymbol, fl_DecimalSymbol}
+            If fs_CurFormat(fi_TotRows) <> "" AndAlso UBound(Split(fs_CurFormat(fi_TotRows), "|")) >= 2 Then
                 ' CurrencyDataFormat holds three parts split on "|": the currency symbol, the
                 ' thousands separator and the decimal separator. These replace the local ones in
                 ' the formatted amount, in that order.
                 ls_CurAry = Split(fs_CurFormat(fi_TotRows), "|")
             End If
-            r.Item("Foreign") = FormatCurrency(fs_Foreign(fi_TotRows), DecimalPlaces).Replace(fl_CurrencySymbol, CStr(ls_CurAry(0))).Replace(fl_SeperatorSymbol, CStr(ls_CurAry(1))).Replace(fl_DecimalSymbol, CStr(ls_CurAry(2)))
+            r.Item("Foreign") = FormatCurrency(fs_Foreign(fi_TotRows), DecimalPlaces).Replace(fl_CurrencySymbol, CStr(ls_CurAry(0))).Replace(fl_DecimalSymbol, vbNullChar).Replace(fl_SeperatorSymbol, CStr(ls_CurAry(1))).Replace(vbNullChar, CStr(ls_CurAry(2)))
             r.Item("LateFeeCalc") = FormatCurrency(fs_LateFeeCalc(fi_TotRows), DecimalPlaces)
             r.Item("AmtApplied") = FormatCurrency(fs_AmtApplied(fi_TotRows), DecimalPlaces)
             r.Item("LateFeeRecd") = FormatCurrency(fs_LateFeeRecd(fi_TotRows), DecimalPlaces)
@@ -533,6 +534,7 @@ Partial Public Class frmPayment
 
                     If Not IsDBNull(lreader("QBLInkID")) Then
 
+                        If K >= UBound(lar_LIDs) Then ReDim Preserve lar_LIDs(K + 101)
                         lar_LIDs(K) = Convert.ToString(lreader("QBLInkID"))
                         K = K + 1
 
