@@ -110,7 +110,7 @@ Partial Public Class frmPayment
         gp_cnGlobal(True)
 
         l_PayId = cmbPay.ActiveRow.Cells("PayId").Value
-        ' Indices 0 to 100 give room for at most 101 link IDs per payment.
+        ' Indices 0 to 100 give initial room for 101 link IDs per payment; the array grows as needed.
         ReDim s_QBLinkID(100)
         l_Count = -1
         'We had trouble archiving the QBLinkTable because it (and the other lookup tables) contain
@@ -138,6 +138,7 @@ Partial Public Class frmPayment
                 ' accounting-software deletion loop later.
                 If l_Count = -1 Then l_Count = 0
                 If Not IsDBNull(rRd("QBLInkID")) Then
+                    If l_Count > UBound(s_QBLinkID) Then ReDim Preserve s_QBLinkID(l_Count)
                     s_QBLinkID(l_Count) = Convert.ToString(rRd("QBLInkID"))
                     l_Count = l_Count + 1
                 End If
@@ -166,9 +167,9 @@ Partial Public Class frmPayment
         oComm.ExecuteNonQuery()
 
         If l_Count >= 0 Then
-            ' The loop runs one past the last filled slot. Unfilled slots hold Nothing, which VB
+            ' The loop runs over the filled slots only. Unfilled slots hold Nothing, which VB
             ' compares equal to "", so they are skipped.
-            For i = 0 To l_Count
+            For i = 0 To l_Count - 1
                 If s_QBLinkID(i) <> "" Then
                     ' Runs after the local deletes, so a failure here leaves the payment already
                     ' removed from the database.
@@ -409,7 +410,7 @@ Partial Public Class frmPayment
             ' Under Option Strict Off this stores the string "0".
             amount = 0
         Else
-            amount = mskPayAmt.Text
+            amount = mskPayAmt.Text.Replace(Chr(0), "").Trim
         End If
 
         lblMskAmt.Text = FormatCurrency(amount, DecimalPlaces)
