@@ -121,7 +121,7 @@ Partial Public Class frmPayment
                     If cmbClient.Text.Trim() = "" Then
                         ' If the grid row has no client, the cached Invoice table is searched by
                         ' TransactionInvNum instead.
-                        rTmp = f_dsCombos.Tables("Invoice").Select("TransactionInvNum='" & cmbInv.Text.Trim() & "'")
+                        rTmp = f_dsCombos.Tables("Invoice").Select("TransactionInvNum='" & Replace(cmbInv.Text.Trim(), "'", "''") & "'")
                         If rTmp.Length > 0 Then
                             cmbClient.Text = CType(rTmp(0)("ClntID").ToString(), String).Trim()
                         End If
@@ -138,7 +138,7 @@ Partial Public Class frmPayment
 
                 ' A credit card payment must leave a remainder of exactly 0 unless it is a
                 ' retainer; an empty remainder label makes CDec throw.
-                If pUseCreditCard And CDec(lblRemainder.Text) <> 0 And Not chkRetainer.Checked Then
+                If pUseCreditCard AndAlso CDec(lblRemainder.Text) <> 0 AndAlso Not chkRetainer.Checked Then
                     MsgBox("Payment must be fully applied to invoices prior to processing credit card", MsgBoxStyle.Information, "BillQuick")
                     TB.Tools("kClose").SharedProps.Enabled = True
                     Exit Sub
@@ -185,7 +185,7 @@ Partial Public Class frmPayment
                 If fi_ClientChange = True Then
                     ls_Client = Trim(cmbClient.Text) & ""
                     If ls_Client <> "" Then
-                        rTmp = f_dsCombos.Tables("Client").Select("ClientID = '" & ls_Client & "'")
+                        rTmp = f_dsCombos.Tables("Client").Select("ClientID = '" & Replace(ls_Client, "'", "''") & "'")
                         If rTmp.Length > 0 Then ' Client exists
                             ' The cached Client row is updated as well as the table, so the combo
                             ' data matches without a reload.
@@ -427,6 +427,7 @@ ErrHandler:
             lblRemainder.Text = mskPayAmt.Text
 
         Catch Ex As Exception
+            gp_ErrHandler(Err.Number, Ex.Message, "frmPayment_cmdRefresh_Click", False, True)
         Finally
             Cursor.Current = System.Windows.Forms.Cursors.Default ' Return to default Cursor shape
             TB.Tools("kRefresh").SharedProps.Enabled = True
