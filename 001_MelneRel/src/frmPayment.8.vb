@@ -53,12 +53,12 @@ Partial Public Class frmPayment
                 gridP.ActiveRow.Cells("AmtApplied").Value = gridP.ActiveRow.Cells("AmtApplied").Text & "" 'The following is to ensure theentry with "." as digit is converted to format "XX.00"
 
                 ' A cleared cell becomes zero on a new entry. On an existing entry it gets the
-                ' previously stored amount back, so the totals end where they started.
+                ' previously entered amount back, so the totals end where they started.
                 If (gridP.ActiveRow.Cells("AmtApplied").Text & "") = "" Then 'Clear out old total
                     If fi_AddNew = -1 Then
                         gridP.ActiveRow.Cells("AmtApplied").Value = FormatCurrency(0, DecimalPlaces)
                     Else
-                        gridP.ActiveRow.Cells("AmtApplied").Value = CStr(CDec(fs_AmtApplied(CShort(gridP.ActiveRow.Cells("Row").Text))))
+                        gridP.ActiveRow.Cells("AmtApplied").Value = CStr(CDec(fs_AmtApplied(CShort(gridP.ActiveRow.Cells("Row").Text))) * If(cmbMethod.Text = "Debit", -1D, 1D))
                     End If
                 End If
 
@@ -84,10 +84,12 @@ Partial Public Class frmPayment
                 ' symbol, separated by "|", in that order.
                 If fs_CurFormat(CShort(gridP.ActiveRow.Cells("Row").Text)).Trim <> "" Then
                     la_CurSplit = Split(fs_CurFormat(CShort(gridP.ActiveRow.Cells("Row").Text)), "|")
+                Else
+                    la_CurSplit = New Object() {fl_CurrencySymbol, fl_SeperatorSymbol, fl_DecimalSymbol}
                 End If
                 ' The amount is formatted with the local symbols, then each one is swapped for the
                 ' invoice currency's own.
-                gridP.ActiveRow.Cells("Foreign").Value = FormatCurrency(fs_Foreign(CShort(gridP.ActiveRow.Cells("Row").Text)), DecimalPlaces).Replace(fl_CurrencySymbol, CStr(la_CurSplit(0))).Replace(fl_SeperatorSymbol, CStr(la_CurSplit(1))).Replace(fl_DecimalSymbol, CStr(la_CurSplit(2)))
+                gridP.ActiveRow.Cells("Foreign").Value = FormatCurrency(fs_Foreign(CShort(gridP.ActiveRow.Cells("Row").Text)), DecimalPlaces).Replace(fl_CurrencySymbol, CStr(la_CurSplit(0))).Replace(fl_DecimalSymbol, vbNullChar).Replace(fl_SeperatorSymbol, CStr(la_CurSplit(1))).Replace(vbNullChar, CStr(la_CurSplit(2)))
             ' A late fee affects only the remainder. Net balance, Bal and the foreign value are
             ' just redisplayed from the stored arrays.
             Case "LateFeeRecd" 'ADD to remainder column if needed
@@ -107,8 +109,10 @@ Partial Public Class frmPayment
                 gridP.ActiveRow.Cells("Bal").Value = FormatCurrency(fs_Bal(CShort(gridP.ActiveRow.Cells("Row").Text)), DecimalPlaces)
                 If fs_CurFormat(CShort(gridP.ActiveRow.Cells("Row").Text)).Trim <> "" Then
                     la_CurDefSplit = Split(fs_CurFormat(CShort(gridP.ActiveRow.Cells("Row").Text)), "|")
+                Else
+                    la_CurDefSplit = New Object() {fl_CurrencySymbol, fl_SeperatorSymbol, fl_DecimalSymbol}
                 End If
-                gridP.ActiveRow.Cells("Foreign").Value = FormatCurrency(fs_Foreign(CShort(gridP.ActiveRow.Cells("Row").Text)), DecimalPlaces).Replace(fl_CurrencySymbol, CStr(la_CurDefSplit(0))).Replace(fl_SeperatorSymbol, CStr(la_CurDefSplit(1))).Replace(fl_DecimalSymbol, CStr(la_CurDefSplit(2)))
+                gridP.ActiveRow.Cells("Foreign").Value = FormatCurrency(fs_Foreign(CShort(gridP.ActiveRow.Cells("Row").Text)), DecimalPlaces).Replace(fl_CurrencySymbol, CStr(la_CurDefSplit(0))).Replace(fl_DecimalSymbol, vbNullChar).Replace(fl_SeperatorSymbol, CStr(la_CurDefSplit(1))).Replace(vbNullChar, CStr(la_CurDefSplit(2)))
         End Select
         gridP.EventManager.AllEventsEnabled = True
         Cursor.Current = Cursors.Default
@@ -120,6 +124,7 @@ ERROR_Renamed:
         gp_ErrHandler(l_num, l_description, "frmPayment_gridP_AfterColUpdate", False, True)
         'End of error routine
         Err.Number = l_num
+        gridP.EventManager.AllEventsEnabled = True
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -153,11 +158,8 @@ ERROR_Renamed:
             End Select
 
         Catch ex As Exception
-            ' Text that does not parse cancels the edit only when the inner exception carries this
-            ' exact message.
-            If ex.InnerException.Message = "Input string was not in a correct format." Then
-                e.Cancel = True
-            End If
+            ' Text that does not parse, or any other conversion failure, cancels the edit.
+            e.Cancel = True
         End Try
         Exit Sub
     End Sub
