@@ -98,7 +98,7 @@ Partial Public Class frmPayment
                 ls_sql = fs_Select(2) & fs_From(2) & fs_Where(2)
 
             Else
-                ls_sql = "SELECT TransactionTable.TransactionInvNum, Payment.ClientID, Payment.PayDate, "
+                ls_sql = "SELECT '0' AS IsVoid,TransactionTable.TransactionInvNum, Payment.ClientID, Payment.PayDate, "
                 ls_sql = ls_sql & "Payment.PayAmt, Payment.PayMethod, Payment.PayRef, Payment.PayMemo, "
                 ls_sql = ls_sql & "Payment.PayRetainer, TransactionTable.ProjectID, Payment.PayID, TransactionTable.TransactionPayAmtApplied "
                 fs_Select(2) = ls_sql
@@ -208,8 +208,8 @@ Partial Public Class frmPayment
                 ls_sql = ls_sql & ";"
             End If
 
-            ' A failed payment fill is ignored here. The list below is then built from whatever
-            ' rows the Payment table still holds.
+            ' A failed payment fill is reported here and the Payment table is emptied, so the
+            ' list below is then built with no rows.
             Try
                 ' Set the SelectCommand and fill the data set.
                 lcmd_Command.CommandText = ls_sql
@@ -220,6 +220,10 @@ Partial Public Class frmPayment
                 End If
                 f_daPayment.Fill(f_dsCombos, "Payment")
             Catch excpt As Exception
+                MessageBox.Show(excpt.Message & vbCrLf & "(" & excpt.StackTrace & ")" & vbCrLf, "Message")
+                If Not f_dsCombos.Tables("Payment") Is Nothing Then
+                    f_dsCombos.Tables("Payment").Clear()
+                End If
             End Try
             f_PayComboTable.Clear()
 
