@@ -317,11 +317,15 @@ ERROR_cmdRptDesigner_Click:
         ' If the parent key is absent, this open also returns Nothing, so Key is only used when it
         ' exists. If there is nothing to delete, the call does nothing.
         If Not MyRegKeySub Is Nothing Then
+            MyRegKeySub.Close()
 
             Key.DeleteSubKeyTree((Trim(FormName)))
             Key.Close()
             Key = Nothing
 
+        ElseIf Not Key Is Nothing Then
+            Key.Close()
+            Key = Nothing
         End If
         MyRegKeySub = Nothing
     End Sub
