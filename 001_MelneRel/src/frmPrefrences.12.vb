@@ -15,6 +15,7 @@ Partial Public Class frmPrefrences
             .ShowEffects = True
             .ShowHelp = True
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                blnAskForSaveChanges = True
                 lblFontName.Text = .Font.Name.ToString
                 lblFontSize.Text = .Font.Size.ToString
                 ' The combined case is tested first. Otherwise a bold italic font would stop at
@@ -29,7 +30,6 @@ Partial Public Class frmPrefrences
                     lblFontStyle.Text = "Regular"
                 End If
             Else
-                blnAskForSaveChanges = True
                 TreeUP.Select()
             End If
         End With
@@ -250,9 +250,8 @@ L0:
         On Error GoTo L0
         Dim Temp As Object
         Temp = gf_ColorCommonDialog(Me)
-        ' Late-bound test under Option Strict Off. A colour of 0 (OLE black) is False on its own,
-        ' so the second test lets black through.
-        If Temp Or Temp = "0" Then
+        ' The dialog gives Nothing on cancel, else the colour as text (Str), " 0" for black.
+        If Not Temp Is Nothing Then
             lblBillable.Text = Temp
             ' The label text holds the OLE colour number and the swatch is rebuilt from it. For
             ' example, 255 gives red, because the low byte is the red channel.
@@ -270,7 +269,7 @@ L0:
         On Error GoTo L0
         Dim Temp As Object
         Temp = gf_ColorCommonDialog(Me)
-        If Temp Then
+        If Not Temp Is Nothing Then
             lblBilled.Text = Temp
             lblBilledColor.BackColor = ColorTranslator.FromOle(Temp)
         End If
@@ -286,7 +285,7 @@ L0:
         On Error GoTo L0
         Dim Temp As Object
         Temp = gf_ColorCommonDialog(Me)
-        If Temp Then
+        If Not Temp Is Nothing Then
             lblNonBillable.Text = Temp
             lblNonBillableColor.BackColor = ColorTranslator.FromOle(Temp)
         End If
@@ -304,7 +303,7 @@ L0:
         On Error GoTo L0
         Dim Temp As Object
         Temp = gf_ColorCommonDialog(Me)
-        If Temp Or Temp = "0" Then
+        If Not Temp Is Nothing Then
             lblBillableEL.Text = Temp
             lblBillableColorEL.BackColor = ColorTranslator.FromOle(Temp)
         End If
@@ -320,7 +319,7 @@ L0:
         On Error GoTo L0
         Dim Temp As Object
         Temp = gf_ColorCommonDialog(Me)
-        If Temp Then
+        If Not Temp Is Nothing Then
             lblBilledEL.Text = Temp
             lblBilledColorEL.BackColor = ColorTranslator.FromOle(Temp)
         End If
@@ -336,7 +335,7 @@ L0:
         On Error GoTo L0
         Dim Temp As Object
         Temp = gf_ColorCommonDialog(Me)
-        If Temp Then
+        If Not Temp Is Nothing Then
             lblNonBillableEL.Text = Temp
             lblNonBillableColorEL.BackColor = ColorTranslator.FromOle(Temp)
         End If

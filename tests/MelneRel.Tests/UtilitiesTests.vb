@@ -153,6 +153,16 @@ Public Class UtilitiesTests
     End Sub
 
     <Fact>
+    Public Sub FontPickedInThePreferencesIsOfferedForSavingOnClose()
+        MenuOnce("mnuSettings", "mnuSettingsPreferences")
+        Dim f As frmPrefrences = frmPrefrences.DefInstance
+        AnsweringOnce("OK", Sub() f.cmdFont.PerformClick(), Sub(d) d.AcceptButton.PerformClick())
+        _shown.Clear()
+        AnsweringOnce("No", Sub() ToolClick(f.TB, "kClose"))
+        Assert.Equal({"Do you want to Save changes ?"}, _shown)
+    End Sub
+
+    <Fact>
     Public Sub InvoiceTemplatePickedInTheSettingsIsSavedToTheDataFile()
         gp_GetReportDir()
         MenuOnce("mnuSettings", "mnuSettingsSystem")
