@@ -26,6 +26,7 @@ Partial Public Class frmPrefrences
             ' When fbAllowRead is False the cached form is dropped and callers get Nothing, so
             ' every caller must check for it.
             If Not fbAllowRead Then
+                m_vb6FormDefInstance.Dispose()
                 m_vb6FormDefInstance = Nothing
                 DefInstance = m_vb6FormDefInstance
             Else
@@ -126,11 +127,11 @@ Partial Public Class frmPrefrences
         lblFontSize.Text = CStr(FntSize)
         lblFontStyle.Text = FntStyle
         Dim objFnt As Font
-        ' A style of "Verdana" maps to regular. Any other unmatched style leaves objFnt as
+        ' A style of "Verdana" or "Regular" maps to regular. Any other unmatched style leaves objFnt as
         ' Nothing, so the sample keeps its previous font while the labels already show the new
         ' values.
         Select Case FntStyle
-            Case "Verdana"
+            Case "Verdana", "Regular"
                 objFnt = New Font(FntName, FntSize, FontStyle.Regular)
             Case "Bold"
                 objFnt = New Font(FntName, FntSize, FontStyle.Bold)
@@ -157,6 +158,7 @@ Partial Public Class frmPrefrences
                 .Name = objFnt.Name
             End If
         End With
+        If Not objFnt Is Nothing Then objFnt.Dispose()
 
 
         ' Callers pass Double heights into this Integer parameter. The implicit conversion rounds
@@ -194,8 +196,8 @@ Partial Public Class frmPrefrences
         lblFontStyle1.Text = FntStyle
         Dim objFnt As Font
         Select Case FntStyle
-            ' "Verdana" is matched as a style name here too, giving a regular font.
-            Case "Verdana"
+            ' The stored default "Verdana" and the font dialog's "Regular" both give a regular font.
+            Case "Verdana", "Regular"
                 objFnt = New Font(FntName, FntSize, FontStyle.Regular)
             Case "Bold"
                 objFnt = New Font(FntName, FntSize, FontStyle.Bold)
@@ -220,6 +222,7 @@ Partial Public Class frmPrefrences
                 .Name = objFnt.Name
             End If
         End With
+        If Not objFnt Is Nothing Then objFnt.Dispose()
 
 
         gridSample1.DisplayLayout.Bands(0).Override.DefaultRowHeight = RowHeight
