@@ -86,7 +86,7 @@ Partial Public Class frmPrefrences
             ' A style text that matches none of these cases leaves lFont as Nothing. The sample
             ' then keeps its previous font, while the values below are still stored.
             Select Case lblFontStyle.Text
-                Case "Verdana"
+                Case "Verdana", "Regular"
                     ' lblFontSize.Text is converted to the Single size at run time, so text that
                     ' is not a number throws InvalidCastException.
                     lFont = New System.Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Regular)
