@@ -18,7 +18,7 @@ Partial Public Class frmPrefrences
             ' The style text must match a case exactly. If it matches none, ldfont_Rw stays
             ' Nothing, the sample grid keeps its font, and the texts are still stored below.
             Select Case lblFontStyle1.Text
-                Case "Verdana"
+                Case "Verdana", "Regular"
                     ldfont_Rw = New Font(lblFontName1.Text, CSng(lblFontSize1.Text), FontStyle.Regular)
                 Case "Bold"
                     ldfont_Rw = New Font(lblFontName1.Text, CSng(lblFontSize1.Text), FontStyle.Bold)
