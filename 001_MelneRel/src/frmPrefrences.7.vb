@@ -11,10 +11,9 @@ Partial Public Class frmPrefrences
         ' non-numeric text or a missing active row or node.
         On Error GoTo ER
         Dim lnganswer As Object
-        ' The result is held as Object and converted late. A result of 0 converts to False, so it
-        ' leaves the label, the swatch and the stored colours unchanged.
+        ' The result is Nothing on cancel, else the colour as text, " 0" for black.
         lnganswer = gf_ColorCommonDialog(Me)
-        If lnganswer Then
+        If Not lnganswer Is Nothing Then
             ' The OLE value is kept as text because fp_SetBackColor parses it again with CInt.
             ' This line has to run before fp_SetBackColor.
             Me.lblBG.Text = lnganswer
@@ -71,7 +70,7 @@ ER:
                         fs_CBEVENexpense = ColorTranslator.FromOle(CInt(Me.lblBG.Text))
                     Case gs_ExpenseLog_CusLabels(0)
                         fs_CBEVENexpenselog = ColorTranslator.FromOle(CInt(Me.lblBG.Text))
-                    Case "Fee Schedule"
+                    Case "Service Fee Schedule"
                         fs_CBEVENfeeschedule = ColorTranslator.FromOle(CInt(Me.lblBG.Text))
                     Case "Expense Fee Schedule"
                         fs_CBEVENExpfeeschedule = ColorTranslator.FromOle(CInt(Me.lblBG.Text))
