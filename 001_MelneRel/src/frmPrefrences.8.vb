@@ -30,7 +30,7 @@ Partial Public Class frmPrefrences
 						fs_CBEVENemployee_C = System.Drawing.ColorTranslator.FromOle(CInt(lblBG1.Text))
 					Case gs_ExpenseLog_CusLabels(0)
 						fs_CBEVENexpenselog_C = System.Drawing.ColorTranslator.FromOle(CInt(lblBG1.Text))
-					Case "Fee Schedule"
+					Case "Service Fee Schedule"
 						fs_CBEVENfeeschedule_C = System.Drawing.ColorTranslator.FromOle(CInt(lblBG1.Text))
 					Case "Expense Fee Schedule"
 						fs_CBEVENExpfeeschedule_C = System.Drawing.ColorTranslator.FromOle(CInt(lblBG1.Text))
@@ -119,12 +119,9 @@ Partial Public Class frmPrefrences
 	Private Sub cmdFG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFG.Click
 		On Error GoTo ErrHandler
 		Dim varTestColor As Object
-		' With Option Strict Off, the result is late bound, and the test below relies on VB's
-		' loose conversions.
 		varTestColor = gf_ColorCommonDialog(Me)
-		' Black is OLE 0, which counts as False in the Or. Without the explicit "0" comparison,
-		' choosing black would be ignored.
-		If varTestColor Or varTestColor = "0" Then
+		' The result is Nothing on cancel, else the colour as text, " 0" for black.
+		If Not varTestColor Is Nothing Then
 			' lblFG keeps the raw OLE number as text. The swatch shows the converted colour.
 			lblFG.Text = varTestColor
 			lblFGColor.BackColor = System.Drawing.ColorTranslator.FromOle(varTestColor)
