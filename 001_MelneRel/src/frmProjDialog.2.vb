@@ -305,6 +305,7 @@ Partial Public Class frmProjDialog
         On Error GoTo ErrHandler
         Dim datAdptr As OleDbDataAdapter
         Dim dsSource As New DataSet
+        Dim bUpdating As Boolean
         Dim sSQL As String
 
         If (Not fb_SkipEmployeeControl And gb_SecurityOn And Not gs_UserID.ToUpper = "SUPERVISOR") Then
@@ -348,6 +349,7 @@ Partial Public Class frmProjDialog
         On Error GoTo ErrHandler
 
         gridProjects.BeginUpdate()
+        bUpdating = True
 
         ' When no top-level rows come back, the grid shows the phase rows on their own instead of
         ' staying empty.
@@ -361,10 +363,12 @@ Partial Public Class frmProjDialog
         datAdptr = Nothing
         Cursor.Current = Cursors.Default
         Exit Sub
-' Errors are reached only through On Error and just reset the cursor. No message is shown, and the
-' grid keeps whatever it had.
+' Errors are reached only through On Error. They reset the cursor, end any pending grid update and
+' report the error. The grid keeps whatever it had.
 ErrHandler:
         Cursor.Current = Cursors.Default
+        If bUpdating Then gridProjects.EndUpdate()
+        gp_ErrHandler(Err.Number, ErrorToString(), "frmProjDialog_fp_PopulateProjectGrid", False, True)
     End Sub
 
     Private Sub subSetAmtOK_Click()
@@ -457,7 +461,7 @@ ErrHandler:
         ' Extended selection lets several projects be picked for one merge.
         Band.Override.SelectTypeRow = Infragistics.Win.UltraWinGrid.SelectType.Extended
         Band = Nothing
-        If eventArgs.Layout.Bands.Count = 1 Then Exit Sub
+        If eventArgs.Layout.Bands.Count > 1 Then
         Dim PhaseBand As Infragistics.Win.UltraWinGrid.UltraGridBand
         PhaseBand = Layout.Bands(1)
         PhaseBand.Columns("ProjectID").Header.Caption = "ID"
@@ -468,6 +472,7 @@ ErrHandler:
         PhaseBand.Columns("ParentProjectID").Hidden = True
         PhaseBand.Override.SelectTypeRow = Infragistics.Win.UltraWinGrid.SelectType.Extended
         PhaseBand = Nothing
+        End If
         Layout = Nothing
         gp_SetColorScheme(eventSender, False, False, True, True, 10, 0)
 
