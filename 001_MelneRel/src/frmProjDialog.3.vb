@@ -341,6 +341,7 @@ Partial Public Class frmProjDialog
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
             ProjectsMerged = False
+            fp_MergeProjects = -1
         Finally
             ' The command is disposed whether the merge finished, was stopped by validation, or
             ' failed.
@@ -639,7 +640,7 @@ Partial Public Class frmProjDialog
             gp_ErrHandler(Err.Number, ErrorToString(), "frmProjectClone_IsDuplicateProjectID", False, True)
 
         Finally
-            cmdS.Dispose()
+            If cmdS IsNot Nothing Then cmdS.Dispose()
             cmdS = Nothing
         End Try
     End Function
