@@ -235,6 +235,9 @@ Partial Public Class frmProjDialog
                 ' The ID is "code:phase" and must be built the same way as ProjectID in
                 ' fp_FillProjectPhaseRows. Single quotes are doubled to keep the SQL literal
                 ' intact.
+                If Me.txtCode.Text.Trim.EndsWith(":") Then
+                    Me.txtCode.Text = Me.txtCode.Text.Trim.Replace(":", "")
+                End If
                 sNewProjectID = Me.txtCode.Text.Trim & ":" & Me.txtPhase.Text.Trim
                 sSQL = "SELECT COUNT(*) FROM Project WHERE ProjectID = '" & sNewProjectID.Replace("'", "''") & "';"
                 objCount = gf_ExecuteQueryScalar(sSQL, cnGlobal)
@@ -247,7 +250,8 @@ Partial Public Class frmProjDialog
                 End If
 
             Catch errDuplicateProjectPhaseID
-
+                MessageBox.Show(errDuplicateProjectPhaseID.Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End Try
 
 
@@ -257,7 +261,7 @@ Partial Public Class frmProjDialog
             If dsProjectPhase.HasChanges() Then
 
                 ' The phase row is written before the group insert. If the insert below fails, its
-                ' error is swallowed and the saved row stays.
+                ' error is shown and the saved row stays.
                 daProj.Update(dsProjectPhase.Tables("ProjectPhase"))
                 ' Log fields are separated by "~", Chr(246), "~": user, "Project", "New", then the
                 ' new ID.
@@ -278,7 +282,7 @@ Partial Public Class frmProjDialog
                         gf_ExecuteQuery(sSQL, Nothing)
                     End If
                 Catch errAddDetail
-
+                    MessageBox.Show(errAddDetail.Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
 
 
