@@ -289,12 +289,12 @@ Partial Public Class frmProjectChg
 					rtbStoredMemo = New RichTextBox
 					rtbNewMemo = New RichTextBox
 					' Setting Rtf throws on DBNull or non-RTF text. In that case the stored memo
-					' is treated as empty, so an append leaves a leading or trailing space.
+					' is read as plain text (DBNull gives empty), so an append to an empty memo leaves a leading or trailing space.
 					Try
 						rtbStoredMemo.Rtf = dtProject.Rows(li_Cntr)("ProjectMemo")
 						rtbNewMemo.Rtf = rtbStoredMemo.Rtf
 					Catch ex As Exception
-						rtbStoredMemo.Text = ""
+						rtbStoredMemo.Text = dtProject.Rows(li_Cntr)("ProjectMemo").ToString
 					End Try
 					If optBottom.Checked Then 'Append to Bottom
 						rtbNewMemo.Text = rtbStoredMemo.Text.Trim & " " & txtMemo.Text.Trim
@@ -306,6 +306,8 @@ Partial Public Class frmProjectChg
 						rtbNewMemo.Text = txtMemo.Text.Trim & " " & rtbStoredMemo.Text.Trim
 						dtProject.Rows(li_Cntr)("ProjectMemo") = rtbNewMemo.Rtf
 					End If
+					rtbStoredMemo.Dispose()
+					rtbNewMemo.Dispose()
 				End If
 				If chkContact.CheckState = CheckState.Checked And cmbCliConID.Text.Trim <> "" Then dtProject.Rows(li_Cntr)("CliConID") = cmbCliConID.Text.Trim
 
