@@ -213,7 +213,7 @@ Partial Public Class frmProjectChg
         '**  Fill Terms combo box    
         '*******************************************
         Dim A_OLEDA As OleDb.OleDbDataAdapter
-        ' Returns False on any failure; the error is swallowed and the combo keeps whatever it
+        ' Returns False on any failure; the error is reported and the combo keeps whatever it
         ' showed before.
         funFillTerms = True
 
@@ -237,6 +237,7 @@ Partial Public Class frmProjectChg
 
         Catch ex As Exception
             funFillTerms = False
+            gp_ExceptionHandler(ex, False, True)
         Finally
             A_OLEDA.Dispose()
         End Try
@@ -269,6 +270,7 @@ Partial Public Class frmProjectChg
 
         Catch ex As Exception
             funFillCurrency = False
+            gp_ExceptionHandler(ex, False, True)
         Finally
             A_OLEDA.Dispose()
         End Try
