@@ -162,7 +162,9 @@ ErrHandler:
     Private Sub gridReportList_ClickCellButton(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.CellEventArgs) Handles gridReportList.ClickCellButton
         ' GetReportName returns an empty string when the user cancels or declines a duplicate. A
         ' blank ReportName is filled from the file name, e.g. "Sales.rpt" becomes "Sales".
-        e.Cell.Value = GetReportName()
+        Dim strReportFile As String = GetReportName()
+        If strReportFile = String.Empty Then Exit Sub
+        e.Cell.Value = strReportFile
         If gridReportList.ActiveRow.Cells("ReportName").Value.ToString.Trim = "" Then
             gridReportList.ActiveRow.Cells("ReportName").Value = e.Cell.Value.ToString.Replace(".rpt", "")
         End If
@@ -227,15 +229,13 @@ ErrHandler:
                 .FilterIndex = 0
                 .CheckFileExists = False
                 .Multiselect = False
-                .ShowDialog()
-                If Not .FileName Is Nothing OrElse .FileName <> String.Empty Then
+                If .ShowDialog() = Windows.Forms.DialogResult.OK AndAlso .FileName <> String.Empty Then
                     ' LastIndexOf returns -1 when there is no backslash, so the whole name is
                     ' kept. For example, "C:\App\Reports\Sales.rpt" becomes "Sales.rpt".
                     strFileName = CStr(.FileName.Substring(.FileName.LastIndexOf("\") + 1))
                 Else
                     strFileName = String.Empty
                 End If
-                .Dispose()
                 If Not strFileName = String.Empty Then
                     ' The count has no isSystemReport filter, so standard reports also count as
                     ' duplicates. Single quotes are doubled for the SQL literal, e.g. O'Neil
@@ -253,6 +253,7 @@ ErrHandler:
                 End If
                 Exit Do
             Loop
+            .Dispose()
         End With
         Return strFileName
     End Function
