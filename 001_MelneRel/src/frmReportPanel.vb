@@ -109,8 +109,8 @@ HandleErr:
     End Sub
 
     ''' <summary>
-    ''' Returns True as a Short, which is -1, once the row has been handed to the adapter. Returns 0
-    ''' (False) for an empty or duplicate name, which is why cmdOK_Click tests for -1.
+    ''' Returns True as a Short, which is -1, once the adapter has saved the row. Returns 0
+    ''' (False) for an empty or duplicate name or a failed save, which is why cmdOK_Click tests for -1.
     ''' </summary>
     Public Function ff_savenew() As Short
 
@@ -221,10 +221,12 @@ HandleErr:
                 Me.Close()
 
             Catch ex As Exception
+                xRow.RejectChanges()
                 gp_ExceptionHandler(ex, False, True)
+                Exit Function
             End Try
 
-            ' This and the True result below run whether or not the update succeeded.
+            ' This and the True result below run only when the update succeeded.
             frmMain.DefInstance.fp_AddMemorizedReports()
 
             ff_savenew = True
