@@ -602,6 +602,7 @@ ERROR_Renamed:
         End With
 
         vForm.ShowDialog(Me)
+        vForm.Dispose()
 
     End Sub
 
@@ -622,6 +623,7 @@ ERROR_Renamed:
         End With
 
         vForm.ShowDialog(Me)
+        vForm.Dispose()
     End Sub
 
     Private Sub cmdNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNew.Click
@@ -638,6 +640,7 @@ ERROR_Renamed:
         End With
 
         vForm.ShowDialog(Me)
+        vForm.Dispose()
 
         ' These are enabled whatever the dialog returned.
         Me.cmdSave.Enabled = True
