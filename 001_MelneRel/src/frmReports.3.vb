@@ -640,7 +640,9 @@ Partial Public Class frmReports
             bndFrom.Columns(1).Header.Caption = displayname
             cmbFrom.DropDownWidth = 220
         Else
-            bndFrom.Columns(1).Hidden = True
+            If bndFrom.Columns.Count > 1 Then
+                bndFrom.Columns(1).Hidden = True
+            End If
             cmbFrom.DropDownWidth = cmbFrom.Width
             cmbFrom.DisplayLayout.AutoFitStyle = Infragistics.Win.UltraWinGrid.AutoFitStyle.ExtendLastColumn
         End If
@@ -675,6 +677,7 @@ Partial Public Class frmReports
 ' Reached only through On Error, since the normal path leaves with Exit Sub above. The cursor is
 ' reset in case a wait cursor was set before the call.
 cBox:
+        If Not dAdapter Is Nothing Then dAdapter.Dispose()
         Cursor.Current = Cursors.Default
     End Sub
 
