@@ -55,7 +55,7 @@ Partial Public Class frmReports
         If lsChaine = "" Then
             ' The grid gives folder in cell 1 and file name in cell 0, joined with a backslash.
             lsChaine = Trim(Me.gridFileList.ActiveRow.Cells(1).Text & "\" & Me.gridFileList.ActiveRow.Cells(0).Text)
-            If lsChaine = "" Then Exit Sub
+            If lsChaine = "" Or lsChaine = "\" Then Exit Sub
         End If
 
         ' No separator is added, so lsChaine is appended to gs_ReportDir exactly as it stands.
@@ -381,6 +381,7 @@ Partial Public Class frmReports
         ' used by the report must appear there, otherwise the error path runs with 99.
         Dim dt As DataTable = cnGlobal.GetSchema("Tables")
         For i = 0 To rdReportToSearchNet.Database.Tables.Count - 1
+            liTableFound = 0
             For j = 0 To dt.Rows.Count - 1
                 If rdReportToSearchNet.Database.Tables(i).Name = dt.Rows(j).Item(2) Then
                     liTableFound = 99
@@ -469,6 +470,7 @@ Partial Public Class frmReports
 
 L1:
         Cursor.Current = Cursors.Default
+        If rdReportToSearchNet IsNot Nothing Then rdReportToSearchNet.Close()
         If liErrorNet = 504 Then
             lsErrString = " BillQuick could not locate the following file" & vbLf & vbLf
             lsErrString = lsErrString & lsReportFile & vbLf & vbLf
