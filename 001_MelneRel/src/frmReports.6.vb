@@ -244,7 +244,7 @@ Partial Public Class frmReports
                         If strSaveFilt = "" Then
                             strSaveFilt = strSaveFilt & "("
                         End If
-                        strSaveFilt = strSaveFilt & ReportField & " >= '" & ComboFromVal & " '"
+                        strSaveFilt = strSaveFilt & ReportField & " >= " & ComboFromVal & " "
                         strSaveFilt = strSaveFilt & "AND " & ReportField & " <= " & ComboToVal & ""
                         strSaveFilt = strSaveFilt & ")"
                     End If
