@@ -78,6 +78,7 @@ Partial Public Class frmReports
         ' members should be released only inside this branch.
         If disposing Then
             If (Not (components) Is Nothing) Then
+                components.Dispose()
             End If
         End If
         ' The base call must stay, and it runs in both cases, so that the form and its child
