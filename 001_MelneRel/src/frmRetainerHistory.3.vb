@@ -531,10 +531,10 @@ ERROR_Renamed:
 
         Exit Sub
 
-' Errors here only reset the cursor, so a failed query leaves the grid as it was without any
-' message.
+' Errors here reset the cursor and are reported through gp_ErrHandler.
 ERROR_fp_PopulateGrid:
         Cursor.Current = Cursors.Default
+        gp_ErrHandler(Err.Number, ErrorToString(), "frmRetainerHistory_fp_PopulateGrid", False, True)
 
     End Sub
 
@@ -577,10 +577,10 @@ ERROR_fp_PopulateGrid:
             ' A project ID, when present, narrows the report to that project. Otherwise it uses
             ' the client of the current row bound to txtCliID.
             If txtProjID.Text.Trim() <> "" Then
-                ls_recordFilter = "({TransactionTable.ProjectID} = '" & txtProjID.Text.Trim() & "')"
+                ls_recordFilter = "({TransactionTable.ProjectID} = '" & Replace(txtProjID.Text.Trim(), "'", "''") & "')"
 
             Else
-                ls_recordFilter = "({TransactionTable.ClientID} = '" & txtCliID.Text.Trim() & "')"
+                ls_recordFilter = "({TransactionTable.ClientID} = '" & Replace(txtCliID.Text.Trim(), "'", "''") & "')"
             End If
 
 
