@@ -600,8 +600,8 @@ Partial Public Class frmRetainerHistory
 
                     ld_PayDate = Convert.ToDateTime(strPayDate)
                     ' Colons are removed because Windows file names cannot contain them. Month and
-                    ' day are not padded, so month 1, day 12 gives "112" followed by the year.
-                    ls_filename = ls_folder & "\Proj-" & strProjectID.Replace(":", "") & "-" & Convert.ToString(ld_PayDate.Month) & Convert.ToString(ld_PayDate.Day) & Convert.ToString(ld_PayDate.Year) & ".PDF"
+                    ' day are padded to two digits, so month 1, day 12 gives "0112" followed by the year.
+                    ls_filename = ls_folder & "\Proj-" & strProjectID.Replace(":", "") & "-" & ld_PayDate.Month.ToString("00") & ld_PayDate.Day.ToString("00") & Convert.ToString(ld_PayDate.Year) & ".PDF"
                     gp_PrintReport("PDF", strRptFile, ls_selFormula, 3, lsa_formulaFields, lsa_formulaValues, ls_filename, False, "", False)
 
                 Case "EMAIL"
