@@ -76,6 +76,9 @@ Public Class frmRptFilter
             Me.Opt1FromDate.Enabled = True
             Me.Opt1AllDate.Enabled = True
             Me.cmbDate1.Enabled = True
+            For i As Integer = 0 To 4
+                cmbDate1.Rows(i).Hidden = False
+            Next
             If dateCaption1 <> "" Then
                 ' Rows 0 to 4 are the five "All ..." captions. Every one is hidden except the one
                 ' that matches the caption the caller passed. Any other caption, or an empty one,
@@ -124,6 +127,9 @@ Public Class frmRptFilter
             Me.Opt2FromDate.Enabled = True
             Me.Opt2AllDate.Enabled = True
             Me.cmbDate2.Enabled = True
+            For i As Integer = 0 To 4
+                cmbDate2.Rows(i).Hidden = False
+            Next
             If dateCaption2 <> "" Then
                 If dateCaption2 = "All Invoice Dates" Then
                     cmbDate2.Rows(0).Hidden = True
