@@ -122,7 +122,7 @@ Public Class frmRptView
                     MsgBox("No Expense records are available for the selected Invoice.", MsgBoxStyle.Information, "BillQuick")
                 End If
             Catch e As Exception
-
+                gp_ExceptionHandler(e, False, True)
             End Try
         End With
     End Sub
@@ -191,7 +191,7 @@ Public Class frmRptView
                     MsgBox("No time records are available for the selected Invoice.", MsgBoxStyle.Information, "BillQuick")
                 End If
             Catch e As Exception
-
+                gp_ExceptionHandler(e, False, True)
             End Try
 
 
@@ -215,7 +215,7 @@ Public Class frmRptView
         ' brackets.
         If o_Objectinfo.DataContext <> Nothing Or o_Objectinfo.GroupNamePath <> Nothing Then
 
-            If o_Objectinfo.GroupNamePath.IndexOf("[") = -1 Then
+            If o_Objectinfo.GroupNamePath Is Nothing OrElse o_Objectinfo.GroupNamePath.IndexOf("[") = -1 Then
                 Exit Sub
             End If
         Else
@@ -275,8 +275,8 @@ Public Class frmRptView
 
 
                 ' An invoice with no matching expense rows leaves the date at its default value,
-                ' which is what this "1/1/0001" text check detects before the log is opened.
-                If FormatDateTime(l_DateFrom, DateFormat.ShortDate) = "1/1/0001" Then
+                ' which is what this check detects before the log is opened.
+                If l_DateFrom.ToOADate = 0 Then
                     MsgBox("No Expense records are available for the selected Invoice." _
                                         , MsgBoxStyle.Information, "BillQuick")
                 Else
@@ -322,7 +322,7 @@ Public Class frmRptView
                     End If
                     ' No matching time rows leaves the date at its default value, which this check
                     ' detects.
-                    If FormatDateTime(l_DateFrom, DateFormat.ShortDate) = "1/1/0001" Then
+                    If l_DateFrom.ToOADate = 0 Then
                         MsgBox("No time records are available for the selected Invoice." _
                                             , MsgBoxStyle.Information, "BillQuick")
                     Else
@@ -332,7 +332,7 @@ Public Class frmRptView
                     l_Proj = Get_Record("SELECT  max(TransactionTable.ProjectID)    FROM TransactionTable WHERE TransactionTable.TransactionInvNum  =?", l_Invno)
                     l_DateFrom = Get_Record("SELECT  min(ExpenseLog.ELdate)FROM ExpenseLog INNER JOIN TransactionTable ON ExpenseLog.TransactionID=TransactionTable.TransactionID WHERE TransactionTable.TransactionInvNum  =?", l_Invno)
                     l_DateTo = Get_Record("SELECT  max(ExpenseLog.ELdate)FROM ExpenseLog INNER JOIN TransactionTable ON ExpenseLog.TransactionID=TransactionTable.TransactionID WHERE TransactionTable.TransactionInvNum  =?", l_Invno)
-                    If FormatDateTime(l_DateFrom, DateFormat.ShortDate) = "1/1/0001" Then
+                    If l_DateFrom.ToOADate = 0 Then
                         MsgBox("No Expense records are available for the selected Invoice." _
                                             , MsgBoxStyle.Information, "BillQuick")
                     Else
