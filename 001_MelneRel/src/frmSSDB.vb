@@ -543,7 +543,7 @@ Public Class frmSSDB
 
         Else
 
-            Dim cn As OleDbConnection
+            Dim cn As OleDbConnection = Nothing
 
             Try
                 Result = gf_CreateSQLDatabase("BQ90",
@@ -610,6 +610,7 @@ Public Class frmSSDB
                     Me.Close()
                 End If
             Catch ex As Exception
+                If cn IsNot Nothing Then cn.Dispose()
                 gp_ExceptionHandler(ex, False, True)
             End Try
         End If 'UseWinAuth
@@ -656,8 +657,8 @@ Public Class frmSSDB
                 ' not change the result.
                 _success = True
 
+                Dim cn As OleDbConnection = Nothing
                 Try
-                    Dim cn As OleDbConnection
                     Dim strConnect As String
 
                     If chkUseWinAuth.Checked Then
@@ -684,7 +685,7 @@ Public Class frmSSDB
                     cn = Nothing
 
                 Catch ex As Exception
-
+                    If cn IsNot Nothing Then cn.Dispose()
                 End Try
             End If
             Me.Close()
