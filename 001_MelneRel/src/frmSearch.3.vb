@@ -50,7 +50,7 @@ Partial Public Class frmSearch
     End Sub
     Private Sub frmSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim GLastRow As Short, i As Integer
+        Dim GLastRow As Short, i As Integer, GSavedRow As Short
         Dim GLastTable As String
 
         ' Every failure below jumps to ErrorHandler. Me.Enabled and the cursor are reset there as
@@ -111,10 +111,12 @@ Partial Public Class frmSearch
         ' gridTables_AfterRowActivate.
         Call fp_FillFieldsCombo(GLastTable)
 
-        ' The calling screen overrides the saved LastRow. These indexes follow the order
-        ' categories are added in fp_FillCombos and the Case numbers in
-        ' gridTables_AfterRowActivate, so all three must change together. A caller not listed here
-        ' keeps the saved row, and no caller maps to 13 (Transaction).
+        ' The calling screen overrides the saved LastRow. These are category numbers that follow the
+        ' order of fp_CategoryIndex and the Case numbers in gridTables_AfterRowActivate, so all
+        ' three must change together; each is then mapped to the grid row holding that category.
+        ' A caller not listed here keeps the saved row, and no caller maps to 13 (Transaction).
+        GSavedRow = GLastRow
+        GLastRow = -1
         Select Case gsFindCalledFrom.ToUpper
             Case Is = "ACTIVITY"
                 GLastRow = 0
@@ -147,6 +149,12 @@ Partial Public Class frmSearch
             Case Is = "TIME ENTRY"
                 GLastRow = 12
         End Select
+
+        If GLastRow = -1 Then
+            GLastRow = GSavedRow
+        Else
+            GLastRow = fp_RowOfCategory(GLastRow, GSavedRow)
+        End If
 
         Me.gridTables.Rows(GLastRow).Selected = True
         Me.gridTables.Rows(GLastRow).Activate()
@@ -182,8 +190,8 @@ ErrorHandler:
         Resume Exit_Renamed
     End Sub
     ''' <summary>
-    ''' Builds the category list and the match-option lists. The category order here defines the row
-    ''' indexes used in frmSearch_Load and gridTables_AfterRowActivate.
+    ''' Builds the category list and the match-option lists. The category order here matches
+    ''' fp_CategoryIndex, whose numbers are used in frmSearch_Load and gridTables_AfterRowActivate.
     ''' </summary>
     Private Sub fp_FillCombos()
 
@@ -359,9 +367,9 @@ ErrorHandler:
 
         blnGoodSecurity = True
 
-        ' The Case numbers are row positions, not categories. They match the unfiltered order in
-        ' fp_FillCombos.
-        Select Case Me.gridTables.ActiveRow.Index
+        ' The Case numbers are categories from fp_CategoryIndex, not row positions. They match the
+        ' unfiltered order in fp_FillCombos.
+        Select Case fp_CategoryIndex(Me.gridTables.ActiveRow.Cells(0).Text.Trim)
             Case 0
                 If (gb_SecurityOn And (gi_ActivitySec(0) = 0 Or gi_MainSec(1) = 0)) Then blnGoodSecurity = False
             Case 1
@@ -413,6 +421,17 @@ ErrorHandler:
             Cursor.Current = Cursors.Default
         End Try
     End Sub
+    Private Function fp_CategoryIndex(ByVal sLabel As String) As Integer
+        Dim lLabels() As String = {gs_ActivityCode_CusLabels(0), gs_Budget_Cuslabels(0), gs_Estimate_Cuslabels(0), gs_Client_CusLabels(0), gs_ClientContact_CusLabels(0), gs_Employee_CusLabels(0), gs_Vendor_CusLabels(0), gs_ExpenseCode_CusLabels(0), gs_ExpenseLog_CusLabels(0), "Fee Schedule", "Payment", gs_Project_CusLabels(0), gs_TimeEntry_CusLabels(0), "Transaction"}
+        Return Array.IndexOf(lLabels, sLabel)
+    End Function
+    Private Function fp_RowOfCategory(ByVal iCategory As Short, ByVal iDefault As Short) As Short
+        Dim r As Integer
+        For r = 0 To Me.gridTables.Rows.Count - 1
+            If fp_CategoryIndex(Me.gridTables.Rows(r).Cells(0).Text.Trim) = iCategory Then Return CShort(r)
+        Next r
+        Return iDefault
+    End Function
     Private Sub cmdFind_Click()
 
         Cursor.Current = Cursors.WaitCursor
