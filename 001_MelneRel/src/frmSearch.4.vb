@@ -240,13 +240,13 @@ Partial Public Class frmSearch
                 Select Case cmbMatch1.Text
                     Case "Any Part of Field"
                         strName = strName & " LIKE '%" & txtFind1.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '*" & txtFind1.Text & "*'"
+                        sCritName = sCritName & " LIKE '*" & txtFind1.Text.Replace("'", "''") & "*'"
                     Case "Whole Field"
                         strName = strName & " = '" & txtFind1.Text.Replace("'", "''") & "'"
-                        sCritName = sCritName & " = '" & txtFind1.Text & "'"
+                        sCritName = sCritName & " = '" & txtFind1.Text.Replace("'", "''") & "'"
                     Case "Start of Field"
                         strName = strName & " LIKE '" & txtFind1.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '" & txtFind1.Text & "*'"
+                        sCritName = sCritName & " LIKE '" & txtFind1.Text.Replace("'", "''") & "*'"
                 End Select
             End If
             strWhere = strWhere & "(" & strName & ")"
@@ -283,13 +283,13 @@ Partial Public Class frmSearch
                 Select Case CStr(cmbMatch2.Text)
                     Case "Any Part of Field"
                         strName = strName & " LIKE '%" & txtFind2.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '*" & txtFind2.Text & "*'"
+                        sCritName = sCritName & " LIKE '*" & txtFind2.Text.Replace("'", "''") & "*'"
                     Case "Whole Field"
                         strName = strName & " = '" & txtFind2.Text.Replace("'", "''") & "'"
-                        sCritName = sCritName & " = '" & txtFind2.Text & "'"
+                        sCritName = sCritName & " = '" & txtFind2.Text.Replace("'", "''") & "'"
                     Case "Start of Field"
                         strName = strName & " LIKE '" & txtFind2.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '" & txtFind2.Text & "*'"
+                        sCritName = sCritName & " LIKE '" & txtFind2.Text.Replace("'", "''") & "*'"
                 End Select
             End If
             strWhere = strWhere & "(" & strName & ")"
@@ -326,13 +326,13 @@ Partial Public Class frmSearch
                 Select Case CStr(cmbMatch3.Text)
                     Case "Any Part of Field"
                         strName = strName & " LIKE '%" & txtFind3.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '*" & txtFind3.Text & "*'"
+                        sCritName = sCritName & " LIKE '*" & txtFind3.Text.Replace("'", "''") & "*'"
                     Case "Whole Field"
                         strName = strName & " = '" & txtFind3.Text.Replace("'", "''") & "'"
-                        sCritName = sCritName & " = '" & txtFind3.Text & "'"
+                        sCritName = sCritName & " = '" & txtFind3.Text.Replace("'", "''") & "'"
                     Case "Start of Field"
                         strName = strName & " LIKE '" & txtFind3.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '" & txtFind3.Text & "*'"
+                        sCritName = sCritName & " LIKE '" & txtFind3.Text.Replace("'", "''") & "*'"
                 End Select
             End If
             strWhere = strWhere & "(" & strName & ")"
@@ -370,13 +370,13 @@ Partial Public Class frmSearch
                 Select Case CStr(cmbMatch4.Text)
                     Case "Any Part of Field"
                         strName = strName & " LIKE '%" & txtFind4.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '*" & txtFind4.Text & "*'"
+                        sCritName = sCritName & " LIKE '*" & txtFind4.Text.Replace("'", "''") & "*'"
                     Case "Whole Field"
                         strName = strName & " = '" & txtFind4.Text.Replace("'", "''") & "'"
-                        sCritName = sCritName & " = '" & txtFind4.Text & "'"
+                        sCritName = sCritName & " = '" & txtFind4.Text.Replace("'", "''") & "'"
                     Case "Start of Field"
                         strName = strName & " LIKE '" & txtFind4.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '" & txtFind4.Text & "*'"
+                        sCritName = sCritName & " LIKE '" & txtFind4.Text.Replace("'", "''") & "*'"
                 End Select
             End If
             strWhere = strWhere & "(" & strName & ")"
@@ -413,13 +413,13 @@ Partial Public Class frmSearch
                 Select Case CStr(cmbMatch5.Text)
                     Case "Any Part of Field"
                         strName = strName & " LIKE '%" & txtFind5.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '*" & txtFind5.Text & "*'"
+                        sCritName = sCritName & " LIKE '*" & txtFind5.Text.Replace("'", "''") & "*'"
                     Case "Whole Field"
                         strName = strName & " = '" & txtFind5.Text.Replace("'", "''") & "'"
-                        sCritName = sCritName & " = '" & txtFind5.Text & "'"
+                        sCritName = sCritName & " = '" & txtFind5.Text.Replace("'", "''") & "'"
                     Case "Start of Field"
                         strName = strName & " LIKE '" & txtFind5.Text.Replace("'", "''") & "%'"
-                        sCritName = sCritName & " LIKE '" & txtFind5.Text & "*'"
+                        sCritName = sCritName & " LIKE '" & txtFind5.Text.Replace("'", "''") & "*'"
                 End Select
             End If
             strWhere = strWhere & "(" & strName & ")"
@@ -430,7 +430,7 @@ Partial Public Class frmSearch
             If strWhere.Trim = "" Then
                 strWhere = strWhere & "WHERE "
             Else
-                strWhere = strWhere & "AND "
+                strWhere = " WHERE (" & strWhere.Substring(7) & ") AND "
             End If
 
             Select Case fs_Table.ToUpper

@@ -92,6 +92,21 @@ Public Class ClientScreensTests
     End Sub
 
     <Fact>
+    Public Sub FindOfBudgetsByEitherOfTwoWordsListsNoEstimate()
+        Scalar("INSERT INTO Budget (BudgetID, IsEstimate) VALUES ('B-ROOF', 0), ('E-ROOF', -1)")
+        Assert.Empty(Menu("mnuEdit", "mnuEditFind"))
+        Dim s As frmSearch = frmSearch.DefInstance
+        s.gridTables.ActiveRow = s.gridTables.Rows(1)
+        Assert.Equal("Budget", s.gridTables.ActiveRow.Cells(0).Text)
+        ' Roof or wall: the estimate has roof too, but only budgets are searched.
+        s.txtFind1.Text = "roof"
+        s.txtFind2.Text = "wall"
+        s.opt2o.Checked = True
+        Assert.Empty(Click(s.TB, "kFind"))
+        Assert.Equal("B-ROOF", Assert.Single(s.gridDetails.Rows).Cells(0).Text)
+    End Sub
+
+    <Fact>
     Public Sub CurrencyIsAddedWithItsRate()
         ' A new file's currencies come from the template file; one stands for them here.
         Scalar("INSERT INTO CurrencyMultiplier (CurrencyID, Country, CurrentMultiplier, CurrencySymbol, DecimalChar, SeparatorChar) VALUES (?, 'United States (Dollar)', 1, '$', '.', ',')", Guid.NewGuid())
