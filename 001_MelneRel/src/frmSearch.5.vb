@@ -113,9 +113,11 @@ NextI:
 		Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "Left", Me.Left)
 
 		' These reads need an active row in gridTables; with none, ActiveRow is Nothing and the
-		' close handler fails here.
-		Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "LastTable", gridTables.ActiveRow.Cells(0).Text)
-		Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "LastRow", CStr(gridTables.ActiveRow.Index))
+		' two settings are skipped.
+		If Not gridTables.ActiveRow Is Nothing Then
+			Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "LastTable", gridTables.ActiveRow.Cells(0).Text)
+			Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "LastRow", CStr(gridTables.ActiveRow.Index))
+		End If
 		' The kAutoFit tool must be a StateButtonTool for this cast.
 		Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "AFCFilter", CType(TB.Tools("kAutoFit"), StateButtonTool).Checked)
 		Call GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "DockedPosition", TB.Toolbars(0).DockedPosition)
@@ -157,8 +159,8 @@ NextI:
 
 		Try
 			' Every branch takes its key from column 0 of the active detail row, except
-			' FEESCHEDULEDETAIL, which uses "ID". Errors are swallowed, so a failed lookup can
-			' leave the target window open without a record chosen.
+			' FEESCHEDULEDETAIL, which uses "ID". Errors are passed on to the caller, so a failed
+			' lookup can leave the target window open without a record chosen.
 			Select Case gs_Table.ToUpper
 
 				Case "ACTIVITY"
@@ -332,6 +334,7 @@ NextI:
 			End Select
 
 		Catch ex As Exception
+			Throw
 		End Try
 	End Sub
 
