@@ -308,11 +308,14 @@ Partial Public Class frmSecurity
 
 
     Private Sub trvSecurity_AfterExpand(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTree.NodeEventArgs) Handles trvSecurity.AfterExpand
+        Dim lb_Chk As Boolean = fb_CheckChange
         Try
             ' Check states are read from Settings when a node is expanded. Edits made in the tree
             ' are written back only when the node collapses.
             fp_FillNode(e.TreeNode)
         Catch ex As Exception
+            fb_CheckChange = lb_Chk
+            gp_ExceptionHandler(ex, False, True)
         Finally
 
         End Try
@@ -576,7 +579,7 @@ Partial Public Class frmSecurity
 
 
         Catch ex As Exception
-            cmdUpdate_Click()
+            gp_ExceptionHandler(ex, False, True)
         End Try
 
     End Sub
