@@ -34,6 +34,7 @@ Partial Public Class frmSecurity
 			End If
 			
 		Catch ex As Exception
+			gp_ExceptionHandler(ex, False, True)
 		Finally 
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here,
             ' whether or not an exception occurred.
@@ -83,8 +84,8 @@ Partial Public Class frmSecurity
 					fp_PopulateParentNode(cmbEmpId.Text, False)
 					gridMod.EndUpdate()
 					gridDescription.BeginUpdate()
-					gridMod.Rows(1).Selected = True
-					gridMod.Rows(1).Activated = True
+					gridMod.Rows(0).Selected = True
+					gridMod.Rows(0).Activated = True
 					gridDescription.EndUpdate()
 				End If
 			End If
