@@ -65,15 +65,18 @@ Partial Public Class frmSecurity
                ' A new form is built when none is cached or the cached one has been closed and
                ' disposed, so a closed window never comes back. The flag is raised only while the
                ' constructor runs.
+               Dim builtNow As Boolean = False
                If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                    m_InitializingDefInstance = True
                    m_vb6FormDefInstance = New frmSecurity()
                    m_InitializingDefInstance = False
+                   builtNow = True
                End If
                ' When fbAllowRead is False, the cached form is dropped and Nothing is returned,
                ' even if a form was just built above. Callers must check for Nothing before
                ' showing it.
                If (Not fbAllowRead) Then
+                   If builtNow Then m_vb6FormDefInstance.Dispose()
                    m_vb6FormDefInstance = Nothing
                    Return m_vb6FormDefInstance
                Else
