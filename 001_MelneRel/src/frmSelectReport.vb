@@ -210,12 +210,12 @@ Public Class frmSelectReport
 
                 'Time Verification Report with Memos
                 dr_temp = fdt_RptList.NewRow
-                dr_temp(0) = "TimeExpense\Time Verification Report with Memos"
+                dr_temp(0) = "Time Verification Report with Memos"
                 dr_temp(1) = gs_ReportDir & "TimeExpense\Time Verification(with memo).rpt"
                 fdt_RptList.Rows.Add(dr_temp)
 
                 dr_temp = fdt_RptList.NewRow
-                dr_temp(0) = "Project\Project Time Records"
+                dr_temp(0) = "Project Time Records"
                 dr_temp(1) = gs_ReportDir & "Project\project time records.rpl"
                 fdt_RptList.Rows.Add(dr_temp)
 
@@ -251,7 +251,7 @@ Public Class frmSelectReport
                     fdt_RptList.Rows.Add(dr_temp)
 
                     dr_temp = fdt_RptList.NewRow
-                    dr_temp(0) = "Employee\Employee Weekly Time Card (Week View).rpt"
+                    dr_temp(0) = "Employee Weekly Time Card (Week View)"
                     Dim gs_Temp As String
                     Dim gs_temp1 As String
                     Dim gs_temp2 As String
@@ -920,7 +920,7 @@ Public Class frmSelectReport
 
         If ls_temp_ReportName = "" Then Exit Sub
 
-        ls_ReportName = gs_ReportDir & ls_temp_ReportName
+        ls_ReportName = ls_temp_ReportName
 
         ' ReDim with (0) makes one-element arrays with upper bound 0. They go to gp_PrintReport
         ' with a formula count of 0.
