@@ -28,12 +28,32 @@ Partial Public Class frmSettings
             MessageBox.Show(eMsg, "Incorrect Password", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Exit Sub
         End If
-        ' Entries that differ only in case pass, and the text of the first box is the one applied.
-        If txtNewPwd1.Text.Trim.ToUpper <> txtNewPwd2.Text.Trim.ToUpper Then
+        ' Both entries must match exactly, including case, and the text of the first box is the one applied.
+        If txtNewPwd1.Text.Trim <> txtNewPwd2.Text.Trim Then
             eMsg = " The new password in both input boxes are not matching." & vbLf
             MessageBox.Show(eMsg, "Mismatch Password", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information)
             Exit Sub
         End If
+        sNewPwdRev = Trim(txtNewPwd1.Text)
+
+        ' Encrypts, then checks that decrypting gives the same text back. After 101 mismatches it
+        ' shows a message and stops before the password is changed anywhere.
+        Do
+
+            sNewPwdEnc = gf_crypt("E", "BQE", sNewPwdRev)
+
+            sNewPwdValidate = gf_crypt("D", "BQE", sNewPwdEnc)
+
+            If sNewPwdValidate = sNewPwdRev Then
+                Exit Do
+            Else
+                lcnt = lcnt + 1
+                If lcnt > 100 Then
+                    MessageBox.Show("Error encrypting the password", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Exit Sub
+                End If
+            End If
+        Loop
         If UCase(gs_DataProvider) = "SQL" Then
             gp_cnGlobal(True)
             cmdcreate = New OleDb.OleDbCommand("sp_password", cnGlobal)
@@ -56,29 +76,9 @@ Partial Public Class frmSettings
             DB = DBE.OpenDatabase(gs_DBDir, True, False, ";pwd=" & gs_DBPwd)
             DB.NewPassword(gs_DBPwd, txtNewPwd1.Text.Trim)
             DB.Close()
+            DB = Nothing
         End If
 
-        sNewPwdRev = Trim(txtNewPwd1.Text)
-
-        ' Encrypts, then checks that decrypting gives the same text back. After 101 mismatches it
-        ' shows a message and leaves the loop, and the steps below still run with the last
-        ' encrypted value.
-        Do
-
-            sNewPwdEnc = gf_crypt("E", "BQE", sNewPwdRev)
-
-            sNewPwdValidate = gf_crypt("D", "BQE", sNewPwdEnc)
-
-            If sNewPwdValidate = sNewPwdRev Then
-                Exit Do
-            Else
-                lcnt = lcnt + 1
-                If lcnt > 100 Then
-                    MessageBox.Show("Error encrypting the password", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    Exit Do
-                End If
-            End If
-        Loop
         GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "PWD", sNewPwdEnc)
         If UCase(gs_DataProvider) = "SQL" Then
             GetRegistrySettings.gf_SaveRegSetting("BQ90", "", "SQLSaPwd", sNewPwdEnc)
@@ -131,6 +131,7 @@ Partial Public Class frmSettings
 
 PROC_ERR:
         Cursor.Current = Cursors.Default
+        If Not DB Is Nothing Then DB.Close()
         gp_ErrHandler(Err.Number, ErrorToString(), "cmdChange_Click", False, True)
     End Sub
     Private Sub cmdbackupdir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdbackupdir.Click
