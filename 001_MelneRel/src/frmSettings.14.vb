@@ -12,7 +12,7 @@ Partial Public Class frmSettings
 		' and stores it in Global Variables.
 		
 		
-		On Error Resume Next
+		On Error GoTo OnError
 		
 		gp_cnGlobal(True)
 		Dim vlstrSQL As Object
@@ -304,6 +304,11 @@ Partial Public Class frmSettings
 		If vlstrSQL <> "" Then
             gs_ReportDesigner = vlstrSQL
         End If
+		Exit Sub
+OnError:
+		' A failed read leaves vlstrSQL empty, so the built-in default is applied.
+		vlstrSQL = ""
+		Resume Next
 		
 	End Sub
 	
