@@ -396,7 +396,7 @@ ERROR_fp_AssignToolTips:
                 ElseIf .Font.Italic Then
                     lblFontStyle1.Text = "Italic"
                 Else
-                    lblFontStyle1.Text = "Verdana"
+                    lblFontStyle1.Text = "Regular"
                 End If
             End If
         End With
@@ -419,7 +419,7 @@ ERROR_frmPreferences_cmdFont_Click:
         On Error GoTo ERROR_frmPreferences_cmdBG_Click
 
         lColor = gf_ColorCommonDialog(Me)
-        If CBool(lColor) = True Then
+        If Not lColor Is Nothing Then
             lblBG1.Text = CStr(lColor)
             ' lblBG1 keeps the raw OLE colour number, and FromOle converts it for the preview
             ' swatch.
@@ -443,7 +443,7 @@ ERROR_frmPreferences_cmdBG_Click:
         On Error GoTo ERROR_frmPreferences_cmdFG_Click
 
         lColor = gf_ColorCommonDialog(Me)
-        If CBool(lColor) = True Then
+        If Not lColor Is Nothing Then
             lblFG1.Text = CStr(lColor)
             lblFGColor1.BackColor = ColorTranslator.FromOle(CInt(lColor))
             fp_SetForeColor_C()
