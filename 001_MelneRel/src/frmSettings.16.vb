@@ -38,7 +38,11 @@ Partial Public Class frmSettings
             cmbDefaultACCOMP.DisplayMember = "ActivityID"
             cmbDefaultACCOMP.ValueMember = "ActivityID"
 
+            Return True
+
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
+            Return False
 
         Finally
             da.Dispose()
@@ -90,7 +94,7 @@ Partial Public Class frmSettings
     ''' Rewrites the entry as currency using the DecimalPlaces setting.
     ''' </summary>
     Private Sub txtMSTCeiling_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtMSTCeiling.Validating
-        sender.Text = FormatCurrency(sender.Text, DecimalPlaces)
+        If IsNumeric(sender.Text) Then sender.Text = FormatCurrency(sender.Text, DecimalPlaces)
     End Sub
 
 
