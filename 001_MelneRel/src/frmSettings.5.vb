@@ -10,14 +10,17 @@ Partial Public Class frmSettings
         Get
             ' Builds a new form whenever there is none or the last one was disposed; the flag
             ' stays True only while the constructor runs.
+            Dim builtNow As Boolean = False
             If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
                 m_InitializingDefInstance = True
                 m_vb6FormDefInstance = New frmSettings
                 m_InitializingDefInstance = False
+                builtNow = True
             End If
-            ' Unless fbAllowRead is True, the getter drops the instance it holds and returns
-            ' Nothing, so callers must check for Nothing.
+            ' Unless fbAllowRead is True, the getter disposes the form it has just built, drops
+            ' the instance it holds and returns Nothing, so callers must check for Nothing.
             If Not fbAllowRead Then
+                If builtNow Then m_vb6FormDefInstance.Dispose()
                 m_vb6FormDefInstance = Nothing
                 Return m_vb6FormDefInstance
             Else
