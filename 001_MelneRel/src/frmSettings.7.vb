@@ -9,8 +9,8 @@ Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Applies the font labels to the sample grid and saves name, size and style for the screen
-    ''' selected in gridForms. The style text is stored exactly as shown, including "Verdana" for
-    ''' regular.
+    ''' selected in gridForms. The style text is stored exactly as shown; "Regular" and the older
+    ''' "Verdana" both stand for the plain style.
     ''' </summary>
     Private Sub fp_SetFonts()
 
@@ -23,10 +23,10 @@ Inherits System.Windows.Forms.Form
 
             Select Case lblFontStyle.Text
 
-                ' The style label stores "Verdana" for the plain style, so this case builds a
+                ' "Regular", or "Verdana" as older settings store it, builds a
                 ' regular font. Any other style text leaves ALLfont Nothing, and the preview keeps
                 ' its previous font while the label values are still stored below.
-                Case "Verdana"
+                Case "Verdana", "Regular"
                     ALLfont = New Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Regular)
                 Case "Bold"
                     ALLfont = New Drawing.Font(lblFontName.Text, CSng(lblFontSize.Text), FontStyle.Bold)
@@ -58,6 +58,9 @@ Inherits System.Windows.Forms.Form
                 Vf.Name = ALLfont.Name
             End If
             Vf = Nothing
+            If ALLfont IsNot Nothing Then
+                ALLfont.Dispose()
+            End If
         End If
 
         ' Requires an active row in gridForms; Nothing here throws. The first matching case wins,
@@ -234,7 +237,7 @@ Inherits System.Windows.Forms.Form
 
             Select Case lblFontStyle1.Text
 
-                Case "Verdana"
+                Case "Verdana", "Regular"
                     ALLfont = New Drawing.Font(lblFontName1.Text, CSng(lblFontSize1.Text), FontStyle.Regular)
                 Case "Bold"
                     ALLfont = New Drawing.Font(lblFontName1.Text, CSng(lblFontSize1.Text), FontStyle.Bold)
@@ -263,6 +266,9 @@ Inherits System.Windows.Forms.Form
                 Vf.Name = ALLfont.Name
             End If
             Vf = Nothing
+            If ALLfont IsNot Nothing Then
+                ALLfont.Dispose()
+            End If
         End If
 
         ' A grid name with no case in this list leaves every _C value unchanged. This list has
@@ -425,7 +431,7 @@ Inherits System.Windows.Forms.Form
         End Select
 
         ' Odd rows take the alternate appearance and even rows the normal row appearance.
-        gridSample.DisplayLayout.Bands(0).Override.RowAlternateAppearance.BackColor2 = CBODD
+        gridSample.DisplayLayout.Bands(0).Override.RowAlternateAppearance.BackColor = CBODD
         gridSample.DisplayLayout.Bands(0).Override.RowAlternateAppearance.ForeColor = CFODD
         gridSample.DisplayLayout.Bands(0).Override.RowAppearance.ForeColor = CFEVEN
         gridSample.DisplayLayout.Bands(0).Override.RowAppearance.BackColor = CBEVEN
@@ -438,7 +444,7 @@ Inherits System.Windows.Forms.Form
 
         Dim ALLfont As Font = Nothing
         Select Case FntStyle
-            Case "Verdana"
+            Case "Verdana", "Regular"
                 ' FntSize is already an Integer, so a fractional size cannot reach the preview
                 ' through this path. For example, 9.5 would have been rounded by the caller.
                 ALLfont = New Drawing.Font(FntName, CInt(FntSize), FontStyle.Regular)
@@ -500,7 +506,7 @@ Inherits System.Windows.Forms.Form
                 lblFGColor1.BackColor = CFODD
         End Select
 
-        gridSample1.DisplayLayout.Bands(0).Override.RowAlternateAppearance.BackColor2 = CBODD
+        gridSample1.DisplayLayout.Bands(0).Override.RowAlternateAppearance.BackColor = CBODD
         gridSample1.DisplayLayout.Bands(0).Override.RowAlternateAppearance.ForeColor = CFODD
         gridSample1.DisplayLayout.Bands(0).Override.RowAppearance.ForeColor = CFEVEN
         gridSample1.DisplayLayout.Bands(0).Override.RowAppearance.BackColor = CBEVEN
@@ -511,7 +517,7 @@ Inherits System.Windows.Forms.Form
 
         Dim ALLfont As Font = Nothing
         Select Case FntStyle
-            Case "Verdana"
+            Case "Verdana", "Regular"
                 ALLfont = New Drawing.Font(FntName, CInt(FntSize), FontStyle.Regular)
             Case "Bold"
                 ALLfont = New Drawing.Font(FntName, CInt(FntSize), FontStyle.Bold)
