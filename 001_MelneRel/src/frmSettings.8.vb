@@ -29,7 +29,7 @@ Partial Public Class frmSettings
             ElseIf myDialog.Font.Italic Then
                 lblFontStyle.Text = "Italic"
             Else
-                lblFontStyle.Text = "Verdana"
+                lblFontStyle.Text = "Regular"
             End If
 
         End If
@@ -53,11 +53,11 @@ Err_Renamed:
         Dim Color As Object
 
 
-        ' The result is an Object. The If below converts it to Boolean, so 0 counts as no choice
-        ' and the labels and sample stay as they were.
+        ' The dialog gives Nothing on cancel, and the labels and sample stay as they were; else the
+        ' colour as text (Str), " 0" for black.
         Color = gf_ColorCommonDialog(Me)
 
-        If Color Then
+        If Not Color Is Nothing Then
             ' The text has to be written before fp_SetBackColor runs, because that method reads
             ' its colour back from lblBG.Text, not from this variable.
             lblBG.Text = CStr(Color)
@@ -81,7 +81,7 @@ Err_Renamed:
         ' A result of 0 is treated like no choice, in the same way as cmdBG_Click.
         Color = gf_ColorCommonDialog(Me)
 
-        If Color Then
+        If Not Color Is Nothing Then
             ' lblFG.Text is written first so that fp_SetForeColor can use the new value.
             lblFG.Text = CStr(Color)
             lblFGColor.BackColor = ColorTranslator.FromOle(CInt(Color))
