@@ -441,7 +441,7 @@ Err_IsDuplicateActivityCode:
 
     Private Sub txtDecr_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtDecr.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        Call gp_DoNumKeyPress(txtIncrDay, KeyAscii)
+        Call gp_DoNumKeyPress(txtDecr, KeyAscii)
         If KeyAscii = 0 Then
             eventArgs.Handled = True
         End If
