@@ -131,8 +131,9 @@ Partial Public Class frmTimeEntryDialog
 	''' not what the user typed.
 	''' </summary>
 	Private Sub txtBillRate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBillRate.Leave
+		If Trim(txtBillRate.Text) = "" Then Exit Sub
 		If Not IsNumeric(Trim(txtBillRate.Text)) Then
-			' Empty or non-numeric input becomes a zero amount, and that text change ticks
+			' Non-numeric input becomes a zero amount, and that text change ticks
 			' chkChBR.
 			txtBillRate.Text = Format(0, "Currency")
 		Else
@@ -149,6 +150,7 @@ Partial Public Class frmTimeEntryDialog
 	End Sub
 	
 	Private Sub txtCostRate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCostRate.Leave
+		If Trim(txtCostRate.Text) = "" Then Exit Sub
 		If Not IsNumeric(Trim(txtCostRate.Text)) Then
 			txtCostRate.Text = Format(0, "Currency")
 		Else
@@ -265,6 +267,7 @@ ErrorHandler:
 	End Sub
 	
 	Private Sub txtTax1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTax1.Leave
+		If Trim(txtTax1.Text) = "" Then Exit Sub
 		If Not IsNumeric(Trim(txtTax1.Text)) Then
 			' A non-numeric tax becomes "0", which also keeps the field ticked through
 			' TextChanged.
@@ -281,6 +284,7 @@ ErrorHandler:
 	End Sub
 	
 	Private Sub txtTax2_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTax2.Leave
+		If Trim(txtTax2.Text) = "" Then Exit Sub
 		If Not IsNumeric(Trim(txtTax2.Text)) Then
 			txtTax2.Text = 0
 		Else
@@ -293,6 +297,7 @@ ErrorHandler:
 	End Sub
 	
 	Private Sub txtTax3_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTax3.Leave
+		If Trim(txtTax3.Text) = "" Then Exit Sub
 		If Not IsNumeric(Trim(txtTax3.Text)) Then
 			txtTax3.Text = 0
 		Else
@@ -457,8 +462,8 @@ ErrorHandler:
 		' If a step fails, such as a size that CShort cannot read, that step is skipped.
 		' li_fontsize then keeps its previous value for the new font.
 		On Error Resume Next
-		' Style bits are only ever added to fntStyle here, never removed. Bold stays in fntStyle
-		' once any selection has shown it.
+		' fntStyle is rebuilt here from the style bits of the current selection.
+		fntStyle = FontStyle.Regular
 		If txtMemo.SelectionFont.Bold Then fntStyle = fntStyle Or FontStyle.Bold
 		If txtMemo.SelectionFont.Italic Then fntStyle = fntStyle Or FontStyle.Italic
 		If txtMemo.SelectionFont.Underline Then fntStyle = fntStyle Or FontStyle.Underline
@@ -478,6 +483,7 @@ ErrorHandler:
 	Private Sub cmbFontList_SelectedIndexChanged()
 		If fb_IsLoading = True Then Exit Sub
 		On Error Resume Next
+		fntStyle = FontStyle.Regular
 		If txtMemo.SelectionFont.Bold Then fntStyle = fntStyle Or FontStyle.Bold
 		If txtMemo.SelectionFont.Italic Then fntStyle = fntStyle Or FontStyle.Italic
 		If txtMemo.SelectionFont.Underline Then fntStyle = fntStyle Or FontStyle.Underline
