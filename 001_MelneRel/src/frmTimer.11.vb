@@ -20,9 +20,11 @@ Partial Public Class frmTimer
         'Make sure that none of the combo have Add new selected
         If cmbAC.Text.ToLower.Trim = "_add new ..." Then
             cmbAC.Text = ""
-        ElseIf cmbEmp.Text.ToLower.Trim = "_add new ..." Then
+        End If
+        If cmbEmp.Text.ToLower.Trim = "_add new ..." Then
             cmbEmp.Text = ""
-        ElseIf cmbProj.Text.ToLower.Trim = "_add new ..." Then
+        End If
+        If cmbProj.Text.ToLower.Trim = "_add new ..." Then
             cmbProj.Text = ""
         End If
 
