@@ -56,7 +56,8 @@ Partial Public Class frmTimer
         ls_sql &= "Employee.EmpBillRate, Employee.EmpCostRate*Employee.OverheadFactor AS EmpCostRate,  "
         ' Two EmpBillRate columns are selected, so the rows below read them by the names the
         ' provider gives them; changing this list can break those lookups.
-        ls_sql &= "Employee.EmpOTBillRate, Employee_1.EmpBillRate, Employee_1.EmpOTCostRate*Employee_1.OverheadFactor AS EmpOTCostRate "
+        ls_sql &= "Employee.EmpOTBillRate, Employee_1.EmpBillRate, Employee_1.EmpOTCostRate*Employee_1.OverheadFactor AS EmpOTCostRate, "
+        ls_sql &= "Employee_1.EmpCostRate*Employee_1.OverheadFactor AS EmpDirectCostRate, Employee_1.EmpBillRate AS EmpDirectBillRate "
         ls_sql &= " FROM Employee RIGHT JOIN (((FeeScheduleDetail AS fsd LEFT JOIN ActivityGroupDetail "
         ls_sql &= "ON fsd.AGID = ActivityGroupDetail.AGID) LEFT JOIN EmployeeGroupDetail ON "
         ls_sql &= "fsd.EGID = EmployeeGroupDetail.EGID) LEFT JOIN Employee AS Employee_1 ON "
@@ -145,7 +146,7 @@ Partial Public Class frmTimer
                             ls_Cost = dr_Results.Rows(0).Item("FSCostRate") & ""
                             ' A missing fee schedule cost falls back to the employee's overtime
                             ' cost rate, overhead already applied.
-                            If ls_Cost = "" Or ls_Cost = "0" Then ls_Cost = dr_Results.Rows(0).Item("Employee_1.EmpOTCostRate") & ""
+                            If ls_Cost = "" Or ls_Cost = "0" Then ls_Cost = dr_Results.Rows(0).Item("EmpOTCostRate") & ""
 
                             ls_Cost = Trim(ls_Cost) & ""
                             ' An empty or zero cost leaves mskCR as it was.
@@ -179,12 +180,12 @@ Partial Public Class frmTimer
                 ls_OnTimeRate = dr_Results.Rows(0).Item("FSBillRate") & ""
                 ' Reached only when FSBillRate is empty or zero, so the OT multiplier is applied
                 ' to the employee's own bill rate.
-                If ls_OnTimeRate = "" Then ls_OnTimeRate = dr_Results.Rows(0).Item("EmpBillRate")
+                If ls_OnTimeRate = "" Or ls_OnTimeRate = "0" Then ls_OnTimeRate = If(IsDBNull(dr_Results.Rows(0).Item("EmpBillRate")), dr_Results.Rows(0).Item("EmpDirectBillRate"), dr_Results.Rows(0).Item("EmpBillRate"))
 
                 mskBR.Text = CDbl(ls_OnTimeRate) * CDbl(dr_Results.Rows(0).Item("FSOTMulti"))
 
                 ls_Cost = dr_Results.Rows(0).Item("FSCostRate") & ""
-                If ls_Cost = "" Or ls_Cost = "0" Then ls_Cost = dr_Results.Rows(0).Item("Employee_1.EmpOTCostRate") & ""
+                If ls_Cost = "" Or ls_Cost = "0" Then ls_Cost = dr_Results.Rows(0).Item("EmpOTCostRate") & ""
 
                 ls_Cost = Trim$(ls_Cost) & ""
                 If ls_Cost = "" Or ls_Cost = "0" Then
@@ -198,10 +199,10 @@ Partial Public Class frmTimer
                 ' cost, for example cost 60 × FSDirectMulti 2 gives 120. When neither is set,
                 ' mskBR is left as it was.
                 If ls_BRMarkup <> "" Then
-                    mskBR.Text = CDbl(dr_Results.Rows(0).Item("EmpBillRate")) * _
+                    mskBR.Text = CDbl(If(IsDBNull(dr_Results.Rows(0).Item("EmpBillRate")), dr_Results.Rows(0).Item("EmpDirectBillRate"), dr_Results.Rows(0).Item("EmpBillRate"))) * _
                                             CDbl(dr_Results.Rows(0).Item("FSBRMarkup"))
                 ElseIf ls_DirectMarkup <> "" Then
-                    mskBR.Text = CDbl(dr_Results.Rows(0).Item("EmpCostRate")) * _
+                    mskBR.Text = CDbl(If(IsDBNull(dr_Results.Rows(0).Item("EmpCostRate")), dr_Results.Rows(0).Item("EmpDirectCostRate"), dr_Results.Rows(0).Item("EmpCostRate"))) * _
                                       CDbl(dr_Results.Rows(0).Item("FSDirectMulti"))
                 End If
 

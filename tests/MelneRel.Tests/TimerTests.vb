@@ -146,4 +146,21 @@ Public Class TimerTests
         Assert.Equal("OFF", panel.gridTimer.ActiveRow.Cells("Status").Value)
     End Sub
 
+    <Fact>
+    Public Sub FeeScheduleMarkupOnTheEmployeesBillRateSetsTheRate()
+        ' A line for the employee himself, no bill rate of its own: his 100 times the markup.
+        Exec("UPDATE FeeScheduleDetail SET FSBillRate = NULL, FSBRMarkup = 1.5")
+        Dim tm As frmTimer = Nothing
+        Dim msgs As List(Of String) = Shown(Sub()
+                                                tm = New frmTimer
+                                                tm.Show()
+                                                Application.DoEvents()
+                                                Choose(tm.cmbEmp, "E1")
+                                                Choose(tm.cmbProj, "P1")
+                                                Choose(tm.cmbAC, "A1")
+                                            End Sub)
+        Assert.Empty(msgs)
+        Assert.Equal(Format(150, "Currency"), tm.mskBR.Text)
+    End Sub
+
 End Class
