@@ -68,7 +68,7 @@ Partial Public Class frmTimer
         ff_ProjectSearch = 0
         If Trim(cmbProj.Text) = "" Then
         Else
-            ProjRow = f_dsCommon.Tables("Project").Select("ProjectID = '" & cmbProj.Text & "'")
+            ProjRow = f_dsCommon.Tables("Project").Select("ProjectID = '" & Replace(cmbProj.Text, "'", "''") & "'")
             If ProjRow.Length > 0 Then
                 fs_LastTotProjID = cmbProj.Text & ""
                 fs_CurrProjName = ProjRow(0)("ProjectName") & ""
@@ -129,6 +129,7 @@ Partial Public Class frmTimer
             Case Is = "0"
                 MsgBox("You do not have proper permission to use BillQuick Timer.", MsgBoxStyle.Exclamation, "Warning")
                 Me.Close()
+                Exit Sub
             Case Else
                 'its a NULL value so we assume that it has full access
 
@@ -209,6 +210,7 @@ Partial Public Class frmTimer
         System.Windows.Forms.Cursor.Current = Cursors.Default
         If gb_SecurityOn Then
             fp_securityCheck_Timer()
+            If Me.IsDisposed Then Exit Sub
         End If
         fp_AutoRefreshData()
 
@@ -246,7 +248,7 @@ RTNERR:
                     Me.Height = 116
                 End If
                 ToolTip1.SetToolTip(chkShrink, "Click to Expand")
-                chkShrink.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                fp_SetShrinkImage(AppPath & "\Misc\bottom.gif")
                 ' DoEvents repaints the new size before the handler returns.
                 System.Windows.Forms.Application.DoEvents()
 
@@ -267,11 +269,20 @@ RTNERR:
                 End If
 
                 ToolTip1.SetToolTip(chkShrink, "Click to Shrink")
-                chkShrink.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
+                fp_SetShrinkImage(AppPath & "\Misc\top.gif")
                 System.Windows.Forms.Application.DoEvents()
             Case Else
 
         End Select
+    End Sub
+    Private Sub fp_SetShrinkImage(ByVal ls_File As String)
+        Dim lo_Old As System.Drawing.Image = chkShrink.Image
+        Dim lo_New As System.Drawing.Image
+        Using lo_File As System.Drawing.Image = System.Drawing.Image.FromFile(ls_File)
+            lo_New = New System.Drawing.Bitmap(lo_File)
+        End Using
+        chkShrink.Image = lo_New
+        If lo_Old IsNot Nothing Then lo_Old.Dispose()
     End Sub
     Private Sub cmbEmp_AfterCloseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbEmp.AfterCloseUp
         Dim cmbBox As Infragistics.Win.UltraWinGrid.UltraCombo
@@ -364,7 +375,7 @@ RTNERR:
         Dim ProjRow As DataRow
         Dim oCmd As System.Data.OleDb.OleDbCommand
 
-        On Error Resume Next
+        On Error GoTo Error_Renamed
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         ' An unchanged employee skips the lookup and the project reload.
@@ -375,7 +386,7 @@ RTNERR:
 
         cmbEmp.Text = Trim(cmbEmp.Text)
 
-        empRow = f_dsCommon.Tables("emp").Select("EmployeeID = '" & cmbEmp.Text & "'")
+        empRow = f_dsCommon.Tables("emp").Select("EmployeeID = '" & Replace(cmbEmp.Text, "'", "''") & "'")
 
         If empRow.Length > 0 Then
             fs_CurrEmpBillRate = empRow(0)("EmpBillRate") & ""
@@ -488,17 +499,19 @@ Error_Renamed:
         Dim X As frmTimer
         Dim hWndForm As IntPtr
         Dim ls_Version As String
+        Dim lb_OtherTimer As Boolean = False
 
         For Each X In Forms
             hWndForm = Me.Handle
             If hWndForm.ToInt32 <> X.Handle.ToInt32 And Me.Name = X.Name Then
-                'just dont do anything
-            Else
-                'close timer 
-                ls_Version = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileVersion
-                objMain.Text = "  BillQuick 2008      -      Version: " & ls_Version
+                lb_OtherTimer = True
             End If
         Next
+        If Not lb_OtherTimer Then
+            'close timer 
+            ls_Version = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileVersion
+            objMain.Text = "  BillQuick 2008      -      Version: " & ls_Version
+        End If
 
         Me.Close()
 
