@@ -31,6 +31,7 @@ ErrorHandler:
         pnlTime.BringToFront()
         pnlTime.Focus()
 
+        Dim lb_DateVisible As Boolean = dtpDate.Visible
         dtpDate.Visible = False
 
         'Enable and disable the toolbar
@@ -49,11 +50,14 @@ ErrorHandler:
             ' valid SQL literal.
             ls_SQLString = ls_SQLString & "WHERE ProjectID = '" & Replace(Trim(cmbProj.Text), "'", "''") & "'"
             li_PrevValue = gf_ExecuteQueryScalar(ls_SQLString, conCommon)
-            ' PreventTEEL is read as -1 when true. In that case starting is refused and Start is
-            ' enabled again.
+            ' PreventTEEL is read as -1 when true. In that case starting is refused and the toolbar
+            ' and date picker are restored.
             If li_PrevValue = -1 Then
                 MessageBox.Show(" You cannot record time on this project" & vbNewLine & " because its Prevent Time Entry Status is True", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 TB.Tools("kStart").SharedProps.Enabled = True
+                TB.Tools("kStop").SharedProps.Enabled = False
+                TB.Tools("kClear").SharedProps.Enabled = True
+                dtpDate.Visible = lb_DateVisible
                 Exit Sub
             End If
         End If
