@@ -39,7 +39,8 @@ ErrHandler:
 
     Private Sub mskTax1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mskTax1.Enter, mskTax2.Enter, mskTax3.Enter
 
-        ' Selects Len(Text) characters from the current caret position.
+        ' Selects the whole text, starting from the first character.
+        sender.SelectionStart = 0
         sender.SelectionLength = Len(sender.Text)
 
     End Sub
@@ -342,7 +343,9 @@ ErrHandler:
 
             ' The cell text ("True" or "False") is converted to Boolean. Here the contract type is
             ' not consulted, unlike the Leave path.
-            lbool_Billable = Trim(cmbAC.ActiveRow.Cells("ActivityBillable").Text) & ""
+            If Trim(cmbAC.ActiveRow.Cells("ActivityBillable").Text) <> "" Then
+                lbool_Billable = Trim(cmbAC.ActiveRow.Cells("ActivityBillable").Text) & ""
+            End If
 
             If lbool_Billable = False Then
                 chkBill.CheckState = CheckState.Unchecked
@@ -522,15 +525,6 @@ ErrHandler:
                 Exit Sub
             End If
 
-            ' BudgetID and the two budget-only flags are captured before the PreventTEEL check, so
-            ' they change even when entry is blocked.
-            fs_budgetID = cmbProj.ActiveRow.Cells("BudgetID").Text & ""
-
-            fb_Use_AcfromBudgetOnly = CBool(cmbProj.ActiveRow.Cells("Use_ACfromBudgetOnly").Value)
-            fb_Use_EmpfromBudgetOnly = CBool(cmbProj.ActiveRow.Cells("Use_EmpfromBudgetOnly").Value)
-
-            txtName.Text = Trim(cmbProj.ActiveRow.Cells("ProjectName").Text) & ""
-
             StrSQL = "SELECT (PreventTEEL) FROM Project "
             StrSQL = StrSQL & "WHERE ProjectID = '" & Trim(cmbProj.ActiveRow.Cells("PROJECTID").Text).Replace("'", "''") & "'"
             ' The lookup returns -1 for a project closed to time entry, matching the 0 = False, -1
@@ -541,11 +535,20 @@ ErrHandler:
                     MessageBox.Show(" You cannot record time on this project" & vbCrLf &
                     " because its Prevent Time Entry Status is True",
                     "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    ' Leaving here skips the fee schedule, contract type, limit, auto-approve and
-                    ' caption updates, so those keep the previous project's values. BudgetID, the
-                    ' budget-only flags and txtName are already set.
+                    ' Leaving here clears the blocked project and skips all project updates, so
+                    ' those keep the previous project's values.
+                    cmbProj.Text = ""
                     Exit Sub
             End Select
+
+            ' BudgetID and the two budget-only flags are captured after the PreventTEEL check, so
+            ' they change only when entry is allowed.
+            fs_budgetID = cmbProj.ActiveRow.Cells("BudgetID").Text & ""
+
+            fb_Use_AcfromBudgetOnly = CBool(cmbProj.ActiveRow.Cells("Use_ACfromBudgetOnly").Value)
+            fb_Use_EmpfromBudgetOnly = CBool(cmbProj.ActiveRow.Cells("Use_EmpfromBudgetOnly").Value)
+
+            txtName.Text = Trim(cmbProj.ActiveRow.Cells("ProjectName").Text) & ""
 
             ' fs_CurrProjFS and the contract type are set before fp_CheckForFeeSchedule runs at
             ' the end.
