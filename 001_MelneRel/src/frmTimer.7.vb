@@ -179,8 +179,9 @@ Partial Public Class frmTimer
             ' ControlType 2 (activity) controls.
             If sACType <> "" And sACType <> "0" Then
 
-                ' fs_Where(1) is class state that persists across calls. The clause opens with
-                ' WHERE when it is empty and joins with AND otherwise.
+                ' fs_Where(1) is class state; it is rebuilt for this project, so a clause left from an
+                ' earlier project does not carry over.
+                fs_Where(1) = ""
                 If fs_Where(1) = "" Then
 
                     'AC Control
@@ -198,11 +199,11 @@ Partial Public Class frmTimer
                 ' Budget-only activities are those listed on the budget directly, plus those
                 ' reached through an activity group on the budget (AGID).
                 If fb_Use_AcfromBudgetOnly = True And fs_budgetID <> "" Then
-                    fs_Where(1) = " WHERE (IsInActive <> -1) AND (ActivityID IN(SELECT DISTINCT ActivityID FROM BudgetActivity WHERE"
+                    fs_Where(1) = " WHERE (IsInActive <> -1) AND ((ActivityID IN(SELECT DISTINCT ActivityID FROM BudgetActivity WHERE"
                     fs_Where(1) = fs_Where(1) & " BudgetID = '" & Replace(fs_budgetID, "'", "''") & "')) OR (ActivityID IN(SELECT "
                     fs_Where(1) = fs_Where(1) & "ActivityGroupDetail.ActivityID FROM BudgetActivity INNER JOIN ActivityGroupDetail "
                     fs_Where(1) = fs_Where(1) & "ON BudgetActivity.AGID = ActivityGroupDetail.AGID WHERE "
-                    fs_Where(1) = fs_Where(1) & "BudgetActivity.BudgetID = '" & Replace(fs_budgetID, "'", "''") & "'))"
+                    fs_Where(1) = fs_Where(1) & "BudgetActivity.BudgetID = '" & Replace(fs_budgetID, "'", "''") & "')))"
                     If fs_WhereB(1) = "" Then
                         sSql = fs_Select(1) & fs_From(1) & fs_Where(1) & fs_Orderby(1) & ";"
                     Else
@@ -279,7 +280,8 @@ SkipProjectControlCheck:
                     End If
                 Else
                     ' Budget employees are those on the budget directly, plus members of an
-                    ' employee group on the budget (EGID).
+                    ' employee group on the budget (EGID). Otherwise the active-employee filter of the load applies.
+                    fs_Where(2) = "WHERE (Employee.Status = 'Active') " & IIf(chkShowVendors.Checked, "", " AND (isSub<> -1 or BQUser = -1) ")
                     If fb_Use_EmpfromBudgetOnly = True Then
                         If fs_budgetID <> "" Then
                             fs_Where(2) = " WHERE (EmployeeID IN(SELECT DISTINCT EmployeeID FROM BudgetActivity WHERE"
@@ -295,8 +297,7 @@ SkipProjectControlCheck:
                 End If
 
                 ' A project-control filter in fs_WhereB(2) takes precedence. Otherwise fs_Where(2)
-                ' is used as it stands, holding the budget clause or whatever an earlier call left
-                ' there.
+                ' is used as it stands, holding the budget clause or the active-employee filter.
                 If Trim(fs_WhereB(2)) <> "" Then
                     sSql = fs_Select(2) & fs_From(2) & " WHERE " & fs_WhereB(2) & fs_Orderby(2) & ";"
                 Else
@@ -334,7 +335,7 @@ SkipProjectControlCheck:
 
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
-            If cmbProj.Text.ToLower.Trim = "_Add New ..." Then
+            If cmbProj.Text.ToLower.Trim = "_add new ..." Then
                 cmbProj.Text = ""
             End If
 
@@ -456,5 +457,6 @@ SkipProjectControlCheck:
 
         End Try
 
+        fp_CheckProjCtrlAndBudgetedEmps = bUseBudget
     End Function
 End Class
