@@ -49,7 +49,9 @@ Partial Public Class frmTimer
             If ls_Projectid <> "" And ls_Projectid <> "0" Then
 
 
-                ' An existing fs_Where(1) is extended with AND; an empty one starts with WHERE.
+                ' fs_Where(1) is rebuilt for this project, so a filter left from an earlier call
+                ' does not carry over. An empty one starts with WHERE.
+                fs_Where(1) = ""
                 If fs_Where(1) = "" Then
                     fs_Where(1) = fs_Where(1) & " WHERE (IsInActive <> -1) AND ActivityID IN" & _
                             "(SELECT ControlID FROM ProjectControl " & _
@@ -73,7 +75,7 @@ Partial Public Class frmTimer
 
                 ' This branch replaces fs_Where(1) outright. It allows activities named directly
                 ' on the budget, and activities from any activity group on the budget.
-                fs_Where(1) = " WHERE (IsInActive <> -1) AND (ActivityID IN" & _
+                fs_Where(1) = " WHERE (IsInActive <> -1) AND ((ActivityID IN" & _
                 "(SELECT DISTINCT ActivityID FROM BudgetActivity WHERE"
 
                 fs_Where(1) = fs_Where(1) & " BudgetID = '" & fs_budgetID.Replace("'", "''") & "')) OR" & _
@@ -82,7 +84,7 @@ Partial Public Class frmTimer
                 fs_Where(1) = fs_Where(1) & "ActivityGroupDetail.ActivityID FROM BudgetActivity INNER JOIN ActivityGroupDetail " & _
                 "ON BudgetActivity.AGID = ActivityGroupDetail.AGID WHERE "
 
-                fs_Where(1) = fs_Where(1) & "BudgetActivity.BudgetID = '" & fs_budgetID.Replace("'", "''") & "'))"
+                fs_Where(1) = fs_Where(1) & "BudgetActivity.BudgetID = '" & fs_budgetID.Replace("'", "''") & "')))"
 
                 If fs_WhereB(1) = "" Then
                     ls_Select = fs_Select(1) & fs_From(1) & fs_Where(1) & fs_Orderby(1) & ";"
@@ -148,6 +150,8 @@ Partial Public Class frmTimer
         Catch ex As Exception
             MessageBox.Show(ex.Message & vbCrLf & ex.StackTrace)
         End Try
+
+        Return lb_ReturnValue
 
 
     End Function
@@ -221,7 +225,7 @@ Partial Public Class frmTimer
                 ls_hours = CStr(ln_Hours)
                 ls_hours = ls_hours.PadLeft(2, CChar("0"))
                 fi_HoursOver24 = CShort(fi_HoursOver24 + 24)
-                pnlTime.Text = pnlTime.Text.Replace(pnlTime.Text.Substring(0, 2), ls_hours)
+                pnlTime.Text = ls_hours & pnlTime.Text.Substring(2)
 
             End If
             ld_date = pnlTime.Text
@@ -311,20 +315,23 @@ Partial Public Class frmTimer
     Private Sub cmbFontSize_SelectedIndexChanged()
 
 
-        ' RichTextBox.SelectionFont is Nothing when the selection mixes fonts. Resume Next then
-        ' skips the style checks, and the font is built from the fields' current values.
+        ' RichTextBox.SelectionFont is Nothing when the selection mixes fonts. The style checks are
+        ' then skipped, and the font is built from the fields' current values.
         On Error Resume Next
-        If txtMemo.SelectionFont.Bold Then
-            fntStyle = fntStyle + FontStyle.Bold
-        End If
-        If txtMemo.SelectionFont.Italic Then
-            fntStyle = fntStyle + FontStyle.Italic
-        End If
-        If txtMemo.SelectionFont.Underline Then
-            fntStyle = fntStyle + FontStyle.Underline
-        End If
-        If txtMemo.SelectionFont.Strikeout Then
-            fntStyle = fntStyle + FontStyle.Strikeout
+        fntStyle = FontStyle.Regular
+        If txtMemo.SelectionFont IsNot Nothing Then
+            If txtMemo.SelectionFont.Bold Then
+                fntStyle = fntStyle + FontStyle.Bold
+            End If
+            If txtMemo.SelectionFont.Italic Then
+                fntStyle = fntStyle + FontStyle.Italic
+            End If
+            If txtMemo.SelectionFont.Underline Then
+                fntStyle = fntStyle + FontStyle.Underline
+            End If
+            If txtMemo.SelectionFont.Strikeout Then
+                fntStyle = fntStyle + FontStyle.Strikeout
+            End If
         End If
 
         ' check the value of the toolbar item, which may be a default value of 10, but might not have been
@@ -536,17 +543,20 @@ Partial Public Class frmTimer
         ' Same handling as cmbFontSize_SelectedIndexChanged: a mixed-font selection skips the
         ' style checks.
         On Error Resume Next
-        If txtMemo.SelectionFont.Bold Then
-            fntStyle = fntStyle + FontStyle.Bold
-        End If
-        If txtMemo.SelectionFont.Italic Then
-            fntStyle = fntStyle + FontStyle.Italic
-        End If
-        If txtMemo.SelectionFont.Underline Then
-            fntStyle = fntStyle + FontStyle.Underline
-        End If
-        If txtMemo.SelectionFont.Strikeout Then
-            fntStyle = fntStyle + FontStyle.Strikeout
+        fntStyle = FontStyle.Regular
+        If txtMemo.SelectionFont IsNot Nothing Then
+            If txtMemo.SelectionFont.Bold Then
+                fntStyle = fntStyle + FontStyle.Bold
+            End If
+            If txtMemo.SelectionFont.Italic Then
+                fntStyle = fntStyle + FontStyle.Italic
+            End If
+            If txtMemo.SelectionFont.Underline Then
+                fntStyle = fntStyle + FontStyle.Underline
+            End If
+            If txtMemo.SelectionFont.Strikeout Then
+                fntStyle = fntStyle + FontStyle.Strikeout
+            End If
         End If
 
         ' check the value of the toolbar item, which may be a default value of 10, but might not have been
