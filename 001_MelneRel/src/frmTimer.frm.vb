@@ -82,6 +82,9 @@ Partial Public Class frmTimer
         If ls_Tax2 = "" Then ls_Tax2 = "0"
         ls_Tax3 = Trim(mskTax3.Text) & ""
         If ls_Tax3 = "" Then ls_Tax3 = "0"
+        ' Blank rates are set to "0" on the form so the CDbl sums further down do not fail.
+        If Trim(mskBR.Text) = "" Then mskBR.Text = "0"
+        If Trim(mskCR.Text) = "" Then mskCR.Text = "0"
 
         If ls_Emp = "" Or ls_Proj = "" Or ls_AC = "" Then
             ls_Msg = "" & gs_Employee_CusLabels(0) & ", " & gs_Project_CusLabels(0) & ", " & gs_ActivityCode_CusLabels(0) & ", Bill Rate and Cost Rate " & vbCrLf & "must be entered before a Time entry can be logged."
@@ -137,7 +140,7 @@ Partial Public Class frmTimer
         End If
 
         'Will not check TEEL for hourly, overhead, marketing or recurring projects
-        If UCase(fs_CurrProjectConType) <> "HOURLY" And UCase(fs_CurrProjectConType) <> "MARKETING" And UCase(fs_CurrProjectConType) <> "OVERHEAD" And UCase(fs_CurrProjectConType) <> "RECURRING" And UCase(fs_CurrProjectConType) <> "RECURRING + EXPENSE" Then
+        If Not fbPreventTEvals And UCase(fs_CurrProjectConType) <> "HOURLY" And UCase(fs_CurrProjectConType) <> "MARKETING" And UCase(fs_CurrProjectConType) <> "OVERHEAD" And UCase(fs_CurrProjectConType) <> "RECURRING" And UCase(fs_CurrProjectConType) <> "RECURRING + EXPENSE" Then
 
             lr_Row = ds.Tables("Proj").Select("ProjectID = '" & Replace(Trim(cmbProj.Text), "'", "''") & "'")
             If lr_Row.Length > 0 Then
@@ -230,7 +233,12 @@ Partial Public Class frmTimer
                         chkBill.CheckState = CheckState.Unchecked
                     End If
                 Else
-                    ll_BillAmt = 0
+                    ll_CostAmt = CDbl(ld_Hours) * CDbl(mskCR.Text)
+                    If chkBill.CheckState = CheckState.Checked Then
+                        ll_BillAmt = CDbl(CDbl(ld_Hours) * CDbl(mskBR.Text) * (1 + (CDbl(ls_Tax1) + CDbl(ls_Tax2) + CDbl(ls_Tax3)) / 100))
+                    Else
+                        ll_BillAmt = 0
+                    End If
                 End If
 
                 ' Pass 0 adds the billable part's cost and bill. Pass 1 adds only the extra hours'
@@ -347,7 +355,7 @@ Partial Public Class frmTimer
                 dNewRow.Item("ProjectID") = cmbProj.Text & ""
                 dNewRow.Item("ActivityID") = cmbAC.Text & ""
 
-                If chkBhrs.CheckState = CheckState.Checked Then
+                If chkBhrs.CheckState = CheckState.Checked And ld_SplitHours = 0 Then
                     ' b hrs checked
                     If txtBhrs.Text = "" Then
                         ' A blank billable-hours box is saved as 0.
