@@ -87,6 +87,7 @@ Public Class frmTimerControl
                             End If
                         End If
                     End If
+                    If Not tmpForm.Visible Then tmpForm.Dispose()
                     ' Errors while opening the timer are ignored. Start is re-enabled whether or
                     ' not a form was shown.
                     Cursor.Current = System.Windows.Forms.Cursors.Default
