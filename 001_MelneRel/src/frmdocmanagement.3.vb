@@ -551,8 +551,9 @@ ErrorHandler:
 
         Else
 
-            ' E-mail follows the stored right. Create is only disabled in this method and is never
-            ' re-enabled here.
+            ' E-mail and Create follow the stored rights.
+            TB.Tools("kCreate").SharedProps.Enabled = fbAllowCreate
+            TBContext.Tools("kCreate").SharedProps.Enabled = fbAllowCreate
             TB.Tools("kViewEmail").SharedProps.Enabled = fbAllowEmails
             TBContext.Tools("kEmails").SharedProps.Enabled = fbAllowEmails
             TB.Tools("kACFolders").SharedProps.Enabled = True
@@ -562,15 +563,16 @@ ErrorHandler:
                 chkAFCMailO.Enabled = True
             End If
 
-            DocToolBar.Tools("ViewMenu").SharedProps.Enabled = True
+            DocToolBar.Tools("ViewMenu").SharedProps.Enabled = fbAllowOpenFiles
 
         End If
         Cursor.Current = Cursors.Default
         Exit Sub
 
-' Errors here only reset the cursor. The grid keeps whatever state it reached.
+' Errors here reset the cursor and are reported. The grid keeps whatever state it reached.
 ErrHandler:
         Cursor.Current = Cursors.Default
+        gp_ErrHandler(Err.Number, ErrorToString(), "frmDocManagement_fp_PopulateGrid", False, True)
 
     End Sub
 #End Region
@@ -625,7 +627,9 @@ ErrHandler:
         If (gs_Client_CusLabels(0) & "") <> "" Then
             chkClientSince.Text = chkClientSince.Text.Replace("Client", gs_Client_CusLabels(0))
         End If
-        TB.Tools("kCreate").SharedProps.ToolTipText = TB.Tools("kCreate").SharedProps.ToolTipText.Replace("Client", gs_Client_CusLabels(0))
+        If (gs_Client_CusLabels(0) & "") <> "" Then
+            TB.Tools("kCreate").SharedProps.ToolTipText = TB.Tools("kCreate").SharedProps.ToolTipText.Replace("Client", gs_Client_CusLabels(0))
+        End If
         Application.DoEvents()
 
         ' Usage is tracked only when the global instrument object exists.
