@@ -74,7 +74,7 @@ Partial Public Class frmprojectCtrl
                         ' Log fields are user, screen, action with project, and item code, joined
                         ' by the same separator in every call here; keep it identical so entries
                         ' share one layout.
-                        WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Project Control~" & Chr(246) & "~Assign " & strControlType & ", Project:" & cmbProjectID.Text.Trim & "~" & Chr(246) & "~" & gridUnAssigned.Selected.Rows(ind).Cells(0).Text)
+                        WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & gs_Employee_CusLabels(0) & " Control~" & Chr(246) & "~Assign " & strControlType & ", Project:" & cmbProjectID.Text.Trim & "~" & Chr(246) & "~" & gridUnAssigned.Selected.Rows(ind).Cells(0).Text)
                     Next
                 Case gs_Employee_CusLabels(0) '"Staff Code"
                     For ind = 0 To gridUnAssigned.Selected.Rows.Count - 1
@@ -190,7 +190,10 @@ Partial Public Class frmprojectCtrl
                         nxtRow(2) = gridUnAssigned.Rows(ind).Cells(1).Text
                         nxtRow(3) = gridUnAssigned.Rows(ind).Cells(2).Text
                         nxtRow(4) = gridUnAssigned.Rows(ind).Cells(3).Text
-                        nxtRow(5) = gridUnAssigned.Rows(ind).Cells("Col6").Text
+                        Try
+                            nxtRow(5) = gridUnAssigned.Rows(ind).Cells("Col6").Text
+                        Catch ex As Exception
+                        End Try
                         dtAssigned.Rows.Add(nxtRow)
                         WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~Project Control~" & Chr(246) & "~Assign " & strControlType & ", Project:" & cmbProjectID.Text.Trim & "~" & Chr(246) & "~" & gridUnAssigned.Rows(ind).Cells(0).Text)
                     Next
