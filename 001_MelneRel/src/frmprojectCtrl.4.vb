@@ -270,7 +270,7 @@ Partial Public Class frmprojectCtrl
     End Sub
     ''' <summary>
     ''' Looks up the project's budget, loads its budgeted items and copies its hours into
-    ''' EmpProjData. Exceptions are swallowed here.
+    ''' EmpProjData. Exceptions are reported through gp_ExceptionHandler.
     ''' </summary>
     Private Sub fp_CopyFromBudget(ByVal strprojectID As String, ByVal strControlType As String)
         Try
@@ -292,6 +292,7 @@ Partial Public Class frmprojectCtrl
             End If
 
         Catch exdb As Exception
+            gp_ExceptionHandler(exdb, False, True)
         Finally
 
         End Try
@@ -332,23 +333,20 @@ Partial Public Class frmprojectCtrl
                     rowEmpPrjData("LineID") = System.Guid.NewGuid
                     rowEmpPrjData("EmployeeID") = drBudgetRec("EmployeeID")
                     rowEmpPrjData("ProjectID") = strprojectID
-                    ' A null ID sets both flags; each row then clears the flag of the kind it is
-                    ' not, so a later row of the other kind can reset a flag set here.
+                    ' A null ID sets the flag of its own kind, and the flag stays set. The query
+                    ' returns IsExpense as the text '0' or '-1'; this comparison converts it, so
+                    ' '0' marks activity rows and '-1' expense rows.
                     If drBudgetRec("ID") Is System.DBNull.Value Then
-                        blnactivity = True
-                        blnexpense = True
+                        If drBudgetRec("IsExpense") = 0 Then
+                            blnactivity = True
+                        Else
+                            blnexpense = True
+                        End If
                     End If
                     rowEmpPrjData("ID") = drBudgetRec("ID")
 
                     rowEmpPrjData("Units") = drBudgetRec("Units")
 
-                    ' The query returns IsExpense as the text '0' or '-1'; this comparison
-                    ' converts it, so '0' marks activity rows and '-1' expense rows.
-                    If drBudgetRec("IsExpense") = 0 Then
-                        blnexpense = False
-                    Else
-                        blnactivity = False
-                    End If
                     rowEmpPrjData("IsExpense") = drBudgetRec("IsExpense")
                     dsPCtrl.Tables("EmpProjData").Rows.Add(rowEmpPrjData)
                     ' Only rows still in the Added state are sent, and Update accepts them
@@ -378,8 +376,8 @@ Partial Public Class frmprojectCtrl
                 msg = msg & " and " & vbCrLf
             End If
             If blnblankEmp Then
-                msg = msg & gs_Budget_Cuslabels(0) & " with " & gs_ActivityCode_CusLabels(0) & _
-                                            " groups were found, "
+                msg = msg & gs_Budget_Cuslabels(0) & " lines without " & gs_Employee_CusLabels(0) & _
+                                            " were found, "
             End If
 
             If blnblankEmp Or blnactivity Or blnexpense Then
@@ -388,6 +386,10 @@ Partial Public Class frmprojectCtrl
                 MessageBox.Show(msg, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            gp_ExceptionHandler(ex, False, True)
+        Finally
+            If drBudgetRec IsNot Nothing Then drBudgetRec.Close()
+            If qrycmd IsNot Nothing Then qrycmd.Dispose()
         End Try
     End Sub
 End Class
