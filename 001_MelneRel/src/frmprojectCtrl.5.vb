@@ -40,9 +40,9 @@ Partial Public Class frmprojectCtrl
 
                 Case gs_ActivityCode_CusLabels(0)
                     BudgetID = "SELECT ActivityID, ActivityDescription FROM Activity  WHERE (isInActive = 0 or isInActive Is NULL) AND "
-                    BudgetID += "(ActivityID IN(SELECT DISTINCT ActivityID FROM BudgetActivity WHERE BudgetID = ?))"
+                    BudgetID += "((ActivityID IN(SELECT DISTINCT ActivityID FROM BudgetActivity WHERE BudgetID = ?))"
                     BudgetID += " OR (ActivityID IN(SELECT ActivityGroupDetail.ActivityID FROM BudgetActivity INNER JOIN "
-                    BudgetID += " ActivityGroupDetail ON BudgetActivity.AGID = ActivityGroupDetail.AGID WHERE BudgetActivity.BudgetID = ?));"
+                    BudgetID += " ActivityGroupDetail ON BudgetActivity.AGID = ActivityGroupDetail.AGID WHERE BudgetActivity.BudgetID = ?)));"
 
                 Case gs_ExpenseCode_CusLabels(0)
                     BudgetID = "SELECT ExpID, ExpDescription FROM Expense  WHERE "
@@ -69,7 +69,7 @@ Partial Public Class frmprojectCtrl
                     lsControlID = dr(0) & ""
                     ' An ID already in PrjCtrl is skipped, so running the copy again adds no
                     ' duplicate rows, and llRows counts only rows added in this call.
-                    larrRow = Me.dsPCtrl.Tables("PrjCtrl").Select("ControlID='" & lsControlID & "'")
+                    larrRow = Me.dsPCtrl.Tables("PrjCtrl").Select("ControlID='" & lsControlID.Replace("'", "''") & "'")
 
                     If larrRow.Length < 1 Then
 
@@ -96,7 +96,7 @@ Partial Public Class frmprojectCtrl
             ElseIf strControlType = gs_Employee_CusLabels(0) Then
                 Do While dr.Read()
                     lsControlID = dr(0) & ""
-                    larrRow = Me.dsPCtrl.Tables("PrjCtrl").Select("ControlID='" & lsControlID & "'")
+                    larrRow = Me.dsPCtrl.Tables("PrjCtrl").Select("ControlID='" & lsControlID.Replace("'", "''") & "'")
 
                     If larrRow.Length < 1 Then
                         lsGUID = System.Guid.NewGuid()
@@ -135,6 +135,8 @@ Partial Public Class frmprojectCtrl
         Finally
             ' This only resets the cursor, because this method never sets the wait cursor itself.
             Cursor.Current = System.Windows.Forms.Cursors.Default
+            If Not dr Is Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            If Not cmd Is Nothing Then cmd.Dispose()
         End Try
 
     End Sub
@@ -174,7 +176,7 @@ Partial Public Class frmprojectCtrl
             End If
 
         Catch ex As Exception
-
+            gp_ExceptionHandler(ex, False, True)
         Finally
             Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try
