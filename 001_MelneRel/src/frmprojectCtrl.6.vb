@@ -204,7 +204,7 @@ Partial Public Class frmprojectCtrl
             cmbProjectID.Text = ""
         End If
 
-        ' Any exception here is swallowed, and the grids keep whatever they showed before.
+        ' Any exception here is reported, and both grids are emptied so no other project's data stays shown.
         Try
             cmbProjectID.Text = gf_CleanString2(cmbProjectID.Text.Trim)
             If cmbProjectID.Text = "" Then
@@ -214,6 +214,9 @@ Partial Public Class frmprojectCtrl
                 fp_RefreshGrids(funGetViewBy)
             End If
         Catch ex As Exception
+            dtUnAssigned.Clear()
+            dtAssigned.Clear()
+            MessageBox.Show(ex.Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -287,7 +290,7 @@ Partial Public Class frmprojectCtrl
                 ' literal. When restricted to a manager, this branch also requires the project's
                 ' EmployeeID to equal gs_UserID.
                 strSQL = strSQL & " WHERE (EmployeeControl.EmployeeID='" & Replace(s_UserID, "'", "''") & "') AND (EmployeeControl.ControlType=1) "
-                strSQL = strSQL & "AND   ProjectStatus = 'Active' AND EmployeeID = '" & Replace(gs_UserID, "'", "''") & "' ORDER BY ProjectID ASC "
+                strSQL = strSQL & "AND   ProjectStatus = 'Active' AND Project.EmployeeID = '" & Replace(gs_UserID, "'", "''") & "' ORDER BY ProjectID ASC "
             Else
 
                 strSQL = "SELECT ProjectID, ProjectName FROM Project"
