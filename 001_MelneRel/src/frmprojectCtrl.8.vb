@@ -75,7 +75,7 @@ Partial Public Class frmprojectCtrl
                     End If
             End Select
         Catch ex As Exception
-
+            e.Cancel = True
         End Try
     End Sub
     Private Sub grdEmployeeProjectData_BeforeRowInsert(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeRowInsertEventArgs) Handles grdEmployeeProjectData.BeforeRowInsert
@@ -128,7 +128,9 @@ Partial Public Class frmprojectCtrl
         'the data and set the value to -1 since where clause is not met
         'in order to addres this problem, we are generating guid ourselves
         'and inserting it in the Saves statement
-        grdEmployeeProjectData.ActiveRow.Cells.Item("LineID").Value = Guid.NewGuid
+        If e.Row.IsAddRow Then
+            grdEmployeeProjectData.ActiveRow.Cells.Item("LineID").Value = Guid.NewGuid
+        End If
     End Sub
     Private Sub grdEmployeeProjectData_Error(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.ErrorEventArgs) Handles grdEmployeeProjectData.Error
         'This generic error event handler both checks for data type errors
@@ -233,7 +235,7 @@ Partial Public Class frmprojectCtrl
 
         ' Closing the form validates every control on Mono: only the combo the user is leaving is checked.
         If Not cmbProjectIDTb2.ContainsFocus Then Exit Sub
-        If cmbProjectIDTb2.SelectedRow Is Nothing Or cmbProjectIDTb2.Text = "_Add New ...".ToUpper Then
+        If cmbProjectIDTb2.SelectedRow Is Nothing Or cmbProjectIDTb2.Text.ToUpper = "_Add New ...".ToUpper Then
             MessageBox.Show("Invalid Value", "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Error)
             e.Cancel = True
         End If
