@@ -215,17 +215,20 @@ Partial Public Class frmprojectCtrl
                     "' WHERE ProjectID='" & Replace(cmbProjectID.Text, "'", "''") & _
                     "' AND ControlType=1 AND ControlID='" & Replace(gridAssigned.ActiveRow.Cells("Col1").Value.ToString, "'", "''") & "'"
 
-                ' Any failure of the update is swallowed, so an edit that was not saved is not
-                ' reported.
+                ' Any failure of the update is reported, so an edit that was not saved is not
+                ' mistaken for a saved one.
                 gf_ExecuteQuery(strSQL, Nothing)
             End If
         Catch ex As Exception
+            MessageBox.Show("The classification could not be saved." & vbCrLf & ex.Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
     Private Sub cmbViewBy_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbViewBy.ValueChanged
         ' The "Val" cell of the chosen row decides which controls are shown.
-        fp_setVisibleInvisble(cmbViewBy.ActiveRow.Cells("Val").Value)
+        If cmbViewBy.ActiveRow IsNot Nothing Then
+            fp_setVisibleInvisble(cmbViewBy.ActiveRow.Cells("Val").Value)
+        End If
         radActivity.Checked = True  'The radio button to be always selected and enabled to filter the data
 
     End Sub
