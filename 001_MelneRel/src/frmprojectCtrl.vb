@@ -229,7 +229,7 @@ Partial Public Class frmprojectCtrl
                     lstParams.Add(cmbTo.Text.Trim)
                 ElseIf chkGroup.CheckState = CheckState.Checked And cmbGroup.Text.Trim <> "" Then
                     strSQL = strSQL & "AND (Project.ProjectID IN(SELECT ProjectGroupDetail.ProjectID FROM ProjectGroupDetail "
-                    strSQL = strSQL & " WHERE ProjectGroupDetail.ProjectID=?))"
+                    strSQL = strSQL & " WHERE ProjectGroupDetail.PGID=?))"
                     lstParams.Add(cmbGroup.Text.Trim)
                 End If
         End Select
