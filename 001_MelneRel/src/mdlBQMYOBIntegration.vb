@@ -2,9 +2,9 @@ Imports BQMYOBIntegration90
 
 Module mdlBQMYOBIntegration
     ''' <summary>
-    ''' Sends one record type to MYOB and returns True only when the user cancelled during the send.
-    ''' A failed connection, an unknown type or any exception all return False, so False alone does
-    ''' not mean the data was sent.
+    ''' Sends one record type to MYOB and returns True when the user cancelled during the send, or
+    ''' after an error, which is shown. A failed connection or an unknown type returns False, so False
+    ''' alone does not mean the data was sent.
     ''' </summary>
     Function SendDataToMYOB(ByVal pDataType As String) As Boolean
 
@@ -12,7 +12,7 @@ Module mdlBQMYOBIntegration
         Dim l_MYOBFilePath As String
         Dim l_MYOBApppath As String
 
-        ' The False default is what the caller gets on every early exit or swallowed exception.
+        ' The False default is what the caller gets on every early exit.
         Dim l_MYOBCancelPressed As Boolean = False
 
         Dim l_frmProgress As New BQMYOBIntegration90.frmProgess
@@ -26,7 +26,7 @@ Module mdlBQMYOBIntegration
             BQMYOBMain.BQConnection = gs_ConnectString
 
             ' The type name is matched case-insensitively, so "sync" and "SYNC" behave the same. A
-            ' Nothing type throws here and ends up as False.
+            ' Nothing type throws here; the error is shown and True comes back.
             If pDataType.ToUpper = "SYNC" Then
                 If MakeConn.OpenBQConnection(True) = False Then
                     Exit Try
@@ -125,11 +125,12 @@ Module mdlBQMYOBIntegration
                 myPayment = Nothing
             End If
 
-            ' Skipped by Exit Try and by exceptions, so those paths fall through to End Function
-            ' and return False.
+            ' Skipped by Exit Try, so that path falls through to End Function and returns False.
             Return l_MYOBCancelPressed
 
         Catch Ex As Exception
+            MsgBox(Ex.Message)
+            Return True
 
 
         Finally
@@ -153,7 +154,7 @@ Module mdlBQMYOBIntegration
     End Function
     ''' <summary>
     ''' Reads one record type from MYOB into the billing database and returns True only when the
-    ''' user cancelled. Failures return False, as in SendDataToMYOB.
+    ''' user cancelled or an error was shown. Connection failures return False, as in SendDataToMYOB.
     ''' </summary>
     Function GetDataFromMYOB(ByVal pDataType As String) As Boolean
 
@@ -278,11 +279,13 @@ Module mdlBQMYOBIntegration
 
             End If
 
-            ' Assigning the function name sets the return value. Exit Try and exceptions skip
-            ' this, leaving False.
+            ' Assigning the function name sets the return value. Exit Try skips this, leaving
+            ' False.
             GetDataFromMYOB = l_MYOBCancelPressed
 
         Catch Ex As Exception
+            MsgBox(Ex.Message)
+            GetDataFromMYOB = True
 
 
         Finally
@@ -347,12 +350,13 @@ Module mdlBQMYOBIntegration
             mySyncSettings.ShowDialog()
 
 
-        Catch
+        Catch Ex As Exception
+            MsgBox(Ex.Message)
         Finally
 
             mySyncSettings = Nothing
             ' Called even when OpenBQConnection returned False or the dialog threw, since the
-            ' empty Catch swallows all errors.
+            ' Catch handles all errors.
             MakeConn.CloseBQConnection()
         End Try
 
