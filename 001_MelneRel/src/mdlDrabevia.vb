@@ -421,15 +421,15 @@ ErrHandler:
                     ' The entry being edited is left out by its ID in braces, so its earlier hours
                     ' are not counted on top of the new ones.
                     sSql = "SELECT SUM(TimeEntry.aHours) FROM TimeEntry WHERE (ProjectID='" & Replace(strProjectID.Trim, "'", "''") & _
-                    "' AND EmployeeID='" & Replace(strEmpVendID.Trim, "'", "''") & "' AND ActivityID='" & Replace(strID.Trim, "'", "''") & "' AND TEID <> '{" & Replace(strTEELID.Trim, "'", "''") & "}');"
+                    "' AND EmployeeID='" & Replace(strEmpVendID.Trim, "'", "''") & "' AND ActivityID='" & Replace(strID.Trim, "'", "''") & "'" & If(strTEELID.Trim.Length > 0, " AND TEID <> '{" & Replace(strTEELID.Trim, "'", "''") & "}'", "") & ");"
                 ElseIf IsActivity = -1 Then
                     sSql = "SELECT SUM(ExpenseLog.ELUnits) FROM ExpenseLog WHERE (ProjectID='" & Replace(strProjectID.Trim, "'", "''") & _
-                    "' AND EmployeeID='" & Replace(strEmpVendID.Trim, "'", "''") & "' AND ExpID='" & Replace(strID.Trim, "'", "''") & "' AND ELID <> '{" & Replace(strTEELID.Trim, "'", "''") & "}');"
+                    "' AND EmployeeID='" & Replace(strEmpVendID.Trim, "'", "''") & "' AND ExpID='" & Replace(strID.Trim, "'", "''") & "'" & If(strTEELID.Trim.Length > 0, " AND ELID <> '{" & Replace(strTEELID.Trim, "'", "''") & "}'", "") & ");"
                 End If
 
                 cmdGlobalSql = New OleDb.OleDbCommand(sSql, cnGlobal)
 
-                If strTEELID.Trim.Length > 0 AndAlso IsDBNull(cmdGlobalSql.ExecuteScalar) = False Then
+                If IsDBNull(cmdGlobalSql.ExecuteScalar) = False Then
                     HoursUnitsAlreadyLogged = CDbl(cmdGlobalSql.ExecuteScalar)
                 Else
                     HoursUnitsAlreadyLogged = 0
@@ -560,10 +560,10 @@ ErrHandler:
                 ' SQL Server takes the date as quoted text; Jet takes it between # signs.
                 If gs_DataProvider.ToUpper = "SQL" Then
                     strSqlQuery = "INSERT INTO Activity(ActivityID,ActivityCode,ActivitySub,ActivityBillable,IsInActive,ActivityDescription,LastUpdated) " & _
-                    "VALUES('GEN:MISC','GEN','MISC',-1,0,'General','" & Now & "');"
+                    "VALUES('GEN:MISC','GEN','MISC',-1,0,'General','" & Now.ToString("yyyyMMdd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "');"
                 Else
                     strSqlQuery = "INSERT INTO Activity(ActivityID,ActivityCode,ActivitySub,ActivityBillable,IsInActive,ActivityDescription,LastUpdated) " & _
-                    "VALUES('GEN:MISC','GEN','MISC',-1,0,'General',#" & Now & "#);"
+                    "VALUES('GEN:MISC','GEN','MISC',-1,0,'General',#" & Now.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#);"
                 End If
 
                 ' Execute Sql command
@@ -908,7 +908,9 @@ ErrHandler:
                                 iWeekDelta = (Weekday(dtGetFromDate, FirstDayOfWeek.Sunday) - CInt(strWeekBeginDay)) * -1
                                 iWeekDelta = iWeekDelta - 7
                                 dtGetFromDate = DateAdd(DateInterval.Day, iWeekDelta, dtGetFromDate)
-                                If iWeekDelta > 0 Then dtGetFromDate = DateAdd(DateInterval.Day, -7, dtGetFromDate)
+                                If iWeekDelta > -7 Then dtGetFromDate = DateAdd(DateInterval.Day, -7, dtGetFromDate)
+                            Else
+                                dtGetFromDate = DateAdd(DateInterval.Day, -7, dtGetFromDate)
                             End If
                             dtGetToDate = DateAdd("d", 13, dtGetFromDate)
                         Else
@@ -1062,7 +1064,9 @@ ErrHandler:
                                 iWeekDelta = (Weekday(dtGetFromDate, FirstDayOfWeek.Sunday) - CInt(strWeekBeginDay)) * -1
                                 iWeekDelta = iWeekDelta - 7
                                 dtGetFromDate = DateAdd(DateInterval.Day, iWeekDelta, dtGetFromDate)
-                                If iWeekDelta > 0 Then dtGetFromDate = DateAdd(DateInterval.Day, -7, dtGetFromDate)
+                                If iWeekDelta > -7 Then dtGetFromDate = DateAdd(DateInterval.Day, -7, dtGetFromDate)
+                            Else
+                                dtGetFromDate = DateAdd(DateInterval.Day, -7, dtGetFromDate)
                             End If
                             dtGetToDate = DateAdd("d", 13, dtGetFromDate)
                         Else
