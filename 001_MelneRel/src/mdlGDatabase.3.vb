@@ -173,13 +173,11 @@ Partial Module mdlGDatabase
                     If gl_NumofEmp < 0 Then gl_NumofEmp = 0
             End Select
 
-            sSQLCom.Dispose()
-
         Catch ex As System.Exception
             gp_ExceptionHandler(ex, False, True)
             MessageBox.Show(ex.StackTrace)
         Finally
-
+            sSQLCom.Dispose()
         End Try
     End Sub
 
@@ -487,7 +485,7 @@ Partial Module mdlGDatabase
                 Case 10
                     li_CreateOpenOption = fp_openDB("ORACLE")
                 Case 11
-                    Return gf_OpenSampleCompanyFile(gf_objOptionDlg.cmbSampleCompany.Text.ToUpper)
+                    li_CreateOpenOption = gf_OpenSampleCompanyFile(gf_objOptionDlg.cmbSampleCompany.Text.ToUpper)
             End Select
         Else
             'The user did not have the right choices or said "CANCEL"
@@ -534,11 +532,13 @@ Partial Module mdlGDatabase
                     'thus by just disposing it it will generate error
                     frmMain.DefInstance.Dispose()
                     Return 1
-                ElseIf li_Response = 1 Then
+                ElseIf li_Response = 1 Or li_Response = 4 Then
                     Dim s As New String("")
                     s &= "BillQuick cannot open your data file. It is" & vbLf
                     s &= "either Corrupt or not a proper BillQuick Datafile" & vbLf
                     MessageBox.Show(s, "Message", MessageBoxButtons.OK)
+                    Return gf_IfNotValidDB(ObjSplash)
+                ElseIf li_Response = 6 Or li_Response = 7 Then
                     Return gf_IfNotValidDB(ObjSplash)
                 End If
 
