@@ -144,7 +144,7 @@ Partial Module mdlGDatabase
                     lTemp = InStr(1, lRightLeft, Chr(lCounter))
                     If (lTemp < lChr) And (lTemp <> 0) Then lChr = lTemp
                 Next
-                For lCounter = 65 To 90
+                For lCounter = 58 To 96
                     lTemp = InStr(1, lRightLeft, Chr(lCounter))
                     If (lTemp < lChr) And (lTemp <> 0) Then lChr = lTemp
                 Next
@@ -175,10 +175,14 @@ Partial Module mdlGDatabase
                                 pLastInvNum = lRightLeft
                                 lStart = Len(lRightLeft)
                             End If
+                            lTemp = lStart
+                            Do While Mid(lRightLeft, lTemp, 1) Like "#"
+                                lTemp = lTemp + 1
+                            Loop
                             rightSide = Left(lRightLeft, lStart - 1)
                             LeftSide = VB.Right(lRightLeft, Len(Trim(pLastInvNum)) - lStart + 1) 'Start putting the new number together...
-                            LeftSide = CStr(Val(LeftSide))
-                            pLastInvNum = rightSide & "{" & LeftSide & "}"
+                            LeftSide = CStr(Val(Left(LeftSide, lTemp - lStart)))
+                            pLastInvNum = rightSide & "{" & LeftSide & "}" & Mid(lRightLeft, lTemp)
                     End Select
                 End If
                 pLastInvNum = Trim(pLastInvNum)
@@ -188,7 +192,9 @@ Partial Module mdlGDatabase
             lSQLStmt = String.Empty
             ' Doubles single quotes so the value stays inside the SQL string literal.
             lSQLStmt = "UPDATE Miscellaneous SET LastInvNum = '" & Replace(CStr(gp_AddCurlyBrackets), "'", "''") & "' WHERE VersionNum = '9.00';"
-            gf_ExecuteQuery(lSQLStmt)
+            If gf_ExecuteQuery(lSQLStmt) = -1 Then
+                Throw New Exception("Unable to save the last invoice number.")
+            End If
 
         Catch ex As Exception
             Call gp_ExceptionHandler(ex, False, True)

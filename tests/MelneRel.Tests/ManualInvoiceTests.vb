@@ -239,4 +239,13 @@ Public Class ManualInvoiceTests
         Assert.Equal("N", Scalar("SELECT TEBillStatus FROM TimeEntry WHERE TEDescription = 'Meeting'"))
     End Sub
 
+    ' A last invoice number with a suffix (as an older data file keeps it) is read at the start and counts on with its suffix.
+    <Fact>
+    Public Sub LastInvoiceNumberWithASuffixCountsOnWithIt()
+        Scalar("UPDATE Miscellaneous SET LastInvNum = 'INV1000-A'")
+        gp_GetLastInvNum(-1)
+        Assert.Equal("INV{1000}-A", Scalar("SELECT LastInvNum FROM Miscellaneous"))
+        Assert.Equal("INV1001-A", NewInvoice("P1").txtInv.Text)
+    End Sub
+
 End Class
