@@ -205,7 +205,8 @@ Partial Module mdlGDatabase
         "fsd.EmployeeID, fsd.FSDirectMulti, fsd.EGID, fsd.AGID, fsd.FSBRMarkup, " & _
         "ActivityGroupDetail.ActivityID , EmployeeGroupDetail.EmployeeID, " & _
         "Employee.EmpBillRate, Employee.EmpCostRate*Employee.OverheadFactor AS EmpCostRate, " & _
-        "Employee.EmpOTBillRate, Employee_1.EmpBillRate, Employee_1.EmpOTCostRate*Employee_1.OverheadFactor AS EmpOTCostRate " & _
+        "Employee.EmpOTBillRate, Employee_1.EmpBillRate, Employee_1.EmpOTCostRate*Employee_1.OverheadFactor AS EmpOTCostRate, " & _
+        "Employee_1.EmpBillRate AS EmpDirectBillRate, Employee_1.EmpCostRate*Employee_1.OverheadFactor AS EmpDirectCostRate " & _
          " FROM Employee RIGHT JOIN (((FeeScheduleDetail AS fsd LEFT JOIN ActivityGroupDetail " & _
         "ON fsd.AGID = ActivityGroupDetail.AGID) LEFT JOIN EmployeeGroupDetail ON " & _
         "fsd.EGID = EmployeeGroupDetail.EGID) LEFT JOIN Employee AS Employee_1 ON " & _
@@ -255,7 +256,7 @@ Partial Module mdlGDatabase
                         'compute the cost rate
                         sEmpCostRate = .Rows(0).Item("FSCostRate") & ""
                         If sEmpCostRate = "" Then
-                            sEmpCostRate = .Rows(0).Item("Employee_1.EmpOTCostRate") & ""
+                            sEmpCostRate = .Rows(0).Item("EmpOTCostRate") & ""
                         End If
                         sEmpCostRate = Trim(sEmpCostRate) & ""
                         ' If neither the fee schedule nor the employee gives a cost rate, the cost
@@ -298,7 +299,7 @@ Partial Module mdlGDatabase
             ElseIf pIsOT = True And sOTMultiplier <> "" Then
                 sEmpBillRate = .Rows(0).Item("FSBillRate") & ""
                 If sEmpBillRate = "" Then
-                    sEmpBillRate = .Rows(0).Item("EmpBillRate")
+                    sEmpBillRate = If(IsDBNull(.Rows(0).Item("EmpBillRate")), .Rows(0).Item("EmpDirectBillRate"), .Rows(0).Item("EmpBillRate"))
                 End If
 
                 pBillRate = CDbl(sEmpBillRate) * CDbl(.Rows(0).Item("FSOTMulti"))
@@ -306,7 +307,7 @@ Partial Module mdlGDatabase
                 'compute the cost rate
                 sEmpCostRate = .Rows(0).Item("FSCostRate") & ""
                 If sEmpCostRate = "" Then
-                    sEmpCostRate = .Rows(0).Item("Employee_1.EmpOTCostRate") & ""
+                    sEmpCostRate = .Rows(0).Item("EmpOTCostRate") & ""
                 End If
                 sEmpCostRate = Trim(sEmpCostRate) & ""
                 If sEmpCostRate = "" Then
@@ -318,13 +319,13 @@ Partial Module mdlGDatabase
                 'Check for a group fee schedule rate.
                 If sFSBRMarkup <> "" Then
                     'There is an activity/employee fee schedule markup.
-                    pBillRate = CDbl(.Rows(0).Item("EmpBillRate")) * CDbl(.Rows(0).Item("FSBRMarkup"))
+                    pBillRate = CDbl(If(IsDBNull(.Rows(0).Item("EmpBillRate")), .Rows(0).Item("EmpDirectBillRate"), .Rows(0).Item("EmpBillRate"))) * CDbl(.Rows(0).Item("FSBRMarkup"))
                 ElseIf sDirectExpenseMultiplier <> "" Then
                     'There is a fee schedule direct expense multiplier 
                     'rate, and there is no employee fee schedule detail 
                     'or group fee schedule detail for the activity/employee
                     'combination.
-                    pBillRate = CDbl(.Rows(0).Item("EmpCostRate")) * CDbl(.Rows(0).Item("FSDirectMulti"))
+                    pBillRate = CDbl(If(IsDBNull(.Rows(0).Item("EmpCostRate")), .Rows(0).Item("EmpDirectCostRate"), .Rows(0).Item("EmpCostRate"))) * CDbl(.Rows(0).Item("FSDirectMulti"))
                 End If
                 If IsDBNull(.Rows(0).Item("FSCostRate")) Then
                     'If the cost rate is null in the fee schedule detail,
