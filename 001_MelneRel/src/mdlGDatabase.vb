@@ -520,6 +520,9 @@ Convert:
 
             gp_ExceptionHandler(ex, False, True)
 
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            If cn IsNot Nothing Then cn.Close()
         End Try
     End Sub
     ''' <summary>
