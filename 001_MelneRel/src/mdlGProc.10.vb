@@ -206,6 +206,7 @@ Partial Module mdlGProc
 
         Catch ex As Exception
 
+            If adoDataReader IsNot Nothing AndAlso Not adoDataReader.IsClosed Then adoDataReader.Close()
             ' On a failure, the defaults set above and any rows already read stay in the globals.
             Call gp_ExceptionHandler(ex, False, True)
 
@@ -256,6 +257,7 @@ Partial Module mdlGProc
 
         Catch ex As Exception
 
+            If adoDataReader IsNot Nothing AndAlso Not adoDataReader.IsClosed Then adoDataReader.Close()
             Call gp_ExceptionHandler(ex, False, True)
 
         End Try
@@ -314,16 +316,16 @@ Partial Module mdlGProc
             End If
         Else
             ' If form is MDI
-            If li_Left < myForm.ParentForm.Left Then
+            If li_Left < 0 Then
                 li_Left = 0
             End If
-            If li_Left > (myForm.ParentForm.Right - 10) Then
+            If li_Left > (myForm.ParentForm.Width - 10) Then
                 li_Left = 0
             End If
-            If li_Top < myForm.ParentForm.Top Then
+            If li_Top < 0 Then
                 li_Top = 0
             End If
-            If li_Top > (myForm.ParentForm.Bottom - 10) Then
+            If li_Top > (myForm.ParentForm.Height - 10) Then
                 li_Top = 0
             End If
             If li_Height > myForm.ParentForm.Height - 10 Then
@@ -334,11 +336,11 @@ Partial Module mdlGProc
                 li_Width = myForm.MinimumSize.Width
                 li_Left = 0
             End If
-            If (li_Left + li_Width) > myForm.ParentForm.Right Then
+            If (li_Left + li_Width) > myForm.ParentForm.Width Then
                 li_Left = 0
                 li_Width = myForm.MinimumSize.Width
             End If
-            If (li_Top + li_Height) > myForm.ParentForm.Bottom Then
+            If (li_Top + li_Height) > myForm.ParentForm.Height Then
                 li_Top = 0
                 li_Height = myForm.MinimumSize.Height
             End If
@@ -373,14 +375,14 @@ Partial Module mdlGProc
         sSQL = "SELECT Count(ParamName) FROM BQSTable WHERE ParamName = ?;"
         adoDatabase = New OleDb.OleDbCommand(sSQL, cnGlobal)
         adoDatabase.Parameters.AddWithValue("@ParamName", sWhatItem)
-        ' From here on, every error is passed over and execution continues, including in the final
-        ' write. If the count query fails, lngCounter stays 0 and the value is inserted as a new
-        ' row.
-        On Error Resume Next
+        ' An error while cancelling the count command is passed over. Errors from the count query
+        ' and from the final write go to the caller.
         lngCounter = adoDatabase.ExecuteScalar
 
+        On Error Resume Next
         adoDatabase.Cancel()
         Err.Clear()
+        On Error GoTo 0
 
         ' OleDb binds parameters by position to the ? marks, not by name. The count parameter must
         ' be removed, and the value must be added before the name in every branch.
