@@ -241,7 +241,7 @@ Match:
                             ParentID = IdArray(wintNumberOfParentProjects)
                         End If
                     Next
-                    If ParentID <> "" Then
+                    If ParentID <> "" AndAlso wintNumberOfParentProjects > 1 Then
                         ' The top ancestor is located in band 0.
                         gridName.Rows.ColumnFilters(SearchField1).FilterConditions.Add(FilterComparisionOperator.Equals, ParentID)
                         wrowFoundRow = gridName.Rows.GetRowAtVisibleIndex(0)
@@ -265,11 +265,14 @@ Match:
                         Next
                         gridName.Select()
                         gridName.ActiveRow = wrowMatch
-                        wrowFoundRow.ChildBands(0).Rows(wrowFoundRow.ChildBands(0).Rows.IndexOf(wrowMatch)).Selected = True
+                        wrowMatch.Selected = True
                         Exit Function
                     End If
                 End If
             Catch ex As Exception
+                gp_ExceptionHandler(ex, True, True)
+                gp_FindRow = False
+                Exit Function
             End Try
 
             'find row and select
