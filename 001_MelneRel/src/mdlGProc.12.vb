@@ -40,7 +40,7 @@ Partial Module mdlGProc
                 .Override.SelectTypeCell = Infragistics.Win.UltraWinGrid.SelectType.None
                 .Override.SelectTypeRow = Infragistics.Win.UltraWinGrid.SelectType.Single
                 .Override.SelectTypeCol = Infragistics.Win.UltraWinGrid.SelectType.None
-                .Override.AllowAddNew = AllowAddNew.Yes
+                .Override.AllowAddNew = AllowAddNew.No
 
                 .Override.AllowDelete = DefaultableBoolean.False
 
@@ -120,6 +120,7 @@ Partial Module mdlGProc
     Public Sub gp_SetGridSummary(ByVal ColumnList As String, ByRef pGrid As Infragistics.Win.UltraWinGrid.UltraGrid, Optional ByVal HideSummariesIcon As Boolean = False, Optional ByVal CurrencyColumnList As String = "")
         Dim DetailArray() As String
         Dim CurrencyArray() As String
+        Dim SummaryNames As New System.Collections.Generic.List(Of String)
         Dim i As Short
         If Not CurrencyColumnList = "" Then
             CurrencyArray = CurrencyColumnList.Split(",")
@@ -152,11 +153,12 @@ Partial Module mdlGProc
                 End If
 
                 pGrid.DisplayLayout.Bands(0).Summaries.Add(SummaryType.Sum, pGrid.DisplayLayout.Bands(0).Columns(DetailArray(i).Trim()))
+                SummaryNames.Add(DetailArray(i))
             End If
         Next
 
-        ' Summary i is paired with the ith name in ColumnList, so formats line up only while no
-        ' listed column was skipped as hidden.
+        ' Summary i is paired with the ith name that received a summary, so hidden columns are
+        ' skipped in the pairing.
         If pGrid.DisplayLayout.Bands(0).Summaries.Count > 0 Then
             For i = 0 To pGrid.DisplayLayout.Bands(0).Summaries.Count - 1
                 ' With no currency list, every sum uses the plain two-decimal format.
@@ -164,7 +166,7 @@ Partial Module mdlGProc
                     If CurrencyArray.Length >= 0 Then
                         ' The search uses the untrimmed name, so spacing after commas must match
                         ' in both lists. For example, "Fee" does not match " Fee".
-                        If Array.BinarySearch(CurrencyArray, DetailArray(i)) < 0 Then
+                        If Array.BinarySearch(CurrencyArray, SummaryNames(i)) < 0 Then
                             ' This format gives two decimals with no grouping, so 1234.5 shows as
                             ' "1234.50".
                             pGrid.DisplayLayout.Bands(0).Summaries(i).DisplayFormat = "{0:0.00}"
@@ -193,17 +195,20 @@ Partial Module mdlGProc
         ' If the image file cannot be loaded, the Tag is already changed while the old picture
         ' stays.
         On Error Resume Next
+        Dim oldImage As System.Drawing.Image = objButton.Image
         ' Select Case
         Select Case UpDownValue
             Case "U", "u"
                 objButton.Tag = "<"
                 objButton.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\bottom.gif")
+                If Not oldImage Is Nothing AndAlso Not objButton.Image Is oldImage Then oldImage.Dispose()
                 ' This repaints the button at once rather than waiting for the caller's handler to
                 ' finish.
                 System.Windows.Forms.Application.DoEvents()
             Case Else
                 objButton.Tag = ">"
                 objButton.Image = System.Drawing.Image.FromFile(AppPath & "\Misc\top.gif")
+                If Not oldImage Is Nothing AndAlso Not objButton.Image Is oldImage Then oldImage.Dispose()
                 System.Windows.Forms.Application.DoEvents()
         End Select
     End Sub
