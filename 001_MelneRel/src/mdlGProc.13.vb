@@ -8,7 +8,7 @@ Partial Module mdlGProc
 	
 	Public Sub gp_DoNumKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
 		
-		If Asc(e.KeyChar) = 8 Or Asc(e.KeyChar) = Keys.Up Or Asc(e.KeyChar) = Keys.Down Then
+		If Asc(e.KeyChar) = 8 Then
 			
 		ElseIf Char.IsNumber(e.KeyChar) Or Char.IsDigit(e.KeyChar) Or e.KeyChar = "," Or e.KeyChar = "." Or e.KeyChar = "-" Then 
 			
@@ -85,7 +85,7 @@ Partial Module mdlGProc
 				msgB.Text2.Text = "Downloading Update:"
 				msgB.Show()
 					
-				msgB.pbProg.Maximum = CInt(response.ContentLength)
+				If response.ContentLength > 0 Then msgB.pbProg.Maximum = CInt(response.ContentLength)
 				gb_CancelPressed = False
 				
 				Do 
@@ -107,7 +107,7 @@ Partial Module mdlGProc
 				Loop While OffSet <> 0
 				
 				msgB.pbProg.Value = msgB.pbProg.Maximum
-				If gs_AutoUpdateFolder <> "" Then
+				If gs_AutoUpdateFolder <> "" And Directory.Exists(gs_AutoUpdateFolder) Then
 					If File.Exists(gs_AutoUpdateFolder & "\BQUpdate.exe") Then
 						If CopyFile(gs_AutoUpdateFolder & "\BQUpdate.exe", AppPath & "\BQUpdate.exe", 0) <> 0 Then
 							'-- Save settings in the registry
@@ -126,12 +126,15 @@ Cancel_File:
 				msgB = Nothing
 				everything = "Done"
 			Else
-				Dim strmr As New StreamReader(response.GetResponseStream, System.Text.Encoding.UTF7)
+				Dim strmr As New StreamReader(response.GetResponseStream)
 				everything = strmr.ReadToEnd()
 				strmr.Close()
 			End If
 			gf_GetWebDoc = everything
 		Catch ex As Exception
+			If Not strInStreamReader Is Nothing Then strInStreamReader.Close()
+			If Not BinaryStream Is Nothing Then BinaryStream.Close()
+			If Not msgB Is Nothing Then msgB.Close()
 			
 		End Try
 
@@ -301,7 +304,7 @@ Cancel_File:
         If e.KeyCode <> Keys.Left And e.KeyCode <> Keys.Right And e.KeyCode <> Keys.Up And e.KeyCode <> Keys.Down Then Exit Sub
 
         If Not objGrid.ActiveCell Is Nothing Then
-            If objGrid.ActiveCell.SelLength <> objGrid.ActiveCell.Text.Length Then lb_NoMove = False
+            If objGrid.ActiveCell.SelLength = objGrid.ActiveCell.Text.Length Then lb_NoMove = False
 
             If e.KeyCode = Keys.Left Then
                 If (objGrid.ActiveCell.SelStart = 0) And (objGrid.ActiveCell.SelLength = 0) Then
