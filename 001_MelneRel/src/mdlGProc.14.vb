@@ -76,7 +76,9 @@ Partial Module mdlGProc
             lstr_Minor = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileMinorPart
             lstr_Build = System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location).FileBuildPart
 
-            If CInt(lstr_UMajor) >= CInt(lstr_Major) And CInt(lstr_UMinor) >= CInt(lstr_Minor) And CInt(lstr_UBuild) > CInt(lstr_Build) Then
+            Dim lbolNewer As Boolean = False
+            lbolNewer = CInt(lstr_UMajor) > CInt(lstr_Major) OrElse (CInt(lstr_UMajor) = CInt(lstr_Major) AndAlso (CInt(lstr_UMinor) > CInt(lstr_Minor) OrElse (CInt(lstr_UMinor) = CInt(lstr_Minor) AndAlso CInt(lstr_UBuild) > CInt(lstr_Build))))
+            If lbolNewer Then
                 If lstr_Update <> "1" Then
 
                     l_File = ""
