@@ -406,11 +406,11 @@ Partial Module mdlGProc
         cnTempCon = New OleDbConnection(ls_ActConnect1)
         If cnTempCon.State = ConnectionState.Closed Then cnTempCon.Open()
 
-        ' The target table is emptied before the reload, so after this step it holds only the rows
-        ' read from the template database.
-        ls_msg = "DELETE * FROM EmpSecurityTemplate;"
+        ' When the template database is open, the target table is emptied before the reload, so
+        ' after this step it holds only the rows read from the template database.
+        ls_msg = "DELETE FROM EmpSecurityTemplate;"
         lcmd_RepairOther.CommandText = ls_msg
-        lcmd_RepairOther.ExecuteNonQuery()
+        If cnTempCon.State = ConnectionState.Open Then lcmd_RepairOther.ExecuteNonQuery()
 
         dt_temptbl = gf_GetDataTable("SELECT * FROM EmpSecurityTemplate", cnTempCon)
 
