@@ -579,9 +579,12 @@ Partial Module mdlGProc
             ' Grid events are suspended so the export does not fire the form's grid handlers for
             ' every row it reads.
             grd.EventManager.AllEventsEnabled = False
-            'export the grid to the selected excel file
-            objExcelExporter.Export(grd, FilePath)
-            grd.EventManager.AllEventsEnabled = True
+            Try
+                'export the grid to the selected excel file
+                objExcelExporter.Export(grd, FilePath)
+            Finally
+                grd.EventManager.AllEventsEnabled = True
+            End Try
 
             Return FilePath
 
