@@ -105,6 +105,7 @@ Partial Friend Module mdlGProc
                 pFieldType = "Boolean"
                 lsReportFieldName = "{ExpenseLog.ELFlag2}"
             Case "Exp Log Flag 3"
+                pFieldType = "Boolean"
                 lsReportFieldName = "{ExpenseLog.ELFlag3}"
             Case "Exp Log Posted"
                 pFieldType = "Boolean"
@@ -225,10 +226,10 @@ Partial Friend Module mdlGProc
                 pFieldType = "Boolean"
             Case "Time Expense Bill Rate"
                 lsReportFieldName = "{TimeExpense.TEBillRate}"
-                pFieldType = "Boolean"
+                pFieldType = "Integer"
             Case "Time Expense Cost Rate"
                 lsReportFieldName = "{TimeExpense.TECostRate}"
-                pFieldType = "Boolean"
+                pFieldType = "Integer"
             Case "Time Expense Reimbursable"
                 lsReportFieldName = "{ExpenseLog.Reimbursable}"
                 pFieldType = "Boolean"
@@ -339,6 +340,7 @@ Partial Friend Module mdlGProc
                 'end added
             End If
         Catch ex As System.Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Exit Sub inside the Try still runs this Finally. The wait cursor is therefore
             ' reset on the permission-denied paths as well as after the report opens.
@@ -361,6 +363,7 @@ Partial Friend Module mdlGProc
     Public Sub gp_RunProcess(ByVal pProcessName As String)
         Dim pProcessInfo As New ProcessStartInfo(pProcessName)
         Dim proc As Process = Process.Start(pProcessInfo)
+        If proc IsNot Nothing Then proc.Dispose()
 
     End Sub
 
