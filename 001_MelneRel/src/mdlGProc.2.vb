@@ -324,7 +324,8 @@ ProcessProject:
         'Load the project Data Adapter
         adProject.Fill(ds, "Project")
 
-        rsProject = ds.Tables("Project").Rows(0)
+        rsProject = Nothing
+        If ds.Tables("Project").Rows.Count > 0 Then rsProject = ds.Tables("Project").Rows(0)
 
         If rsProject Is Nothing Then
             If Updating = "GETALLPROJECTS" Then
@@ -628,6 +629,7 @@ ProcessProject:
 
 exitHandler:
         On Error Resume Next
+        If cnDB IsNot Nothing Then cnDB.Close()
         Exit Sub
 errHandler:
         ' A "connection busy" error jumps back to NextProject before myCounter has advanced, so
@@ -646,9 +648,10 @@ errHandler:
             Resume Next
         End If
         ' This closes any open reader so it does not hold the connection.
-        ird.Close()
+        If ird IsNot Nothing Then ird.Close()
 
         gp_ErrHandler(Err.Number, ErrorToString, "gp_RefreshProjectTotals", True, True)
+        Resume exitHandler
 
     End Sub
 
@@ -673,11 +676,11 @@ errHandler:
         ' An empty argument drops that criterion. An employee matches either directly on
         ' EmployeeID or as a group member through EGEmployeeID. Activities match the same way,
         ' through ActivityID or AGActivityID.
-        FSSearchstring = "FSID = '" & Trim(FSID) & "'"
-        If EmpID <> "" Then FSSearchstring = FSSearchstring & " AND ((EmployeeID = '" & Trim(EmpID) & "') OR (EGEmployeeID = '" & Trim(EmpID) & "'))"
-        If empgroup <> "" Then FSSearchstring = FSSearchstring & " AND EGID = '" & Trim(empgroup) & "'"
-        If actID <> "" Then FSSearchstring = FSSearchstring & " AND ((ActivityID = '" & Trim(actID) & "') OR (AGActivityID = '" & Trim(actID) & "'))"
-        If acgroup <> "" Then FSSearchstring = FSSearchstring & " AND AGID = '" & Trim(acgroup) & "'"
+        FSSearchstring = "FSID = '" & Replace(Trim(FSID), "'", "''") & "'"
+        If EmpID <> "" Then FSSearchstring = FSSearchstring & " AND ((EmployeeID = '" & Replace(Trim(EmpID), "'", "''") & "') OR (EGEmployeeID = '" & Replace(Trim(EmpID), "'", "''") & "'))"
+        If empgroup <> "" Then FSSearchstring = FSSearchstring & " AND EGID = '" & Replace(Trim(empgroup), "'", "''") & "'"
+        If actID <> "" Then FSSearchstring = FSSearchstring & " AND ((ActivityID = '" & Replace(Trim(actID), "'", "''") & "') OR (AGActivityID = '" & Replace(Trim(actID), "'", "''") & "'))"
+        If acgroup <> "" Then FSSearchstring = FSSearchstring & " AND AGID = '" & Replace(Trim(acgroup), "'", "''") & "'"
         ' The filter, and the sort set below, stay on the caller's DataView after this returns.
         dv.RowFilter = FSSearchstring
 
@@ -720,15 +723,15 @@ errHandler:
         acgroup += ""
 
         MsgDataSelected = ""
-        sTmp = "FSID = '" & Trim(FSID) & "'"
+        sTmp = "FSID = '" & Replace(Trim(FSID), "'", "''") & "'"
         'EmpID is used for matching name
-        If EmpID <> "" Then sTmp = sTmp & " AND ((EmployeeID = '" & Trim(EmpID) & "') OR (EGEmployeeID = '" & Trim(EmpID) & "'))"
+        If EmpID <> "" Then sTmp = sTmp & " AND ((EmployeeID = '" & Replace(Trim(EmpID), "'", "''") & "') OR (EGEmployeeID = '" & Replace(Trim(EmpID), "'", "''") & "'))"
         'empgroup is used in matching emp groups
-        If empgroup <> "" Then sTmp = sTmp & " AND EGID = '" & Trim(empgroup) & "'"
+        If empgroup <> "" Then sTmp = sTmp & " AND EGID = '" & Replace(Trim(empgroup), "'", "''") & "'"
         'actID is used for matching activity
-        If actID <> "" Then sTmp = sTmp & " AND ((ActivityID = '" & Trim(actID) & "') OR (AGActivityID = '" & Trim(actID) & "'))"
+        If actID <> "" Then sTmp = sTmp & " AND ((ActivityID = '" & Replace(Trim(actID), "'", "''") & "') OR (AGActivityID = '" & Replace(Trim(actID), "'", "''") & "'))"
         'acgroup is used for matching activity groups
-        If acgroup <> "" Then sTmp = sTmp & " AND AGID = '" & Trim(acgroup) & "'"
+        If acgroup <> "" Then sTmp = sTmp & " AND AGID = '" & Replace(Trim(acgroup), "'", "''") & "'"
         dv.RowFilter = sTmp
 
         ' If there are records, perform a search
@@ -767,15 +770,15 @@ errHandler:
         ExpID += ""
         Expgroup += ""
 
-        sSearchstring = "FSExpID = '" & Trim(EFSID) & "'"
+        sSearchstring = "FSExpID = '" & Replace(Trim(EFSID), "'", "''") & "'"
         'EmpID is used for matching name
-        If EmpID <> "" Then sSearchstring = sSearchstring & " AND ((EmployeeID = '" & Trim(EmpID) & "') OR (EGEmployeeID = '" & Trim(EmpID) & "'))"
+        If EmpID <> "" Then sSearchstring = sSearchstring & " AND ((EmployeeID = '" & Replace(Trim(EmpID), "'", "''") & "') OR (EGEmployeeID = '" & Replace(Trim(EmpID), "'", "''") & "'))"
         'empgroup is used in matching emp groups
-        If Empgroup <> "" Then sSearchstring = sSearchstring & " AND EGID = '" & Trim(Empgroup) & "'"
+        If Empgroup <> "" Then sSearchstring = sSearchstring & " AND EGID = '" & Replace(Trim(Empgroup), "'", "''") & "'"
         'ExpID is used for matching expense
-        If ExpID <> "" Then sSearchstring = sSearchstring & " AND ((ExpID = '" & Trim(ExpID) & "') OR (XGExpID = '" & Trim(ExpID) & "'))"
+        If ExpID <> "" Then sSearchstring = sSearchstring & " AND ((ExpID = '" & Replace(Trim(ExpID), "'", "''") & "') OR (XGExpID = '" & Replace(Trim(ExpID), "'", "''") & "'))"
         'Expgroup is used for matching expense groups
-        If Expgroup <> "" Then sSearchstring = sSearchstring & " AND XGID = '" & Trim(Expgroup) & "'"
+        If Expgroup <> "" Then sSearchstring = sSearchstring & " AND XGID = '" & Replace(Trim(Expgroup), "'", "''") & "'"
         dv.RowFilter = sSearchstring
 
 

@@ -150,6 +150,22 @@ Public Class BudgetTests
     End Sub
 
     <Fact>
+    Public Sub EmployeeWithAnApostropheChosenOnALineTakesTheFeeScheduleRate()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('O''Neil', 'ONeil', 'Active', 0)")
+        Exec("INSERT INTO FeeSchedule (FSID, FSName, Status) VALUES ('F1', 'Standard', 'Active')")
+        Exec("INSERT INTO FeeScheduleDetail (FSCounter, FSID, ActivityID, EmployeeID, FSBillRate) VALUES (?, 'F1', 'A1', 'O''Neil', 130)", Guid.NewGuid())
+        Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate, FSID) VALUES ('B1', 'Active', 0, 'F1')")
+        Exec("INSERT INTO BudgetActivity (BAID, BudgetID, ActivityID, BAHours, BARate) VALUES (?, 'B1', 'A1', 2, 0)", Guid.NewGuid())
+        Menu("mnuProjects", "mnuProjectsBudget")
+        Dim f As frmBudg = Application.OpenForms.OfType(Of frmBudg)().Single()
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = f.gridBudgetActivity.Rows(0)
+        f.gridBudgetActivity.ActiveRow = r
+        f.gridBudgetActivity.ActiveCell = r.Cells("EmployeeID")
+        Answering(Sub() r.Cells("EmployeeID").Value = "O'Neil")
+        Assert.Equal(130D, CDec(r.Cells("BARate").Value))
+    End Sub
+
+    <Fact>
     Public Sub ExpenseTotalCountsALineWithNoMarkupOrTaxStored()
         Exec("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('B1', 'Active', 0)")
         Exec("INSERT INTO BudgetExpense (BEID, BudgetID, EmployeeID, ExpID, BEUnits, BEAmt) VALUES (?, 'B1', 'E1', 'X1', 2, 40)", Guid.NewGuid())
