@@ -85,7 +85,7 @@ Partial Module mdlGProc
 
                                             Else
 
-                                                Exit Sub
+                                                Continue For
 
                                             End If
 
@@ -174,7 +174,7 @@ Partial Module mdlGProc
 
                                             Else
 
-                                                Exit Sub
+                                                Continue For
 
                                             End If
 
@@ -247,7 +247,7 @@ Partial Module mdlGProc
 
                                             Else
 
-                                                Exit Sub
+                                                Continue For
 
                                             End If
                                             ' The IsSub filter means an ID that belongs to a
@@ -318,7 +318,7 @@ Partial Module mdlGProc
 
                                             Else
 
-                                                Exit Sub
+                                                Continue For
 
                                             End If
                                             ' The IsSub filter means an ID that belongs to an
@@ -394,7 +394,7 @@ Partial Module mdlGProc
 
                                             Else
 
-                                                Exit Sub
+                                                Continue For
 
                                             End If
                                             strSQL = "SELECT ClientID FROM Client WHERE ClientID = '" & Replace(pID, "'", "''") & "';"
@@ -466,7 +466,7 @@ Partial Module mdlGProc
 
                                             Else
 
-                                                Exit Sub
+                                                Continue For
 
                                             End If
                                             strSQL = "SELECT ProjectID FROM Project WHERE ProjectID = '" & Replace(pID, "'", "''") & "';"
