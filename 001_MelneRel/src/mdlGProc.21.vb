@@ -44,9 +44,9 @@ Partial Module mdlGProc
             Dim yI As Object
             yI = CType(y, UltraGridCell).Value
 
-            ' When both cells are DBNull the result is -1, not 0, because x is checked first.
+            ' When both cells are DBNull the result is 0; otherwise a DBNull cell sorts first.
             If IsDBNull(xI) Then
-                comp = -1
+                comp = If(IsDBNull(yI), 0, -1)
             ElseIf IsDBNull(yI) Then
                 comp = 1
             Else
@@ -434,7 +434,7 @@ Partial Module mdlGProc
                         strSQL = "INSERT INTO ReportControl ( ReportID, EmployeeID, LastUpdated, ReportControlID ) VALUES("
                         strSQL = strSQL & "{guid {" & rsTemp("ReportID").ToString & "}}, "
                         strSQL = strSQL & "'" & pEmpTo & "', "
-                        strSQL = strSQL & "#" & CStr(System.TimeZone.CurrentTimeZone.ToUniversalTime(Now)) & "#, "
+                        strSQL = strSQL & "#" & MakeUSDATE(System.TimeZone.CurrentTimeZone.ToUniversalTime(Now)) & "#, "
                         strSQL = strSQL & "{guid {" & System.Guid.NewGuid.ToString & "}});"
                         gf_ExecuteQuery(strSQL, cnGlobal)
                     Loop
@@ -446,6 +446,7 @@ Partial Module mdlGProc
                     If rsTemp.IsClosed = False Then
                         rsTemp.Close()
                     End If
+                    Return False
                 End Try
             End If
 
