@@ -108,6 +108,7 @@ Partial Module mdlGProc
         ' The report's tables are compared by name with column 2 of the connection's Tables
         ' schema, which holds the table name.
         For table As Short = 0 To Report.Database.Tables.Count - 1
+            l_FileCheck = 0
             For colindex As Short = 0 To dt.Rows.Count - 1
                 If Report.Database.Tables(table).Name = dt.Rows(colindex)(2) Then
                     l_FileCheck = 99
@@ -118,6 +119,8 @@ Partial Module mdlGProc
                 ls_Message = "Not a BillQuick compatible Report file"
                 ls_Message = ls_Message & ".Please ask your system administrator to contact technical support immediately."
                 MessageBox.Show(ls_Message, "BillQuick", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                On Error Resume Next
+                Report.Close()
                 Exit Sub
             End If
         Next
@@ -205,8 +208,8 @@ Partial Module mdlGProc
         'in some cases
         On Error Resume Next
         ' li_FormulaCount is ByRef, so the caller's count is overwritten here with the report's
-        ' own formula count. The Resume Next set just above stays in force through the selection
-        ' and output steps, until an EMAIL or PDF export restores bad_rpt.
+        ' own formula count. The Resume Next set just above stays in force through the formula
+        ' loop, after which bad_rpt is restored.
         li_FormulaCount = Report.DataDefinition.FormulaFields.Count
 
 		For li_Idx = 0 To li_FormulaCount - 1
@@ -362,6 +365,7 @@ Partial Module mdlGProc
             End Select
 
         Next li_Idx
+        On Error GoTo bad_rpt
 
         'allow appending of record selection formula instead of destroying old one attached to the rpt
 
@@ -532,8 +536,9 @@ Partial Module mdlGProc
         ' The entry is pipe-delimited as name|path|selection, followed by a trailing " | ".
         gp_WriteRptList(ls_RptDispName & "|" & ls_ReportFile & "|" & ls_SelectionFormula & " | ")
         gp_ShowRptList()
-        ' On success the report is left open, because the preview viewer still uses it as its
-        ' ReportSource.
+        ' On success a previewed report is left open, because the preview viewer still uses it as
+        ' its ReportSource.
+        If UCase(Trim(PRorPV)) <> "PV" Then Report.Close()
         Exit Sub
 
 bad_rpt:
