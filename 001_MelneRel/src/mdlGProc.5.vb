@@ -48,6 +48,7 @@ Partial Module mdlGProc
                                                 new_font = New Font(fldr_obj.Font.Name, fldr_obj.Font.Size - 3, fldr_obj.Font.Style)
                                                 gr.PageUnit = GraphicsUnit.Inch
                                                 Dim size As SizeF = gr.MeasureString(gs_CoName, new_font)
+                                                gr.Dispose()
                                                 ' The string is measured in inches with a font 3
                                                 ' points smaller than the field's, then converted at
                                                 ' 1280 units per inch plus 256. For example, 2.0
@@ -129,6 +130,7 @@ Partial Module mdlGProc
     '
     'Dependencies: fp_MakeEasyFieldValue, fp_MakeEasyFieldName
     Function fp_MakeFilterString(ByVal Sel_Formula As String) As String
+        Dim gr As Graphics = Nothing
         ' Any exception returns an empty string. This includes a formula in which every clause is
         ' filtered out, because arr_ElmVal is then Nothing when its Length is read.
         Try
@@ -138,7 +140,7 @@ Partial Module mdlGProc
             Dim str_TempSel_Formula As String
             Dim int_Loop1 As Integer = 0
             Dim int_Loop2 As Integer = 0
-            Dim date_A As Date, date_B As Date, gr As Graphics
+            Dim date_A As Date, date_B As Date
             Const str_Font As String = "Arial"
             Dim new_font As Font, size As SizeF
 
@@ -381,12 +383,12 @@ Partial Module mdlGProc
                         ' are not reset per clause, so a date that cannot be sliced keeps its
                         ' earlier value.
                         If arr_ElmVal(int_Loop1).IndexOf(" AND ") - arr_ElmVal(int_Loop1).IndexOf(" DATE ") - 6 > 0 Then date_A = CDate(arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf(" DATE ") + 6), (arr_ElmVal(int_Loop1).IndexOf(" AND ") - arr_ElmVal(int_Loop1).IndexOf(" DATE ") - 6)))
-                        If arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf(" <= DATE ") - 9 <> 0 Then date_B = CDate(arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf(" <= DATE ") + 9), (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf(" <= DATE ") - 9)))
+                        If arr_ElmVal(int_Loop1).Contains(" <= DATE ") AndAlso arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf(" <= DATE ") - 9 <> 0 Then date_B = CDate(arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf(" <= DATE ") + 9), (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf(" <= DATE ") - 9)))
                         arr_FieldValues_From(int_Loop2) = CStr(date_A)
                         arr_FieldValues_To(int_Loop2) = CStr(date_B)
                     Else
                         If arr_ElmVal(int_Loop1).IndexOf(" AND ") - arr_ElmVal(int_Loop1).IndexOf(">=") - 3 > 0 Then arr_FieldValues_From(int_Loop2) = arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf(">=") + 3), (arr_ElmVal(int_Loop1).IndexOf(" AND ") - arr_ElmVal(int_Loop1).IndexOf(">=") - 3))
-                        If (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf("<=") - 3) > 0 Then arr_FieldValues_To(int_Loop2) = arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf("<=") + 3), (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf("<=") - 3))
+                        If arr_ElmVal(int_Loop1).Contains("<=") AndAlso (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf("<=") - 3) > 0 Then arr_FieldValues_To(int_Loop2) = arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf("<=") + 3), (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf("<=") - 3))
                     End If
                     '<
                 ElseIf arr_ElmVal(int_Loop1).Contains("<") Then
@@ -400,10 +402,10 @@ Partial Module mdlGProc
                         arr_FieldValues_To(int_Loop2) = CStr(date_B)
                     Else
                         If (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf("<") - 3) > 0 Then
-                            ' A non-date upper bound shows " --- " as its start. The offset of 3
-                            ' matches the padded "<= " form.
+                            ' A non-date upper bound shows " --- " as its start. The value is the
+                            ' text after "<" or "<=" and the spaces that follow the operator.
                             arr_FieldValues_From(int_Loop2) = " --- "
-                            arr_FieldValues_To(int_Loop2) = arr_ElmVal(int_Loop1).Substring((arr_ElmVal(int_Loop1).IndexOf("<") + 3), (arr_ElmVal(int_Loop1).Length - arr_ElmVal(int_Loop1).IndexOf("<") - 3))
+                            arr_FieldValues_To(int_Loop2) = arr_ElmVal(int_Loop1).Substring(arr_ElmVal(int_Loop1).IndexOf("<") + 1).TrimStart("="c, " "c)
                         End If
                     End If
                     '=
@@ -476,6 +478,7 @@ Partial Module mdlGProc
 
             Return str_TempSel_Formula
         Catch ex As Exception
+            If gr IsNot Nothing Then gr.Dispose()
             Return String.Empty
         End Try
 
