@@ -387,6 +387,9 @@ Partial Module mdlGProc
 			cbo.Rows.ColumnFilters.ClearAllFilters()
 			Return False
 		Catch ex As Exception
+			If pDisableEvents Then
+				cbo.EventManager.AllEventsEnabled = True
+			End If
 			Return False
 		End Try
 	End Function
