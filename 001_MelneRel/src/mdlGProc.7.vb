@@ -10,8 +10,8 @@ Partial Module mdlGProc
     ''' </summary>
     Public Sub gp_GetEmployeeCustomLabel()
 
-        Dim cmLabel As OleDb.OleDbCommand
-        Dim drLabel As OleDb.OleDbDataReader
+        Dim cmLabel As OleDb.OleDbCommand = Nothing
+        Dim drLabel As OleDb.OleDbDataReader = Nothing
 
         Try
 
@@ -201,6 +201,9 @@ Partial Module mdlGProc
             ' Any failure while querying or reading is passed to gp_ExceptionHandler and is not
             ' rethrown. Callers get no signal and continue with whatever the arrays then hold.
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If drLabel IsNot Nothing Then drLabel.Close()
+            If cmLabel IsNot Nothing Then cmLabel.Dispose()
         End Try
 
     End Sub
@@ -212,8 +215,8 @@ Partial Module mdlGProc
     ''' </summary>
     Public Sub gp_GetClientCustomLabel()
 
-        Dim cmLabel As OleDb.OleDbCommand
-        Dim drLabel As OleDb.OleDbDataReader
+        Dim cmLabel As OleDb.OleDbCommand = Nothing
+        Dim drLabel As OleDb.OleDbDataReader = Nothing
 
         Try
 
@@ -382,6 +385,9 @@ Partial Module mdlGProc
             ' As in the employee loader, errors are reported through gp_ExceptionHandler and not
             ' propagated to the caller.
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If drLabel IsNot Nothing Then drLabel.Close()
+            If cmLabel IsNot Nothing Then cmLabel.Dispose()
         End Try
 
 
