@@ -12,8 +12,8 @@ Partial Module mdlGProc
     ''' 4 the C-TIME caption. Any failure goes to gp_ExceptionHandler and is not rethrown.
     ''' </summary>
     Public Sub gp_GetTimeEntryCustomLabel()
-        Dim cmdTimeEntry As OleDbCommand
-        Dim rdoTS As OleDbDataReader
+        Dim cmdTimeEntry As OleDbCommand = Nothing
+        Dim rdoTS As OleDbDataReader = Nothing
 
         Try
             cmdTimeEntry = New OleDbCommand
@@ -85,12 +85,15 @@ Partial Module mdlGProc
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If rdoTS IsNot Nothing Then rdoTS.Close()
+            If cmdTimeEntry IsNot Nothing Then cmdTimeEntry.Dispose()
         End Try
 
     End Sub
     Public Sub gp_GetEstimateCustomLabel()
-        Dim cmdEstimate As OleDbCommand
-        Dim rdoES As OleDbDataReader
+        Dim cmdEstimate As OleDbCommand = Nothing
+        Dim rdoES As OleDbDataReader = Nothing
 
         Try
             'SCR 13316
@@ -129,11 +132,14 @@ Partial Module mdlGProc
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If rdoES IsNot Nothing Then rdoES.Close()
+            If cmdEstimate IsNot Nothing Then cmdEstimate.Dispose()
         End Try
     End Sub
     Public Sub gp_GetBudgetCustomLabel()
-        Dim cmdBudget As OleDbCommand
-        Dim rdoBS As OleDbDataReader
+        Dim cmdBudget As OleDbCommand = Nothing
+        Dim rdoBS As OleDbDataReader = Nothing
 
         Try
             cmdBudget = New OleDbCommand
@@ -171,12 +177,15 @@ Partial Module mdlGProc
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If rdoBS IsNot Nothing Then rdoBS.Close()
+            If cmdBudget IsNot Nothing Then cmdBudget.Dispose()
         End Try
 
     End Sub
     Public Sub gp_GetExpenseLogCustomLabel()
-        Dim cmdExpenseLog As OleDbCommand
-        Dim rdoEL As OleDbDataReader
+        Dim cmdExpenseLog As OleDbCommand = Nothing
+        Dim rdoEL As OleDbDataReader = Nothing
 
         Try
             'scr 15935
@@ -234,6 +243,9 @@ Partial Module mdlGProc
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If rdoEL IsNot Nothing Then rdoEL.Close()
+            If cmdExpenseLog IsNot Nothing Then cmdExpenseLog.Dispose()
         End Try
 
     End Sub
@@ -242,8 +254,8 @@ Partial Module mdlGProc
     ''' and input masks (indices 10 to 16) from CustomLabel rows whose cTableName is 'Vendor'.
     ''' </summary>
     Public Sub gp_GetVendorCustomLabel()
-        Dim cmdVendor As OleDbCommand
-        Dim rdoVR As OleDbDataReader
+        Dim cmdVendor As OleDbCommand = Nothing
+        Dim rdoVR As OleDbDataReader = Nothing
 
         Try
             cmdVendor = New OleDbCommand
@@ -404,6 +416,9 @@ Partial Module mdlGProc
 
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+        Finally
+            If rdoVR IsNot Nothing Then rdoVR.Close()
+            If cmdVendor IsNot Nothing Then cmdVendor.Dispose()
         End Try
 
     End Sub
