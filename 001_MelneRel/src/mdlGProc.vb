@@ -51,9 +51,9 @@ Partial Module mdlGProc
             For i = 0 To ldt_GetAssignedProjectID.Rows.Count - 1
                 ' The first ID gets no leading comma, so the result never starts with one.
                 If ls_AssignedProjList = "" Then
-                    ls_AssignedProjList = "'" & ldt_GetAssignedProjectID.Rows(i).Item("ProjectID") & "'"
+                    ls_AssignedProjList = "'" & gf_CleanString(CStr(ldt_GetAssignedProjectID.Rows(i).Item("ProjectID"))) & "'"
                 Else
-                    ls_AssignedProjList = ls_AssignedProjList & ",'" & ldt_GetAssignedProjectID.Rows(i).Item("ProjectID") & "'"
+                    ls_AssignedProjList = ls_AssignedProjList & ",'" & gf_CleanString(CStr(ldt_GetAssignedProjectID.Rows(i).Item("ProjectID"))) & "'"
                 End If
             Next
         End If
@@ -86,9 +86,9 @@ Partial Module mdlGProc
             Dim li_Index As Integer
             For li_Index = 0 To ldt_GetAssignedActivityID.Rows.Count - 1
                 If ls_AssignedActivityList = "" Then
-                    ls_AssignedActivityList = "'" & ldt_GetAssignedActivityID.Rows(li_Index).Item("ActivityID") & "'"
+                    ls_AssignedActivityList = "'" & gf_CleanString(CStr(ldt_GetAssignedActivityID.Rows(li_Index).Item("ActivityID"))) & "'"
                 Else
-                    ls_AssignedActivityList = ls_AssignedActivityList & ",'" & ldt_GetAssignedActivityID.Rows(li_Index).Item("ActivityID") & "'"
+                    ls_AssignedActivityList = ls_AssignedActivityList & ",'" & gf_CleanString(CStr(ldt_GetAssignedActivityID.Rows(li_Index).Item("ActivityID"))) & "'"
                 End If
             Next
         End If
@@ -120,9 +120,9 @@ Partial Module mdlGProc
             Dim i As Integer
             For i = 0 To ldt_GetAssignedExpenseID.Rows.Count - 1
                 If ls_AssignedExpenseList = "" Then
-                    ls_AssignedExpenseList = "'" & ldt_GetAssignedExpenseID.Rows(i).Item("ExpID") & "'"
+                    ls_AssignedExpenseList = "'" & gf_CleanString(CStr(ldt_GetAssignedExpenseID.Rows(i).Item("ExpID"))) & "'"
                 Else
-                    ls_AssignedExpenseList = ls_AssignedExpenseList & ",'" & ldt_GetAssignedExpenseID.Rows(i).Item("ExpID") & "'"
+                    ls_AssignedExpenseList = ls_AssignedExpenseList & ",'" & gf_CleanString(CStr(ldt_GetAssignedExpenseID.Rows(i).Item("ExpID"))) & "'"
                 End If
             Next
         End If
@@ -156,9 +156,9 @@ Partial Module mdlGProc
             Dim i As Integer
             For i = 0 To ldt_GetAssignedClientID.Rows.Count - 1
                 If ls_AssignedClientList = "" Then
-                    ls_AssignedClientList = "'" & ldt_GetAssignedClientID.Rows(i).Item("ClientID") & "'"
+                    ls_AssignedClientList = "'" & gf_CleanString(CStr(ldt_GetAssignedClientID.Rows(i).Item("ClientID"))) & "'"
                 Else
-                    ls_AssignedClientList = ls_AssignedClientList & ",'" & ldt_GetAssignedClientID.Rows(i).Item("ClientID") & "'"
+                    ls_AssignedClientList = ls_AssignedClientList & ",'" & gf_CleanString(CStr(ldt_GetAssignedClientID.Rows(i).Item("ClientID"))) & "'"
                 End If
             Next
         End If
@@ -305,7 +305,13 @@ Partial Module mdlGProc
                 Return False
             End Try
         Else
-            pGrid.DisplayLayout.Bands(pGrid.ActiveRow.Band.Index).ColumnFilters.ClearAllFilters()
+            If pGrid.ActiveRow Is Nothing Then
+                For Each l_Band As Infragistics.Win.UltraWinGrid.UltraGridBand In pGrid.DisplayLayout.Bands
+                    l_Band.ColumnFilters.ClearAllFilters()
+                Next
+            Else
+                pGrid.DisplayLayout.Bands(pGrid.ActiveRow.Band.Index).ColumnFilters.ClearAllFilters()
+            End If
             gp_FilterBySelection = True
         End If
     End Function
@@ -330,6 +336,7 @@ Partial Module mdlGProc
             End Try
         End Try
 
+        myRichboxTest.Dispose()
         gf_ConvertToRTF = ls_retString
     End Function
     ''' <summary>
