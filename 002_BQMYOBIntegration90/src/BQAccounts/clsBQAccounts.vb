@@ -68,7 +68,7 @@ Public Class clsBQAccounts
             If CheckID = "" Then
                 sFilter = gf_BuildGetFilterString("ACCOUNTS", cnGlobal)
             Else
-                sFilter = " AccountNumber=" & CheckID
+                sFilter = " AccountNumber='" & CheckID.Replace("'", "''") & "'"
             End If
 
             If sFilter <> "" Then
@@ -293,7 +293,7 @@ Public Class clsBQAccounts
             If CheckID = "" Then
                 sFilter = gf_BuildSendFilterString("ACCOUNTS", cnGlobal, bqDataProvider)
             Else
-                sFilter = " AccountID=" & CheckID
+                sFilter = " AccountID='" & CheckID.Replace("'", "''") & "'"
             End If
 
             If sFilter <> "" Then
@@ -494,7 +494,7 @@ Public Class clsBQAccounts
                     If sAction = "New" Then
 
                         'get the MYOB Link
-                        sSQL = "SELECT AccountID FROM Accounts WHERE AccountNumber = '" & sbReturn & "-" & sBQNumber.Substring(0, 4).Replace("'", "''") & "';"
+                        sSQL = "SELECT AccountID FROM Accounts WHERE AccountNumber = '" & sbReturn & "-" & sBQNumber.Substring(0, Math.Min(4, sBQNumber.Length)).Replace("'", "''") & "';"
                         sMYOBAccountNumber = gf_ExecuteQueryScalarODBC(sSQL, myODBCConn)
 
                         ' If the package has no such account yet, the link stays empty, so the
