@@ -126,9 +126,9 @@ Public Class clsBQInvoices
                 sMYOBLinkID = drTrans.Rows(i).Item("SaleID") & ""
                 sTransActionType = drTrans.Rows(i).Item("InvoiceTypeID") & ""
 
-                ' Any TransactionTable row holding this number in MYOBLinkID counts as already
-                ' imported.
-                sSQL = "SELECT COUNT(*) FROM TransactionTable WHERE MYOBLinkID=" & sMYOBLinkID
+                ' Any header row (PayID IS NULL) holding this number in MYOBLinkID counts as
+                ' already imported.
+                sSQL = "SELECT COUNT(*) FROM TransactionTable WHERE MYOBLinkID=" & sMYOBLinkID & " AND PayID IS NULL"
                 sPayFound = gf_ExecuteQueryScalar(sSQL, cnGlobal) & ""
 
                 If sPayFound <> "0" Then
@@ -211,7 +211,11 @@ Public Class clsBQInvoices
                     sSQL = "SELECT ProjectID FROM Project WHERE " & "MYOBLinkID=" & tempArrayList(0)
                     ' tempArrayList(0) is a MYOB JobID for single-job and joint sales; for "NO
                     ' PROJECT" it already holds a BQ ProjectID.
-                    sProjectID = gf_ExecuteQueryScalar(sSQL, cnGlobal) & ""
+                    If sProjectLink = "NO PROJECT" Then
+                        sProjectID = tempArrayList(0)
+                    Else
+                        sProjectID = gf_ExecuteQueryScalar(sSQL, cnGlobal) & ""
+                    End If
 
                     ' The Int16 counter limits this loop to 32767 payment lines.
                     For j As Int16 = 0 To (drPayLines.Rows.Count - 1)
@@ -228,8 +232,9 @@ Public Class clsBQInvoices
                         sJointInvoice = EnterInvoicePayment(tempInvNum, sInvoiceClientID, sTransInvBillAmt, sPayID)
                         ' This linking row carries the new PayID and uses the CustomerPaymentID as
                         ' MYOBLinkID. On later runs EnterInvoicePayment finds it by that pair, so
-                        ' the receipt is not inserted twice.
-                        If sJointInvoice = "True" Then
+                        ' the receipt is not inserted twice. For a joint sale the last receipt is
+                        ' split per job further down instead.
+                        If sJointInvoice = "True" AndAlso Not (sProjectLink = "JOINT INVOICE" AndAlso j = drPayLines.Rows.Count - 1) Then
                             'create a joint trans line for just this receipt
                             sSQL = "INSERT INTO TransactionTable(TransactionID,ClientID,ProjectID,TransactionDate,InvoiceDate,"
                             sSQL = sSQL & "TransactionInvNum,TransactionPayAmtApplied,"
@@ -276,7 +281,7 @@ Public Class clsBQInvoices
                     ' payment rows below read each job's TransactionInvBillAmt back from those
                     ' headers, so the call must come first. If it returns False, no payment rows
                     ' are split.
-                    If EnterJointInvoice(sMYOBLinkID, tempArrayList, sTransactionInvNum, sInvoiceClientID, sDueDate) = True Then
+                    If sPayFound <> "0" OrElse EnterJointInvoice(sMYOBLinkID, tempArrayList, sTransactionInvNum, sInvoiceClientID, sDueDate) = True Then
                         If sJointInvoice = "True" Then
 
                             Dim sProjTotalAmount As Integer = Double.Parse(sTransInvBillAmt)
@@ -333,7 +338,7 @@ Public Class clsBQInvoices
 
 
                                     sSQL = sSQL & gf_AppendSQLUpdateString("TransactionPayAmtApplied", sProjTranAmount, "Currency", "JET")
-                                    sSQL = sSQL & " WHERE " & gf_AppendSQLUpdateString("PayID", sPayID, "Guid", bqDataProvider)
+                                    sSQL = sSQL & " WHERE " & gf_AppendSQLUpdateString("PayID", sPayID, "Guid", bqDataProvider) & " AND ProjectID='" & Replace(sProjectID, "'", "''") & "'"
                                     gf_ExecuteQuery(sSQL, cnGlobal)
                                 Next j
                             End If 'if jointinvoice
@@ -657,6 +662,7 @@ NextTransaction:
                 End Try
 
                 sTransactionMemo = tempR.Text
+                tempR.Dispose()
                 sServiceAmt = drTrans.Rows(i).Item("ServiceAmt") & ""
                 ' Nulls become "0" so the Double.Parse calls below do not throw on empty strings.
                 If sServiceAmt = "" Then sServiceAmt = "0"
@@ -1493,6 +1499,7 @@ NextTransaction:
                 EnterInvoicePayment = "True"
             Else
                 'BQ--MYOB Sync: Update Template
+                PayID = gf_ExecuteQueryScalar("SELECT PayID FROM TransactionTable WHERE MYOBLinkID = " & CustomerPaymentID & " AND PayID is NOT NULL ;", cnGlobal) & ""
                 EnterInvoicePayment = "Update"
             End If
 
