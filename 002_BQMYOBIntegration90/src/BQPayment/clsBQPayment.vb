@@ -556,10 +556,15 @@ label_Nxt:
                     Else
 
                         'GET EACH LINE ITEM FROM THE CUSTOMERPAYMENTS TABLE
+                        AddedOK = False
                         sNumber = ""
 
                         strSQL = "SELECT * FROM TransactionTable"
-                        strSQL = strSQL & " WHERE PayID = '{" & lBQPayID & "}';"
+                        If bqDataProvider <> "JET" Then
+                            strSQL = strSQL & " WHERE PayID = '{" & lBQPayID & "}';"
+                        Else
+                            strSQL = strSQL & " WHERE PayID = {guid {" & lBQPayID & "}};"
+                        End If
                         rsTrans = gf_GetDataTable(cnGlobal, strSQL, 0, 10, 500000, True)
 
                         For b = 0 To rsTrans.Rows.Count - 1
