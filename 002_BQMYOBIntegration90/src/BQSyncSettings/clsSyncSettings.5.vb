@@ -76,13 +76,13 @@ Partial Public Class clsSyncSettings
         ' stored without asking.
         Dim checkedkey As String = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\MYOB", "MYOBDataFile", Nothing)
         If checkedkey Is Nothing Then
-            My.Computer.Registry.CurrentUser.CreateSubKey("MYOB")
+            My.Computer.Registry.CurrentUser.CreateSubKey("MYOB").Close()
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "MYOBDataFile", txtMYOBDB.Text)
         Else
             If Not checkedkey = txtMYOBDB.Text Then
                 Dim ans As DialogResult = MessageBox.Show("The MYOB data file for data transfer is being changed. Do you wish to continue?", "WELLEZA MYOB Integration", MessageBoxButtons.YesNo)
                 If ans = Windows.Forms.DialogResult.Yes Then
-                    My.Computer.Registry.CurrentUser.CreateSubKey("MYOB")
+                    My.Computer.Registry.CurrentUser.CreateSubKey("MYOB").Close()
                     My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "MYOBDataFile", txtMYOBDB.Text)
                 Else
                     ' Declining here skips the path and login writes and the success message. The
@@ -165,11 +165,11 @@ Partial Public Class clsSyncSettings
         chkDoNotGet.Checked = fs_GetValues(fi_CurrentGetItem, 10)
 
         Dim S As String = fs_GetValues(fi_CurrentGetItem, 12)
-        ' There is no Case Else here. An unknown value leaves the overwrite radios as they were
-        ' for the previously shown item.
+        ' Any value other than "1", including an empty one, shows Always.
         Select Case S
             Case "1" : optNeverGet.Checked = True
             Case "2" : optAlwaysGet.Checked = True
+            Case Else : optAlwaysGet.Checked = True
         End Select
         lblLastSyncGet.Text = fs_GetValues(fi_CurrentGetItem, 13)
     End Sub
