@@ -104,9 +104,11 @@ Public Class clsBQEmployee
                     ' address row.
                     If GlbProc.thisDBType = GlbProc.DBType.Wind2NonSQL Then
                         strAddrID = (dtUsers.Rows(i)("SYCARD_ID") & "")
-                        strQuery = " select CSYATP1_ID from sycard where SYCARD_ID=" & strAddrID
-                        Dim objCMD As New OleDb.OleDbCommand(strQuery, GlbProc.cnCardFile)
-                        strAddrID = objCMD.ExecuteScalar.ToString
+                        If strAddrID.Trim <> "" Then
+                            strQuery = " select CSYATP1_ID from sycard where SYCARD_ID=" & strAddrID
+                            Dim objCMD As New OleDb.OleDbCommand(strQuery, GlbProc.cnCardFile)
+                            strAddrID = (objCMD.ExecuteScalar & "")
+                        End If
                         strQuery = "SELECT SYADDR_ID,CADDR1,CADDR2,CCITY,CSTATE,CZIP,CCOUNTRY,CPHONE,CFAX,CEMAIL FROM SyAddr WHERE SYADDR_ID=" & strAddrID
                     End If
                     ' DeltekFMSSQL takes only the home address (lHome=1), and its phone and email
@@ -127,11 +129,12 @@ Public Class clsBQEmployee
                     End If
                     ' objCMD2 is set only for the two database types above. With any other type it
                     ' is still Nothing here, and the row fails into the log.
-                    Dim drAddr As OleDb.OleDbDataReader = objCMD2.ExecuteReader
+                    Dim drAddr As OleDb.OleDbDataReader = Nothing
+                    If Not (GlbProc.thisDBType = GlbProc.DBType.Wind2NonSQL AndAlso strAddrID.Trim = "") Then drAddr = objCMD2.ExecuteReader
 
                     ' If several address rows match, the last one wins. If none match, the address
                     ' fields stay empty.
-                    While drAddr.Read
+                    While drAddr IsNot Nothing AndAlso drAddr.Read
                         AdressStreet = (drAddr("Caddr1") & "")
                         AdressStreet = GlbProc.gf_TrimToFieldSize(AdressStreet.Trim, 55)
                         AddressStreet2 = (drAddr("Caddr2") & "")
@@ -162,7 +165,7 @@ Public Class clsBQEmployee
                     ' The command and the reader are released for every row, because a new command
                     ' is created on each pass.
                     objCMD2.Dispose()
-                    drAddr.Close()
+                    If drAddr IsNot Nothing Then drAddr.Close()
 
                     If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Then
                         Email = (dtUsers.Rows(i)("cWorkEmail") & "")
@@ -195,10 +198,10 @@ Public Class clsBQEmployee
                     Salary = (dtUsers.Rows(i)("NPPSALARY") & "")
                     DateHired = (dtUsers.Rows(i)("DHIREDATE") & "")
                     DateReleased = (dtUsers.Rows(i)("DTERMDATE") & "")
-                    ' Only a value containing "/" counts as a release date, so an empty value from
+                    ' Only a value containing the current date separator counts as a release date, so an empty value from
                     ' DBNull is dropped. Status below depends only on this, so any surviving date
                     ' marks the employee Terminated.
-                    If (DateReleased.IndexOf("/") = -1) Then
+                    If (DateReleased.IndexOf(Globalization.CultureInfo.CurrentCulture.DateTimeFormat.DateSeparator) = -1) Then
                         DateReleased = ""
                     End If
                     ' A failure reading eMarital, such as a missing column, is ignored and leaves
@@ -226,11 +229,11 @@ Public Class clsBQEmployee
                     End If
                     SuperVisorID = (dtUsers.Rows(i)("BMESUP_ID") & "")
 
-                    ' A supervisor key of 0, read as "0" or "0.00", means no supervisor. Any other
+                    ' A supervisor key of 0, read as "0" or "0.00", or an empty key, means no supervisor. Any other
                     ' key is swapped for that supervisor's CEMPID. If no row matches,
                     ' ExecuteScalar returns Nothing, ToString throws, and this employee is logged
                     ' and skipped.
-                    If SuperVisorID <> "0" And SuperVisorID <> "0.00" Then
+                    If SuperVisorID <> "0" And SuperVisorID <> "0.00" And SuperVisorID.Trim <> "" Then
                         strQuery = "SELECT CEMPID FROM bmemp WHERE BMEMP_ID=" & SuperVisorID
 
                         Dim objCMD3 As New OleDb.OleDbCommand(strQuery, GlbProc.cnW2)
