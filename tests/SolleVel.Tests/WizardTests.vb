@@ -146,6 +146,20 @@ Public Class WizardTests
         Assert.Equal(1, Count(sFile, "SELECT COUNT(*) FROM Payment WHERE ClientID='HARBOR'"))
     End Sub
 
+    ' An invoice of two lines (1002 gets a second line) is one invoice, not joint, with its two lines.
+    <Fact>
+    Public Sub Finish_AnInvoiceOfTwoLinesBecomesOneInvoice()
+        Dim sFile As String = NewDataFile(), sSource As String = SampleSource()
+        Using cn As New SqliteConnection("Data Source=" & sSource)
+            cn.Open()
+            Call New SqliteCommand("INSERT INTO arcttrxd VALUES (3, 2, 3, 22, 10, 2)", cn).ExecuteNonQuery()
+        End Using
+        Press(FilledWizard(sFile, sSource), "kFinish")
+        GlbProc.cnBQ.Close()
+        Assert.Equal(1, Count(sFile, "SELECT COUNT(*) FROM TransactionTable WHERE TransactionInvNum = '1002' AND PayID IS NULL AND TransactionJointInv = 0"))
+        Assert.Equal(2, Count(sFile, "SELECT COUNT(*) FROM ManInvDetail"))
+    End Sub
+
     <Fact>
     Public Sub LogFile_IsWrittenBesideTheProgram()
         Dim sLine As String = "log test " & Guid.NewGuid().ToString()

@@ -73,7 +73,7 @@ Public Class clsBQInvoice
             'Gettinf the recordcount in dataset
             strSQL = "SELECT artrxm.*, bmphase.cphaseid, arcttrxd.ninvamt, arcttrxd.ndetailid "
             strSQL = strSQL & "FROM (artrxm LEFT JOIN arcttrxd ON artrxm.artrxm_id = arcttrxd.artrxm_id) "
-            strSQL = strSQL & " LEFT JOIN bmphase ON arcttrxd.bmphase_id = bmphase.bmphase_id;"
+            strSQL = strSQL & " LEFT JOIN bmphase ON arcttrxd.bmphase_id = bmphase.bmphase_id ORDER BY artrxm.artrxm_id;"
             ' The left joins return one row per detail line, so an invoice with several lines
             ' appears several times; an invoice with no lines still appears once, with a null
             ' CPHASEID and NDETAILID.
@@ -126,6 +126,8 @@ Public Class clsBQInvoice
                     objProg.prgBar.Value = intCounter
                     Application.DoEvents()
 
+                    If intCounter > 0 AndAlso (ds.Rows(intCounter)("ARTRXM_ID") & "") = (ds.Rows(intCounter - 1)("ARTRXM_ID") & "") Then Continue For
+
                     ' A fresh GUID is made for every row, including skipped ones, so the log names
                     ' a GUID even for rows that were never inserted.
                     strGUID = Guid.NewGuid.ToString
@@ -144,6 +146,7 @@ Public Class clsBQInvoice
                         ' invoice and moves on. If no bmclt row matches, strClientID keeps the
                         ' numeric id.
                         sql = "SELECT CCLIENTID FROM bmclt WHERE BMCLT_ID=" & strClientID
+                        strSQL = sql
 
                         cmd = New OleDbCommand(sql, cnW2)
                         dr = cmd.ExecuteReader()
@@ -158,6 +161,7 @@ Public Class clsBQInvoice
                         strProjectCode = strProjectCode.Trim
 
                         sql = "SELECT CPROJECT,CPROJTITLE FROM bmproj WHERE BMPROJ_ID=" & strProjectCode
+                        strSQL = sql
 
                         cmd = New OleDbCommand(sql, cnW2)
                         dr = cmd.ExecuteReader()
@@ -306,6 +310,7 @@ Public Class clsBQInvoice
                         ' time entry whose TransNumOld equals it to this invoice's GUID. A
                         ' repeated invoice row overwrites the link with the newest GUID.
                         sql = sql & "WHERE (TransNumOld = " & strMYOBLINK & "); "
+                        strSQL = sql
 
                         gf_ExecuteQuery(sql, BQConn)
 
@@ -316,6 +321,7 @@ Public Class clsBQInvoice
                         ' Expense entries are matched on MYOBLinkID and get both the GUID and
                         ' ELBilled "P".
                         sql = sql & "WHERE (MYOBLinkID = " & strMYOBLINK & "); "
+                        strSQL = sql
 
                         gf_ExecuteQuery(sql, BQConn)
 
@@ -324,6 +330,7 @@ Public Class clsBQInvoice
                         If strSystemFlag = "-1" Then
 
                             sql = "SELECT * FROM ARCTTRXD WHERE ARTRXM_ID = " & strMYOBLINK
+                            strSQL = sql
                             ds1 = gf_GetDataTable(W2Conn, sql, 0, 5000, 800000, True)
 
                             For intCnt = 0 To ds1.Rows.Count - 1
@@ -352,6 +359,7 @@ Public Class clsBQInvoice
                                 sql = sql & gf_AppendSQLInsertString("0", "Number", "JET") & ","
                                 sql = sql & gf_AppendSQLInsertString("0", "Number", "JET") & ","
                                 sql = sql & gf_AppendSQLInsertString(strNarrAmt.ToString, "Number", "JET") & ")"
+                                strSQL = sql
 
                                 gf_ExecuteQuery(sql, BQConn)
 
@@ -360,8 +368,8 @@ Public Class clsBQInvoice
 
                     End If
                 Catch ex As Exception
-                    ' This logs strSQL, the last statement built in that variable. Failures in
-                    ' statements built in sql still show that earlier text.
+                    ' This logs strSQL, which also receives each statement built in sql, so it
+                    ' holds the last statement run.
                     WriteToLogFile("Error While sending Invoice " & strGUID & " for Client " & strClientID & " for Project" & strProjectCode & " To BillQuick " & vbNewLine & ex.Message & vbNewLine & "SQL Statement " & strSQL)
                 End Try
 
