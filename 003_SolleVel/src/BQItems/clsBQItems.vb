@@ -64,7 +64,7 @@ Public Class clsBQItems
                     ' codes become "CODE:" with an empty detail.
                     If ActivityCode.Length > 15 Then
                         ActivitySub = ActivityCode.Substring(0, 15)
-                        sDetail = ActivityCode.Replace(ActivitySub, "")
+                        sDetail = ActivityCode.Substring(15)
                         If sDetail.Length > 15 Then
                             sDetail = sDetail.Substring(0, 15)
                         End If
@@ -168,7 +168,7 @@ Public Class clsBQItems
                     ' of up to 15 characters, joined with ":".
                     If ExpenseCode.Length > 15 Then
                         ExpenseSub = ExpenseCode.Substring(0, 15)
-                        sDetail = ExpenseCode.Replace(ExpenseSub, "")
+                        sDetail = ExpenseCode.Substring(15)
                         If sDetail.Length > 15 Then
                             sDetail = sDetail.Substring(0, 15)
                         End If
@@ -194,6 +194,7 @@ Public Class clsBQItems
                     Else : isInActive = "-1"
                     End If
                     ExpenseBillable = "-1"
+                    CreateDate = Now.ToString
                     Select_Query = "INSERT INTO Expense(ExpID,ExpCode,ExpSub,ExpBillable,"
                     Select_Query += "ExpDescription,ExpCost,"
                     Select_Query += "isInActive,Exp_Memo,ExpMarkup,"
