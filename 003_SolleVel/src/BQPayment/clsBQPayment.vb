@@ -193,6 +193,7 @@ Public Class clsBQPayment
                         strQry = "SELECT CPROJECT FROM bmproj WHERE BMPROJ_ID=" & ProjectID
                         cmd = New OleDbCommand(strQry, cnW2)
                         ProjectID = cmd.ExecuteScalar.ToString
+                        cmd.Dispose()
                         ProjectID = ProjectID.Trim
                         'Bill Group id 
                         strBillGroup = ProjDT.Rows(0).Item("BMBGRP_ID") & ""
@@ -228,6 +229,10 @@ Public Class clsBQPayment
                         ' at all.
                         ProjectID = ProjectCode + ":" + PhaseCode
                         InvAmt = (W2PayDT.Rows(TranCnt).Item("PayAmt") & "")
+                        If Payment = "A" Then
+                            ProjectMatterNum = InvAmt
+                            CreditRef = InvAmt
+                        End If
                         TransGuid = System.Guid.NewGuid.ToString()
                         strSQL = "INSERT INTO TransactionTable(PayID,ClientID,ProjectID,"
                         strSQL = strSQL & "TransactionDate,TransactionInvNum,TransactionPayAmtApplied,CRA,InvRetainerAmtApplied,"
