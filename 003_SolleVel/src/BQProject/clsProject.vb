@@ -205,10 +205,10 @@ NextLine:
                     CliCode = CliCode.Trim
 
                     If thisDBType = DBType.Wind2NonSQL Then
-                        SQLFMS = "SELECT CCLIENTID FROM bmclt WHERE BMCLT_ID=" & CliCode
+                        SQLFMS = "SELECT CCLIENTID FROM bmclt WHERE BMCLT_ID=" & IIf(CliCode = "", "NULL", CliCode)
                     End If
                     If thisDBType = DBType.DeltekFMSSQL Then
-                        SQLFMS = "SELECT CCLIENTID,SyFirm_ID FROM bmclt WHERE BMCLT_ID=" & CliCode
+                        SQLFMS = "SELECT CCLIENTID,SyFirm_ID FROM bmclt WHERE BMCLT_ID=" & IIf(CliCode = "", "NULL", CliCode)
                     End If
 
                     Cmd = New OleDb.OleDbCommand(SQLFMS, cnW2)
@@ -230,7 +230,7 @@ NextLine:
                     ProjMgr = CStr(dtProject.Rows(i).Item("BMEMP_ID") & "")
                     ProjMgr = ProjMgr.Trim
 
-                    SQLFMS = "SELECT CEMPID FROM bmemp WHERE BMEMP_ID=" & ProjMgr
+                    SQLFMS = "SELECT CEMPID FROM bmemp WHERE BMEMP_ID=" & IIf(ProjMgr = "", "NULL", ProjMgr)
                     Cmd = New OleDb.OleDbCommand(SQLFMS, cnW2)
                     DRWind2 = Cmd.ExecuteReader()
 
@@ -304,14 +304,14 @@ NextLine:
 
                         SQLFMS = "SELECT sycard.csyatp1_id, syaddr.SYADDR_ID,syaddr.CADDR1,syaddr.CADDR2,syaddr.CCITY,syaddr.CSTATE,syaddr.CZIP,syaddr.CCOUNTRY "
                         SQLFMS += "FROM sycard INNER JOIN syaddr ON sycard.csyatp1_id = syaddr.syaddr_id "
-                        SQLFMS += "WHERE (((sycard.sycard_id)=" & AddrID & ")); "
+                        SQLFMS += "WHERE (((sycard.sycard_id)=" & IIf(AddrID = "", "NULL", AddrID) & ")); "
 
                         Cmd = New OleDb.OleDbCommand(SQLFMS, cnCardFile)
                     End If
 
                     If thisDBType = DBType.DeltekFMSSQL Then
                         SQLFMS = "SELECT CADDR1,CADDR2,CCITY,CSTATE,CZIP,CCOUNTRY "
-                        SQLFMS += "FROM Syfrmad WHERE SYFirm_ID=" & AddrID & "; "
+                        SQLFMS += "FROM Syfrmad WHERE SYFirm_ID=" & IIf(AddrID = "", "NULL", AddrID) & "; "
 
                         Cmd = New OleDb.OleDbCommand(SQLFMS, cnW2)
                     End If
