@@ -82,6 +82,7 @@ Partial Public Class frmPrefrences
             .ShowEffects = True
             .ShowHelp = True
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                blnAskForSaveChanges = True
                 lblFontName1.Text = .Font.Name.ToString
                 lblFontSize1.Text = .Font.Size.ToString
                 ' Only Bold and Italic go into the style label. Underline and strikeout are not
@@ -96,7 +97,6 @@ Partial Public Class frmPrefrences
                     lblFontStyle1.Text = "Regular"
                 End If
             Else
-                blnAskForSaveChanges = True
                 TreeUP.Select()
             End If
         End With
@@ -118,9 +118,8 @@ PROC_ERR:
         Dim tempColor_BG As Object
 		tempColor_BG = gf_ColorCommonDialog(Me)
 		
-		' With Option Strict Off a zero result counts as False, so a zero colour leaves the label
-		' and preview unchanged.
-		If tempColor_BG Then
+		' The result is Nothing on cancel, else the colour as text, " 0" for black.
+		If Not tempColor_BG Is Nothing Then
 			lblBG1.Text = CStr(tempColor_BG)
 			lblBGColor1.BackColor = System.Drawing.ColorTranslator.FromOle(tempColor_BG)
 			fp_SetBackColor_C()
@@ -145,9 +144,7 @@ PROC_ERR:
 		
         Dim tempColor_FG As Object
         tempColor_FG = gf_ColorCommonDialog(Me)
-        ' The extra zero test lets a zero colour value through, which the background handler does
-        ' not.
-        If tempColor_FG Or tempColor_FG = "0" Then
+        If Not tempColor_FG Is Nothing Then
             lblFG1.Text = CStr(tempColor_FG)
             lblFGColor1.BackColor = System.Drawing.ColorTranslator.FromOle(tempColor_FG)
             fp_SetForeColor_C()
