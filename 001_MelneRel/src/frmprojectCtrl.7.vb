@@ -209,7 +209,7 @@ Partial Public Class frmprojectCtrl
         sProjectID = cmbProjectIDTb2.ActiveRow.Cells("ProjectID").Value
 
         'EMPLOYEE
-        dr = tblEmployeeTb2.Select("ProjectID='" & sProjectID & "'")
+        dr = tblEmployeeTb2.Select("ProjectID='" & sProjectID.Replace("'", "''") & "'")
 
         If dr.Length > 0 Then
             cmbEmployeeIDTb2.DisplayLayout.Bands(0).ColumnFilters("ProjectID").ClearFilterConditions()
@@ -220,7 +220,7 @@ Partial Public Class frmprojectCtrl
         End If
 
         'EXPENSE
-        dr = tblExpenseTb2.Select("ProjectID='" & sProjectID & "'")
+        dr = tblExpenseTb2.Select("ProjectID='" & sProjectID.Replace("'", "''") & "'")
 
         If dr.Length > 0 Then
 
@@ -233,7 +233,7 @@ Partial Public Class frmprojectCtrl
 
         End If
         'ACTIVITY
-        dr = tblActivityTb2.Select("ProjectID='" & sProjectID & "'")
+        dr = tblActivityTb2.Select("ProjectID='" & sProjectID.Replace("'", "''") & "'")
 
         If dr.Length > 0 Then
             cmbActivityIDTb2.DisplayLayout.Bands(0).ColumnFilters("ProjectID").ClearFilterConditions()
@@ -260,7 +260,7 @@ Partial Public Class frmprojectCtrl
         sEmployeeID = cmbEmployeeIDTb2.ActiveRow.Cells("EmployeeID").Value
 
         'EMPLOYEE
-        dr = tblEmployeeTb2.Select("EmployeeID='" & sEmployeeID & "'")
+        dr = tblEmployeeTb2.Select("EmployeeID='" & sEmployeeID.Replace("'", "''") & "'")
 
         If dr.Length > 0 Then
             cmbEmployeeIDTb2.DisplayLayout.Bands(0).ColumnFilters("EmployeeID").ClearFilterConditions()
@@ -271,7 +271,7 @@ Partial Public Class frmprojectCtrl
         End If
 
         'EXPENSE
-        dr = tblExpenseTb2.Select("EmployeeID='" & sEmployeeID & "'")
+        dr = tblExpenseTb2.Select("EmployeeID='" & sEmployeeID.Replace("'", "''") & "'")
 
         If dr.Length > 0 Then
             cmbExpenseIDTb2.DisplayLayout.Bands(0).ColumnFilters("EmployeeID").ClearFilterConditions()
@@ -281,7 +281,7 @@ Partial Public Class frmprojectCtrl
             cmbExpenseIDTb2.DisplayLayout.Bands(0).ColumnFilters("EmployeeID").ClearFilterConditions()
         End If
         'ACTIVITY
-        dr = tblActivityTb2.Select("EmployeeID='" & sEmployeeID & "'")
+        dr = tblActivityTb2.Select("EmployeeID='" & sEmployeeID.Replace("'", "''") & "'")
 
         If dr.Length > 0 Then
             cmbActivityIDTb2.DisplayLayout.Bands(0).ColumnFilters("EmployeeID").ClearFilterConditions()
