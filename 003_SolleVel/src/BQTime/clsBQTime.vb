@@ -174,7 +174,7 @@ Public Class clsBQTime
                     ' "ABCDEFGHIJKLMNO:PQRST", and "LAB" becomes "LAB:".
                     If ActivityID.Length() > 15 Then
                         strActivityCode = ActivityID.Substring(0, 15)
-                        strActivitySub = ActivityID.Replace(strActivityCode, "")
+                        strActivitySub = ActivityID.Substring(15)
                         If strActivitySub.Length > 15 Then
                             strActivitySub = strActivitySub.Substring(0, 15)
                         End If
