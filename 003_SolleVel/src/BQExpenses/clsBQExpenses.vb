@@ -179,7 +179,7 @@ Public Class clsBQExpenses
                     ' Shorter codes get a trailing colon.
                     If eExpCode.Length > 15 Then
                         tAccountPart = eExpCode.Substring(0, 15)
-                        tVehiclePart = eExpCode.Replace(tAccountPart, "")
+                        tVehiclePart = eExpCode.Substring(15)
                         If tVehiclePart.Length > 15 Then
                             tVehiclePart = tVehiclePart.Substring(0, 15)
                         End If
