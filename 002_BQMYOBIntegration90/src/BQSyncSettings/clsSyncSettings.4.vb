@@ -78,14 +78,14 @@ Partial Public Class clsSyncSettings
             MYOBapp = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", Nothing)
 
             If MYOBapp Is Nothing Then
-                My.Computer.Registry.CurrentUser.CreateSubKey("MYOB")
+                My.Computer.Registry.CurrentUser.CreateSubKey("MYOB").Close()
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", lblBillQuickDataFile.Text)
                 'default is velrovio
             ElseIf MYOBapp = lblBillQuickDataFile.Text Then
                 'do nothing
             Else
                 MessageBox.Show("The VelroVio data file for data transfer is being changed!", "WELLEZA MYOB Integration", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                My.Computer.Registry.CurrentUser.CreateSubKey("MYOB")
+                My.Computer.Registry.CurrentUser.CreateSubKey("MYOB").Close()
                 My.Computer.Registry.SetValue("HKEY_CURRENT_USER\MYOB", "BQDataTranserFile", lblBillQuickDataFile.Text)
             End If
 
