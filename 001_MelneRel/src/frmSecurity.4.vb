@@ -119,9 +119,9 @@ Partial Public Class frmSecurity
             gridMod.BeginUpdate()
             fp_PopulateParentNode(ls_Emp, False)
             gridMod.EndUpdate()
-            If gridMod.Rows.Count > 1 Then
-                gridMod.Rows(1).Selected = True
-                gridMod.ActiveRow = gridMod.Rows(1)
+            If gridMod.Rows.Count > 0 Then
+                gridMod.Rows(0).Selected = True
+                gridMod.ActiveRow = gridMod.Rows(0)
             End If
             For li_Node As Integer = 0 To trvSecurity.Nodes(0).Nodes.Count - 1
                 If trvSecurity.Nodes(0).Nodes(li_Node).Expanded Then fp_FillNode(trvSecurity.Nodes(0).Nodes(li_Node))
