@@ -258,8 +258,8 @@ Partial Public Class frmDocManagement
         ' A top-level row is a client. A child row is one of its projects and uses the project
         ' template.
         If gridDoc.ActiveRow.ParentRow Is Nothing Then
-            TB.Tools.Item("kCreate").SharedProps.Enabled = True
-            Me.TBContext.Tools.Item("kCreate").SharedProps.Enabled = True
+            TB.Tools.Item("kCreate").SharedProps.Enabled = fbAllowCreate
+            Me.TBContext.Tools.Item("kCreate").SharedProps.Enabled = fbAllowCreate
             CType(Me.TB.Tools.Item("kSearch"), TextBoxTool).Text = gridDoc.ActiveRow.Cells("ClientID").Text & ""
 
             ExplorerView.Items.Clear()
@@ -285,8 +285,8 @@ Partial Public Class frmDocManagement
             If CType(TB.Tools.Item("kACFolders"), StateButtonTool).Checked = False Then
                 ExplorerView.Items.Clear()
             End If
-            TB.Tools.Item("kCreate").SharedProps.Enabled = True
-            Me.TBContext.Tools.Item("kCreate").SharedProps.Enabled = True
+            TB.Tools.Item("kCreate").SharedProps.Enabled = fbAllowCreate
+            Me.TBContext.Tools.Item("kCreate").SharedProps.Enabled = fbAllowCreate
             CType(Me.TB.Tools.Item("kSearch"), TextBoxTool).Text = gridDoc.ActiveRow.Cells("ClientID").Text & ""
             ExplorerView.Items.Clear()
             lp_ChangeDir()
@@ -429,7 +429,7 @@ ErrHand:
             If CSI.IsFolder Then
                 Explorer1.RootItem = CSI
                 If CSI.Path.ToString.Trim <> "" Then
-                    DocToolBar.Tools.Item("ViewMenu").SharedProps.Enabled = True
+                    DocToolBar.Tools.Item("ViewMenu").SharedProps.Enabled = fbAllowOpenFiles
                     ViewMenu.MenuItems(0).Visible = True
                     ViewMenu.MenuItems(1).Visible = True
                     ViewMenu.MenuItems(2).Visible = True
