@@ -106,7 +106,7 @@ Partial Public Class frmSettings
     ''' </summary>
     Private Sub frmSettings_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
         If Me.Enabled = True Then
-            If Not IsNothing(fInvSelSS.SelectedReport) Then
+            If Not IsNothing(fInvSelSS) AndAlso Not IsNothing(fInvSelSS.SelectedReport) Then
                 Dim strSelected As String = fInvSelSS.SelectedReport.ToString
                 If strSelected <> "" Then
                     Select Case fInvSelSS.Tag

@@ -180,6 +180,15 @@ Public Class UtilitiesTests
         Assert.Equal("Hourly Invoices\Hourly Invoice(acc sum).rpc", frmSettings.DefInstance.txtDIHr.Text)
     End Sub
 
+    <Fact>
+    Public Sub NewDataFilePasswordsDifferingInCaseAreRefused()
+        MenuOnce("mnuSettings", "mnuSettingsSystem")
+        Dim f As frmSettings = frmSettings.DefInstance
+        f.txtOldPwd.Text = "admin" : f.txtNewPwd1.Text = "Secret" : f.txtNewPwd2.Text = "secret"
+        Assert.Equal({" The new password in both input boxes are not matching." & vbLf}, Answering("OK", Sub() f.GetType().GetMethod("cmdChange_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.cmdChange, EventArgs.Empty})))
+        Assert.Equal("admin", gs_DBPwd)
+    End Sub
+
     ''' <summary>The user's part in the file dialog: the file name pName typed (else the one it offers), then the button pButton.</summary>
     Private Shared Function FileDialog(ByVal pButton As String, Optional ByVal pName As String = Nothing) As Action(Of Form)
         Return Sub(f As Form)
