@@ -867,6 +867,7 @@ ErrHand:
         ' Toolbar value changes during Load are ignored.
         If fb_IsLoading = True Then Exit Sub
         On Error Resume Next
+        fntStyle = FontStyle.Regular
         If txtMemo.SelectionFont.Bold = True Then fntStyle = fntStyle Or FontStyle.Bold
         If txtMemo.SelectionFont.Italic = True Then fntStyle = fntStyle Or FontStyle.Italic
         If txtMemo.SelectionFont.Underline = True Then fntStyle = fntStyle Or FontStyle.Underline
@@ -885,6 +886,7 @@ ErrHand:
     Private Sub cmbFontList_SelectedIndexChanged()
         If fb_IsLoading = True Then Exit Sub
         On Error Resume Next
+        fntStyle = FontStyle.Regular
         If txtMemo.SelectionFont.Bold = True Then fntStyle = fntStyle Or FontStyle.Bold
         If txtMemo.SelectionFont.Italic = True Then fntStyle = fntStyle Or FontStyle.Italic
         If txtMemo.SelectionFont.Underline = True Then fntStyle = fntStyle Or FontStyle.Underline
