@@ -270,20 +270,7 @@ err_Renamed:
         ' previous value. The style is rebuilt from the selection's own flags.
         On Error Resume Next
         fntStyle = FontStyle.Regular
-        If txtMemo.SelectionFont IsNot Nothing Then
-            If txtMemo.SelectionFont.Bold = True Then
-                fntStyle = fntStyle Or FontStyle.Bold
-            End If
-            If txtMemo.SelectionFont.Italic = True Then
-                fntStyle = fntStyle Or FontStyle.Italic
-            End If
-            If txtMemo.SelectionFont.Underline = True Then
-                fntStyle = fntStyle Or FontStyle.Underline
-            End If
-            If txtMemo.SelectionFont.Strikeout = True Then
-                fntStyle = fntStyle Or FontStyle.Strikeout
-            End If
-        End If
+        If txtMemo.SelectionFont IsNot Nothing Then fntStyle = txtMemo.SelectionFont.Style
         li_fontsize = CType(CType(TBSpell.Toolbars(0).Tools("kFontSize"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Text, Short)
 
         'Ticket 75141
@@ -422,20 +409,7 @@ err_Renamed:
         ' rebuilt from the selection, and the font name is read only while the list is enabled.
         On Error Resume Next
         fntStyle = FontStyle.Regular
-        If txtMemo.SelectionFont IsNot Nothing Then
-            If txtMemo.SelectionFont.Bold = True Then
-                fntStyle = fntStyle Or FontStyle.Bold
-            End If
-            If txtMemo.SelectionFont.Italic = True Then
-                fntStyle = fntStyle Or FontStyle.Italic
-            End If
-            If txtMemo.SelectionFont.Underline = True Then
-                fntStyle = fntStyle Or FontStyle.Underline
-            End If
-            If txtMemo.SelectionFont.Strikeout = True Then
-                fntStyle = fntStyle Or FontStyle.Strikeout
-            End If
-        End If
+        If txtMemo.SelectionFont IsNot Nothing Then fntStyle = txtMemo.SelectionFont.Style
         li_fontsize = CType(CType(TBSpell.Toolbars(0).Tools("kFontSize"), Infragistics.Win.UltraWinToolbars.ComboBoxTool).Text, Short)
 
         'Ticket 75141

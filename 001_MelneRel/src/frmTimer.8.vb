@@ -319,20 +319,7 @@ Partial Public Class frmTimer
         ' then skipped, and the font is built from the fields' current values.
         On Error Resume Next
         fntStyle = FontStyle.Regular
-        If txtMemo.SelectionFont IsNot Nothing Then
-            If txtMemo.SelectionFont.Bold Then
-                fntStyle = fntStyle + FontStyle.Bold
-            End If
-            If txtMemo.SelectionFont.Italic Then
-                fntStyle = fntStyle + FontStyle.Italic
-            End If
-            If txtMemo.SelectionFont.Underline Then
-                fntStyle = fntStyle + FontStyle.Underline
-            End If
-            If txtMemo.SelectionFont.Strikeout Then
-                fntStyle = fntStyle + FontStyle.Strikeout
-            End If
-        End If
+        If txtMemo.SelectionFont IsNot Nothing Then fntStyle = txtMemo.SelectionFont.Style
 
         ' check the value of the toolbar item, which may be a default value of 10, but might not have been
         ' changed in time to fire the events
@@ -544,20 +531,7 @@ Partial Public Class frmTimer
         ' style checks.
         On Error Resume Next
         fntStyle = FontStyle.Regular
-        If txtMemo.SelectionFont IsNot Nothing Then
-            If txtMemo.SelectionFont.Bold Then
-                fntStyle = fntStyle + FontStyle.Bold
-            End If
-            If txtMemo.SelectionFont.Italic Then
-                fntStyle = fntStyle + FontStyle.Italic
-            End If
-            If txtMemo.SelectionFont.Underline Then
-                fntStyle = fntStyle + FontStyle.Underline
-            End If
-            If txtMemo.SelectionFont.Strikeout Then
-                fntStyle = fntStyle + FontStyle.Strikeout
-            End If
-        End If
+        If txtMemo.SelectionFont IsNot Nothing Then fntStyle = txtMemo.SelectionFont.Style
 
         ' check the value of the toolbar item, which may be a default value of 10, but might not have been
         ' changed in time to fire the events
