@@ -48,6 +48,7 @@ Public Class clsBQTime
             objProg.prgBar.Maximum = TotRecords
 
             For I = 0 To TotRecords - 1
+                AutoID = (I + 1).ToString
                 Try
                     ' Cancel is checked once per record, before any insert. A confirmed cancel
                     ' keeps the records already written.
@@ -314,7 +315,7 @@ Public Class clsBQTime
                         gf_ExecuteQuery(SQLStr, BQConn)
                     End If
                     'Now process non billable hours, if value is present
-                    If TEHoursNBBackup = "0" Then
+                    If TEHoursNBBackup = "0" Or TEHoursNBBackup = "0.00" Then
                         TEHoursNBBackup = TEHoursBackup
                         rsBillOption = "0" 'force bill option to no
                     End If
