@@ -138,7 +138,7 @@ Public Class WizardTests
         Assert.Empty(Messages)
         GlbProc.cnBQ.Close()
         Assert.Equal(3, Count(sFile, "SELECT COUNT(*) FROM Employee WHERE EmployeeID IN ('AA','BB','CD')"))
-        Assert.Equal(1, Count(sFile, "SELECT COUNT(*) FROM Employee WHERE EmployeeID='Survey Partners' AND IsSub<>0"))
+        Assert.Equal(1, Count(sFile, "SELECT COUNT(*) FROM Employee WHERE EmployeeID='Survey Partners' AND IsSub<>0 AND EmpEmail='office@survey.example.com'"))
         Assert.Equal(2, Count(sFile, "SELECT COUNT(*) FROM Client WHERE ClientID IN ('HARBOR','GREENLEAF') AND ClientCity IS NOT NULL"))
         Assert.Equal(5, Count(sFile, "SELECT COUNT(*) FROM Project WHERE ProjectID IN ('P100-01:','P100-01:SD','P100-01:CD','P200-01:','P200-01:DD')"))
         Assert.Equal(5, Count(sFile, "SELECT COUNT(*) FROM TimeEntry"))

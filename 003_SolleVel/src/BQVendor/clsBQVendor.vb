@@ -166,7 +166,7 @@ Namespace BQVendor
                                 ' Each of these reads has its own Try, so a failed read leaves
                                 ' only that field empty.
                                 Try
-                                    Email = count.Item("cEmailAddr") & ""
+                                    Email = count.Item("CEMAIL") & ""
                                     Email = Email.Trim
                                 Catch ex As Exception
                                 End Try
