@@ -1680,8 +1680,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim drv As DataRowView = TryCast(Item, DataRowView)
             If drv IsNot Nothing AndAlso drv.Row.RowState = DataRowState.Detached AndAlso Not drv.Row.HasVersion(DataRowVersion.Proposed) AndAlso column.Descriptor IsNot Nothing AndAlso column.Band Is Band Then Return DBNull.Value
             If column.Descriptor IsNot Nothing AndAlso column.Band Is Band Then
-                Dim v As Object = column.Descriptor.GetValue(Item)
-                Return If(v, DBNull.Value)
+                Return If(column.Descriptor.GetValue(Item), DBNull.Value)
             End If
             Dim u As Object = Nothing
             If _unbound.TryGetValue(column, u) Then Return u

@@ -315,8 +315,7 @@ Namespace Infragistics.Win.UltraWinToolbars
         ''' <summary>Setting it raises ToolClick when it changes, as clicking does.</summary>
         Public Overrides Property Checked As Boolean
             Get
-                Dim r As StateButtonTool = DirectCast(Root, StateButtonTool)
-                Return r._checked
+                Return DirectCast(Root, StateButtonTool)._checked
             End Get
             Set(value As Boolean)
                 Dim r As StateButtonTool = DirectCast(Root, StateButtonTool)
@@ -415,8 +414,7 @@ Namespace Infragistics.Win.UltraWinToolbars
 
         Public Overrides Property Text As String
             Get
-                Dim t As String = ValueList.GetText(Value)
-                Return If(t, Convert.ToString(Value))
+                Return If(ValueList.GetText(Value), Convert.ToString(Value))
             End Get
             Set(value As String)
                 Dim found As Boolean

@@ -1139,8 +1139,7 @@ Namespace Global.System.Data.OleDb
             If args.Length > 2 AndAlso Not Convert.IsDBNull(args(2)) AndAlso CStr(args(2)).Trim() <> "" Then sql &= " WHERE " & CStr(args(2))
             Using cmd As SqliteCommand = JetSql.CurrentConnection.CreateCommand()
                 cmd.CommandText = JetSql.Translate(sql, "JET").Sql
-                Dim r As Object = cmd.ExecuteScalar()
-                Return If(r, DBNull.Value)
+                Return If(cmd.ExecuteScalar(), DBNull.Value)
             End Using
         End Function
     End Class
