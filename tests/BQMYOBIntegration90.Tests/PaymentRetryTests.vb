@@ -3,7 +3,7 @@ Imports BQMYOBIntegration90
 ' 002 keeps its connections in shared variables and shows modal windows on the test's thread: its tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' A payment send refused for the missing deposit account, sent once the account is set (issue 29).
+' A payment send refused for the missing deposit account, sent once the account is set.
 Public Class PaymentRetryTests
     Implements IDisposable
 

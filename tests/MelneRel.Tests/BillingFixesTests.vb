@@ -4,7 +4,7 @@ Imports Infragistics.Win.UltraWinGrid
 Imports MelneRel
 
 ''' <summary>
-''' Billing mends (issue 26) on a new data file with one client, an hourly project (P1, contract 10000), an employee and
+''' Billing on a new data file with one client, an hourly project (P1, contract 10000), an employee and
 ''' last month's posted billable time (6 h and 1 h at 100) and expense (15): schedule lines, Exclude All in the time and
 ''' expense details, the payment list's project view and void payments, manual invoice descriptions, the retainer invoice.
 ''' </summary>

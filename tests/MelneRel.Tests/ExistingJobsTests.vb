@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports MelneRel
 
-''' <summary>The jobs of the screens that came with the first commit, each run on a new data file as the menus start it.</summary>
+''' <summary>Clients added, changed and deleted, budgets and estimates opened with their lines, and the company's fiscal year, each on a new data file as the menus start the screens.</summary>
 Public Class ExistingJobsTests
     Inherits DataFileTest
 

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports MelneRel
 
 ''' <summary>
-''' Every screen of 001 whose pieces came with the first commit is built, shown and closed as its menu item does it
+''' Every screen of 001 that Screens lists is built, shown and closed as its menu item does it
 ''' (DefInstance, or New where it has none), on a data file with one client, employee, activity, expense and project.
 ''' </summary>
 Public Class ExistingScreensTests

@@ -4,7 +4,7 @@ Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
 ''' <summary>
-''' Reports and QuickBooks (issue 27): a memorized query saved, reopened and deleted in the report manager, a memorized
+''' Reports and QuickBooks: a memorized query saved, reopened and deleted in the report manager, a memorized
 ''' report with only a custom criterion, the viewer's drill-down on an invoice number, Send All to QuickBooks.
 ''' </summary>
 Public Class ReportFixesTests

@@ -1,6 +1,6 @@
 Imports MelneRel
 
-''' <summary>The credit memo, change password and project change screens, each started where the program now reaches it.</summary>
+''' <summary>The credit memo, change password and project change screens, each started where the program reaches it.</summary>
 Public Class UnstartedScreensTests
     Inherits DataFileTest
 
