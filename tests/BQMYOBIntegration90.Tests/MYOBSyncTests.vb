@@ -1,6 +1,6 @@
 Imports BQMYOBIntegration90
 
-' 002's jobs (analysis/jobs.md §5) as 001's MYOB menu runs them, on a new data file and a new MYOB
+' 002's jobs as 001's MYOB menu runs them, on a new data file and a new MYOB
 ' stand-in company file.
 Public Class MYOBSyncTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports BQPTIntegration90
 
-' The Peachtree jobs (analysis/jobs.md §3.9 Q9) as 001's BQPTIntegrationModule runs them
+' The Peachtree jobs as 001's BQPTIntegrationModule runs them
 ' (SendDataToPT / GetDataFromPT), on a new data file and the Peachtree stand-in.
 Public Class PTSyncTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports BQQBClient90
 
-' The QuickBooks jobs (analysis/jobs.md §3.9 Q1, Q3, Q4) as 001 runs them (frmMain's mnuQB,
+' The QuickBooks jobs as 001 runs them (frmMain's mnuQB,
 ' mdlGProc.SendDataToQB, frmMain.GetDataFromQB), on a new data file and the QuickBooks stand-in.
 Public Class QBSyncTests
     Implements IDisposable

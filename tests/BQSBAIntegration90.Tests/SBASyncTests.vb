@@ -1,6 +1,6 @@
 Imports BQSBAIntegration90
 
-' The Office Accounting jobs (analysis/jobs.md §3.9 Q8) as 001's BQSBAIntegrationModule runs them
+' The Office Accounting jobs as 001's BQSBAIntegrationModule runs them
 ' (SendData / GetData), on a new data file and the Office Accounting stand-in.
 Public Class SBASyncTests
     Implements IDisposable

@@ -73,7 +73,7 @@ Public Class MainWindowTests
             Assert.Empty(Click("mnuView", "mnuSettingsCompany"))
             Assert.True(frmMain.DefInstance.IsLoaded("frmCompany"))
         Finally
-            ' The main window stays: closing it is the program's exit (S12).
+            ' The main window stays: closing it is the program's exit.
             For Each f As Form In frmMain.DefInstance.MdiChildren
                 f.Dispose()
             Next

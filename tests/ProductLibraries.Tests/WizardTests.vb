@@ -1,4 +1,4 @@
-' The wizards' jobs (analysis/jobs.md §3.11): each launcher as 001 calls it, filled in as a user does.
+' The wizards' jobs: each launcher as 001 calls it, filled in as a user does.
 Public Class WizardTests
     Inherits Harness
 

@@ -4,7 +4,7 @@ Imports Mono.Data.Sqlite
 Imports SolleVel
 Imports BQConnection90
 
-' The wizard's jobs (analysis/jobs.md §6), run through 003's own frmMain on a new data file and the
+' The wizard's jobs, run through 003's own frmMain on a new data file and the
 ' sample Wind2 source made from 003_SolleVel/sample/Wind2.sql.
 Public Class WizardTests
     Private ReadOnly WorkDir As String = Path.Combine(Path.GetTempPath(), "SolleVelTests", Guid.NewGuid().ToString("N"))
