@@ -39,8 +39,7 @@ Public Class MYOBSyncTests
                         Ctl(Of TextBox)(f, "txtMYOBDB").Text = H.CompanyFile
                         Ctl(Of TextBox)(f, "txtMYOBApp").Text = H.AppFile
                         Ctl(Of Button)(f, "cmdLoad").PerformClick()
-                        Dim strip As ToolStrip = f.Controls.Find("UltraToolbar1", True).OfType(Of ToolStrip)().First()
-                        strip.Items("Save").PerformClick()
+                        f.Controls.Find("UltraToolbar1", True).OfType(Of ToolStrip)().First().Items("Save").PerformClick()
                         f.Close()
                     End Sub)
         Assert.DoesNotContain(H.Messages, Function(m) m.Contains("Error"))
