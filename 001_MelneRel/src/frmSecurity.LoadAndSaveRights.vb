@@ -162,7 +162,7 @@ Partial Public Class frmSecurity
     Private Sub fp_PopulateParentNode(ByVal pEmployeeID As String, ByVal pKeepRow As Boolean)
         Dim li_Active As Integer = -1
         If pKeepRow AndAlso gridMod.ActiveRow IsNot Nothing Then li_Active = gridMod.ActiveRow.ListIndex
-        Dim ls_Main() As String = fp_Fields(0)
+        Dim ls_Main() As String = fp_Fields(gi_module_main)
         Dim li_Off As Integer = fp_MainOffset()
         ModuleTable.Rows.Clear()
         With trvSecurity.Nodes(0)
@@ -180,8 +180,8 @@ Partial Public Class frmSecurity
     ''' </summary>
     Private Sub fp_FloodGridDescription(ByVal pModuleID As Integer)
         Dim ls_Fields() As String = fp_Fields(pModuleID)
-        Dim li_First As Integer = If(pModuleID = 0, 1, 0)
-        Dim li_Off As Integer = If(pModuleID = 0, fp_MainOffset(), 0)
+        Dim li_First As Integer = If(pModuleID = gi_module_main, 1, 0)
+        Dim li_Off As Integer = If(pModuleID = gi_module_main, fp_MainOffset(), 0)
         RightsTable.Rows.Clear()
         If pModuleID < 0 OrElse pModuleID >= trvSecurity.Nodes(0).Nodes.Count Then Exit Sub
         With trvSecurity.Nodes(0).Nodes(pModuleID)
@@ -196,14 +196,14 @@ Partial Public Class frmSecurity
     Private Sub fp_SetAllRights(ByVal pValue As Short)
         If gridMod.ActiveRow Is Nothing OrElse Not fb_AllowUpdate Then Exit Sub
         Dim li_Module As Short = gridMod.ActiveRow.Cells("ModuleID").Value
-        Dim li_Off As Integer = If(li_Module = 0, fp_MainOffset() + 1, 0)
+        Dim li_Off As Integer = If(li_Module = gi_module_main, fp_MainOffset() + 1, 0)
         fi_AllClicked = True
         For li_Row As Integer = 0 To RightsTable.Rows.Count - 1
             fp_SetSpecificSecurity(li_Module, li_Row + li_Off, pValue)
         Next
         fi_AllClicked = False
         fp_FloodGridDescription(li_Module)
-        If li_Module = 0 Then fp_PopulateParentNode(cmbEmpId.Text, True)
+        If li_Module = gi_module_main Then fp_PopulateParentNode(cmbEmpId.Text, True)
     End Sub
 
     Private Sub cmdCheckAll_Click()
@@ -284,11 +284,11 @@ Partial Public Class frmSecurity
         If gs_UserID.ToUpper <> "SUPERVISOR" OrElse chkSecurityOn.Checked = gb_SecurityOn Then Exit Sub
         Dim ls_Settings As String = ""
         Dim ls_Err As String = ""
-        If gf_getSecuritySettings(0, "SUPERVISOR", ls_Settings, ls_Err) <> 0 Then ls_Settings = gf_getDefaultSecuritySettings("SUPERVISOR", "S", 0)
+        If gf_getSecuritySettings(gi_module_main, "SUPERVISOR", ls_Settings, ls_Err) <> 0 Then ls_Settings = gf_getDefaultSecuritySettings("SUPERVISOR", "S", gi_module_main)
         Dim ls_Fields() As String = ls_Settings.Split("|"c)
         If ls_Fields.Length < 2 Then ReDim Preserve ls_Fields(1)
         ls_Fields(1) = If(chkSecurityOn.Checked, "1", "0")
-        gf_setSecuritySettings(0, "SUPERVISOR", String.Join("|", ls_Fields), ls_Err)
+        gf_setSecuritySettings(gi_module_main, "SUPERVISOR", String.Join("|", ls_Fields), ls_Err)
         gb_SecurityOn = chkSecurityOn.Checked
     End Sub
 
@@ -321,9 +321,9 @@ Partial Public Class frmSecurity
             If ls_To.ToUpper = fs_LoadedEmp.ToUpper OrElse ls_To.ToUpper = "SUPERVISOR" Then Continue For
             For Each lo_Row As DataRow In f_dsSecurity.Tables("Security").Rows
                 Dim ls_Settings As String = CStr(lo_Row("Settings") & "")
-                If CInt(lo_Row("ModuleID")) = 0 Then
+                If CInt(lo_Row("ModuleID")) = gi_module_main Then
                     Dim ls_Own As String = ""
-                    gf_getSecuritySettings(0, ls_To, ls_Own, ls_Err)
+                    gf_getSecuritySettings(gi_module_main, ls_To, ls_Own, ls_Err)
                     ls_Settings = ls_Own.Split("|"c)(0) & ls_Settings.Substring(ls_Settings.IndexOf("|"c))
                 End If
                 gf_setSecuritySettings(CInt(lo_Row("ModuleID")), ls_To, ls_Settings, ls_Err)
