@@ -52,7 +52,7 @@ Partial Public Class frmNavCompany
         For Each lnk As LinkLabel In New LinkLabel() {lnklblRpt1, lnklblRpt2, lnklblRpt3, lnklblRpt4, lnklblRpt5}
             Dim lsa_Entry() As String = CStr(lnk.Tag & "").Split("|"c)
             If lsa_Entry.Length < 4 Then Continue For
-            Dim laRpt() As String = CStr(GetRegistrySettings.gf_GetRegSetting("BQ90", Name, lsa_Entry(0), lsa_Entry(1) & "|" & AppPath & lsa_Entry(2) & "|" & lsa_Entry(3) & "|")).Split("|"c)
+            Dim laRpt() As String = GetRegistrySettings.gf_GetRegSetting("BQ90", Name, lsa_Entry(0), lsa_Entry(1) & "|" & AppPath & lsa_Entry(2) & "|" & lsa_Entry(3) & "|").Split("|"c)
             If laRpt(0).Trim <> "" Then lnk.Text = laRpt(0).Trim
             If laRpt.Length > 1 Then ToolTip1.SetToolTip(lnk, laRpt(1).Trim)
         Next

@@ -51,7 +51,7 @@ Partial Public Class frmSecurity
             gridDescription.DataSource = RightsTable
 
             cmbView.DataSource = New String() {"All", "BillQuick Users", "Vendors", gs_Employee_CusLabels(0) & "s"}
-            cmbView.Text = CStr(GetRegistrySettings.gf_GetRegSetting("BQ90", Me.Name, "cmbView", "All"))
+            cmbView.Text = GetRegistrySettings.gf_GetRegSetting("BQ90", Me.Name, "cmbView", "All")
             fp_FillEmployeeCombo()
             fp_FloodEmpGroupCombo()
             cmbApplyTitle.DataSource = gf_GetDataTable("SELECT DISTINCT EmpTitle FROM Employee WHERE EmpTitle IS NOT NULL AND EmpTitle <> '' ORDER BY EmpTitle;", cnGlobal)

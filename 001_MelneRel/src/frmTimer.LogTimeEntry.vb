@@ -235,7 +235,7 @@ Partial Public Class frmTimer
                 Else
                     ll_CostAmt = CDbl(ld_Hours) * CDbl(mskCR.Text)
                     If chkBill.CheckState = CheckState.Checked Then
-                        ll_BillAmt = CDbl(CDbl(ld_Hours) * CDbl(mskBR.Text) * (1 + (CDbl(ls_Tax1) + CDbl(ls_Tax2) + CDbl(ls_Tax3)) / 100))
+                        ll_BillAmt = CDbl(ld_Hours) * CDbl(mskBR.Text) * (1 + (CDbl(ls_Tax1) + CDbl(ls_Tax2) + CDbl(ls_Tax3)) / 100)
                     Else
                         ll_BillAmt = 0
                     End If

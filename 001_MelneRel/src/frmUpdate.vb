@@ -18,7 +18,7 @@ Partial Public Class frmUpdate
     ''' </summary>
     Public Shared Function gf_StandInURL(ByVal pURL As String) As String
         If pURL Is Nothing OrElse Not pURL.StartsWith(cs_UpdateServer, StringComparison.OrdinalIgnoreCase) Then Return pURL
-        Dim lsFolder As String = CStr(GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "UpdateFolder", "")).Trim
+        Dim lsFolder As String = GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "UpdateFolder", "").Trim
         If lsFolder = "" Then lsFolder = System.IO.Path.Combine(AppPath & "", "Updates")
         lsFolder = lsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
         Dim lsFile As String = pURL.Substring(pURL.LastIndexOf("/") + 1)

@@ -77,8 +77,8 @@ Friend Module mdlScreenTools
     ''' pCaller (its list pGrid, when its box pCheckBox is ticked); the IDs go into pValues.
     ''' </summary>
     Friend Function gf_FilterIn(ByVal pCaller As String, ByVal pCheckBox As String, ByVal pGrid As String, ByVal pColumn As String, ByVal pValues As List(Of String)) As String
-        If CStr(GetRegistrySettings.gf_GetRegSetting("BQ90\frmFilter", pCaller, pCheckBox, False)) <> "True" Then Return ""
-        Dim lsSaved As String = CStr(GetRegistrySettings.gf_GetRegSetting("BQ90\frmFilter", pCaller & "\Filters", pGrid, "")) & ""
+        If GetRegistrySettings.gf_GetRegSetting("BQ90\frmFilter", pCaller, pCheckBox, False) <> "True" Then Return ""
+        Dim lsSaved As String = GetRegistrySettings.gf_GetRegSetting("BQ90\frmFilter", pCaller & "\Filters", pGrid, "") & ""
         If lsSaved.Trim = "" Then Return ""
         Dim lsMarks As New List(Of String)
         For Each lsID As String In lsSaved.Split(Chr(246))
