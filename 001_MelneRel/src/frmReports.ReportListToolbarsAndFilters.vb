@@ -125,8 +125,7 @@ Partial Public Class frmReports
     ''' <summary>The order the user sorts the reports in is kept for the next time.</summary>
     Private Sub gridFileList_AfterSortChange(ByVal sender As Object, ByVal e As BandEventArgs) Handles gridFileList.AfterSortChange
         If e.Band.Index <> 1 Then Exit Sub
-        Dim ls_Order As String = If(e.Band.Columns("Report").SortIndicator = SortIndicator.Descending, "D", "A")
-        GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "ReportSort", ls_Order)
+        GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "ReportSort", If(e.Band.Columns("Report").SortIndicator = SortIndicator.Descending, "D", "A"))
     End Sub
 
     Private Sub fp_SetReportsSecurity()

@@ -69,8 +69,7 @@ Friend Module clsUtilities
             .CommandText = pString
         End With
         lp_AddParameters(objCommand, pValues)
-        Dim ob As Object = objCommand.ExecuteScalar
-        lresult = ob.ToString
+        lresult = objCommand.ExecuteScalar.ToString
         objCommand = Nothing
         If lresult = Nothing Or lresult = String.Empty Then
             lresult = ""
@@ -603,8 +602,7 @@ Friend Module clsUtilities
     ''' </summary>
     Public Sub WriteToLogFile(ByVal OutStream As String)
         Try
-            Dim strLogName As String = "BQMYOBLogFile_" & Month(Today()) & Year(Today()) & ".txt"
-            Dim SW As New StreamWriter(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), strLogName), True, System.Text.Encoding.Default)
+            Dim SW As New StreamWriter(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "BQMYOBLogFile_" & Month(Today()) & Year(Today()) & ".txt"), True, System.Text.Encoding.Default)
             Try
                 SW.WriteLine(Date.Now() & vbCrLf & OutStream & vbCrLf & vbCrLf)
             Finally
