@@ -206,7 +206,7 @@ Partial Public Class frmTimer
                 If chkExtra.CheckState = CheckState.Unchecked And chkBill.CheckState = CheckState.Checked Then
                     ' Taxes are percentages added to the bill rate. For example, 3 h at 100 with
                     ' taxes 5 + 2 + 0 gives 3 * 100 * 1.07 = 321.
-                    ll_BillAmt = CDbl(CDbl(ld_Hours) * CDbl(mskBR.Text) * (1 + (CDbl(ls_Tax1) + CDbl(ls_Tax2) + CDbl(ls_Tax3)) / 100))
+                    ll_BillAmt = CDbl(ld_Hours) * CDbl(mskBR.Text) * (1 + (CDbl(ls_Tax1) + CDbl(ls_Tax2) + CDbl(ls_Tax3)) / 100)
                     ll_CostAmt = CDbl(ld_Hours) * CDbl(mskCR.Text)
 
                     If ls_SkipEval = "0" And ls_Sql1 = "0" Then
