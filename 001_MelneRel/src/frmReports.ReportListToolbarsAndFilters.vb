@@ -125,7 +125,8 @@ Partial Public Class frmReports
     ''' <summary>The order the user sorts the reports in is kept for the next time.</summary>
     Private Sub gridFileList_AfterSortChange(ByVal sender As Object, ByVal e As BandEventArgs) Handles gridFileList.AfterSortChange
         If e.Band.Index <> 1 Then Exit Sub
-        GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "ReportSort", If(e.Band.Columns("Report").SortIndicator = SortIndicator.Descending, "D", "A"))
+        Dim ls_Order As String = If(e.Band.Columns("Report").SortIndicator = SortIndicator.Descending, "D", "A")
+        GetRegistrySettings.gf_SaveRegSetting("BQ90", Me.Name, "ReportSort", ls_Order)
     End Sub
 
     Private Sub fp_SetReportsSecurity()

@@ -21,7 +21,8 @@ Partial Public Class frmUpdate
         Dim lsFolder As String = GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "UpdateFolder", "").Trim
         If lsFolder = "" Then lsFolder = System.IO.Path.Combine(AppPath & "", "Updates")
         lsFolder = lsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
-        Return New Uri(System.IO.Path.GetFullPath(System.IO.Path.Combine(lsFolder, pURL.Substring(pURL.LastIndexOf("/") + 1)))).AbsoluteUri
+        Dim lsFile As String = pURL.Substring(pURL.LastIndexOf("/") + 1)
+        Return New Uri(System.IO.Path.GetFullPath(System.IO.Path.Combine(lsFolder, lsFile))).AbsoluteUri
     End Function
 
     Private Sub lblLink_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblLink.LinkClicked

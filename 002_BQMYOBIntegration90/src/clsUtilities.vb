@@ -602,7 +602,8 @@ Friend Module clsUtilities
     ''' </summary>
     Public Sub WriteToLogFile(ByVal OutStream As String)
         Try
-            Dim SW As New StreamWriter(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "BQMYOBLogFile_" & Month(Today()) & Year(Today()) & ".txt"), True, System.Text.Encoding.Default)
+            Dim strLogName As String = "BQMYOBLogFile_" & Month(Today()) & Year(Today()) & ".txt"
+            Dim SW As New StreamWriter(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), strLogName), True, System.Text.Encoding.Default)
             Try
                 SW.WriteLine(Date.Now() & vbCrLf & OutStream & vbCrLf & vbCrLf)
             Finally
