@@ -168,8 +168,8 @@ DefaultDateType:
                 Next
             End If
 
-' Reached at the normal end and on cancel. An exception goes straight to the Catch block and skips
-' this cleanup.
+' Reached at the normal end and on cancel. An exception goes straight to the Catch block, which
+' clears the tables but skips the rest of this cleanup.
 ArchiveDone:
             ladapterBSDClient.Dispose()
             ladapterBSDArk.Dispose()
@@ -188,7 +188,8 @@ ArchiveDone:
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         Catch exExcept As Exception
-
+            If Not dsArchiveRestore.Tables("BillingScheduleDetailClient") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailClient").Clear()
+            If Not dsArchiveRestore.Tables("BillingScheduleDetailArk") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailArk").Clear()
             gp_ExceptionHandler(exExcept, False, True)
         End Try
 

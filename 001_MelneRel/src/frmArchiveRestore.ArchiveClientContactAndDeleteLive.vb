@@ -209,6 +209,8 @@ Partial Public Class frmArchiveRestore
             If Not (dsArchiveRestore.Tables("ClientContactArk") Is Nothing) Then dsArchiveRestore.Tables("ClientContactArk").Clear()
 
         Catch ex As Exception
+            If Not (dsArchiveRestore.Tables("ClientContact") Is Nothing) Then dsArchiveRestore.Tables("ClientContact").Clear()
+            If Not (dsArchiveRestore.Tables("ClientContactArk") Is Nothing) Then dsArchiveRestore.Tables("ClientContactArk").Clear()
             gp_ExceptionHandler(ex, False, True)
         End Try
 

@@ -169,6 +169,8 @@ PaymentDone:
 			Cursor.Current = Cursors.Default
 
 		Catch ex As System.Exception
+			If dsArchiveRestore.Tables("Payment") IsNot Nothing Then dsArchiveRestore.Tables("Payment").Clear()
+			If dsArchiveRestore.Tables("PaymentArk") IsNot Nothing Then dsArchiveRestore.Tables("PaymentArk").Clear()
 			gp_ExceptionHandler(ex, False, True)
 		End Try
 
@@ -278,6 +280,8 @@ ClientGroupDetailDone:
 			End If
 
 		Catch ex As System.Exception
+			If dsArchiveRestore.Tables("ClientGroupDetail") IsNot Nothing Then dsArchiveRestore.Tables("ClientGroupDetail").Clear()
+			If dsArchiveRestore.Tables("ClientGroupDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ClientGroupDetailArk").Clear()
 			gp_ExceptionHandler(ex, True, True)
 		End Try
 

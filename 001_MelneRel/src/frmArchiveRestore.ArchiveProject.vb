@@ -301,8 +301,10 @@ CleanUp:
             End If
             System.Windows.Forms.Cursor.Current = Cursors.Default
         Catch ex As Exception
-            ' Any exception not handled by the per-row Catch lands here. The CleanUp steps above
-            ' are not run on this path.
+            ' Any exception not handled by the per-row Catch lands here. Both tables are cleared
+            ' here too, so the next call does not append to this run's rows or resend its pending row.
+            If Not dsArchiveRestore.Tables("Project1") Is Nothing Then dsArchiveRestore.Tables("Project1").Clear()
+            If Not dsArchiveRestore.Tables("ProjectArk") Is Nothing Then dsArchiveRestore.Tables("ProjectArk").Clear()
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub

@@ -286,6 +286,8 @@ Partial Public Class frmArchiveRestore
         Catch ex As System.Exception
             ' The exception is handled here and not rethrown; the cancel flag is set so the caller
             ' skips its remaining steps and the removal from the live file.
+            If Not dsArchiveRestore.Tables("TimeEntryProject") Is Nothing Then dsArchiveRestore.Tables("TimeEntryProject").Clear()
+            If Not dsArchiveRestore.Tables("TimeEntryArk") Is Nothing Then dsArchiveRestore.Tables("TimeEntryArk").Clear()
             gp_ExceptionHandler(ex, False, True)
             gb_CancelPressed = True
 

@@ -164,6 +164,8 @@ BlowoutExit:
 
             Cursor.Current = Cursors.Default
         Catch ex As Exception
+            If Not dsArchiveRestore.Tables("BillingScheduleDetailClient") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailClient").Clear()
+            If Not dsArchiveRestore.Tables("BillingScheduleDetailRestore") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailRestore").Clear()
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub

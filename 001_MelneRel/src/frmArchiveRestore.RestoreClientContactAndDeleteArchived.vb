@@ -176,6 +176,8 @@ RestoreDone:
             End If
             Cursor.Current = System.Windows.Forms.Cursors.Default
         Catch Ex As Exception
+            If dsArchiveRestore.Tables("ClientContact") IsNot Nothing Then dsArchiveRestore.Tables("ClientContact").Clear()
+            If dsArchiveRestore.Tables("ClientContactArk") IsNot Nothing Then dsArchiveRestore.Tables("ClientContactArk").Clear()
             gp_ExceptionHandler(Ex, False, True)
         End Try
 

@@ -229,6 +229,8 @@ ExitManInvDetailLoop:
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            If Not dsArchiveRestore.Tables("ManInvDetail") Is Nothing Then dsArchiveRestore.Tables("ManInvDetail").Clear()
+            If Not dsArchiveRestore.Tables("ManInvDetailArk") Is Nothing Then dsArchiveRestore.Tables("ManInvDetailArk").Clear()
             Call gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub
@@ -396,6 +398,8 @@ SkipProjectGroupDetailLoop:
 
             System.Windows.Forms.Cursor.Current = Cursors.Default
         Catch ex As Exception
+            If Not dsArchiveRestore.Tables("ProjectGroupDetail") Is Nothing Then dsArchiveRestore.Tables("ProjectGroupDetail").Clear()
+            If Not dsArchiveRestore.Tables("ProjectGroupDetailArk") Is Nothing Then dsArchiveRestore.Tables("ProjectGroupDetailArk").Clear()
             Call gp_ExceptionHandler(ex, True, True)
         End Try
     End Sub

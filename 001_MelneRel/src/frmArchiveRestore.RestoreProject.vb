@@ -387,6 +387,8 @@ ExitRestore:
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            If Not dsArchiveRestore.Tables("Project1") Is Nothing Then dsArchiveRestore.Tables("Project1").Clear()
+            If Not dsArchiveRestore.Tables("ProjectArk") Is Nothing Then dsArchiveRestore.Tables("ProjectArk").Clear()
             Call gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub

@@ -442,6 +442,8 @@ FinishHim:
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
+            If dsArchiveRestore.Tables("TimeEntryProject") IsNot Nothing Then dsArchiveRestore.Tables("TimeEntryProject").Clear()
+            If dsArchiveRestore.Tables("TimeEntryRestore") IsNot Nothing Then dsArchiveRestore.Tables("TimeEntryRestore").Clear()
             gp_ExceptionHandler(ex, False, True)
             gb_CancelPressed = True
         End Try

@@ -173,6 +173,30 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ArchiveAfterAFailedOneCopiesEachTimeEntryOnce()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        Exec("INSERT INTO TimeEntry (TEID, ProjectID, EmployeeID, ActivityID, TEDate, TEHours) VALUES (?, 'C1:P1', 'E1', 'A1', ?, 2)", Guid.NewGuid(), Today)
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        f.optArchive.PerformClick()
+        f.optProject.PerformClick()
+        ' The archive file lacks a time entry column of the data file, so the first run fails and is undone.
+        Exec("ALTER TABLE TimeEntry ADD COLUMN TENote2 TEXT")
+        BeginWithProjects(f, "C1:P1")
+        Assert.DoesNotContain("Data Archiving was Successful ", _shown)
+        Dim live As String = gs_ConnectString
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Exec("ALTER TABLE TimeEntry ADD COLUMN TENote2 TEXT")
+        gs_ConnectString = live
+        BeginWithProjects(f, "C1:P1")
+        Assert.Contains("Data Archiving was Successful ", _shown)
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM TimeEntry")))
+        gs_ConnectString = live
+    End Sub
+
+    <Fact>
     Public Sub RestoredProjectKeepsItsInvoiceMemo()
         Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
         Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
