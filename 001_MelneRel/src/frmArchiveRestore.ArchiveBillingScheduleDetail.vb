@@ -191,6 +191,7 @@ ArchiveDone:
             If Not dsArchiveRestore.Tables("BillingScheduleDetailClient") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailClient").Clear()
             If Not dsArchiveRestore.Tables("BillingScheduleDetailArk") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailArk").Clear()
             gp_ExceptionHandler(exExcept, False, True)
+            gb_CancelPressed = True
         End Try
 
     End Sub

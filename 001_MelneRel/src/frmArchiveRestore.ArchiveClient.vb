@@ -219,6 +219,7 @@ Partial Public Class frmArchiveRestore
           ' Handles connection, Fill, column-copy and repeated-insert errors, ending the run at
           ' the first of them.
           mdlGProc.gp_ExceptionHandler(Exc, False, True)
+          gb_CancelPressed = True
         Finally
             ' Clears the shared dataset so that later Fills into Client1 and ClientArk start
             ' empty.

@@ -212,6 +212,7 @@ Partial Public Class frmArchiveRestore
             If Not (dsArchiveRestore.Tables("ClientContact") Is Nothing) Then dsArchiveRestore.Tables("ClientContact").Clear()
             If Not (dsArchiveRestore.Tables("ClientContactArk") Is Nothing) Then dsArchiveRestore.Tables("ClientContactArk").Clear()
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
 
     End Sub

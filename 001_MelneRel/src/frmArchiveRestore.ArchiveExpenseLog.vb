@@ -211,6 +211,7 @@ ExitArchive:
             daExpenseLog.Dispose()
         Catch ex As System.Exception
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         Finally
             ' Clear keeps both tables and their schemas in the DataSet. The next call's Fill adds
             ' to them, so they must be empty before it runs.

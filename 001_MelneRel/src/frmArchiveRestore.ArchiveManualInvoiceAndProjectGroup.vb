@@ -164,6 +164,7 @@ Exit_Loops:
             If dsArchiveRestore.Tables("ManInvDetail") IsNot Nothing Then dsArchiveRestore.Tables("ManInvDetail").Clear()
             If dsArchiveRestore.Tables("ManInvDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ManInvDetailArk").Clear()
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 
@@ -298,6 +299,7 @@ Exit_Loops:
             If dsArchiveRestore.Tables("ProjectGroupDetail") IsNot Nothing Then dsArchiveRestore.Tables("ProjectGroupDetail").Clear()
             If dsArchiveRestore.Tables("ProjectGroupDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ProjectGroupDetailArk").Clear()
             gp_ExceptionHandler(ex, True, True)
+            gb_CancelPressed = True
         End Try
 
     End Sub

@@ -172,6 +172,7 @@ PaymentDone:
 			If dsArchiveRestore.Tables("Payment") IsNot Nothing Then dsArchiveRestore.Tables("Payment").Clear()
 			If dsArchiveRestore.Tables("PaymentArk") IsNot Nothing Then dsArchiveRestore.Tables("PaymentArk").Clear()
 			gp_ExceptionHandler(ex, False, True)
+			gb_CancelPressed = True
 		End Try
 
 
@@ -283,6 +284,7 @@ ClientGroupDetailDone:
 			If dsArchiveRestore.Tables("ClientGroupDetail") IsNot Nothing Then dsArchiveRestore.Tables("ClientGroupDetail").Clear()
 			If dsArchiveRestore.Tables("ClientGroupDetailArk") IsNot Nothing Then dsArchiveRestore.Tables("ClientGroupDetailArk").Clear()
 			gp_ExceptionHandler(ex, True, True)
+			gb_CancelPressed = True
 		End Try
 
 	End Sub

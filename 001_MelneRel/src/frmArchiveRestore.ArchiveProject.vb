@@ -306,6 +306,7 @@ CleanUp:
             If Not dsArchiveRestore.Tables("Project1") Is Nothing Then dsArchiveRestore.Tables("Project1").Clear()
             If Not dsArchiveRestore.Tables("ProjectArk") Is Nothing Then dsArchiveRestore.Tables("ProjectArk").Clear()
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 

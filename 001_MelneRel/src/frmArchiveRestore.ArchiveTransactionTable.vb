@@ -250,6 +250,7 @@ Cleanup:
             cmdInsert.Dispose()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         Finally
             ' Clear empties the in-memory copies. Fill adds to a table that already exists, so
             ' without this the next run would start with this run's rows. Only dataset tables are

@@ -167,6 +167,7 @@ BlowoutExit:
             If Not dsArchiveRestore.Tables("BillingScheduleDetailClient") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailClient").Clear()
             If Not dsArchiveRestore.Tables("BillingScheduleDetailRestore") Is Nothing Then dsArchiveRestore.Tables("BillingScheduleDetailRestore").Clear()
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 End Class

@@ -278,6 +278,7 @@ CleanUp:
                 dsArchiveRestore.Tables("ClientArk").Clear()
             System.Windows.Forms.Cursor.Current = Cursors.Default
             gp_ExceptionHandler(exArch, False, True)
+            gb_CancelPressed = True
         End Try
 
     End Sub

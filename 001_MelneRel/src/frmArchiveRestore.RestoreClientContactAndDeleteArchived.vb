@@ -179,6 +179,7 @@ RestoreDone:
             If dsArchiveRestore.Tables("ClientContact") IsNot Nothing Then dsArchiveRestore.Tables("ClientContact").Clear()
             If dsArchiveRestore.Tables("ClientContactArk") IsNot Nothing Then dsArchiveRestore.Tables("ClientContactArk").Clear()
             gp_ExceptionHandler(Ex, False, True)
+            gb_CancelPressed = True
         End Try
 
     End Sub

@@ -213,6 +213,7 @@ RestoreDone:
             If Not dsArchiveRestore.Tables.Item("ExpenceLogClient") Is Nothing Then dsArchiveRestore.Tables.Item("ExpenceLogClient").Clear()
             If Not dsArchiveRestore.Tables.Item("ExpenseLogRestore") Is Nothing Then dsArchiveRestore.Tables.Item("ExpenseLogRestore").Clear()
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
 
         End Try
 

@@ -232,6 +232,7 @@ ExitManInvDetailLoop:
             If Not dsArchiveRestore.Tables("ManInvDetail") Is Nothing Then dsArchiveRestore.Tables("ManInvDetail").Clear()
             If Not dsArchiveRestore.Tables("ManInvDetailArk") Is Nothing Then dsArchiveRestore.Tables("ManInvDetailArk").Clear()
             Call gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 
@@ -401,6 +402,7 @@ SkipProjectGroupDetailLoop:
             If Not dsArchiveRestore.Tables("ProjectGroupDetail") Is Nothing Then dsArchiveRestore.Tables("ProjectGroupDetail").Clear()
             If Not dsArchiveRestore.Tables("ProjectGroupDetailArk") Is Nothing Then dsArchiveRestore.Tables("ProjectGroupDetailArk").Clear()
             Call gp_ExceptionHandler(ex, True, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 

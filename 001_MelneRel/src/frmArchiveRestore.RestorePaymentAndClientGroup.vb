@@ -135,6 +135,7 @@ RestoreEnd:
             lc_OleCmdPay.Dispose()
         Catch ex As Exception
             gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         Finally
             ' Fill appends to an existing table, so both tables are emptied here. Otherwise a
             ' later call would see stale rows.
@@ -223,6 +224,7 @@ RestoreEnd:
             lc_DaClientGroupDetail.Dispose()
         Catch ex As Exception
             gp_ExceptionHandler(ex, True, True)
+            gb_CancelPressed = True
         Finally
             ' Cleared so the next Fill into these tables starts empty rather than appending.
             If Not dsArchiveRestore.Tables("ClientGroupDetail") Is Nothing Then dsArchiveRestore.Tables("ClientGroupDetail").Clear()

@@ -10,7 +10,7 @@ Partial Public Class frmArchiveRestore
     ''' table. When ls_ProjCliArchive is "Client", cell 0 of each selected row is a ClientID and
     ''' every archive project of that client is copied. Any other value treats cell 0 as a
     ''' ProjectID. Progress is shown on msgFormObj, and errors go to gp_ExceptionHandler instead of
-    ''' reaching the caller.
+    ''' reaching the caller, which is stopped through gb_CancelPressed.
     ''' </summary>
     Private Sub ff_RestoreProject(ByVal ls_ProjCliArchive As String, ByRef msgFormObj As msgForm)
 
@@ -390,6 +390,7 @@ ExitRestore:
             If Not dsArchiveRestore.Tables("Project1") Is Nothing Then dsArchiveRestore.Tables("Project1").Clear()
             If Not dsArchiveRestore.Tables("ProjectArk") Is Nothing Then dsArchiveRestore.Tables("ProjectArk").Clear()
             Call gp_ExceptionHandler(ex, False, True)
+            gb_CancelPressed = True
         End Try
     End Sub
 End Class

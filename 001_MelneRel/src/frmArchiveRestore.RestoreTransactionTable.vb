@@ -343,6 +343,7 @@ err_Cancelled:
             If Not dsArchiveRestore.Tables("TransactionTableArk") Is Nothing Then _
                 dsArchiveRestore.Tables("TransactionTableArk").Clear()
             gp_ExceptionHandler(excep, False, True)
+            gb_CancelPressed = True
         End Try
 
     End Sub

@@ -197,6 +197,44 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ProjectTheArchiveCannotTakeStaysInTheDataFile()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        ' The archive file lacks a project column of the data file, so the project is not copied.
+        Exec("ALTER TABLE Project ADD COLUMN ProjectNote2 TEXT")
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        f.optArchive.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1")
+        Assert.DoesNotContain("Data Archiving was Successful ", _shown)
+        Assert.Equal("Tower", Scalar("SELECT ProjectName FROM Project WHERE ProjectID = 'C1:P1'"))
+    End Sub
+
+    <Fact>
+    Public Sub ProjectTheDataFileCannotTakeStaysInTheArchive()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        f.optArchive.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1")
+        ' The data file lacks a project column of the archive file, so the project is not restored.
+        Dim live As String = gs_ConnectString
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Exec("ALTER TABLE Project ADD COLUMN ProjectNote2 TEXT")
+        gs_ConnectString = live
+        f.optRestore.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1")
+        Assert.DoesNotContain("Data Restored Successfully ", _shown)
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Assert.Equal("Tower", Scalar("SELECT ProjectName FROM Project WHERE ProjectID = 'C1:P1'"))
+        gs_ConnectString = live
+    End Sub
+
+    <Fact>
     Public Sub RestoredProjectKeepsItsInvoiceMemo()
         Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
         Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
