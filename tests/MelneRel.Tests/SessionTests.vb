@@ -235,6 +235,31 @@ Public Class SessionTests
     End Sub
 
     <Fact>
+    Public Sub ProjectsAfterOneAlreadyArchivedAreStillArchivedAndRestored()
+        Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P2', 'C1', 'Bridge', 'Active')")
+        MenuOnce("mnuSettingsUtils", "mnuArchive", "Yes")
+        Dim f As frmArchiveRestore = frmArchiveRestore.DefInstance
+        Dim live As String = gs_ConnectString
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        gs_ConnectString = live
+        f.optArchive.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1", "C1:P2")
+        gs_ConnectString = live.Replace(".mdb", ".ar9")
+        Assert.Equal("Bridge", Scalar("SELECT ProjectName FROM Project WHERE ProjectID = 'C1:P2'"))
+        gs_ConnectString = live
+        ' Tower is in the data file again, so its restore fails; Bridge's still goes through.
+        Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
+        f.optRestore.PerformClick()
+        f.optProject.PerformClick()
+        BeginWithProjects(f, "C1:P1", "C1:P2")
+        Assert.Equal("Bridge", Scalar("SELECT ProjectName FROM Project WHERE ProjectID = 'C1:P2'"))
+    End Sub
+
+    <Fact>
     Public Sub RestoredProjectKeepsItsInvoiceMemo()
         Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('C1', 'Acme', 'Active')")
         Exec("INSERT INTO Project (ProjectID, ClientID, ProjectName, ProjectStatus) VALUES ('C1:P1', 'C1', 'Tower', 'Active')")
