@@ -431,7 +431,7 @@ Partial Module mdlGDatabase
         'Set Password
         strPassword = "admin"
         strEncrypted = DoEncrypt(strPassword)
-        GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "PWD", strPassword)
+        GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "PWD", strEncrypted)
 
         sSDSN = Space$(255)
         sDBName = Space$(255)

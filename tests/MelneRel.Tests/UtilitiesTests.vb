@@ -213,4 +213,12 @@ Public Class UtilitiesTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
 
+    <Fact>
+    Public Sub NewDataFilePasswordIsKeptEncryptedInTheRegistry()
+        fp_setDatabaseSettings(gs_DBDir)
+        Dim ls_Stored As String = GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "PWD", "")
+        Assert.NotEqual("admin", ls_Stored)
+        Assert.Equal("admin", DoDecrypt(ls_Stored))
+    End Sub
+
 End Class
