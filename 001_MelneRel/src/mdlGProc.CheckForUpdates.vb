@@ -137,7 +137,7 @@ Partial Module mdlGProc
             End If
         Loop
 
-        If MessageOnly = False Then
+        If MessageOnly = False And Not l_File Is Nothing Then
 
             MsgBox("You are using the latest version of BillQuick 2008.", MsgBoxStyle.Information, "Message")
         End If

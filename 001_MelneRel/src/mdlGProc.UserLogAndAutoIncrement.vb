@@ -135,6 +135,7 @@ Cancel_File:
 			If Not strInStreamReader Is Nothing Then strInStreamReader.Close()
 			If Not BinaryStream Is Nothing Then BinaryStream.Close()
 			If Not msgB Is Nothing Then msgB.Close()
+			MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Message")
 			
 		End Try
 

@@ -221,4 +221,16 @@ Public Class UtilitiesTests
         Assert.Equal("admin", DoDecrypt(ls_Stored))
     End Sub
 
+    <Fact>
+    Public Sub UpdateCheckThatCannotReadTheUpdateListSaysSoInsteadOfLatestVersion()
+        GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "UpdateFolder", Path.Combine(_dir, "NoUpdates"))
+        Try
+            MenuOnce("mnuFile", "mnuGetUpdates", "OK")
+        Finally
+            GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "UpdateFolder", "")
+        End Try
+        Assert.Single(_shown)
+        Assert.DoesNotContain("You are using the latest version of BillQuick 2008.", _shown)
+    End Sub
+
 End Class
