@@ -31,6 +31,11 @@ Partial Module mdlGProc
             strSQL = strSQL & "Min(TransactionTable.InvoiceDate) AS pInvoiceDate, GETDATE()-Min([InVoiceDate]) AS Age "
             strSQL = strSQL & "FROM Company, Client INNER JOIN TransactionTable ON Client.ClientID = TransactionTable.ClientID "
             strSQL = strSQL & "WHERE TransactionTable.TransactionInvNum <> '0' "
+            If pstrSQLFilters <> "" Then
+                Dim strFilters As String
+                strFilters = pstrSQLFilters.Replace("{", "").Replace("}", "").Replace(" IN ", " BETWEEN ").Replace(" TO ", " AND ")
+                strSQL = strSQL & " AND " & strFilters & " "
+            End If
             strSQL = strSQL & "GROUP BY TransactionTable.ClientID;"
         Else
             strSQL = "SELECT Max(Client.ClientCompany) AS ClientCompany, Max(Client.ClientStreet) AS ClientStreet, Max(Client.ClientFName) AS ClientFName, Max(Client.ClientLName) AS ClientLName, "
@@ -45,7 +50,7 @@ Partial Module mdlGProc
             strSQL = strSQL & "WHERE TransactionTable.TransactionInvNum <> '0' "
             If pstrSQLFilters <> "" Then
                 Dim strFilters As String
-                strFilters = pstrSQLFilters.Replace("{", "").Replace("}", "").Replace("IN", "BETWEEN").Replace("TO", "AND")
+                strFilters = pstrSQLFilters.Replace("{", "").Replace("}", "").Replace(" IN ", " BETWEEN ").Replace(" TO ", " AND ")
                 strSQL = strSQL & " AND " & strFilters & " "
             End If
             strSQL = strSQL & " GROUP BY TransactionTable.ClientID;"

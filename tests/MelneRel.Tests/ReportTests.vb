@@ -130,4 +130,23 @@ Public Class ReportTests
         Assert.Matches("\(30[.,]\d+ days\)", text)
     End Sub
 
+    <Fact>
+    Public Sub FirstNoticeLetterKeepsToTheChosenClient()
+        For Each ls_ID As String In {"TOM", "C2"}
+            Exec("INSERT INTO Client (ClientID, ClientCompany, Status) VALUES (?, 'Acme', 'Active')", ls_ID)
+            Exec("INSERT INTO TransactionTable (TransactionID, ClientID, TransactionInvNum, TransactionInvBillAmt, TransactionPayAmtApplied, InvoiceDate) VALUES (?, ?, '1001', 500, 100, ?)", Guid.NewGuid(), ls_ID, Today)
+        Next
+        Menu("mnuCompany", "company11")
+        Dim rf As frmRptFilter = frmRptFilter.DefInstance
+        rf.Opt1From.Checked = True
+        rf.cmb1a.Value = "TOM"
+        rf.cmb1b.Value = "TOM"
+        Dim merged As String = Path.Combine(Path.GetTempPath(), "FirstNotice (merged).doc")
+        File.Delete(merged)
+        Run(rf, "btnPreview_Click")
+        Dim text As String = File.ReadAllText(merged)
+        Assert.Contains("Account TOM: first notice", text)
+        Assert.DoesNotContain("C2", text)
+    End Sub
+
 End Class

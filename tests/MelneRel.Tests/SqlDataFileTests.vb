@@ -215,4 +215,23 @@ Public Class SqlDataFileTests
         Assert.Equal(0, CInt(Scalar(SqlConnect("AcmeARK"), "SELECT COUNT(*) FROM Project")))
     End Sub
 
+    <Fact>
+    Public Sub FirstNoticeLetterKeepsToTheChosenClientInSqlMode()
+        Assert.Equal(0, gf_CreateSQLDatabase("BQ90", "SRV", "sa", "secret", "Acme", Space(255), AppDomain.CurrentDomain.BaseDirectory, "0"))
+        gs_DataProvider = "SQL"
+        gs_ConnectString = SqlConnect("Acme")
+        gp_GetReportDir()
+        For Each ls_ID As String In {"C1", "C2"}
+            Scalar(gs_ConnectString, "INSERT INTO Client (ClientID, ClientCompany, Status) VALUES ('" & ls_ID & "', 'Acme', 'Active')")
+            Scalar(gs_ConnectString, "INSERT INTO TransactionTable (TransactionID, ClientID, TransactionInvNum, TransactionInvBillAmt, TransactionPayAmtApplied, InvoiceDate) VALUES ('{" & Guid.NewGuid().ToString() & "}', '" & ls_ID & "', '1001', 500, 100, '2008-03-01T00:00:00')")
+        Next
+        Dim merged As String = Path.Combine(Path.GetTempPath(), "FirstNotice (merged).doc")
+        File.Delete(merged)
+        ' The filter as the report filter screen passes it for the client range C1 to C1.
+        gp_MergeWordReport("FirstNotice.doc", "({Client.ClientID} IN 'C1' TO 'C1')")
+        Dim text As String = File.ReadAllText(merged)
+        Assert.Contains("Account C1: first notice", text)
+        Assert.DoesNotContain("C2", text)
+    End Sub
+
 End Class
