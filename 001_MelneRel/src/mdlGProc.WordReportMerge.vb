@@ -73,6 +73,8 @@ Partial Module mdlGProc
             For lngCount = 1 To 6
                 If Not IsDBNull(dr("Q" & lngCount & "On")) Then
                     If dr("Q" & lngCount & "On") <> 0 Then
+                        strTemp = ""
+                        strFieldType = ""
                         strField = gf_GetReportFieldName(dr("Q" & lngCount & "Field") & "", strFieldType)
                         strFrom = dr("Q" & lngCount & "From") & ""
                         strTo = dr("Q" & lngCount & "To") & ""

@@ -100,4 +100,13 @@ Public Class ReportFixesTests
         Assert.Equal("1001", ds.Tables("Invoice").Rows.Cast(Of DataRow).Single()("RefNumber"))
     End Sub
 
+    <Fact>
+    Public Sub MemorizedReportSkipsAnEmptyConditionAndKeepsTheNextOne()
+        Exec("INSERT INTO Query (QueryID, QueryName, QueryReport, QueryAppend, Q3On, Q3Field, Q3From, Q3To, Q4On, Q4Field, Q4From, Q4To, Q5On, Q5And, Q5Field, Q5From, Q5To) VALUES (?, 'Billable for C1', 'Client\Client List.rpt', 0, 1, 'Activity Billable', 'True', 'True', 1, 'Client ID', '', '', 1, 1, 'Client ID', 'C1', 'C1')", Guid.NewGuid())
+        frmMain.DefInstance.fp_AddMemorizedReports()
+        Menu("mnuMemorizedReports", CType(frmMain.DefInstance.MainMenu.Tools("mnuMemorizedReports"), PopupMenuTool).Tools(0).Key)
+        Dim v As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single()
+        Assert.Contains("Record selection: ({Activity.ActivityBillable} = True OR {Activity.ActivityBillable} = True) AND ({Client.ClientID} >= 'C1' AND {Client.ClientID} <= 'C1')", CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())
+    End Sub
+
 End Class
