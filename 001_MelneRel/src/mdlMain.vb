@@ -61,7 +61,7 @@ Module mdlMain
   End Sub
 
 
-  Public Declare Function GetSystemMetrics Lib "User32" (ByVal metric As Integer) As Long
+  Public Declare Function GetSystemMetrics Lib "User32" (ByVal metric As Integer) As Integer
   Public Const SM_REMOTESESSION As Long = &H1000&
   Public gs_LiteMsg As String = " is not available in BillQuick Lite."
 
