@@ -167,7 +167,7 @@ Partial Public Class frmManInv
 
             If IsDBNull(adoEstimateRecordset.Item("BEUnits")) = False And IsDBNull(adoEstimateRecordset.Item("BEAmt")) = False Then
                 If IsDBNull(adoEstimateRecordset.Item("PercentComplete")) = False Then
-                    ' Without a markup the amount is the share done, as the total and tax are.
+                    ' Without a markup the amount is the share done.
                     d_MIAmt = CDbl(adoEstimateRecordset.Item("BEUnits")) * CDbl(adoEstimateRecordset.Item("BEAmt")) * (CDbl(adoEstimateRecordset.Item("PercentComplete")) / 100)
                     ' For example, 5 units at 20 give 100, and 50% complete gives a share of 50.
                     d_Percentcomplete = (CDbl(adoEstimateRecordset.Item("BEUnits")) * CDbl(adoEstimateRecordset.Item("BEAmt"))) * (CDbl(adoEstimateRecordset.Item("PercentComplete")) / 100)
@@ -187,10 +187,10 @@ Partial Public Class frmManInv
                     If IsDBNull(adoEstimateRecordset.Item("BETax3_Rate")) = False Then
                         d_MITaxRate = d_MITaxRate + adoEstimateRecordset.Item("BETax3_Rate")
                     End If
-                    ' Total and tax are worked from the share (d_Percentcomplete). A 50 share at
-                    ' 10% gives a total of 55 and tax of 5.
-                    d_MITot = d_Percentcomplete * (1 + d_MITaxRate / 100)
-                    d_MITaxAmt = d_Percentcomplete * (d_MITaxRate / 100)
+                    ' Total and tax are worked from the amount, markup included. A 55 amount at
+                    ' 10% gives a total of 60.50 and tax of 5.50.
+                    d_MITot = d_MIAmt * (1 + d_MITaxRate / 100)
+                    d_MITaxAmt = d_MIAmt * (d_MITaxRate / 100)
                     fs_PercentComplete(i) = adoEstimateRecordset.Item("PercentComplete") & ""
                     d_MIAmt = CDbl(FormatNumber(d_MIAmt, DecimalPlaces))
                     d_MITot = CDbl(FormatNumber(d_MITot, DecimalPlaces))

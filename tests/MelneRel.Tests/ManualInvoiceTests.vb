@@ -203,6 +203,17 @@ Public Class ManualInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub EstimatePickedTaxesTheMarkedUpDonePartOfAnExpense()
+        Scalar("INSERT INTO Budget (BudgetID, Status, IsEstimate) VALUES ('E1', 'Active', -1)")
+        Scalar("INSERT INTO BudgetExpense (BEID, BudgetID, ExpID, BEDescription, BEUnits, BEAmt, BEMarkup, BETax1_Rate, PercentComplete) VALUES (?, 'E1', 'X1', 'Prints', 5, 20, 10, 10, 50)", Guid.NewGuid())
+        Dim f As frmManInv = NewInvoice("P1")
+        CloseUp(f.cmbEstimate, "E1")
+        ' 5 at 20, half done: 50, marked up 10% to 55, and 10% tax on that.
+        Dim r As Infragistics.Win.UltraWinGrid.UltraGridRow = f.gridManInv.Rows(0)
+        Assert.Equal({55D, 5.5D, 60.5D}, {CDec(r.Cells("Amount").Value), CDec(r.Cells("TaxAmt").Value), CDec(r.Cells("TotalAmt").Value)})
+    End Sub
+
+    <Fact>
     Public Sub PrintPreviewsTheProcessedInvoiceOnTheDefaultManualInvoice()
         Dim f As frmManInv = NewInvoice("P1")
         Line(f, 0, "Fee", 300, 0)
