@@ -22,6 +22,7 @@ Partial Public Class frmProjDialog
         Dim lsCriteria As String
         Dim ldTotalCost As Decimal
         Dim cmdMerge As OleDbCommand
+        Dim trnMerge As OleDbTransaction
 
         ' By Now only two possiblities remain, we are either merging into a new group
         ' and expect the user to enter the details of the new group or the user is 
@@ -160,6 +161,10 @@ Partial Public Class frmProjDialog
 
             ' First and Foremost Open the connection
             gp_cnGlobal(True)
+            ' Every statement of the merge runs in one transaction on this command, so a failure
+            ' part way leaves nothing half merged.
+            trnMerge = cnGlobal.BeginTransaction()
+            cmdMerge.Transaction = trnMerge
 
             If lbAllowNextStep Then
                 'Insert a new project itself Now
@@ -220,19 +225,22 @@ Partial Public Class frmProjDialog
 
             ' These totals must be read before fp_UpdateTables runs, because it deletes the source
             ' Project rows they are computed from.
-            lsTotalPercentComplete = gf_ExecuteQueryScalar(SQLStr, Nothing)
+            cmdMerge.CommandText = SQLStr
+            lsTotalPercentComplete = Convert.ToString(cmdMerge.ExecuteScalar())
 
             ' Get average of all percentages whose ProjectConAmt=0
             Dim lsAvgPercentComplete As String
             SQLStr = "SELECT AVG(PercentComplete) FROM Project WHERE NOT ProjectConAmt>0 AND ProjectID IN (" & lsCriteria & ");"
 
-            lsAvgPercentComplete = gf_ExecuteQueryScalar(SQLStr, Nothing)
+            cmdMerge.CommandText = SQLStr
+            lsAvgPercentComplete = Convert.ToString(cmdMerge.ExecuteScalar())
 
             ' Get Totalcost
             Dim lsTotalCost As String
             SQLStr = "SELECT SUM(ProjectConAmt) FROM Project WHERE ProjectID IN (" & lsCriteria & ");"
 
-            lsTotalCost = gf_ExecuteQueryScalar(SQLStr, Nothing)
+            cmdMerge.CommandText = SQLStr
+            lsTotalCost = Convert.ToString(cmdMerge.ExecuteScalar())
 
             ' When both groups exist, the two figures are simply averaged regardless of how many
             ' projects are in each. For example, 87.5 weighted and 40 average give 63.75.
@@ -261,12 +269,14 @@ Partial Public Class frmProjDialog
             Dim Expr18 As String
 
             Expr18 = Expr13 & Expr14 & Expr15 & Expr16 & Expr17 & " WHERE ProjectID='" & Replace(lsToGroupID, "'", "''") & "';"
-            gf_ExecuteQuery(Expr18, Nothing)
+            cmdMerge.CommandText = Expr18
+            cmdMerge.ExecuteNonQuery()
 
             If lbAllowNextStep Then
                 ' Set Currency field for newly created Project that is selected for Multiple Merging
                 SQLStr = "SELECT CurrencyID FROM Client WHERE ClientID = '" & Replace(cmbClient.Text.Trim, "'", "''") & "'"
-                TempvariableProjConAmt = gf_ExecuteQueryScalar(SQLStr, Nothing)
+                cmdMerge.CommandText = SQLStr
+                TempvariableProjConAmt = Convert.ToString(cmdMerge.ExecuteScalar())
                 If TempvariableProjConAmt <> "" Then
                     Expr13 = "UPDATE Project SET "
                     Expr14 = "CurrencyID = "
@@ -274,12 +284,14 @@ Partial Public Class frmProjDialog
                     Expr16 = " WHERE ProjectID = '"
                     Expr17 = Replace(lsToGroupID, "'", "''")
                     Expr18 = Expr13 & Expr14 & Expr15 & Expr16 & Expr17 & "';"
-                    gf_ExecuteQuery(Expr18, Nothing)
+                    cmdMerge.CommandText = Expr18
+                    cmdMerge.ExecuteNonQuery()
                 End If
 
                 ' Set Term field for newly created Project that is selected for Multiple Merging
                 SQLStr = "SELECT TermID FROM Client WHERE ClientID = '" & Replace(cmbClient.Text.Trim, "'", "''") & "'"
-                TempvariableProjConAmt = gf_ExecuteQueryScalar(SQLStr, Nothing)
+                cmdMerge.CommandText = SQLStr
+                TempvariableProjConAmt = Convert.ToString(cmdMerge.ExecuteScalar())
                 If TempvariableProjConAmt <> "" Then
                     Expr13 = "UPDATE Project SET "
                     Expr14 = "TermID = "
@@ -287,7 +299,8 @@ Partial Public Class frmProjDialog
                     Expr16 = " WHERE ProjectID = '"
                     Expr17 = Replace(lsToGroupID, "'", "''")
                     Expr18 = Expr13 & Expr14 & Expr15 & Expr16 & Expr17 & "';"
-                    gf_ExecuteQuery(Expr18, Nothing)
+                    cmdMerge.CommandText = Expr18
+                    cmdMerge.ExecuteNonQuery()
                 End If
             End If
 
@@ -327,6 +340,7 @@ Partial Public Class frmProjDialog
                 fp_UpdateTables(cmdMerge, lsToGroupID, lsFromGroupID)
 
             Next llProjCol
+            trnMerge.Commit()
 
             ' Change Merge graph flag
             ProjectsMerged = True
@@ -339,6 +353,7 @@ Partial Public Class frmProjDialog
             fp_MergeProjects = 0
 
         Catch ex As Exception
+            If trnMerge IsNot Nothing Then trnMerge.Rollback()
             gp_ExceptionHandler(ex, False, True)
             ProjectsMerged = False
             fp_MergeProjects = -1
