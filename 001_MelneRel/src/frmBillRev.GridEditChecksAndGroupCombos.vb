@@ -204,9 +204,9 @@ Partial Public Class frmBillRev
             li_row = CLng(Val(.Cells("Row").Text & ""))
             fs_AmtBillable(li_row) = .Cells("AmtBillable").Text()
             fs_Hrs(li_row) = .Cells("Hrs").Text
-            ' CDec raises on non-numeric text, which ends at PROC_ERR before the remaining fields
-            ' are copied.
-            fs_AmtNextDue(li_row) = CStr(CDec(.Cells("AmtNextDue").Text))
+            ' Blank text is copied as 0. CDec raises on other non-numeric text, which ends at
+            ' PROC_ERR before the remaining fields are copied.
+            fs_AmtNextDue(li_row) = CStr(CDec(If(.Cells("AmtNextDue").Text.Trim = "", "0", .Cells("AmtNextDue").Text)))
             fs_Exp(li_row) = .Cells("Exp").Text
             fs_Memo(li_row) = .Cells("Memo").Text
             fs_ServiceAmt(li_row) = .Cells("ServiceAmt").Text
