@@ -32,7 +32,7 @@ Partial Public Class frmClient
     Inherits System.Windows.Forms.Form
 
     Private Sub cmdDeselectAll_Click()
-        Dim oGrid As UltraGrid
+        Dim oGrid As UltraGrid = gridClient
         Dim intCtr As Integer
         If Not oGrid Is Nothing Then
             oGrid.BeginUpdate()

@@ -157,6 +157,14 @@ Public Class ClientScreensTests
     End Sub
 
     <Fact>
+    Public Sub ClearAllDeselectsTheClientList()
+        Dim f As frmClient = ClientScreen()
+        Assert.True(f.gridClient.Rows(0).Selected)
+        Assert.Empty(Click(f.TBFilter, "kClearAll"))
+        Assert.False(f.gridClient.Rows(0).Selected)
+    End Sub
+
+    <Fact>
     Public Sub ContactOpenedUntouchedClosesWithoutAskingToSave()
         Scalar("INSERT INTO ClientContact (ClientID, CliConID, CliConFName, CliConLName) VALUES ('ACME', 'JDOE', 'John', 'Doe')")
         Dim f As frmClient = ClientScreen()
