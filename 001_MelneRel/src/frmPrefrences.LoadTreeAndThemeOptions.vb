@@ -271,9 +271,8 @@ PROC_ERR:
                 .Filter = "All Folders (*.)|*."
                 .FilterIndex = 0
                 .CheckFileExists = False
-                ' The dialog result is not checked. Cancelling leaves FileName empty, so the
-                ' branch below clears the folder and saves an empty value.
-                .ShowDialog()
+                ' Cancelling leaves the folder and the registry as they were.
+                If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             End With
 

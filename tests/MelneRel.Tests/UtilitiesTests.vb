@@ -153,6 +153,15 @@ Public Class UtilitiesTests
     End Sub
 
     <Fact>
+    Public Sub CancelledNewInvoiceFolderKeepsTheFolderChosen()
+        MenuOnce("mnuSettings", "mnuSettingsPreferences")
+        Dim f As frmPrefrences = frmPrefrences.DefInstance
+        f.txtCustInvLoc.Text = _dir
+        AnsweringOnce("OK", Sub() f.GetType().GetMethod("btnCreate_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.btnCreate, EventArgs.Empty}), FileDialog("Cancel"))
+        Assert.Equal(_dir, f.txtCustInvLoc.Text)
+    End Sub
+
+    <Fact>
     Public Sub FontPickedInThePreferencesIsOfferedForSavingOnClose()
         MenuOnce("mnuSettings", "mnuSettingsPreferences")
         Dim f As frmPrefrences = frmPrefrences.DefInstance
