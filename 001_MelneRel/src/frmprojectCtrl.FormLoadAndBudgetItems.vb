@@ -165,13 +165,13 @@ Partial Public Class frmprojectCtrl
 
                 lsRptFormula = "({Employee.EmployeeID} >= '" & cmbEmployeeID.Value & "' AND {Employee.EmployeeID} <= '" & cmbEmployeeID.Value & "')"
 
-                gp_PrintReport("PV", lsReportPath, "", 0, gsArrStr, gsArrSpec, "", False, "", False)
+                gp_PrintReport("PV", lsReportPath, lsRptFormula, 0, gsArrStr, gsArrSpec, "", False, "", False)
             Else
                 lsReportPath = gs_ReportDir & "Project\" & "Project Control.rpt"
 
                 lsRptFormula = "({Project.ProjectID} >= '" & cmbProjectID.Value & "' AND {Project.ProjectID} <= '" & cmbProjectID.Value & "')"
 
-                gp_PrintReport("PV", lsReportPath, "", 0, gsArrStr, gsArrSpec, "", False, "", False)
+                gp_PrintReport("PV", lsReportPath, lsRptFormula, 0, gsArrStr, gsArrSpec, "", False, "", False)
 
             End If
 

@@ -91,6 +91,17 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub EmployeeControlPrintsTheChosenEmployeeOnly()
+        Exec("INSERT INTO Employee (EmployeeID, EmpLName, Status, IsSub) VALUES ('E1', 'Smith', 'Active', 0)")
+        Exec("INSERT INTO Project (ProjectID, ProjectName, ProjectStatus) VALUES ('P1:', 'Bridge', 'Active')")
+        Menu("mnuSettings", "mnuEmpControl")
+        Dim f As frmprojectCtrl = Application.OpenForms.OfType(Of frmprojectCtrl)().Single()
+        Assert.Equal("E1", CStr(f.cmbEmployeeID.Value))
+        AnsweringPrint(Sub() ToolClick(f.TB, "kPrint"))
+        Assert.Contains("Record selection: ({Employee.EmployeeID} >= 'E1' AND {Employee.EmployeeID} <= 'E1')", Viewed())
+    End Sub
+
+    <Fact>
     Public Sub DrillDownOnAnInvoiceNumberPreviewsTheInvoice()
         Exec("INSERT INTO TransactionTable (TransactionID, ClientID, ProjectID, TransactionInvNum, TransactionInvBillAmt, InvoiceDate) VALUES (?, 'C1', 'P1:', '1001', 500, ?)", Guid.NewGuid(), Today)
         frmSettings.gp_GetDefInvNames()
