@@ -294,7 +294,7 @@ Public Class frmTerms
             .Columns.Item("Name").Width = 330
             .Columns.Item("Name").Header.Caption = "     Term Name"
             .Columns.Item("Name").Header.VisiblePosition = 0
-            .Columns.Item("Name").MaxLength = 65
+            .Columns.Item("Name").MaxLength = 35
 
             'GraceDays column
             .Columns.Item("GraceDays").Width = 330
