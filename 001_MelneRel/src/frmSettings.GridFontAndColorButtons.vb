@@ -78,7 +78,7 @@ Err_Renamed:
         On Error GoTo Err_Renamed
         Dim Color As Object
 
-        ' A result of 0 is treated like no choice, in the same way as cmdBG_Click.
+        ' Only a cancel (Nothing) is treated as no choice; black (" 0") is kept, as in cmdBG_Click.
         Color = gf_ColorCommonDialog(Me)
 
         If Not Color Is Nothing Then
