@@ -114,6 +114,8 @@ Public Class Harness
                                   If pSend Then Call New BQInvoices.clsBQInvoices().SendInvoices(l_frmProgress, "") Else Call New BQInvoices.clsBQInvoices().GetInvoices(l_frmProgress, "")
                               Case "PAYMENT"
                                   If pSend Then Call New BQPayment.clsBQPayment().SendPayments(l_frmProgress, "") Else Call New BQPayment.clsBQPayment().GetPayments(l_frmProgress, "")
+                              Case "ACCOUNTS"
+                                  If pSend Then Call New BQAccounts.clsBQAccounts().SendAccounts(l_frmProgress, "") Else Call New BQAccounts.clsBQAccounts().GetAccounts(l_frmProgress, "")
                           End Select
                           bCancelled = BQMYOBMain.MYOBSyncCancelPressed
                       Finally

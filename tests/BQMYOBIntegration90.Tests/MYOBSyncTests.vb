@@ -209,4 +209,13 @@ Public Class MYOBSyncTests
         Assert.Equal("ACME-FITOUT-202|Stage 1,ACME-FITOUT-201|Stage 2", Company("SELECT group_concat(JobNumber || '|' || JobName) FROM (SELECT * FROM Jobs ORDER BY JobID)"))
         Assert.Equal("1,2", Data("SELECT group_concat(MYOBLinkID) FROM (SELECT MYOBLinkID FROM Project ORDER BY ProjectID)"))
     End Sub
+    <Fact>
+    Public Sub SendAccounts_WithOnlyTheGetTurnedOff_SendsTheAccount()
+        H.SaveSettings()
+        Harness.Exec(H.DataFile, "INSERT INTO BQSTable (ParamName, ParamValue) VALUES ('MYOB_ACCOUNTS_GET_DONOT', 'True')")
+        Harness.Exec(H.DataFile, "INSERT INTO AccountTypeList (AccountTypeID, AccountTypeName) VALUES (1, 'Income')")
+        Harness.Exec(H.DataFile, "INSERT INTO AccountList (AccountID, AccountName, AccountTypeID, OpenBalance) VALUES ('3000', 'Consulting', 1, 0)")
+        H.RunMYOB(True, "ACCOUNTS")
+        Assert.Equal("Consulting", Company("SELECT AccountName FROM Accounts WHERE AccountNumber = '4-3000'"))
+    End Sub
 End Class

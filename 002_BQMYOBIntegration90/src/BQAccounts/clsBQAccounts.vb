@@ -280,12 +280,12 @@ Public Class clsBQAccounts
                 objProg.lblProgress.Text = "Processing Accounts"
                 Application.DoEvents()
 
-                If gf_GetSettings("MYOB", "ACCOUNTS_GET_DONOT", cnGlobal, "0") = "True" Then
+                If gf_GetSettings("MYOB", "ACCOUNTS_SEND_DONOT", cnGlobal, "0") = "True" Then
                     Exit Sub
                 End If
             End If
 
-            sOverWrite = gf_GetSettings("MYOB", "ACCOUTNS_GET_OVERWRITE", cnGlobal, "3")
+            sOverWrite = gf_GetSettings("MYOB", "ACCOUNTS_SEND_OVERWRITE", cnGlobal, "3")
 
             sSQL = "SELECT * FROM AccountList "
 
