@@ -218,4 +218,12 @@ Public Class MYOBSyncTests
         H.RunMYOB(True, "ACCOUNTS")
         Assert.Equal("Consulting", Company("SELECT AccountName FROM Accounts WHERE AccountNumber = '4-3000'"))
     End Sub
+    <Fact>
+    Public Sub GetAccounts_SetNeverToOverwrite_KeepsTheLinkedAccount()
+        H.SaveSettings()
+        Harness.Exec(H.DataFile, "INSERT INTO BQSTable (ParamName, ParamValue) VALUES ('MYOB_ACCOUNTS_GET_OVERWRITE', '1')")
+        Harness.Exec(H.DataFile, "INSERT INTO AccountList (AccountID, AccountName, MYOBLinkID) VALUES ('10004', 'Our Fees', @p0)", Company("SELECT AccountID FROM Accounts WHERE AccountNumber = '4-1000'"))
+        H.RunMYOB(False, "ACCOUNTS")
+        Assert.Equal("Our Fees", Data("SELECT AccountName FROM AccountList WHERE AccountID = '10004'"))
+    End Sub
 End Class

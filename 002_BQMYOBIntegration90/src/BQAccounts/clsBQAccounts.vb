@@ -60,7 +60,7 @@ Public Class clsBQAccounts
 
             ' A value of "1" skips accounts that are already linked instead of updating them. The
             ' default "3" updates them.
-            sOverWrite = gf_GetSettings("MYOB", "ACCOUTNS_GET_OVERWRITE", cnGlobal, "3")
+            sOverWrite = gf_GetSettings("MYOB", "ACCOUNTS_GET_OVERWRITE", cnGlobal, "3")
 
             sSQL = "SELECT * FROM Accounts "
 
