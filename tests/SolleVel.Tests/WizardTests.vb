@@ -160,6 +160,29 @@ Public Class WizardTests
         Assert.Equal(2, Count(sFile, "SELECT COUNT(*) FROM ManInvDetail"))
     End Sub
 
+    ' The Wind2 SQL edition keeps a client's firm as the FMS one does (bmclt.SyFirm_ID, its address in Syfrmad).
+    <Fact>
+    Public Sub Projects_FromTheWind2SQLEdition_AreConvertedWithTheirClient()
+        Dim sFile As String = NewDataFile(), sSource As String = SampleSource()
+        Using cn As New SqliteConnection("Data Source=" & sSource)
+            cn.Open()
+            Call New SqliteCommand("ALTER TABLE bmclt ADD COLUMN SyFirm_ID INTEGER; UPDATE bmclt SET SyFirm_ID = BMCLT_ID; " &
+                                   "CREATE TABLE Syfrmad (SYFIRM_ID INTEGER, CADDR1 VARCHAR(60), CADDR2 VARCHAR(60), CCITY VARCHAR(50), CSTATE VARCHAR(5), CZIP VARCHAR(12), CCOUNTRY VARCHAR(40)); " &
+                                   "INSERT INTO Syfrmad VALUES (1, '1 Quay St', '', 'Portland', 'ME', '04101', 'USA')", cn).ExecuteNonQuery()
+        End Using
+        Dim w As frmMain = FilledWizard(sFile, sSource)
+        GlbProc.thisDBType = GlbProc.DBType.Wind2SQL
+        Try
+            Call New BQProject.clsProject().GetProjects(GlbProc.cnBQ, GlbProc.cnW2, New BQMYOBIntegration90.frmProgess)
+        Finally
+            GlbProc.thisDBType = GlbProc.DBType.Wind2NonSQL
+            w.Close()
+        End Try
+        GlbProc.cnBQ.Close()
+        Assert.Equal(5, Count(sFile, "SELECT COUNT(*) FROM Project"))
+        Assert.Equal(1, Count(sFile, "SELECT COUNT(*) FROM Project WHERE ProjectID = 'P100-01:SD' AND ClientID = 'HARBOR' AND ProjectCity = 'Portland'"))
+    End Sub
+
     <Fact>
     Public Sub LogFile_IsWrittenBesideTheProgram()
         Dim sLine As String = "log test " & Guid.NewGuid().ToString()

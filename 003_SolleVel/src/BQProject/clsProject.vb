@@ -207,7 +207,7 @@ NextLine:
                     If thisDBType = DBType.Wind2NonSQL Then
                         SQLFMS = "SELECT CCLIENTID FROM bmclt WHERE BMCLT_ID=" & IIf(CliCode = "", "NULL", CliCode)
                     End If
-                    If thisDBType = DBType.DeltekFMSSQL Then
+                    If thisDBType = DBType.DeltekFMSSQL Or thisDBType = DBType.Wind2SQL Then
                         SQLFMS = "SELECT CCLIENTID,SyFirm_ID FROM bmclt WHERE BMCLT_ID=" & IIf(CliCode = "", "NULL", CliCode)
                     End If
 
@@ -218,7 +218,7 @@ NextLine:
                         CliCode = CStr(DRWind2.Item("CCLIENTID") & "")
                         CliCode = CliCode.Trim
 
-                        If thisDBType = DBType.DeltekFMSSQL Then
+                        If thisDBType = DBType.DeltekFMSSQL Or thisDBType = DBType.Wind2SQL Then
                             AddrID = CStr(DRWind2.Item("SyFirm_ID") & "")
                             AddrID = AddrID.Trim
                         End If
@@ -297,8 +297,8 @@ NextLine:
                     End If
 
                     ' Wind2 address data comes from the card-file connection, keyed by the row's
-                    ' SYCARD_ID. FMS data reads the firm address keyed by the SyFirm_ID found in
-                    ' the client lookup.
+                    ' SYCARD_ID. The SQL editions read the firm address keyed by the SyFirm_ID found
+                    ' in the client lookup.
                     If thisDBType = DBType.Wind2NonSQL Then
                         AddrID = CStr(dtProject.Rows(i).Item("SYCARD_ID") & "")
 
@@ -309,7 +309,7 @@ NextLine:
                         Cmd = New OleDb.OleDbCommand(SQLFMS, cnCardFile)
                     End If
 
-                    If thisDBType = DBType.DeltekFMSSQL Then
+                    If thisDBType = DBType.DeltekFMSSQL Or thisDBType = DBType.Wind2SQL Then
                         SQLFMS = "SELECT CADDR1,CADDR2,CCITY,CSTATE,CZIP,CCOUNTRY "
                         SQLFMS += "FROM Syfrmad WHERE SYFirm_ID=" & IIf(AddrID = "", "NULL", AddrID) & "; "
 
