@@ -160,6 +160,30 @@ Public Class WizardTests
         Assert.Equal(2, Count(sFile, "SELECT COUNT(*) FROM ManInvDetail"))
     End Sub
 
+    ' The Wind2 SQL edition keeps an employee's home address, work email and phones as the FMS one does.
+    <Fact>
+    Public Sub Employees_FromTheWind2SQLEdition_AreConvertedWithTheirAddress()
+        Dim sFile As String = NewDataFile(), sSource As String = SampleSource()
+        Using cn As New SqliteConnection("Data Source=" & sSource)
+            cn.Open()
+            Call New SqliteCommand("ALTER TABLE bmemp ADD COLUMN cWorkEmail VARCHAR(100); ALTER TABLE bmemp ADD COLUMN cHmPhone VARCHAR(20); ALTER TABLE bmemp ADD COLUMN cFax VARCHAR(20); " &
+                                   "UPDATE bmemp SET cWorkEmail = 'alice@example.com' WHERE BMEMP_ID = 1; " &
+                                   "CREATE TABLE Syempad (BMEMP_ID INTEGER, CADDR1 VARCHAR(60), CADDR2 VARCHAR(60), CCITY VARCHAR(50), CSTATE VARCHAR(5), CZIP VARCHAR(12), CCOUNTRY VARCHAR(40), lHome INTEGER); " &
+                                   "INSERT INTO Syempad VALUES (1, '2 Elm St', '', 'Bangor', 'ME', '04401', 'USA', 1)", cn).ExecuteNonQuery()
+        End Using
+        Dim w As frmMain = FilledWizard(sFile, sSource)
+        GlbProc.thisDBType = GlbProc.DBType.Wind2SQL
+        Try
+            Call New BQEmployee.clsBQEmployee().GetEmployees(GlbProc.cnBQ, GlbProc.cnW2, New BQMYOBIntegration90.frmProgess)
+        Finally
+            GlbProc.thisDBType = GlbProc.DBType.Wind2NonSQL
+            w.Close()
+        End Try
+        GlbProc.cnBQ.Close()
+        Assert.Equal(3, Count(sFile, "SELECT COUNT(*) FROM Employee WHERE EmployeeID IN ('AA','BB','CD')"))
+        Assert.Equal(1, Count(sFile, "SELECT COUNT(*) FROM Employee WHERE EmployeeID = 'AA' AND EmpCity = 'Bangor' AND EmpEmail = 'alice@example.com'"))
+    End Sub
+
     ' The Wind2 SQL edition keeps a client's firm as the FMS one does (bmclt.SyFirm_ID, its address in Syfrmad).
     <Fact>
     Public Sub Projects_FromTheWind2SQLEdition_AreConvertedWithTheirClient()

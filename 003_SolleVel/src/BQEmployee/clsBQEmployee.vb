@@ -111,9 +111,9 @@ Public Class clsBQEmployee
                         End If
                         strQuery = "SELECT SYADDR_ID,CADDR1,CADDR2,CCITY,CSTATE,CZIP,CCOUNTRY,CPHONE,CFAX,CEMAIL FROM SyAddr WHERE SYADDR_ID=" & strAddrID
                     End If
-                    ' DeltekFMSSQL takes only the home address (lHome=1), and its phone and email
-                    ' come from the bmemp row further down.
-                    If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Then
+                    ' The SQL editions take only the home address (lHome=1), and their phone and
+                    ' email come from the bmemp row further down.
+                    If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Or GlbProc.thisDBType = GlbProc.DBType.Wind2SQL Then
                         strQuery = "SELECT CADDR1,CADDR2,CCITY,CSTATE,CZIP,CCOUNTRY FROM Syempad WHERE BMEMP_ID=" & dtUsers.Rows(i)("BMEMP_ID") & " AND lHome=1"
                     End If
 
@@ -124,11 +124,11 @@ Public Class clsBQEmployee
                         objCMD2 = New OleDb.OleDbCommand(strQuery, GlbProc.cnCardFile)
                     End If
 
-                    If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Then
+                    If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Or GlbProc.thisDBType = GlbProc.DBType.Wind2SQL Then
                         objCMD2 = New OleDb.OleDbCommand(strQuery, GlbProc.cnW2)
                     End If
-                    ' objCMD2 is set only for the two database types above. With any other type it
-                    ' is still Nothing here, and the row fails into the log.
+                    ' objCMD2 is set only for the database types above. With any other type it is
+                    ' still Nothing here, and the row fails into the log.
                     Dim drAddr As OleDb.OleDbDataReader = Nothing
                     If Not (GlbProc.thisDBType = GlbProc.DBType.Wind2NonSQL AndAlso strAddrID.Trim = "") Then drAddr = objCMD2.ExecuteReader
 
@@ -167,7 +167,7 @@ Public Class clsBQEmployee
                     objCMD2.Dispose()
                     If drAddr IsNot Nothing Then drAddr.Close()
 
-                    If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Then
+                    If GlbProc.thisDBType = GlbProc.DBType.DeltekFMSSQL Or GlbProc.thisDBType = GlbProc.DBType.Wind2SQL Then
                         Email = (dtUsers.Rows(i)("cWorkEmail") & "")
                         Email = Email.Trim
                         PhoneNumber_Home = (dtUsers.Rows(i)("cHmPhone") & "")
