@@ -14,10 +14,10 @@ Module BQSBAIntegrationModule
 
 
     ''' <summary>
-    ''' Returns the shared CancelPressed flag, not success. False covers a failed connection, an
-    ''' unknown pDataType and a run that finished without cancel. pDataType must not be Nothing,
-    ''' since ToUpper is called on it. pFilterString and pLinkID are passed through to every Send
-    ''' call unchanged.
+    ''' Returns the shared CancelPressed flag, not success: True also when a Send call failed (its
+    ''' error is shown). False covers a failed connection, an unknown pDataType and a run that
+    ''' finished without cancel. pDataType must not be Nothing, since ToUpper is called on it.
+    ''' pFilterString and pLinkID are passed through to every Send call unchanged.
     ''' </summary>
     Public Function SendData(ByVal pDataType As String, Optional ByVal pFilterString As String = "", Optional ByVal pLinkID As String = Nothing) As Boolean
         Dim lo_BQSBAIntegration As New BQSBAIntegration90.BQSBAMain
@@ -73,10 +73,12 @@ Module BQSBAIntegrationModule
             Case "CLIENT"
                 Dim lo_Client As New BQSBAIntegration90.BQClient.clsBQClient
                 Try
-                    ' Exceptions from each Send call are swallowed, so CancelPressed is still read
-                    ' and cleanup always runs.
+                    ' An exception from a Send call is shown and ends the run as a cancel does, so
+                    ' a Send All stops there; cleanup always runs.
                     lo_Client.SendClients(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
 
@@ -90,6 +92,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_items.SendActivities(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
                 lb_CancelPressed = BQSBAIntegration90.BQSBAMain.CancelPressed
@@ -101,6 +105,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_ExpenseItems.SendExpenseItems(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
 
@@ -114,6 +120,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Employee.SendEmployees(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
 
@@ -127,6 +135,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Vendor.SendVendors(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
 
@@ -141,6 +151,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Project.SendProjects(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
                 lb_CancelPressed = BQSBAIntegration90.BQSBAMain.CancelPressed
@@ -153,6 +165,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Time.SendTime(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
                 lb_CancelPressed = BQSBAIntegration90.BQSBAMain.CancelPressed
@@ -166,6 +180,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Invoice.SendInvoices(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
                 lb_CancelPressed = BQSBAIntegration90.BQSBAMain.CancelPressed
@@ -178,6 +194,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Payment.SendPayments(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
                 lb_CancelPressed = BQSBAIntegration90.BQSBAMain.CancelPressed
@@ -190,6 +208,8 @@ Module BQSBAIntegrationModule
                 Try
                     lo_Expenses.SendExpenses(BQSBAIntegration90.BQSBAMain.cnGlobal, BQSBAIntegration90.BQSBAMain.cnSBA, lo_Progress, pFilterString, pLinkID)
                 Catch ex As Exception
+                    MsgBox(ex.Message)
+                    BQSBAIntegration90.BQSBAMain.CancelPressed = True
                 End Try
 
                 lb_CancelPressed = BQSBAIntegration90.BQSBAMain.CancelPressed

@@ -5,7 +5,7 @@ Imports Mono.Data.Sqlite
 Imports Infragistics.Win.UltraWinToolbars
 Imports MelneRel
 
-''' <summary>The main window's MYOB menu, on a new data file and a new MYOB stand-in company file (stubs/MYOB).</summary>
+''' <summary>The main window's MYOB menu, on a new data file and a new MYOB stand-in company file (stubs/MYOB); and its Office Accounting Send All.</summary>
 Public Class MYOBMenuTests
 
     ''' <summary>Clicks a tool of the MYOB menu; message boxes are answered Yes (or closed) and their texts kept, and pForm acts on the other modal window and closes it.</summary>
@@ -84,6 +84,33 @@ Public Class MYOBMenuTests
                 Assert.Equal(ll_ID, CLng(New OleDbCommand("SELECT MYOBLinkID FROM Client WHERE ClientID = 'ACME'", cnBQ).ExecuteScalar()))
             End Using
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SendAllToOfficeAccounting_ACompanyThatCannotBeSaved_ShowsTheErrorAndStops()
+        Dim ls_Dir As String = Path.Combine(Path.GetTempPath(), "melnerel-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(ls_Dir)
+        gs_DBDir = Path.Combine(ls_Dir, "Co.mdb")
+        Assert.Equal(0, gf_CreateAccessDatabase("BQ90", gs_DBDir, Space(255), AppDomain.CurrentDomain.BaseDirectory))
+        If cnGlobal.State <> ConnectionState.Closed Then cnGlobal.Close()
+        gs_ConnectString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gs_DBDir & ";Jet OLEDB:Database Password=admin;"
+        gs_DataProvider = "JET"
+        gb_SecurityOn = False
+        gs_UserID = "SUPERVISOR"
+        gvi_NumOfPaidUsers = 5
+        ' The company file set in the sync settings is in a folder that is no longer there.
+        Using cn As New OleDbConnection(gs_ConnectString)
+            cn.Open()
+            Call New OleDbCommand("INSERT INTO BQSTable (ParamName, ParamValue) VALUES ('SBA_SBA_FILENAME', '" & Path.Combine(ls_Dir, "Gone", "Co.sbc") & "')", cn).ExecuteNonQuery()
+        End Using
+        frmMain.DefInstance.Show()
+        Application.DoEvents()
+        frmMain.DefInstance.fb_IgnoreToolClick = False
+
+        Dim ll_Shown As New List(Of String)
+        Click("mnuSendToSBA", "mnuSendToSBAAll", ll_Shown)
+        Assert.Single(ll_Shown)
+        Assert.Contains("Gone", ll_Shown(0))
     End Sub
 
 End Class
