@@ -240,6 +240,8 @@ Module mdlMain
 
       If lb_Help = 0 Then
         gs_DataProvider = GetRegistrySettings.gf_GetfromReg("software\BQE\" & DBProduct, "DataProvider")
+        ' The data file's password, kept encrypted when the file was made or its password changed.
+        gs_DBPwd = DoDecrypt(GetRegistrySettings.gf_GetRegSetting("BQ90", "GENERAL", "PWD", ""))
 
         DBServer = Replace(DBServer, Chr(0), "")
 
