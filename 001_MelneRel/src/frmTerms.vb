@@ -426,9 +426,9 @@ Public Class frmTerms
                 End If
             Else
                 If drFindRows.Length > 0 Then
-                    ' A name match is ignored while focus is in Grace Days. Otherwise it cancels
-                    ' the save and blanks the name.
-                    If fb_FocusInGraceDays = True Then
+                    ' A name match is ignored while focus is in Grace Days, or when the only match
+                    ' is this row's own name. Otherwise it cancels the save and blanks the name.
+                    If fb_FocusInGraceDays = True Or (drFindRows.Length = 1 AndAlso drFindRows(0) Is CType(e.Row.ListObject, DataRowView).Row) Then
                         Exit Sub
                     Else
                         MessageBox.Show(" You entered a duplicate Term Name.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -266,6 +266,21 @@ Public Class GridRowsTests
     End Sub
 
     <Fact>
+    Public Sub TermsGraceDaysChangedBeforeItsNameIsClickedIsSaved()
+        Exec("INSERT INTO TermsTable (TermID, Name, GraceDays) VALUES (?, 'Net 30', 30)", Guid.NewGuid())
+        Exec("INSERT INTO TermsTable (TermID, Name, GraceDays) VALUES (?, 'Net 60', 60)", Guid.NewGuid())
+        Menu("mnuView", "kTerms")
+        Dim g As UltraGrid = frmTerms.DefInstance.gridTerms
+        ' Net 30's grace days made 45, its name clicked, then the next term: no message, and 45 is kept under its name.
+        Assert.Empty(Answering("OK", Sub()
+                                         Type(g, Find(g, "Name", "Net 30"), "GraceDays", "45")
+                                         Leave(g, Find(g, "Name", "Net 30"), "Name")
+                                         Leave(g, Find(g, "Name", "Net 60"), "Name")
+                                     End Sub))
+        Assert.Equal("Net 30|45,Net 60|60", CStr(Scalar("SELECT group_concat(Name || '|' || GraceDays) FROM (SELECT * FROM TermsTable ORDER BY Name)")))
+    End Sub
+
+    <Fact>
     Public Sub TermsTypedWithTabCloseAskingNothing()
         Menu("mnuView", "kTerms")
         Dim t As frmTerms = frmTerms.DefInstance
