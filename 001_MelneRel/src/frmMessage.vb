@@ -642,6 +642,7 @@ Public Class frmMessage
     End Sub
     Private Sub gridEmployee_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles gridEmployee.Click
 
+        If gridEmployee.ActiveRow Is Nothing Then Exit Sub
         If gridEmployee.ActiveRow.Cells("Selected").Value = True Then
 
             gridEmployee.ActiveRow.Cells("Selected").Value = False
