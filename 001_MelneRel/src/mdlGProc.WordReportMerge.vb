@@ -111,6 +111,9 @@ Partial Module mdlGProc
                                 'Now, build it dependent on the data type
                                 Select Case strFieldType
                                     Case "Boolean"
+                                        'The Report Manager saves the Yes/No text its lists show
+                                        If strFrom = "Yes" Or strFrom = "No" Then strFrom = CStr(strFrom = "Yes")
+                                        If strTo = "Yes" Or strTo = "No" Then strTo = CStr(strTo = "Yes")
                                         strTemp = "("
                                         strTemp = strTemp & strField & " = " & CBool(strFrom) & " "
                                         strTemp = strTemp & "OR " & strField & " = " & CBool(strTo) & ""

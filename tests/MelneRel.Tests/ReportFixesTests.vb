@@ -109,4 +109,13 @@ Public Class ReportFixesTests
         Assert.Contains("Record selection: ({Activity.ActivityBillable} = True OR {Activity.ActivityBillable} = True) AND ({Client.ClientID} >= 'C1' AND {Client.ClientID} <= 'C1')", CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())
     End Sub
 
+    <Fact>
+    Public Sub MemorizedReportKeepsAYesNoConditionAsTheReportManagerSavesIt()
+        Exec("INSERT INTO Query (QueryID, QueryName, QueryReport, QueryAppend, Q3On, Q3Field, Q3From, Q3To, Q4On, Q4And, Q4Field, Q4From, Q4To) VALUES (?, 'Billable for C1', 'Client\Client List.rpt', 0, -1, 'Activity Billable', 'Yes', 'No', -1, -1, 'Client ID', 'C1', 'C1')", Guid.NewGuid())
+        frmMain.DefInstance.fp_AddMemorizedReports()
+        Menu("mnuMemorizedReports", CType(frmMain.DefInstance.MainMenu.Tools("mnuMemorizedReports"), PopupMenuTool).Tools(0).Key)
+        Dim v As frmRptView = Application.OpenForms.OfType(Of frmRptView)().Single()
+        Assert.Contains("Record selection: ({Activity.ActivityBillable} = True OR {Activity.ActivityBillable} = False) AND ({Client.ClientID} >= 'C1' AND {Client.ClientID} <= 'C1')", CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())
+    End Sub
+
 End Class
