@@ -162,6 +162,8 @@ nextitem:
                     End If
             End If
         Catch ex As Exception
+            'A condition that cannot be read (e.g. a custom date left empty) is not dropped: the caller shows the error
+            Throw
         End Try
         gf_FilterString = strFilterString
     End Function

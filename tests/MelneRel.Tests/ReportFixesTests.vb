@@ -118,4 +118,13 @@ Public Class ReportFixesTests
         Assert.Contains("Record selection: ({Activity.ActivityBillable} = True OR {Activity.ActivityBillable} = False) AND ({Client.ClientID} >= 'C1' AND {Client.ClientID} <= 'C1')", CType(v.CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Describe())
     End Sub
 
+    <Fact>
+    Public Sub MemorizedReportWithACustomDateLeftEmptyShowsTheErrorInsteadOfAWiderReport()
+        Exec("INSERT INTO Query (QueryID, QueryName, QueryReport, QueryAppend, Q1On, Q1Field, Q1From, Q1To, Q1DateRange, Q3On, Q3And, Q3Field, Q3From, Q3To) VALUES (?, 'C1 invoices', 'Client\Client List.rpt', 0, -1, 'Invoice Date', '', '', 'Custom', -1, -1, 'Client ID', 'C1', 'C1')", Guid.NewGuid())
+        frmMain.DefInstance.fp_AddMemorizedReports()
+        Dim shown As List(Of String) = Menu("mnuMemorizedReports", CType(frmMain.DefInstance.MainMenu.Tools("mnuMemorizedReports"), PopupMenuTool).Tools(0).Key)
+        Assert.Equal({"Conversion from string """" to type 'Date' is not valid."}, shown)
+        Assert.Empty(Application.OpenForms.OfType(Of frmRptView)())
+    End Sub
+
 End Class
