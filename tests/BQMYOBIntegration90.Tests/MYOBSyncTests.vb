@@ -105,6 +105,19 @@ Public Class MYOBSyncTests
     End Sub
 
     <Fact>
+    Public Sub GetPayments_APaymentOverpayingTwoSales_KeepsBothCredits()
+        H.SaveSettings()
+        Harness.Exec(H.CompanyFile, "INSERT INTO Cards (CardTypeID, CardIdentification, Name, LastName) VALUES ('C', 'BRIGHT', 'Bright Ideas', 'Bright Ideas')")
+        Harness.Exec(H.CompanyFile, "INSERT INTO Sales (CardRecordID, InvoiceNumber, InvoiceDate) VALUES (1, '2001', '2026-04-01'), (1, '2002', '2026-04-01')")
+        Harness.Exec(H.CompanyFile, "INSERT INTO MiscSaleLines (SaleID, LineNumber, TaxExclusiveAmount, TaxInclusiveAmount) VALUES (1, 1, 100, 100), (2, 1, 50, 50)")
+        Harness.Exec(H.CompanyFile, "INSERT INTO CustomerPayments (CardRecordID, TransactionDate, MethodOfPaymentID, TotalCustomerPayment) VALUES (1, '2026-04-05', 2, 200)")
+        Harness.Exec(H.CompanyFile, "INSERT INTO CustomerPaymentLines (CustomerPaymentID, SaleID, AmountApplied) VALUES (1, 1, 120), (1, 2, 80)")
+        H.RunMYOB(False, "PAYMENT")
+        Assert.Equal("50", Data("SELECT PayAmt FROM Payment WHERE MYOBLinkID = 1"))
+        Assert.Equal("50", Data("SELECT TransactionPayAmtApplied FROM TransactionTable WHERE ProjectID = '{CLIENT RETAINER}'"))
+    End Sub
+
+    <Fact>
     Public Sub CancelOnTheProgressForm_StopsTheRun()
         H.SaveSettings()
         AddClient("A1", "First Co")

@@ -201,10 +201,10 @@ Public Class clsBQPayment
                         'Pay the cost of the invoice
                         myMethodOfPayment = "C"
                         ' For a "CR" invoice the method code above is replaced by "C", and the
-                        ' amount is the sale's outstanding balance rather than what the customer
-                        ' paid.
-                        strSQL = "SELECT OutstandingBalance FROM Sales WHERE SaleID=" & mySaleID
-                        myAmount = gf_ExecuteQueryScalarODBC(strSQL, myODBCConn) & ""
+                        ' amount is the outstanding balance of the payment's "CR" sales together
+                        ' rather than what the customer paid, so each of its lines gives the same.
+                        strSQL = "SELECT SUM(OutstandingBalance) FROM Sales WHERE InvoiceStatusID='CR' AND SaleID IN (SELECT SaleID FROM CustomerPaymentLines WHERE CustomerPaymentID=?)"
+                        myAmount = gf_ExecuteQueryScalarODBC(strSQL, myODBCConn, myID) & ""
                         ' Drops a leading minus so the stored amount is positive, e.g. "-150.00"
                         ' becomes "150.00".
                         If myAmount.StartsWith("-") Then myAmount = myAmount.Substring(1)
