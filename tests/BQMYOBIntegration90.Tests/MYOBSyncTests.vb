@@ -118,6 +118,19 @@ Public Class MYOBSyncTests
     End Sub
 
     <Fact>
+    Public Sub GetInvoices_OneReceiptPayingTwoSales_IsAppliedToEach()
+        H.SaveSettings()
+        Harness.Exec(H.CompanyFile, "INSERT INTO Cards (CardTypeID, CardIdentification, Name, LastName) VALUES ('C', 'BRIGHT', 'Bright Ideas', 'Bright Ideas')")
+        Harness.Exec(H.CompanyFile, "INSERT INTO Sales (CardRecordID, InvoiceNumber, InvoiceDate) VALUES (1, '2001', '2026-04-01'), (1, '2002', '2026-04-01')")
+        Harness.Exec(H.CompanyFile, "INSERT INTO MiscSaleLines (SaleID, LineNumber, TaxExclusiveAmount, TaxInclusiveAmount) VALUES (1, 1, 100, 100), (2, 1, 50, 50)")
+        Harness.Exec(H.CompanyFile, "INSERT INTO CustomerPayments (CardRecordID, TransactionDate, MethodOfPaymentID, TotalCustomerPayment) VALUES (1, '2026-04-05', 2, 150)")
+        Harness.Exec(H.CompanyFile, "INSERT INTO CustomerPaymentLines (CustomerPaymentID, SaleID, AmountApplied) VALUES (1, 1, 100), (1, 2, 50)")
+        H.RunMYOB(False, "INVOICE")
+        Assert.Equal("100", Data("SELECT SUM(TransactionPayAmtApplied) FROM TransactionTable WHERE TransactionInvNum = '2001'"))
+        Assert.Equal("50", Data("SELECT SUM(TransactionPayAmtApplied) FROM TransactionTable WHERE TransactionInvNum = '2002'"))
+    End Sub
+
+    <Fact>
     Public Sub CancelOnTheProgressForm_StopsTheRun()
         H.SaveSettings()
         AddClient("A1", "First Co")

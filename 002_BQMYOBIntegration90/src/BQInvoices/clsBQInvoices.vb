@@ -221,20 +221,21 @@ Public Class clsBQInvoices
                     For j As Int16 = 0 To (drPayLines.Rows.Count - 1)
                         tempInvNum = drPayLines.Rows(j).Item("CustomerPaymentID") & ""
                         sPayID = Guid.NewGuid.ToString
-                        ' TotalCustomerPayment is the whole receipt, and that is the amount
-                        ' recorded on the linking row below.
-                        sSQL = "SELECT TotalCustomerPayment FROM CustomerPayments WHERE CustomerPaymentID=" & tempInvNum
-                        sPayTranAmount = gf_ExecuteQueryScalarODBC(sSQL, myODBCConn) & ""
+                        ' The part of the receipt applied to this sale is the amount recorded
+                        ' on the linking row below.
+                        sSQL = "SELECT AmountApplied FROM CustomerPaymentLines WHERE CustomerPaymentID=? AND SaleID=?"
+                        sPayTranAmount = gf_ExecuteQueryScalarODBC(sSQL, myODBCConn, tempInvNum, sMYOBLinkID) & ""
                         ' The result is "True" after a new PAYMENT row is inserted under sPayID,
                         ' "Update" when the receipt is already linked, and "False" when the payer
                         ' is not this client or on error. Only the last receipt's result, sPayID
                         ' and tempInvNum survive the loop and reach the joint-invoice branch.
                         sJointInvoice = EnterInvoicePayment(tempInvNum, sInvoiceClientID, sTransInvBillAmt, sPayID)
-                        ' This linking row carries the new PayID and uses the CustomerPaymentID as
+                        ' This linking row carries the PayID and uses the CustomerPaymentID as
                         ' MYOBLinkID. On later runs EnterInvoicePayment finds it by that pair, so
-                        ' the receipt is not inserted twice. For a joint sale the last receipt is
+                        ' the receipt is not inserted twice. A receipt already linked to another
+                        ' sale gets a row for this sale too. For a joint sale the last receipt is
                         ' split per job further down instead.
-                        If sJointInvoice = "True" AndAlso Not (sProjectLink = "JOINT INVOICE" AndAlso j = drPayLines.Rows.Count - 1) Then
+                        If (sJointInvoice = "True" OrElse (sJointInvoice = "Update" AndAlso gf_ExecuteQueryScalar("SELECT COUNT(*) FROM TransactionTable WHERE MYOBLinkID=? AND PayID IS NOT NULL AND TransactionInvNum=?", cnGlobal, tempInvNum, sTransactionInvNum) = "0")) AndAlso Not (sProjectLink = "JOINT INVOICE" AndAlso j = drPayLines.Rows.Count - 1) Then
                             'create a joint trans line for just this receipt
                             sSQL = "INSERT INTO TransactionTable(TransactionID,ClientID,ProjectID,TransactionDate,InvoiceDate,"
                             sSQL = sSQL & "TransactionInvNum,TransactionPayAmtApplied,"
