@@ -18,6 +18,7 @@ Partial Module mdlGDatabase
         Dim strCnt As Short
         Dim cmdCommandBuilder As OleDbCommandBuilder = Nothing
         Dim cmdCommandObj As OleDbCommand = Nothing
+        Dim trnGroups As OleDbTransaction = Nothing
 
         Dim day As DataRow
         Dim daySet As DataSet = New DataSet
@@ -32,7 +33,8 @@ Partial Module mdlGDatabase
             Dim strSearchString As String
             Dim pGroup As String
 
-
+            ' The delete and the inserts run in one transaction, so a failure keeps the groups.
+            trnGroups = cnGlobal.BeginTransaction()
             Select Case TableName.ToUpper
                 Case "PROJECT"
 
@@ -40,10 +42,10 @@ Partial Module mdlGDatabase
                     pFieldName = "PGID"
                     ' Existing memberships are cleared and then rebuilt from the checked items.
                     ' ALL rows are kept here and skipped in the loop below, so they are never
-                    ' removed or duplicated. The delete runs at once on cnGlobal, ahead of and
-                    ' apart from the later Update.
+                    ' removed or duplicated. The delete runs at once on cnGlobal, ahead of the
+                    ' later Update and in the same transaction.
                     strSearchString = "DELETE FROM ProjectGroupDetail where ProjectID = ? AND PGID <> 'ALL';"
-                    cmdCommandObj = New OleDbCommand(strSearchString, cnGlobal)
+                    cmdCommandObj = New OleDbCommand(strSearchString, cnGlobal, trnGroups)
                     cmdCommandObj.Parameters.AddWithValue("@ID", If(pID, ""))
                     cmdCommandObj.ExecuteNonQuery()
 
@@ -51,7 +53,7 @@ Partial Module mdlGDatabase
                     ' builder then derives the INSERT from it, and every row added later is new.
                     strSearchString = "SELECT ProjectGroupDetail.* FROM  ProjectGroupDetail where 1=2;"
                     'Init data adapter
-                    dtaDataAdapter = New OleDbDataAdapter(strSearchString, cnGlobal)
+                    dtaDataAdapter = New OleDbDataAdapter(New OleDbCommand(strSearchString, cnGlobal, trnGroups))
                     'Build update, delete, and insert commands
                     cmdCommandBuilder = New OleDbCommandBuilder(dtaDataAdapter)
                     'Get the schema of the table
@@ -62,8 +64,8 @@ Partial Module mdlGDatabase
 
                             ' The group ID is the text between the first "(" and the first ")" of
                             ' the item, so "Design (DSN)" gives "DSN". Text without parentheses
-                            ' makes Substring throw, which ends the sub through the catch after
-                            ' the delete above has already run.
+                            ' makes Substring throw, which ends the sub through the catch, where
+                            ' the delete above is undone.
                             pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1))
                             If pGroup <> "ALL" Then
                                 day = daySet.Tables("tblPGD").NewRow
@@ -80,13 +82,13 @@ Partial Module mdlGDatabase
                     '-- client group
                     pFieldName = "CGID"
                     strSearchString = "DELETE FROM ClientGroupDetail where ClientID = ? AND CGID <> 'ALL';"
-                    cmdCommandObj = New OleDbCommand(strSearchString, cnGlobal)
+                    cmdCommandObj = New OleDbCommand(strSearchString, cnGlobal, trnGroups)
                     cmdCommandObj.Parameters.AddWithValue("@ID", If(pID, ""))
                     cmdCommandObj.ExecuteNonQuery()
 
                     strSearchString = "SELECT ClientGroupDetail.* FROM  ClientGroupDetail where 1=2;"
                     'Init data adapter
-                    dtaDataAdapter = New OleDbDataAdapter(strSearchString, cnGlobal)
+                    dtaDataAdapter = New OleDbDataAdapter(New OleDbCommand(strSearchString, cnGlobal, trnGroups))
                     'Build update, delete, and insert commands
                     cmdCommandBuilder = New OleDbCommandBuilder(dtaDataAdapter)
                     'Get the schema of the table
@@ -113,13 +115,13 @@ Partial Module mdlGDatabase
                     '-- employee group
                     pFieldName = "EGID"
                     strSearchString = "DELETE FROM EmployeeGroupDetail where EmployeeID = ? AND EGID <> 'ALL' AND EGID <> 'ALL V';"
-                    cmdCommandObj = New OleDbCommand(strSearchString, cnGlobal)
+                    cmdCommandObj = New OleDbCommand(strSearchString, cnGlobal, trnGroups)
                     cmdCommandObj.Parameters.AddWithValue("@ID", If(pID, ""))
                     cmdCommandObj.ExecuteNonQuery()
 
                     strSearchString = "SELECT EmployeeGroupDetail.* FROM  EmployeeGroupDetail where 1=2;"
                     'Init data adapter
-                    dtaDataAdapter = New OleDbDataAdapter(strSearchString, cnGlobal)
+                    dtaDataAdapter = New OleDbDataAdapter(New OleDbCommand(strSearchString, cnGlobal, trnGroups))
                     'Build update, delete, and insert commands
                     cmdCommandBuilder = New OleDbCommandBuilder(dtaDataAdapter)
                     'Get the schema of the table
@@ -147,10 +149,13 @@ Partial Module mdlGDatabase
             If daySet.HasChanges(DataRowState.Added) Then
                 dtaDataAdapter.Update(daySet, "tblPGD")
             End If
+            trnGroups.Commit()
 
         Catch oExcept As Exception
 
-            ' Any failure is swallowed here and the caller gets no signal.
+            ' The delete is undone and the failure shown.
+            If trnGroups IsNot Nothing Then trnGroups.Rollback()
+            gp_ExceptionHandler(oExcept, False, True)
             Exit Sub
         Finally
 

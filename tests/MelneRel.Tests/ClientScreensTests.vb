@@ -165,6 +165,16 @@ Public Class ClientScreensTests
     End Sub
 
     <Fact>
+    Public Sub GroupsThatCannotBeSavedAreKeptAndTheErrorShown()
+        Exec("INSERT INTO ClientGroupDetail (CGDetailID, ClientID, CGID) VALUES (?, 'ACME', 'N1')", Guid.NewGuid())
+        Dim lst As New CheckedListBox()
+        lst.Items.Add("North (N1)", True)
+        lst.Items.Add("1) Priority (PRI)", True)
+        Assert.NotEmpty(Answering("OK", Sub() gp_SetLstGroup("ACME", "Client", lst)))
+        Assert.Equal("N1", Scalar("SELECT CGID FROM ClientGroupDetail WHERE ClientID = 'ACME'"))
+    End Sub
+
+    <Fact>
     Public Sub ContactOpenedUntouchedClosesWithoutAskingToSave()
         Scalar("INSERT INTO ClientContact (ClientID, CliConID, CliConFName, CliConLName) VALUES ('ACME', 'JDOE', 'John', 'Doe')")
         Dim f As frmClient = ClientScreen()
