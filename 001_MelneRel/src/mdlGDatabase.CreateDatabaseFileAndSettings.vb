@@ -301,10 +301,9 @@ Partial Module mdlGDatabase
 
 
     Public Sub importActivityCodes()
-        ' With On Error Resume Next, a failing statement is skipped and the loop goes on. If
-        ' Activity.cdb cannot be opened, the company gets no leave activities and no error is
-        ' raised.
-        On Error Resume Next
+        ' A failing statement ends the import and its error is shown, as in the other imports
+        ' of a new company; Activity.cdb that cannot be opened is reported the same way.
+        On Error GoTo ImportError
         Dim dbFilename As String = AppPath & "\Activity.cdb"
         Dim activity_ID As String
         Dim activity_Code As String
@@ -413,6 +412,9 @@ Partial Module mdlGDatabase
 
         cnConnectTo.Close()
         cnConnectTo = Nothing
+        Exit Sub
+ImportError:
+        gp_ExceptionHandler(Err.GetException(), False, True)
     End Sub
 
     ''' <param name="strFilename">String To Be Saved As Filename</param>

@@ -231,6 +231,12 @@ Public Class UtilitiesTests
     End Sub
 
     <Fact>
+    Public Sub NewDataFileWithoutTheActivityListSaysSo()
+        AppPath = _dir
+        Assert.Contains(Answering("OK", Sub() importActivityCodes()), Function(s) s.Contains("Could not find file"))
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckThatCannotReadTheUpdateListSaysSoInsteadOfLatestVersion()
         GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "UpdateFolder", Path.Combine(_dir, "NoUpdates"))
         Try
