@@ -389,18 +389,20 @@ Partial Module mdlGDatabase
             If gs_DataProvider.ToUpper = "SQL" Then
                 SQL = "INSERT INTO ActivityGroupDetail(AGDetailID,ActivityID,AGID, LastUpdated) " _
                     & "VALUES ( '{" & System.Guid.NewGuid.ToString & "}'," & _
-                     "?" & ",'ALL', '" & System.TimeZone.CurrentTimeZone.ToUniversalTime(Now()) & "');"
+                     "?" & ",'ALL', ?);"
                 insertCom.CommandText = SQL
                 insertCom.Parameters.Clear()
                 insertCom.Parameters.AddWithValue("@ActivityID", activity_ID.Trim)
+                insertCom.Parameters.AddWithValue("@LastUpdated", System.TimeZone.CurrentTimeZone.ToUniversalTime(Now()))
                 insertCom.ExecuteNonQuery()
             Else
                 SQL = "INSERT INTO ActivityGroupDetail (AGDetailID,ActivityID,AGID, LastUpdated) " _
                     & " VALUES ('{" & System.Guid.NewGuid.ToString & "}'," & _
-                    "?" & ",'ALL', #" & System.TimeZone.CurrentTimeZone.ToUniversalTime(Now()) & "#);"
+                    "?" & ",'ALL', ?);"
                 insertCom.CommandText = SQL
                 insertCom.Parameters.Clear()
                 insertCom.Parameters.AddWithValue("@ActivityID", activity_ID.Trim)
+                insertCom.Parameters.AddWithValue("@LastUpdated", System.TimeZone.CurrentTimeZone.ToUniversalTime(Now()))
                 insertCom.ExecuteNonQuery()
             End If
 

@@ -237,6 +237,18 @@ Public Class UtilitiesTests
     End Sub
 
     <Fact>
+    Public Sub NewDataFileActivitiesGetTheirDateOnANonUSMachine()
+        Dim ci As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ps-AF")
+        Try
+            importActivityCodes()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ci
+        End Try
+        Assert.Equal(Date.UtcNow.Year, CDate(Scalar("SELECT LastUpdated FROM ActivityGroupDetail WHERE ActivityID = 'GEN:SICK'")).Year)
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckThatCannotReadTheUpdateListSaysSoInsteadOfLatestVersion()
         GetRegistrySettings.gf_SaveRegSetting("BQ90", "GENERAL", "UpdateFolder", Path.Combine(_dir, "NoUpdates"))
         Try
