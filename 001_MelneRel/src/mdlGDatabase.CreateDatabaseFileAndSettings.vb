@@ -92,10 +92,13 @@ Partial Module mdlGDatabase
 
                     gs_DBDir = gs_InitialCatalog & " at " & gs_DataSource
                     frmMain.DefInstance.sbFrmMain.Items(1).Text = gs_CoName.Trim & " -- " & gs_DBDir.Trim & " (" & gs_UserID & ")"
+                Else
+                    ' The error text comes back in the fifth argument (sDBName). The globals are
+                    ' left unchanged, so 2 is returned as for a cancelled dialog.
+                    MessageBox.Show(sDBName, "Message", MessageBoxButtons.OK)
+                    Return 2
                 End If
-                ' 0 is returned even when GetDBConnectString fails and the globals are left
-                ' unchanged. An exception also ends with the default 0; only a cancelled dialog
-                ' returns 2.
+                ' An exception ends with the default 0.
                 Return 0
             End With
         Catch ex As Exception
