@@ -436,11 +436,11 @@ PROC_ERR:
 
             While objDataReader.Read()
                 For nLoop = 0 To nCount
-                    ' Each item's group ID is taken as the text between its first "(" and its
-                    ' first ")", so "Design (DES)" is matched against DES. An item with no ")"
+                    ' Each item's group ID is taken as the text between its last "(" and its
+                    ' last ")", so "Design (old) (DES)" is matched against DES. An item with no ")"
                     ' makes the length negative, Substring throws, and the catch below stops the
                     ' marking for all remaining rows.
-                    If objDataReader.Item(sGIDName) = lstGroups.GetItemText(lstGroups.Items(nLoop)).Substring(lstGroups.GetItemText(lstGroups.Items(nLoop)).IndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(nLoop)).IndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(nLoop)).IndexOf("(") + 1)) Then
+                    If objDataReader.Item(sGIDName) = lstGroups.GetItemText(lstGroups.Items(nLoop)).Substring(lstGroups.GetItemText(lstGroups.Items(nLoop)).LastIndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(nLoop)).LastIndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(nLoop)).LastIndexOf("(") + 1)) Then
                         lstGroups.SetItemCheckState(nLoop, CheckState.Checked)
                     End If
                 Next

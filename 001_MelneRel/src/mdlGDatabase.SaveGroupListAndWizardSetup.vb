@@ -62,11 +62,11 @@ Partial Module mdlGDatabase
                     For lngCnt = 0 To strCnt
                         If lstGroups.GetItemCheckState(lngCnt) = CheckState.Checked Then
 
-                            ' The group ID is the text between the first "(" and the first ")" of
-                            ' the item, so "Design (DSN)" gives "DSN". Text without parentheses
+                            ' The group ID is the text between the last "(" and the last ")" of
+                            ' the item, so "Design (old) (DSN)" gives "DSN". Text without parentheses
                             ' makes Substring throw, which ends the sub through the catch, where
                             ' the delete above is undone.
-                            pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1))
+                            pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf("(") + 1))
                             If pGroup <> "ALL" Then
                                 day = daySet.Tables("tblPGD").NewRow
                                 day("PGDetailID") = System.Guid.NewGuid
@@ -97,7 +97,7 @@ Partial Module mdlGDatabase
                     For lngCnt = 0 To strCnt
                         If lstGroups.GetItemCheckState(lngCnt) = CheckState.Checked Then
 
-                            pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1))
+                            pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf("(") + 1))
                             If pGroup <> "ALL" Then
                                 day = daySet.Tables("tblPGD").NewRow
                                 day("CGDetailID") = System.Guid.NewGuid
@@ -130,7 +130,7 @@ Partial Module mdlGDatabase
                     For lngCnt = 0 To strCnt
                         If lstGroups.GetItemCheckState(lngCnt) = CheckState.Checked Then
 
-                            pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).IndexOf("(") + 1))
+                            pGroup = lstGroups.GetItemText(lstGroups.Items(lngCnt)).Substring(lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf("(") + 1, lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf(")") - (lstGroups.GetItemText(lstGroups.Items(lngCnt)).LastIndexOf("(") + 1))
                             If pGroup <> "ALL" And pGroup <> "ALL V" Then
                                 day = daySet.Tables("tblPGD").NewRow
                                 day("EGDetailID") = System.Guid.NewGuid

@@ -169,9 +169,20 @@ Public Class ClientScreensTests
         Exec("INSERT INTO ClientGroupDetail (CGDetailID, ClientID, CGID) VALUES (?, 'ACME', 'N1')", Guid.NewGuid())
         Dim lst As New CheckedListBox()
         lst.Items.Add("North (N1)", True)
-        lst.Items.Add("1) Priority (PRI)", True)
+        lst.Items.Add("Priority", True)
         Assert.NotEmpty(Answering("OK", Sub() gp_SetLstGroup("ACME", "Client", lst)))
         Assert.Equal("N1", Scalar("SELECT CGID FROM ClientGroupDetail WHERE ClientID = 'ACME'"))
+    End Sub
+
+    <Fact>
+    Public Sub GroupWhoseNameHasParenthesesIsSavedAndShownChecked()
+        Dim lst As New CheckedListBox()
+        lst.Items.Add("Design (old) (DSN)", True)
+        gp_SetLstGroup("ACME", "Client", lst)
+        Assert.Equal("DSN", Scalar("SELECT CGID FROM ClientGroupDetail WHERE ClientID = 'ACME'"))
+        lst.SetItemChecked(0, False)
+        Assert.Empty(Answering("OK", Sub() gp_GetLstGroup("ACME", "Client", lst)))
+        Assert.True(lst.GetItemChecked(0))
     End Sub
 
     <Fact>
