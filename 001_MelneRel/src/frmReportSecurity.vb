@@ -214,6 +214,8 @@ Public Class frmReportSecurity
     Private Sub cmdSave_Click()
         Dim iLoop As Int32
         Dim sSqlPhase As String
+        Dim cmdSave As OleDb.OleDbCommand
+        Dim trnSave As OleDb.OleDbTransaction = Nothing
 
         Try
 
@@ -222,11 +224,15 @@ Public Class frmReportSecurity
             lblEmployeeID.Focus()
 
             ' ReportControl holds only refused reports. Every row for this employee is deleted
-            ' first and then rebuilt from the grid, so each save is a full replace.
+            ' first and then rebuilt from the grid, so each save is a full replace, in one
+            ' transaction so that a failure part way leaves the stored refusals as they were.
             sSqlPhase = "DELETE FROM ReportControl WHERE EmployeeID='"
             sSqlPhase &= lblEmployeeID.Text.Replace("'", "''")
             sSqlPhase &= "'; "
-            gf_ExecuteQuery(sSqlPhase, Nothing)
+            gp_cnGlobal(True)
+            trnSave = cnGlobal.BeginTransaction()
+            cmdSave = New OleDb.OleDbCommand(sSqlPhase, cnGlobal, trnSave)
+            cmdSave.ExecuteNonQuery()
 
             For iLoop = 0 To gridReportList.Rows.Count - 1
                 ' Only unticked rows (Allow = 0) are stored as refused. Any non-zero value counts
@@ -241,14 +247,18 @@ Public Class frmReportSecurity
                         sSqlPhase = "INSERT INTO ReportControl (ReportControlID,ReportID,EmployeeID, LastUpdated) " & _
                                       " VALUES ('{" & System.Guid.NewGuid.ToString & "}','{" & gridReportList.Rows(iLoop).Cells("ReportID").Value.ToString & "}','" & lblEmployeeID.Text.Replace("'", "''") & "', #" & TimeZone.CurrentTimeZone.ToUniversalTime(Now) & "#);"
                     End If
-                    gf_ExecuteQuery(sSqlPhase, Nothing)
+                    cmdSave.CommandText = sSqlPhase
+                    cmdSave.ExecuteNonQuery()
                 End If
             Next
+            trnSave.Commit()
+            trnSave = Nothing
             gp_ShowConfirmMessage("Data update was successfull!", True)
 
             WriteToEventLogFile(gs_UserID & "~" & Chr(246) & "~" & "ReportSecurity" & "~" & Chr(246) & "~" & "Modify" & "~" & Chr(246) & "~" & " Security Modified for" & lblEmployeeID.Text.Trim)
 
         Catch ex As Exception
+            If trnSave IsNot Nothing Then trnSave.Rollback()
             gp_ExceptionHandler(ex, False, True)
         End Try
     End Sub
